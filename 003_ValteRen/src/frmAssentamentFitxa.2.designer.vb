@@ -1,0 +1,57 @@
+Partial Class frmAssentamentFitxa
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents BN_DGV As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorCountItem As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsbtnLíniaEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveFirstItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMovePreviousItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorPositionItem As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents BindingNavigatorSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorMoveNextItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents dgv1 As System.Windows.Forms.DataGridView
+    Friend WithEvents lblAscIdCap As System.Windows.Forms.Label
+    Friend WithEvents lblId As System.Windows.Forms.Label
+    Friend WithEvents dtpAscData As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtAscNúmero As System.Windows.Forms.TextBox
+    Friend WithEvents txtAscDiari As System.Windows.Forms.TextBox
+    Friend WithEvents lblData As System.Windows.Forms.Label
+    Friend WithEvents lblNúmero As System.Windows.Forms.Label
+    Friend WithEvents lblDiari As System.Windows.Forms.Label
+    Friend WithEvents BS_DGV As System.Windows.Forms.BindingSource
+    Friend WithEvents mnuEditar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLíniaNova As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLíniaModificar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLíniaInsertar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLíniaEliminar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLíniaMoure As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAssentamentNou As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssentamentEliminar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BN_AssentCap As System.Windows.Forms.BindingNavigator
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsbtnAssentamentEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripTextBox1 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbtnAssentamentNou As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnAssentamentImprimir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnLíniaMoure As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnLíniaInsertar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnLíniaModificar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblTipus As System.Windows.Forms.Label
+    Friend WithEvents ComboObertura As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboTancament As System.Windows.Forms.ComboBox
+    Friend WithEvents txtTotDeure As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtTotHaver As System.Windows.Forms.TextBox
+End Class

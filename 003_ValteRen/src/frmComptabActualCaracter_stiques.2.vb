@@ -1,0 +1,24 @@
+Option Strict Off
+Option Explicit On
+Imports System.Data.SqlTypes
+
+Partial Public Class frmComptabActualCaracterístiques
+    Inherits System.Windows.Forms.Form
+    Friend WithEvents frameContrasGemWin As System.Windows.Forms.GroupBox
+    
+#Region "Windows Form Designer generated code "
+    ''' <summary>
+    ''' Has no Handles clause, so this runs only if it is attached with AddHandler; otherwise
+    ''' pbTriatBoolean is never set when the window closes.
+    ''' </summary>
+    Private Sub Me_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+
+        ' The result is read from btnModificar's visibility at the moment of closing: hidden gives
+        ' True and visible gives False. Anything that shows or hides btnModificar must therefore
+        ' finish before Close is called. This handler runs on every FormClosing, including the
+        ' title-bar close box, and even if another handler later cancels the close.
+        pbTriatBoolean = Not btnModificar.Visible
+
+    End Sub
+#End Region
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmComptesGastos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlCompteSeguretatSocial As Panel
+    Friend WithEvents btnGuardarCompteSeguretatSocial As Button
+    Friend WithEvents chkListBoxComptesSeguretatSocial As CheckedListBox
+    Friend WithEvents pnlCompteArrendamentServeis As Panel
+    Friend WithEvents btnGuardaeCompteArrendamentServeis As Button
+    Friend WithEvents chkListBoxComptesArrendamentServeis As CheckedListBox
+    Friend WithEvents pnlCompteArrendamentsICanonsImmobles As Panel
+    Friend WithEvents btnGuardarCompteArrendamentsICanonsImmobles As Button
+    Friend WithEvents chkListBoxComptesArrendamentsICanonsImmobles As CheckedListBox
+    Friend WithEvents pnlCompteArrendamentsICanonsEquips As Panel
+    Friend WithEvents btnGuardarCompteArrendamentsICanonsEquips As Button
+    Friend WithEvents chkListBoxComptesArrendamentsiCanonsEquips As CheckedListBox
+    Friend WithEvents pnlCompteSuministres As Panel
+    Friend WithEvents btnGuardarCompteSuministres As Button
+    Friend WithEvents chkListBoxComptesSuministres As CheckedListBox
+    Friend WithEvents pnlComptePrimaAssegurances As Panel
+    Friend WithEvents btnGuardarComptePrimaAssegurances As Button
+    Friend WithEvents chkListBoxComptesPrimaAssegurances As CheckedListBox
+    Friend WithEvents pnlCompteCompraBensIAltresServeis As Panel
+    Friend WithEvents btnGuardarCompteCompraBensIAltresServeis As Button
+    Friend WithEvents chkListBoxComptesCompraBensIAltresServeis As CheckedListBox
+    Friend WithEvents btnGuardarCompteAprovisionament As Button
+    Friend WithEvents chkListBoxComptesAprovisionament As CheckedListBox
+    Friend WithEvents pnlComptePublicitat As Panel
+    Friend WithEvents btnGuardarComptePublicitat As Button
+    Friend WithEvents chkListBoxComptesPublicitat As CheckedListBox
+    Friend WithEvents pnlCompteTreballsRealitzatsAltresEmpreses As Panel
+    Friend WithEvents btnGuardarCompteTreballsRealitzatsAltresEmpreses As Button
+    Friend WithEvents chkListBoxComptesTreballsRealitzatsAltresEmpreses As CheckedListBox
+    Friend WithEvents pnlCompteAmortitzacioImmobilitzatMaterial As Panel
+    Friend WithEvents btnGuardarCompteAmortitzacioImmobilitzatMaterial As Button
+    Friend WithEvents chkListBoxComptesAmortitzacioImmobilitzatMaterial As CheckedListBox
+    Friend WithEvents pnlCompteServeisProfessionalsIndependents As Panel
+    Friend WithEvents btnGuardarCompteServeisProfessionalsIndependents As Button
+    Friend WithEvents chkListBoxComptesServeisProfessionalsIndependents As CheckedListBox
+    Friend WithEvents btnFiltratgeMultipleCompteSousISalaris As Button
+    Friend WithEvents btnFiltratgeMultipleCompteSeguretatSocial As Button
+    Friend WithEvents btnFiltratgeMultipleCompteArrendamentServeis As Button
+    Friend WithEvents btnFiltratgeMultipleCompteArrendamentsICanonsImmobles As Button
+    Friend WithEvents btnFiltratgeMultipleCompteArrendamentsICanonsEquips As Button
+    Friend WithEvents btnFiltratgeMultipleCompteSuministres As Button
+    Friend WithEvents btnFiltratgeMultipleComptePrimaAssegurances As Button
+    Friend WithEvents btnFiltratgeMultipleCompteCompraBensIAltresServeis As Button
+    Friend WithEvents btnFiltratgeMultipleCompteAprovisionament As Button
+    Friend WithEvents btnFiltratgeMultipleCompteTreballsRealitzatsAltresEmpreses As Button
+    Friend WithEvents btnFiltratgeMultipleComptePublicitat As Button
+    Friend WithEvents btnFiltratgeMultipleCompteAmortitzacioImmobilitzatMaterial As Button
+End Class

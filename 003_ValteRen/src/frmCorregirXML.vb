@@ -1,0 +1,70 @@
+Imports System.Xml
+
+Public Class frmCorregirXML
+    Private Sub btnCorregirXML_Click(sender As Object, e As EventArgs) Handles btnCorregirXML.Click
+        Dim xmlFilePath As String = "C:\Users\usuario\Desktop\New folder\E230393.xml"
+        Dim xml2FilePath As String = "C:\Users\usuario\Desktop\Fact20230E230393.xml"
+
+        Dim newXmlDoc As XmlDocument = New XmlDocument()
+        newXmlDoc.Load(xmlFilePath)
+
+        Dim oldXmlDoc As XmlDocument = New XmlDocument()
+        oldXmlDoc.Load(xml2FilePath)
+
+        Dim newXmlNodeStructure As String = GetNodeStructure(newXmlDoc.DocumentElement)
+        Dim oldXmlNodeStructure As String = GetNodeStructure(oldXmlDoc.DocumentElement)
+
+        ' Compares element names in document order only; <a><b/><c/></a> and <a><b><c/></b></a>
+        ' both give "a|b|c".
+        If newXmlNodeStructure <> oldXmlNodeStructure Then
+            Dim newNodes As XmlDocument = New XmlDocument()
+            newNodes.LoadXml("<root></root>")
+
+            ' Copies names and attributes but no text; the source root becomes the single child of
+            ' the temporary root.
+            UpdateNodeStructure(newXmlDoc.DocumentElement, newNodes.DocumentElement)
+
+            ' Clears the old root's attributes and children but keeps its name, so the copied root
+            ' nests inside it.
+            oldXmlDoc.DocumentElement.RemoveAll()
+
+            For Each newNode As XmlNode In newNodes.DocumentElement.ChildNodes
+                ' Nodes from another document must be imported before appending.
+                oldXmlDoc.DocumentElement.AppendChild(oldXmlDoc.ImportNode(newNode, True))
+            Next
+
+            oldXmlDoc.Save(xml2FilePath)
+        End If
+
+        ' Shown even when nothing was rewritten.
+        MessageBox.Show("Els arxius XML ara compten amb la mateixa estructura a nivell d'etiquetes.")
+    End Sub
+
+    Private Function GetNodeStructure(element As XmlElement) As String
+        Dim [structure] As String = element.Name
+        For Each childNode As XmlNode In element.ChildNodes
+            If TypeOf childNode Is XmlElement Then
+                [structure] &= "|" + GetNodeStructure(childNode)
+            End If
+        Next
+        Return [structure]
+    End Function
+
+    Private Sub UpdateNodeStructure(sourceElement As XmlElement, targetElement As XmlElement)
+        Dim updatedElement As XmlElement = targetElement.OwnerDocument.CreateElement(sourceElement.Name)
+
+        If sourceElement.HasAttributes Then
+            For Each attribute As XmlAttribute In sourceElement.Attributes
+                updatedElement.SetAttribute(attribute.Name, attribute.Value)
+            Next
+        End If
+
+        For Each childNode As XmlNode In sourceElement.ChildNodes
+            If TypeOf childNode Is XmlElement Then
+                UpdateNodeStructure(childNode, updatedElement)
+            End If
+        Next
+
+        targetElement.AppendChild(updatedElement)
+    End Sub
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmValteRenMenúGeneral
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblPunt As System.Windows.Forms.Label
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuComptabilitats As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrirComptabilitat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuObrir1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObrir10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditarLlistaRecents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuTancarComptabilitat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSortir As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripIdioma As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripTmpFile As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripProcésEnCurs As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents mnuArxius As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusPlaDeComptes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusCentresDeCost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusAssentaments As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusAssentamentsPredefinits As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusIva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusRetenIRPF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusVencimCobr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusDivises As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusDadesFiscals As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsIResums As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilitats As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilitatsActual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilsActualExportació As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilsActualImportació As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilsActualImportExtracteBancariExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilitatsAltres As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsDiariAssentaments As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsDiariResum3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsExtractesDeCompte As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsIva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsIvaRep As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsIvaSup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsIvaLiquidació As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsRetencionsIRPF As System.Windows.Forms.ToolStripMenuItem
+End Class

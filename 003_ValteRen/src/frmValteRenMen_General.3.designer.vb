@@ -1,0 +1,49 @@
+Partial Class frmValteRenMenúGeneral
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuLlistatsBalançosEstructuratsModificar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOpcionsPrograma As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents mnuLlistatsBalançosEstructuratsCostosModificar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilsPlaGeneralDeComptabilitat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPlaOficial As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBalOficialPlantilla As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBalOficialPlantillaDetallat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBalOficialComptesAssign As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCCHeretarVencimCobr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLlistatsValorsAcumulats14Periodes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusVencimPaga As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusVencimPagaManteniment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArxiusVencimPagaTransferencies As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssistènciaRemota As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssistènciaRemotaDescarregar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssistènciaRemotaObrir As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTutorial As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIPPublica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuInformacióSistema As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuLlicenciaProducte As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuVersions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReferent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuConsultarNovetats As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLogIVA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilsActualExportacióDadesFiscals As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilsActualCaracterístiques As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAssistènciaRapida As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuUtilitatsInstalarmysqlconnectornet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LecturaFacturaEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CompararXMLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SignarXMLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CorregirXMLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
