@@ -30,13 +30,13 @@ Partial Public Class clsGwComptabilitat
             If Trt.Rows.Count > 0 Then
                 ' Sized to the row count, one element per distinct value, so r never runs past the
                 ' end.
-                ReDim IvaSupComptesUsats(Trt.Rows.Count - 1)
+                Dim xRes(Trt.Rows.Count - 1) As String : IvaSupComptesUsats = xRes
                 Dim Trr As DataRow = Nothing
                 For Each Trr In Trt.Rows
                     If xNomesCodis Then
-                        IvaSupComptesUsats(r) = Trr("AsdCompte")
+                        xRes(r) = Trr("AsdCompte")
                     Else
-                        IvaSupComptesUsats(r) = Trr("AsdCompte") & " · " & Trr("xComDescripció")
+                        xRes(r) = Trr("AsdCompte") & " · " & Trr("xComDescripció")
                     End If
                     r = r + 1
                 Next

@@ -6,7 +6,7 @@ Partial Public Class frmAssentamentEdit
 
 #Region "Funcions Privades"
     
-    Private Sub wAuxiliars(ByVal xQue As String, ByVal xCompte As String, ByVal xDH As String, ByVal xControl As String)
+    Private Sub wAuxiliars(ByVal xQue As String, Optional ByVal xCompte As String = "", Optional ByVal xDH As String = "", Optional ByVal xControl As String = "")
         '########################################################################
         'Aquest procediment dona accés als diferents complements de l'assentament
         'Si es tracta d'una edició xQue = "M"
@@ -331,7 +331,7 @@ Partial Public Class frmAssentamentEdit
         Return result
     End Function
 
-    Private Function wTipAuxLin(ByVal xCompte As String, ByVal xDH As String, ByVal xControl As String) As String
+    Private Function wTipAuxLin(ByVal xCompte As String, ByVal xDH As String, Optional ByVal xControl As String = "") As String
         '###############################################################################
         'Retorna el tipus d'auxiliar que vincula la Linea de detall amb la subconta
         '###############################################################################

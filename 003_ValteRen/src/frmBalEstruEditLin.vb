@@ -38,8 +38,8 @@ Public Class frmBalEstruEditLin
             'Carregar les dimensions del formulari
             mPrimeraActivació = True
             mSortir = False
-            Top = FormSettingTop(Name, 10, , pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, , pbYmax * 0.75)
+            Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
             Width = FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Size.Height, MinimumSize.Height, pbYmax)
 

@@ -1,4 +1,3 @@
-Imports MySql.Data.MySqlClient
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports System.Drawing.Color

@@ -365,10 +365,7 @@ Public Class frmCCCarteraTria
             For Each myTable In myTables
                 myLogOnInfo = myTable.LogOnInfo
                 myLogOnInfo.ConnectionInfo = myConnectionInfo
-                If myTable.ApplyLogOnInfo(myLogOnInfo) = False Then
-                Else
-                    myLogOnInfo = CType(myLogOnInfo, CrystalDecisions.Shared.TableLogOnInfo)
-                End If
+                myTable.ApplyLogOnInfo(myLogOnInfo)
             Next
             '
             '-  component del filtre

@@ -200,32 +200,32 @@ Partial Public Class frmComptes
             ' Keeps only the part of the selected code that belongs to this depth, so reselection
             ' lands on a node still visible after collapsing. If Nivells(0) is 1, "4300001"
             ' becomes "4".
-            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Left(TreeView1.SelectedNode.Name, LaActual.Nivells(0))
+            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Strings.Left(TreeView1.SelectedNode.Name, LaActual.Nivells(0))
             zTreeViewExpand()
         End If
     End Sub
     Private Sub opt1_CheckedChanged(sender As Object, e As EventArgs) Handles opt1.CheckedChanged
         If opt1.Checked Then
             ' Same as opt0, cut to the depth-1 length.
-            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Left(TreeView1.SelectedNode.Name, LaActual.Nivells(1))
+            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Strings.Left(TreeView1.SelectedNode.Name, LaActual.Nivells(1))
             zTreeViewExpand()
         End If
     End Sub
     Private Sub opt2_CheckedChanged(sender As Object, e As EventArgs) Handles opt2.CheckedChanged
         If opt2.Checked Then
-            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Left(TreeView1.SelectedNode.Name, LaActual.Nivells(2))
+            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Strings.Left(TreeView1.SelectedNode.Name, LaActual.Nivells(2))
             zTreeViewExpand()
         End If
     End Sub
     Private Sub opt3_CheckedChanged(sender As Object, e As EventArgs) Handles opt3.CheckedChanged
         If opt3.Checked Then
-            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Left(TreeView1.SelectedNode.Name, LaActual.Nivells(3))
+            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Strings.Left(TreeView1.SelectedNode.Name, LaActual.Nivells(3))
             zTreeViewExpand()
         End If
     End Sub
     Private Sub opt4_CheckedChanged(sender As Object, e As EventArgs) Handles opt4.CheckedChanged
         If opt4.Checked Then
-            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Left(TreeView1.SelectedNode.Name, LaActual.Nivells(4))
+            If Not IsNothing(TreeView1.SelectedNode) Then pbTriatCompteCodi = Strings.Left(TreeView1.SelectedNode.Name, LaActual.Nivells(4))
             zTreeViewExpand()
         End If
     End Sub
@@ -252,7 +252,7 @@ Partial Public Class frmComptes
                     ' level's length. For example, a level-2 code is cut to Nivells(1) characters.
                     ' A top-level account leaves no selection.
                     If LaActual.QuinNivellÉs(xC.ComCodi) > 0 Then
-                        pbTriatCompteCodi = Left(xC.ComCodi, LaActual.Nivells(LaActual.QuinNivellÉs(xC.ComCodi) - 1))
+                        pbTriatCompteCodi = Strings.Left(xC.ComCodi, LaActual.Nivells(LaActual.QuinNivellÉs(xC.ComCodi) - 1))
                     Else
                         pbTriatCompteCodi = ""
                     End If

@@ -23,7 +23,7 @@ Public Class frmComptesLlistat
             'Carrega configuració de nivells de compte
             For i = 1 To LaActual.NivellsQuants
                 ' Nivells is zero-based while the loop counts from 1, hence i - 1.
-                comboNivells.Items.Add(LaActual.Nivells.Item(i - 1))
+                comboNivells.Items.Add(LaActual.Nivells(i - 1))
             Next
             ' Selects the deepest level by default. With zero levels the index is -1, the combo
             ' stays empty and CInt at listing time throws.
@@ -90,7 +90,7 @@ Public Class frmComptesLlistat
             PasParamCR(frmC.mCryRpt, "pCompteZ", Trim(txtCodiZ.Text))
             PasParamCR(frmC.mCryRpt, "pEuros", LaActual.Euros)
             PasParamCR(frmC.mCryRpt, "pIdioma", LaActual.Idioma)
-            PasParamCR(frmC.mCryRpt, "pNivell0", LaActual.Nivells.Item(0))
+            PasParamCR(frmC.mCryRpt, "pNivell0", LaActual.Nivells(0))
             ' The combo accepts typed text, so a non-numeric entry throws here and the error is
             ' shown instead of the report.
             PasParamCR(frmC.mCryRpt, "pNivellMax", CInt(comboNivells.Text))

@@ -87,14 +87,14 @@ Public Class frmCostosSumesiSaldosLlistat
       ConMDB.Dispose()
 
       For ContadorNivells = 1 To LaActual.NivellsQuants
-        comboNivellsZ.Items.Add(LaActual.Nivells.Item(ContadorNivells - 1))
+        comboNivellsZ.Items.Add(LaActual.Nivells(ContadorNivells - 1))
       Next
       comboNivellsZ.SelectedIndex = LaActual.NivellsQuants - 1
 
       ' Llista, i selecciona, els períodes que es proposen
       '---------------------------------------------------
       For Periode = 1 To 14
-        ListPeriodes.Items.Add(CStr(Periode - 1) & " - " & UCase(LaActual.Periodes.Item(Periode - 1)))
+        ListPeriodes.Items.Add(CStr(Periode - 1) & " - " & UCase(LaActual.Periodes(Periode - 1)))
       Next
       ListPeriodes.Items.Add("14 - " & Trad(3200.021, "Tots els periodes", False))
       ListPeriodes.Items.Add("15 - " & Trad(3200.022, "Tots els trimestres", False))
@@ -200,7 +200,7 @@ Public Class frmCostosSumesiSaldosLlistat
 
       ' For choices 14 and 15 this still reads Periodes and PeriodesAny at that index, so both
       ' lists need entries there too.
-      strTxt = LaActual.Periodes.Item(Periode) & "/" & LaActual.PeriodesAny.Item(Periode)
+      strTxt = LaActual.Periodes(Periode) & "/" & LaActual.PeriodesAny(Periode)
 
       ' fórmules
       '---------
@@ -213,7 +213,7 @@ Public Class frmCostosSumesiSaldosLlistat
       PasParamCR(frmCrViewer.mCryRpt, "pIdioma", LaActual.Idioma)
       PasParamCR(frmCrViewer.mCryRpt, "pInactius", chkInactius.Checked)
       PasParamCR(frmCrViewer.mCryRpt, "pNivellCentres", LaActual.LongitudCentreCostOperatiu)
-      PasParamCR(frmCrViewer.mCryRpt, "pNivell0", LaActual.Nivells.Item(0))
+      PasParamCR(frmCrViewer.mCryRpt, "pNivell0", LaActual.Nivells(0))
       ' A non-numeric level typed into the box makes CInt throw, which ends up in the message box
       ' below.
       PasParamCR(frmCrViewer.mCryRpt, "pNivellMax", CInt(comboNivellsZ.Text))

@@ -1,6 +1,6 @@
 Public Class frmCrViewer
 
-    Dim mCryRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+    Public mCryRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
     Dim mPrimeraActivació As Boolean
 
     Private Sub frmCRViewer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

@@ -292,7 +292,7 @@ Public Class frmFinalExerciciOberturaPressuposts
                 ' 2 of 10 ends at 5 blocks.
                 wPreCodiCount = Int((25 * wFiles) / dgv1.Rows.Count)
                 ' Blocks followed by dots, cut to exactly 25 characters.
-                lblBarraProgrés.Text = Strings.Left(StrDup(wPreCodiCount, "█") & StrDup(25, "·"), 25)
+                lblBarraProgrés.Text = Strings.Left(StrDup(CInt(wPreCodiCount), "█") & StrDup(25, "·"), 25)
                 lblBarraProgrés.Refresh()
 
                 mSqlLectura = "SELECT COUNT(*) FORM Pressupost"

@@ -336,7 +336,7 @@ Public Class frmFinalExerciciTancament
                                 ' Creem el capçalera
                                 .Buidar()
                                 .ClsComptabilitat = LaActual
-                                .BuscarNouAscNúmero()
+                                .BuscarNouAscNúmero("")
                                 ' The closing entry is dated at the exercise end and typed "T".
                                 .AscData = LaActual.DataFi
                                 .AscDiari = ""

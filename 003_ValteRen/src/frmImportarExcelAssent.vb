@@ -70,7 +70,7 @@ Public Class frmImportarExcelAssent
 
                         nivells = LaActual.QuinNivellÉs(cPGCBuid.ComCodi)
                         For n = nivells - 1 To 0 Step -1
-                            compte_nivell = Left(cPGCBuid.ComCodi, LaActual.Nivells(n))
+                            compte_nivell = Strings.Left(cPGCBuid.ComCodi, LaActual.Nivells(n))
                             mgwcompte_cerca.Carregar(LaActual, compte_nivell, Nothing)
                             If mgwcompte_cerca.ComCodi = "" Then
                                 ' Afegeix el compte del nivell que no existeix.

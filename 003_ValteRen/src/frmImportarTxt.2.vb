@@ -2,7 +2,6 @@ Imports System.IO
 Partial Public Class frmImportarTxt
 	Inherits System.Windows.Forms.Form
 
-	Private wProcedir As Boolean
 
 #Region "Form"
 	Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -180,7 +180,7 @@ Partial Public Class frmImportarTxt
                                                 lVenciment.VenPagSituació = ""
                                                 lVenciment.VenPagDataSituació = .Item("Txt_Data")
                                                 lVenciment.VenPagObservacions = ""
-                                                lVenciment.VenPagAsdIdDet = lAssentamentD.AsdIdDet()
+                                                lVenciment.VenPagAsdIdDet = lAssentamentD.AsdIdDet
                                                 lVenciment.Desar(LaActual)
                                                 ' The detail is saved a second time so that it
                                                 ' carries type W once its payable record exists.
@@ -225,7 +225,7 @@ Partial Public Class frmImportarTxt
                                                 lVenciment.VenCobSituació = ""
                                                 lVenciment.VenCobDataSituació = .Item("Txt_Data")
                                                 lVenciment.VenCobObservacions = ""
-                                                lVenciment.VenCobAsdIdDet = lAssentamentD.AsdIdDet()
+                                                lVenciment.VenCobAsdIdDet = lAssentamentD.AsdIdDet
                                                 lVenciment.Desar(LaActual)
                                                 lAssentamentD.AsdTipus = "V"
                                                 lAssentamentD.Desar(Nothing)
@@ -263,8 +263,8 @@ Partial Public Class frmImportarTxt
                                     lVenciment.VenCobSituació = ""
                                     lVenciment.VenCobDataSituació = .Item("Txt_Data")
                                     lVenciment.VenCobObservacions = ""
-                                    lVenciment.VenCobAsdIdDet = lAssentamentD.AsdIdDet()
-                                    lVenciment.VenCobAsdIdDet = lAssentamentD.AsdIdDet()
+                                    lVenciment.VenCobAsdIdDet = lAssentamentD.AsdIdDet
+                                    lVenciment.VenCobAsdIdDet = lAssentamentD.AsdIdDet
                                     lVenciment.Desar(LaActual)
 
                                 ' Like the V case, this links to the most recent detail, so the W
@@ -284,7 +284,7 @@ Partial Public Class frmImportarTxt
                                     lVenciment.VenPagSituació = ""
                                     lVenciment.VenPagDataSituació = .Item("Txt_Data")
                                     lVenciment.VenPagObservacions = ""
-                                    lVenciment.VenPagAsdIdDet = lAssentamentD.AsdIdDet()
+                                    lVenciment.VenPagAsdIdDet = lAssentamentD.AsdIdDet
                                     lVenciment.Desar(LaActual)
 
                                 Case "C"
@@ -306,7 +306,7 @@ Partial Public Class frmImportarTxt
                                         lFactura.FacImportTotalDivisa = .Item("Txt_Quota")
                                         lFactura.FacGerent = .Item("Txt_Gerent")
                                         lFactura.FacObservacions = ""
-                                        lFactura.FacAsdIdDet = lAssentamentD.AsdIdDet()
+                                        lFactura.FacAsdIdDet = lAssentamentD.AsdIdDet
                                         lFactura.CrearNovaFactura(LaActual)
                                         lFactura.ClsComptabilitat = LaActual
                                     End If
@@ -359,7 +359,7 @@ Partial Public Class frmImportarTxt
                                     ' Desar writes them back.
                                     IvRId = lIvaRep.CrearNouRegistre(LaActual)
                                     lIvaRep.Carregar(LaActual, IvRId, Nothing)
-                                    lIvaRep.IvRAsdIdDet = lAssentamentD.AsdIdDet()
+                                    lIvaRep.IvRAsdIdDet = lAssentamentD.AsdIdDet
                                     lIvaRep.IvRNúmero = cNúmVenciment
                                     lIvaRep.IvRNom = .Item("Txt_NomCli")
                                     lIvaRep.IvRNif = .Item("Txt_NifCli")
@@ -458,7 +458,7 @@ Partial Public Class frmImportarTxt
                                     ' same way as for R lines.
                                     IvSId = lIvS.CrearNouRegistre(LaActual)
                                     lIvS.Carregar(LaActual, IvSId, Nothing)
-                                    lIvS.IvSAsdIdDet = lAssentamentD.AsdIdDet()
+                                    lIvS.IvSAsdIdDet = lAssentamentD.AsdIdDet
                                     lIvS.IvSNúmero = cClient
                                     lIvS.IvSNom = .Item("Txt_NomCli")
                                     lIvS.IvSNif = .Item("Txt_NifCli")
@@ -563,7 +563,7 @@ Partial Public Class frmImportarTxt
                                     lRetenció.RetProvíncia = .Item("Txt_Província")
                                     lRetenció.RetClave = .Item("Txt_Clave")
                                     lRetenció.RetBase = .Item("Txt_Base")
-                                    lRetenció.RetAsdIdDet = lAssentamentD.AsdIdDet()
+                                    lRetenció.RetAsdIdDet = lAssentamentD.AsdIdDet
                                     lRetenció.RetId = lRetenció.CrearNouRegistre(LaActual)
                                     lRetenció.Desar(LaActual, Nothing)
 

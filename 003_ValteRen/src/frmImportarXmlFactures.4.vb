@@ -57,7 +57,7 @@ Partial Public Class frmImportarXmlFactures
                 ' The text before {ES} is Catalan and the text after it is Spanish. The #
                 ' placeholder is replaced with the path on the next line.
                 strTemp = Trad("El document Xml  #  no existeix.{ES}El documento Xml  #  no existe.", "", False)
-                strTemp = Replace(strTemp, "#", txtArxiuXmlCamí.Text)
+                strTemp = Strings.Replace(strTemp, "#", txtArxiuXmlCamí.Text)
                 MsgBox(strTemp)
                 Exit Sub
             End If

@@ -51,7 +51,7 @@ Public Class frmPressupostPartides
                     mnu.Text = Trad(mnu.Tag, mnu.Text, True)
                 End If
                 If mnu.HasDropDownItems Then
-                    For Each Menu In mnu.DropDownItems
+                    For Each Menu As Object In mnu.DropDownItems
                         If Not IsNothing(Menu.Tag) Then Menu.Text = Trad(Menu.Tag, Menu.Text, True)
 
                         ' Menu is late-bound, and separators have no HasDropDownItems, so they are

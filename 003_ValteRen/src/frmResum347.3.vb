@@ -19,7 +19,7 @@ Partial Public Class frmResum347
             ' Disables every top-level control whose name starts with btn or grp for the run. They
             ' are re-enabled after the grid loads and also in the error handler.
             For Each __Control In Me.Controls
-                If Left(__Control.Name, 3) = "btn" Or Left(__Control.Name, 3) = "grp" Then __Control.Enabled = False
+                If Strings.Left(__Control.Name, 3) = "btn" Or Strings.Left(__Control.Name, 3) = "grp" Then __Control.Enabled = False
             Next
 
             mConnActual = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
@@ -82,13 +82,13 @@ Partial Public Class frmResum347
                         mOrigenAdapt.Fill(mOrigenTable)
                         For Each mRow In mOrigenTable.Rows
 
-                            Dim strNIF As String = Left(mRow.Item("ComNif"), 15) & ""
+                            Dim strNIF As String = Strings.Left(mRow.Item("ComNif"), 15) & ""
                             lblProces.Text = strNIF & " / " & mRow.Item("ComCodi") & " / " & mRow.Item("ComDescripció")
                             lblProces.Refresh()
 
                             ' Concatenating "" turns a null description into an empty string
                             ' before trimming.
-                            Dim strNom As String = Left(Trim(mRow.Item("ComDescripció") & ""), 50)
+                            Dim strNom As String = Strings.Left(Trim(mRow.Item("ComDescripció") & ""), 50)
 
                             ' These defaults are fixed-width blanks and are kept when no fiscal
                             ' record is found. A found record with a blank country leaves strPai
@@ -108,12 +108,12 @@ Partial Public Class frmResum347
                                 ' An empty DadFisNif means there is no fiscal data for this NIF,
                                 ' so the account description stays as the name.
                                 If mClsDadesFiscals.DadFisNif <> "" Then
-                                    strNom = Left(mClsDadesFiscals.DadFisNom, 50)
+                                    strNom = Strings.Left(mClsDadesFiscals.DadFisNom, 50)
 
                                     ' Padding before Left lets a missing or short country code be
                                     ' cut to three characters; a blank code trims to empty and
                                     ' skips the country lookup.
-                                    strPai = Trim(Left(mClsDadesFiscals.DadFisPaís & "   ", 3))
+                                    strPai = Trim(Strings.Left(mClsDadesFiscals.DadFisPaís & "   ", 3))
 
                                     If strPai <> "" Then
                                         mClsPais.Carregar(strPai)
@@ -126,7 +126,7 @@ Partial Public Class frmResum347
                                     strCP = mClsDadesFiscals.DadFisCodiPostal
                                     ' The province is the first two postal code characters, and
                                     ' only for country ES. Postal code 08001 gives 08.
-                                    If Len(strCP) >= 2 And strPai = "ES" Then strPro = Left(strCP, 2)
+                                    If Len(strCP) >= 2 And strPai = "ES" Then strPro = Strings.Left(strCP, 2)
                                 End If
                             End If
                             ' Runs after the choice between the account or register name and the
@@ -309,11 +309,11 @@ Partial Public Class frmResum347
                             bolMostrar = True
                         End If
                         If bolMostrar Then
-                            Dim strNIF As String = Left(mRow.Item("IvRNif"), 15) & ""
+                            Dim strNIF As String = Strings.Left(mRow.Item("IvRNif"), 15) & ""
                             lblProces.Text = "Clie.  " & dataOperació & " " & strNIF & " " & mRow.Item("IvRNom")
                             lblProces.Refresh()
 
-                            Dim strNom As String = Left(Trim(LTrim(mRow.Item("IvRNom") & "")), 50)
+                            Dim strNom As String = Strings.Left(Trim(LTrim(mRow.Item("IvRNom") & "")), 50)
                             Dim strPro As String = "  "
                             Dim strPai As String = "   "
                             Dim strPaíNom As String = ""
@@ -327,9 +327,9 @@ Partial Public Class frmResum347
                                     mClsDadesFiscals.Carregar(LaComparada, mRow.Item("IvRNif"), mConnComparada)
                                 End If
                                 If mClsDadesFiscals.DadFisNif <> "" Then
-                                    strNom = Left(mClsDadesFiscals.DadFisNom, 50)
+                                    strNom = Strings.Left(mClsDadesFiscals.DadFisNom, 50)
 
-                                    strPai = Trim(Left(mClsDadesFiscals.DadFisPaís & "   ", 3))
+                                    strPai = Trim(Strings.Left(mClsDadesFiscals.DadFisPaís & "   ", 3))
 
                                     If strPai <> "" Then
                                         mClsPais.Carregar(strPai)
@@ -338,7 +338,7 @@ Partial Public Class frmResum347
                                     strCarrer = mClsDadesFiscals.DadFisCarrer
                                     strPob = mClsDadesFiscals.DadFisPoblació
                                     strCP = mClsDadesFiscals.DadFisCodiPostal
-                                    If Len(strCP) >= 2 And strPai = "ES" Then strPro = Left(strCP, 2)
+                                    If Len(strCP) >= 2 And strPai = "ES" Then strPro = Strings.Left(strCP, 2)
                                 End If
                             End If
                             strNom = zCorregirNom(strNom)
@@ -443,11 +443,11 @@ Partial Public Class frmResum347
                             bolMostrar = True
                         End If
                         If bolMostrar Then
-                            Dim strNIF As String = Left(mRow.Item("IvSNif"), 15) & ""
+                            Dim strNIF As String = Strings.Left(mRow.Item("IvSNif"), 15) & ""
                             lblProces.Text = "Prov.  " & dataOperació & " " & strNIF & " " & mRow.Item("IvSNom")
                             lblProces.Refresh()
 
-                            Dim strNom As String = Left(Trim(LTrim(mRow.Item("IvSNom") & "")), 50)
+                            Dim strNom As String = Strings.Left(Trim(LTrim(mRow.Item("IvSNom") & "")), 50)
                             Dim strPro As String = "  "
                             Dim strPai As String = "   "
                             Dim strPaíNom As String = ""
@@ -461,9 +461,9 @@ Partial Public Class frmResum347
                                     mClsDadesFiscals.Carregar(LaComparada, strNIF, mConnComparada)
                                 End If
                                 If mClsDadesFiscals.DadFisNif <> "" Then
-                                    strNom = Left(mClsDadesFiscals.DadFisNom, 50)
+                                    strNom = Strings.Left(mClsDadesFiscals.DadFisNom, 50)
 
-                                    strPai = Trim(Left(mClsDadesFiscals.DadFisPaís & "   ", 3))
+                                    strPai = Trim(Strings.Left(mClsDadesFiscals.DadFisPaís & "   ", 3))
 
                                     If strPai <> "" Then
                                         mClsPais.Carregar(strPai)
@@ -472,7 +472,7 @@ Partial Public Class frmResum347
                                     strCarrer = mClsDadesFiscals.DadFisCarrer
                                     strPob = mClsDadesFiscals.DadFisPoblació
                                     strCP = mClsDadesFiscals.DadFisCodiPostal
-                                    If Len(strCP) >= 2 And strPai = "ES" Then strPro = Left(strCP, 2)
+                                    If Len(strCP) >= 2 And strPai = "ES" Then strPro = Strings.Left(strCP, 2)
                                 End If
                             End If
                             strNom = zCorregirNom(strNom)
@@ -540,7 +540,7 @@ Partial Public Class frmResum347
             zCarregarDGV()
 
             For Each __Control In Me.Controls
-                If Left(__Control.Name, 3) = "btn" Or Left(__Control.Name, 3) = "grp" Then __Control.Enabled = True
+                If Strings.Left(__Control.Name, 3) = "btn" Or Strings.Left(__Control.Name, 3) = "grp" Then __Control.Enabled = True
             Next
 
             Me.Cursor = Cursors.Default
@@ -549,7 +549,7 @@ Partial Public Class frmResum347
             Me.Cursor = Cursors.Default
             MsgBox(Me.Name & "_btnContinuar" & fCR(2) & exc.Message, MsgBoxStyle.Exclamation)
             For Each __Control In Me.Controls
-                If Left(__Control.Name, 3) = "btn" Or Left(__Control.Name, 3) = "grp" Then __Control.Enabled = True
+                If Strings.Left(__Control.Name, 3) = "btn" Or Strings.Left(__Control.Name, 3) = "grp" Then __Control.Enabled = True
             Next
             Me.Cursor = Cursors.Default
         End Try

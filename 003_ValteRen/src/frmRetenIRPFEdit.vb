@@ -215,7 +215,7 @@ Public Class frmRetenIRPFEdit
                 Dim xClsProveïdor As New clsGwCompte
                 Dim xCodDiari As String = ""
 
-                Dim oCn As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly())
+                Dim oCn As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
                 oCn.Open()
                 Dim oDs As New OleDb.OleDbDataAdapter(xSQL, oCn)
                 Dim oDt As New DataTable

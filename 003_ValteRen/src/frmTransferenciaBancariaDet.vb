@@ -2,7 +2,6 @@
 
 Option Explicit On
 Imports System.Data.OleDb
-Imports System.Data.OleDb.OleDbType
 Imports CrystalDecisions.CrystalReports.Engine
 
 #End Region

@@ -359,7 +359,7 @@ Partial Public Class frmValteRenMenúGeneral
     End Sub
 
 
-    Private Sub mnuLlistatsBalançosEstructuratsCostosModificar_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLlistatsBalançosEstructuratsCostosModificar.Click
+    Private Sub mnuLlistatsBalançosEstructuratsCostosModificar_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim FrmTmp As New frmBalEstru
         FrmTmp.mCostos = True
         FrmTmp.ShowDialog()

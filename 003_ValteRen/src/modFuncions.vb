@@ -498,6 +498,9 @@ FinsTotal:
         fCR = lText
     End Function
 
+    ' Separador Català{ES}Castellà dels textos de Trad.
+    Public Const fES As String = "{ES}"
+
     ' Permet desar unes determinades propietats del formulari per a poder-les recuperar
     ' en properes sessions.
     '

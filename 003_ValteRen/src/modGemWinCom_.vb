@@ -751,7 +751,7 @@ Module modGemWinComú
                             mValorTxt = mCar
                             mKarAnt = "V"
                         Else
-                            mValors(mValorsIni) = Math.Round(PuntToComa(mValorTxt), 2)
+                            mValors(mValorsIni) = Math.Round(CDbl(PuntToComa(mValorTxt)), 2)
                             mFuncionsIni = mFuncionsIni + 1
                             mFuncions(mFuncionsIni) = mCar
                             mKarAnt = "O"
@@ -761,7 +761,7 @@ Module modGemWinComú
             Next
 
             If mKarAnt = "V" Then
-                mValors(mValorsIni) = Math.Round(PuntToComa(mValorTxt), 2)
+                mValors(mValorsIni) = Math.Round(CDbl(PuntToComa(mValorTxt)), 2)
             Else
             End If
 
