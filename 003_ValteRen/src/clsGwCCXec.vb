@@ -82,6 +82,9 @@ Public Class clsGwCCXec
         Return xNewId
     End Function
 
+    ''' <summary>
+    ''' An empty date (pbDataBuida, or a field never set) is stored as Null.
+    ''' </summary>
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat) As Boolean
         Dim xOK As Boolean = False
         Try
@@ -93,10 +96,10 @@ Public Class clsGwCCXec
                 .AddWithValue("?", XecClient & "")
                 .AddWithValue("?", XecNúmero & "")
                 .AddWithValue("?", XecBanc & "")
-                .AddWithValue("?", If(XecDataValor = pbDataBuida, DBNull.Value, CObj(XecDataValor)))
+                .AddWithValue("?", If(XecDataValor <= pbDataBuida, DBNull.Value, CObj(XecDataValor)))
                 .AddWithValue("?", XecImport)
                 .AddWithValue("?", XecSituació & "")
-                .AddWithValue("?", If(XecDataSituació = pbDataBuida, DBNull.Value, CObj(XecDataSituació)))
+                .AddWithValue("?", If(XecDataSituació <= pbDataBuida, DBNull.Value, CObj(XecDataSituació)))
                 .AddWithValue("?", XecCaixa & "")
                 .AddWithValue("?", XecObservacions & "")
                 .AddWithValue("?", XecId)
