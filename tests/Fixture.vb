@@ -1,4 +1,6 @@
+Imports System.ComponentModel
 Imports System.Data.Common
+Imports System.Reflection
 Imports System.Globalization
 Imports System.Runtime.InteropServices
 Imports System.Threading
@@ -20,6 +22,7 @@ End Class
 Public Module Fixture
     Private ReadOnly mLock As New Object
     Private mIniciat As Boolean
+    Private ReadOnly mCarpetes As New List(Of String)
 
     <DllImport("__Internal")>
     Private Function mono_runtime_set_main_args(ByVal argc As Integer, <MarshalAs(UnmanagedType.LPArray, ArraySubType:=UnmanagedType.LPStr)> ByVal argv As String()) As Integer
@@ -50,9 +53,30 @@ Public Module Fixture
             pbClsRecentsMenú = New clsRecentsMenú
             GwMissatges.LlegirClavesIVA()
             GwMissatges.LlegirArrendSituacions()
+            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf zEsborrarCarpetes
             mIniciat = True
         End SyncLock
     End Sub
+
+    ''' <summary>
+    ''' The main menu as the program shows it, just behind the licence check: its Load, the program's own
+    ''' set-up, runs; its Shown, which holds the licence check, is left out. Jobs are then opened with
+    ''' their menu items (PerformClick) and MDI children show inside it. Call it before NovaComptabilitat:
+    ''' its Load makes a new LaActual. It stays open for the other tests.
+    ''' </summary>
+    Public Function MenúGeneral() As frmValteRenMenúGeneral
+        MsgBoxes.Vigilar()
+        IniciarPrograma()
+        If Not pbfrmMenúGeneral.Visible Then
+            SaveSetting(Application.ProductName, "Settings", "IdiomaInicial", "CA")
+            Dim xClau = GetType(Form).GetField("ShownEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+            Dim xEvents = CType(GetType(Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pbfrmMenúGeneral), EventHandlerList)
+            xEvents.RemoveHandler(xClau, xEvents(xClau))
+            pbfrmMenúGeneral.Show()
+            Application.DoEvents()
+        End If
+        Return pbfrmMenúGeneral
+    End Function
 
     ''' <summary>
     ''' Creates an empty accounting with the job and returns its path; LaActual holds it loaded. The
@@ -61,8 +85,7 @@ Public Module Fixture
     Public Function NovaComptabilitat(Optional ByVal xNom As String = "Fusteria Prova SL", Optional ByVal xAny As Integer = 2024,
                                       Optional ByVal xMes As Integer = 1, Optional ByVal xNivells As String = "2349",
                                       Optional ByVal xPGC As String = "2008") As String
-        Dim xCarpeta = Path.Combine(Path.GetTempPath(), "valteren-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(xCarpeta)
+        Dim xCarpeta = CarpetaTemporal()
         CrearBuida(Sub(f)
                        f.txtNomEmpresa.Text = xNom
                        f.txtAnyInicial.Text = CStr(xAny)
@@ -78,6 +101,27 @@ Public Module Fixture
                    End Sub)
         Return Path.Combine(xCarpeta, "Prova.mdb")
     End Function
+
+    ''' <summary>A new empty folder under the temp folder, deleted when the tests end.</summary>
+    Public Function CarpetaTemporal() As String
+        Dim xCarpeta = Path.Combine(Path.GetTempPath(), "valteren-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(xCarpeta)
+        SyncLock mCarpetes
+            mCarpetes.Add(xCarpeta)
+        End SyncLock
+        Return xCarpeta
+    End Function
+
+    Private Sub zEsborrarCarpetes(ByVal sender As Object, ByVal e As EventArgs)
+        SyncLock mCarpetes
+            For Each xCarpeta In mCarpetes
+                Try
+                    Directory.Delete(xCarpeta, True)
+                Catch
+                End Try
+            Next
+        End SyncLock
+    End Sub
 
     ''' <summary>
     ''' Opens frmComptabilitatCrearBuida modally as the menu does; once shown, xOmplir fills it and

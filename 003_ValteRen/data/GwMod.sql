@@ -702,5 +702,6 @@ CREATE TABLE [ccFormaPaga] (
   [ForPagDescripcióES] TEXT COLLATE NOCASE
 );
 
--- The version a new accounting carries (pbDadVersió): Carregar compares it with the program's.
-INSERT INTO DadesGenerals (DadClau, DadValor) VALUES ('DadVersió', '25.0');
+-- The version a new accounting carries (pbDadVersió): Carregar compares it with the program's; and
+-- the first month of the year, which Carregar requires (1-12) when the creating jobs open the copy.
+INSERT INTO DadesGenerals (DadClau, DadValor) VALUES ('DadVersió', '25.0'), ('DadMesInicial', '1');
