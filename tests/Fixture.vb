@@ -68,7 +68,9 @@ Public Module Fixture
         MsgBoxes.Vigilar()
         IniciarPrograma()
         If Not pbfrmMenúGeneral.Visible Then
-            SaveSetting(Application.ProductName, "Settings", "IdiomaInicial", "CA")
+            ' The program's settings are under its own name (with no entry assembly, Mono's
+            ' Application.ProductName is the calling assembly's).
+            SaveSetting("ValteRen", "Settings", "IdiomaInicial", "CA")
             Dim xClau = GetType(Form).GetField("ShownEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
             Dim xEvents = CType(GetType(Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pbfrmMenúGeneral), EventHandlerList)
             xEvents.RemoveHandler(xClau, xEvents(xClau))
@@ -80,11 +82,12 @@ Public Module Fixture
 
     ''' <summary>
     ''' Creates an empty accounting with the job and returns its path; LaActual holds it loaded. The
-    ''' levels are the digits of each level, e.g. "2349".
+    ''' levels are the digits of each level, e.g. "2349"; xOpcions may tick the module checkboxes.
     ''' </summary>
     Public Function NovaComptabilitat(Optional ByVal xNom As String = "Fusteria Prova SL", Optional ByVal xAny As Integer = 2024,
                                       Optional ByVal xMes As Integer = 1, Optional ByVal xNivells As String = "2349",
-                                      Optional ByVal xPGC As String = "2008") As String
+                                      Optional ByVal xPGC As String = "2008",
+                                      Optional ByVal xOpcions As Action(Of frmComptabilitatCrearBuida) = Nothing) As String
         Dim xCarpeta = CarpetaTemporal()
         CrearBuida(Sub(f)
                        f.txtNomEmpresa.Text = xNom
@@ -98,6 +101,7 @@ Public Module Fixture
                        f.chkRecents.Checked = False
                        f.txtNovaCarpeta.Text = xCarpeta
                        f.txtNouFitxer.Text = "Prova.mdb"
+                       If xOpcions IsNot Nothing Then xOpcions(f)
                    End Sub)
         Return Path.Combine(xCarpeta, "Prova.mdb")
     End Function

@@ -1,5 +1,6 @@
--- GwMis.GW: messages and lookup lists, the official charts of accounts, VAT rates, SII keys
--- and countries: reference data opened read-only when the main menu loads (clsGwMissatges).
+-- GwMis.GW: messages and lookup lists, the official charts of accounts, VAT rates, SII keys and
+-- countries: the reference data opened read-only when the main menu loads (clsGwMissatges). The
+-- official annual-accounts models (BalOficial, BOSumes, BOComptes) are left empty.
 -- The build makes the SQLite file GwMis.GW beside ValteRen.exe from this script (sqlite3 CLI, target
 -- GwDataFiles in src/ValteRen.vbproj). Conventions shared with the OleDb replacement (see the top of
 -- stubs/OleDb/OleDbConnection.vb): Yes/No columns are BIT holding -1/0, and a NULL written to one
@@ -203,9 +204,11 @@ INSERT INTO Missatges (MisId, MisCA, MisES) VALUES
 -- Comptes: the official charts of accounts (Plan General de Contabilidad) the code names in
 -- pbPlaGenCompModels, read by the PGC import (frmComptesImportarDePGC, up to 4 digits), the chart
 -- browser and the level-2 and create-full jobs: groups, subgroups, 3-digit accounts and the usual
--- 4-digit accounts. 2008 = PGC (RD 1514/2007); 2008PYME = PGC for SMEs (RD 1515/2007), without
--- groups 8 and 9; 1990 = PGC (RD 1643/1990) without its optional groups 8 and 9; 2013FUND = the
--- adaptation for non-profit entities (2013).
+-- 4-digit accounts. 2008 = PGC (RD 1514/2007); 2008PYME = PGC for SMEs (RD 1515/2007): groups 1
+-- to 7, without the accounts for assets held for sale, derivatives, hedges, translation
+-- differences and share-based payments; 1990 = PGC (RD 1643/1990), groups 1 to 7; 2013FUND = the
+-- adaptation for non-profit entities (2013): endowment, surpluses, historical heritage (24),
+-- beneficiaries and users (412, 447, 448), aid granted (65) and the entity's own income (72).
 INSERT INTO Comptes (ComPGC, ComCodi, ComDescripcióCA, ComDescripcióES) VALUES
  ('1990', '1', 'Finançament bàsic', 'Financiación básica'),
  ('1990', '10', 'Capital', 'Capital'),
@@ -2204,3 +2207,83 @@ INSERT INTO Paisos (PaiCodi, PaiNúmero, PaiNomCA, PaiNomES) VALUES
  ('SI', '705', 'Eslovènia', 'Eslovenia'),
  ('SK', '703', 'Eslovàquia', 'Eslovaquia'),
  ('US', '840', 'Estats Units', 'Estados Unidos');
+
+-- The main menu's captions, which it translates by the numbers in their Tag even in Catalan
+-- (frmValteRenMenúGeneral.zActivarMenú): the Catalan text is the menu's own.
+INSERT INTO Missatges (MisId, MisCA) VALUES
+ (1, 'Sortir'),
+ (1001, 'Comptabilitats'),
+ (1002, 'Obrir una comptabilitat existent'),
+ (1003, 'Tancar la comptabilitat'),
+ (1004, 'Editar la llista de recents'),
+ (1010, 'Arxius'),
+ (1011, 'Pla de Comptes'),
+ (1012, 'Centres de Cost'),
+ (1013, 'Assentaments'),
+ (1014, 'Assentaments predefinits'),
+ (1015, 'Registre d''Iva'),
+ (1016, 'IVA Repercutit'),
+ (1017, 'IVA Suportat'),
+ (1018, 'Taula de tipus d''IVA habituals'),
+ (1019, 'Efectes a Cobrar'),
+ (1020, 'Efectes a Pagar'),
+ (1020.1, 'Manteniment dels efectes a pagar'),
+ (1021, 'Divises'),
+ (1022, 'Retencions IRPF'),
+ (1023, 'Dades d''identificació fiscal'),
+ (1030, 'Llistats i Resums'),
+ (1031, 'Extractes de Compte'),
+ (1031.1, 'Extracte individual per pantalla'),
+ (1031.2, 'Llistats'),
+ (1031.500, 'Extracte de moviments per Centre de Cost'),
+ (1032, 'Balanç de Sumes i Saldos'),
+ (1033, 'Balanços Estructurats'),
+ (1035, 'Resum per Clients / Proveïdors'),
+ (1036, 'Comptabilitat de Costos'),
+ (1036.1, 'Resum General d''Explotació'),
+ (1037, 'Valors acumulats 14 Periodes'),
+ (1038, 'Comptes anuals oficials'),
+ (1039, 'Resum d''operacions amb tercers (model 347)'),
+ (1040, 'Final d''Exercici'),
+ (1042, 'Regularització final comptes 6 i 7'),
+ (1043, 'Tancament final del Pla de Comptes'),
+ (1044, 'Obertura del nou exercici'),
+ (1044.001, 'Creació d''una nova comptabilitat i traspàs de la informació d''obertura'),
+ (1044.002, 'Actualització de l''assentament d''obertura de la comptabil. del nou exercici'),
+ (1050, 'Utilitats'),
+ (1051, 'Utilitats per a la comptabilitat actual'),
+ (1052, 'Característiques de la comptabilitat actual'),
+ (1054, 'Reacumular Assentaments'),
+ (1057, 'Importar arxiu ''txt'''),
+ (1058, 'Tecles de Funció ( F2 - F12 )'),
+ (1058.501, 'Assignació dels comptes especials'),
+ (1059.6, 'Actualitzar versió de la base de dades'),
+ (1060, 'Altres utilitats'),
+ (1061, 'Creació de noves comptabilitats'),
+ (1063, 'Crear una comptabilitat buida'),
+ (1064, 'Crear una comptabilitat a partir de la actual'),
+ (1065, 'Consolidar diverses comptabilitats'),
+ (1066, 'Actualitzar consolidació'),
+ (1071, 'Informació del sistema'),
+ (1075, 'Llicència del programa'),
+ (1080, 'Documentació dels canvis de versió'),
+ (1082, 'Documentació d''ajuda per temes'),
+ (1085, 'Cercar actualitzacions del programa'),
+ (1086, 'Consultar les novetats i les noves versions disponibles'),
+ (1087, 'Assistència Remota'),
+ (1087.1, 'Obrir el TeamViewer per a solicitar assistència remota'),
+ (1087.2, 'Descarregar l''aplicació TeamViewer d''assistència remota'),
+ (1100, 'Extractes'),
+ (1101, 'Assentaments'),
+ (1202.001, 'Cartera de Clients'),
+ (1300.02, 'Diari d''Assentaments'),
+ (1321.01, 'Diari resumit mensual a 3 dígits'),
+ (2075, 'Transferències (SEPA34-14)'),
+ (2300, 'Donacions (model 182)'),
+ (3040, 'Pla General de Comptabilitat'),
+ (3040.101, 'Pla de comptes oficial'),
+ (3040.201, 'Models de comptes anuals'),
+ (3040.202, 'Resum d''assignació per compte, als models de comptes anuals'),
+ (3040.203, 'Models de comptes anuals (amb el detall dels comptes assignats)'),
+ (5600, 'Annexionar informació d''una altre comptabilitat'),
+ (6600.001, 'Amortitzacions');

@@ -29,7 +29,7 @@ Namespace Outlook
             Dim límit = "----=_" & Guid.NewGuid.ToString("N")
             Dim sb As New StringBuilder
             sb.Append("X-Unsent: 1" & vbCrLf & "To: " & vbCrLf)
-            sb.Append("Subject: =?utf-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(Subject)) & "?=" & vbCrLf)
+            sb.Append("Subject: " & If(Subject = "", "", "=?utf-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(Subject)) & "?=") & vbCrLf)
             sb.Append("Date: " & DateTime.Now.ToString("ddd, dd MMM yyyy HH:mm:ss zz00", Globalization.CultureInfo.InvariantCulture) & vbCrLf)
             sb.Append("MIME-Version: 1.0" & vbCrLf & "Content-Type: multipart/mixed; boundary=""" & límit & """" & vbCrLf & vbCrLf)
             sb.Append("--" & límit & vbCrLf & "Content-Type: text/plain; charset=utf-8" & vbCrLf & "Content-Transfer-Encoding: base64" & vbCrLf & vbCrLf)
