@@ -6,7 +6,7 @@
 -- stubs/OleDb/OleDbConnection.vb): Yes/No columns are BIT holding -1/0, and a NULL written to one
 -- becomes 0, as in Jet; dates are DATETIME holding the text 'yyyy-MM-dd HH:mm:ss'; autonumbers are
 -- INTEGER PRIMARY KEY AUTOINCREMENT; text is TEXT COLLATE NOCASE; Double columns are DOUBLE (Mono's
--- SQLite provider reads a REAL column back as Single), Long columns INTEGER. No password
+-- SQLite provider reads a REAL column back as Single, Jet's Single), Long columns INTEGER. No password
 -- (user_version 0). The tables and columns are those the code reads or writes.
 
 CREATE TABLE [Missatges] (
@@ -2287,3 +2287,13 @@ INSERT INTO Missatges (MisId, MisCA) VALUES
  (3040.203, 'Models de comptes anuals (amb el detall dels comptes assignats)'),
  (5600, 'Annexionar informació d''una altre comptabilitat'),
  (6600.001, 'Amortitzacions');
+
+-- Likewise the captions that frmOpcionsPrograma and frmDonacionsOrdenar translate by number even in
+-- Catalan ("Sortir", 1, is the menu's too).
+INSERT INTO Missatges (MisId, MisCA) VALUES
+ (2330, 'Ordenació cronològica del registre de Donacions.'),
+ (7100.005, 'Idioma Predeterminat'),
+ (7100.008, 'Consultar automàticament l''existència de noves versions cada  :'),
+ (7100.009, 'dies (0 = mai)'),
+ (7150.001, 'Dimensions i posició dels formularis en pantalla :'),
+ (7150.002, 'Restituir valors per defecte');

@@ -5,7 +5,7 @@
 -- stubs/OleDb/OleDbConnection.vb): Yes/No columns are BIT holding -1/0, and a NULL written to one
 -- becomes 0, as in Jet; dates are DATETIME holding the text 'yyyy-MM-dd HH:mm:ss'; autonumbers are
 -- INTEGER PRIMARY KEY AUTOINCREMENT; text is TEXT COLLATE NOCASE; Double columns are DOUBLE (Mono's
--- SQLite provider reads a REAL column back as Single), Long columns INTEGER. No password
+-- SQLite provider reads a REAL column back as Single, Jet's Single), Long columns INTEGER. No password
 -- (user_version 0). The tables and columns are those the code reads or writes.
 
 CREATE TABLE [AssentCap] (
@@ -134,7 +134,7 @@ CREATE TABLE [Pressupost] (
 );
 
 CREATE TABLE [Partides] (
-  [ParId] TEXT COLLATE NOCASE NOT NULL PRIMARY KEY,
+  [ParId] INTEGER PRIMARY KEY AUTOINCREMENT,
   [ParCodi] TEXT COLLATE NOCASE,
   [ParDesc] TEXT COLLATE NOCASE
 );
@@ -705,3 +705,10 @@ CREATE TABLE [ccFormaPaga] (
 -- The version a new accounting carries (pbDadVersió): Carregar compares it with the program's; and
 -- the first month of the year, which Carregar requires (1-12) when the creating jobs open the copy.
 INSERT INTO DadesGenerals (DadClau, DadValor) VALUES ('DadVersió', '25.0'), ('DadMesInicial', '1');
+
+-- The portfolio's situations and payment forms, with the codes the program sets on effects ('' pending,
+-- '@' grouped, C collected, D discounted, Z returned; GI direct debit); its effect lists filter on
+-- the first situation.
+INSERT INTO ccSituacions (SitCodi, SitDescripcióCA, SitDescripcióES) VALUES ('', 'Pendent', 'Pendiente'),
+  ('@', 'Agrupat', 'Agrupado'), ('C', 'Cobrat', 'Cobrado'), ('D', 'Descomptat', 'Descontado'), ('Z', 'Impagat', 'Impagado');
+INSERT INTO ccFormaPaga (ForPagCodi, ForPagDescripcióCA, ForPagDescripcióES) VALUES ('GI', 'Domiciliació bancària', 'Domiciliación bancaria');

@@ -5,7 +5,7 @@
 -- stubs/OleDb/OleDbConnection.vb): Yes/No columns are BIT holding -1/0, and a NULL written to one
 -- becomes 0, as in Jet; dates are DATETIME holding the text 'yyyy-MM-dd HH:mm:ss'; autonumbers are
 -- INTEGER PRIMARY KEY AUTOINCREMENT; text is TEXT COLLATE NOCASE; Double columns are DOUBLE (Mono's
--- SQLite provider reads a REAL column back as Single), Long columns INTEGER. No password
+-- SQLite provider reads a REAL column back as Single, Jet's Single), Long columns INTEGER. No password
 -- (user_version 0). The tables and columns are those the code reads or writes.
 
 CREATE TABLE [AmortDetall] (

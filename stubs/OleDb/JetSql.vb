@@ -72,6 +72,7 @@ Namespace Global.System.Data.OleDb
             Emit(toks, sb, p.ParamMap)
             p.Sql = sb.ToString().Trim()
             SyncLock Cache
+                If Cache.Count > 5000 Then Cache.Clear()
                 Cache(sql) = p
             End SyncLock
             Return p

@@ -143,7 +143,9 @@ Namespace Global.System.Data.OleDb
             Dim plan As JetPlan = Nothing
             Using c = Make(plan)
                 Try
-                    Return c.ExecuteScalar()
+                    Dim v = c.ExecuteScalar()
+                    If TypeOf v Is Long AndAlso CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue Then Return CInt(v)
+                    Return v
                 Finally
                     Detach(plan)
                 End Try
@@ -445,12 +447,15 @@ Namespace Global.System.Data.OleDb
             Return mR.NextResult()
         End Function
 
-        ' Mono.Data.Sqlite reads a REAL column as Single, and types a computed column after its first
-        ' value (0 makes it Int64); both are read as Double here, as Jet reads them.
+        ' Jet's types: an INTEGER column is a Long (Int32), a REAL column a Single (as in Jet SQL);
+        ' Mono.Data.Sqlite types a computed column after its first value (0 makes it Int64, 1.5 a
+        ' Single): it is read as Double.
         Public Overrides Function GetValue(ordinal As Integer) As Object
             If mR.IsDBNull(ordinal) Then Return DBNull.Value
             Dim v = mR.GetValue(ordinal)
-            If GetFieldType(ordinal) Is GetType(Double) AndAlso (TypeOf v Is Single OrElse TypeOf v Is Long) Then Return mR.GetDouble(ordinal)
+            Dim t = GetFieldType(ordinal)
+            If t Is GetType(Double) AndAlso (TypeOf v Is Single OrElse TypeOf v Is Long) Then Return mR.GetDouble(ordinal)
+            If t Is GetType(Integer) AndAlso TypeOf v Is Long Then Return CInt(v)
             Return v
         End Function
 
@@ -469,7 +474,8 @@ Namespace Global.System.Data.OleDb
                 ReDim mTypes(mR.FieldCount - 1)
                 For k = 0 To mTypes.Length - 1
                     mTypes(k) = mR.GetFieldType(k)
-                    If mTypes(k) Is GetType(Single) OrElse (mTypes(k) Is GetType(Long) AndAlso mR.GetDataTypeName(k) = "") Then mTypes(k) = GetType(Double)
+                    If (mTypes(k) Is GetType(Single) AndAlso Not String.Equals(mR.GetDataTypeName(k), "REAL", StringComparison.OrdinalIgnoreCase)) OrElse (mTypes(k) Is GetType(Long) AndAlso mR.GetDataTypeName(k) = "") Then mTypes(k) = GetType(Double)
+                    If mTypes(k) Is GetType(Long) Then mTypes(k) = GetType(Integer)
                 Next
             End If
             Return mTypes(ordinal)
