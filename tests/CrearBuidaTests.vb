@@ -29,8 +29,7 @@ Public Class CrearBuidaTests
     ' no file is made.
     <Fact>
     Public Sub CrearBuidaRefusaNivellsQueNoCreixen()
-        Dim xCarpeta = Path.Combine(Path.GetTempPath(), "valteren-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(xCarpeta)
+        Dim xCarpeta = CarpetaTemporal()
         CrearBuida(Sub(f)
                        f.txtNomEmpresa.Text = "Nivells Erronis"
                        f.txtQuantsNivells.Text = "3"

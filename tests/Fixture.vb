@@ -76,6 +76,8 @@ Public Module Fixture
             xEvents.RemoveHandler(xClau, xEvents(xClau))
             pbfrmMenúGeneral.Show()
             Application.DoEvents()
+            ' The test host's own arguments, which Load took, are not a command line of the program.
+            pbComLinArgCamí = "" : pbComLinArgProcés = "" : pbComLinArgOpció1 = "" : pbComLinArgOpció2 = "" : pbComLinArgOpció3 = ""
         End If
         Return pbfrmMenúGeneral
     End Function

@@ -586,7 +586,7 @@ Public Class frmGWnetUpdMain
 
             Dim i As Integer = 0
 
-            With dgv1.Columns("VerPrograma")
+            With dgv1.Columns(mMySqlversTable.Columns("VerPrograma").ColumnName)
                 .DisplayIndex = i : .Visible = True : .Width = 80 : .HeaderText = "Programa"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             End With
@@ -927,7 +927,7 @@ Public Class frmGWnetUpdMain
                 Dim CurFitx As String
                 Dim curFit2 As String
                 If mEmpCostos = False Then
-                    curFit2 = "\centres.rpt"
+                    curFit2 = "\Centres.rpt"
                     CurFitx = Application.StartupPath & curFit2
                     If File.Exists(CurFitx) Then File.Delete(CurFitx)
                 End If

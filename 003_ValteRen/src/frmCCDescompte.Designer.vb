@@ -41,6 +41,7 @@ Partial Class frmCCDescompte
         Me.dgv1 = New System.Windows.Forms.DataGridView()
         Me.btnNouEfecte = New System.Windows.Forms.Button()
         Me.btnEliminarEfecte = New System.Windows.Forms.Button()
+        Me.btnComptabilitzar = New System.Windows.Forms.Button()
         Me.btnDesar_i_Sortir = New System.Windows.Forms.Button()
         Me.btnSortir = New System.Windows.Forms.Button()
         CType(Me.dgv1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -244,6 +245,16 @@ Partial Class frmCCDescompte
         Me.btnEliminarEfecte.Tag = "Treure efecte{ES}Quitar efecto"
         Me.btnEliminarEfecte.Text = "Treure efecte"
         '
+        'btnComptabilitzar
+        '
+        Me.btnComptabilitzar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnComptabilitzar.Location = New System.Drawing.Point(220, 472)
+        Me.btnComptabilitzar.Name = "btnComptabilitzar"
+        Me.btnComptabilitzar.Size = New System.Drawing.Size(98, 36)
+        Me.btnComptabilitzar.TabIndex = 21
+        Me.btnComptabilitzar.Tag = "Comptabilitzar{ES}Contabilizar"
+        Me.btnComptabilitzar.Text = "Comptabilitzar"
+        '
         'btnDesar_i_Sortir
         '
         Me.btnDesar_i_Sortir.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -251,7 +262,7 @@ Partial Class frmCCDescompte
         Me.btnDesar_i_Sortir.Location = New System.Drawing.Point(686, 472)
         Me.btnDesar_i_Sortir.Name = "btnDesar_i_Sortir"
         Me.btnDesar_i_Sortir.Size = New System.Drawing.Size(98, 36)
-        Me.btnDesar_i_Sortir.TabIndex = 21
+        Me.btnDesar_i_Sortir.TabIndex = 22
         Me.btnDesar_i_Sortir.Tag = "Desar i sortir{ES}Guardar y salir"
         Me.btnDesar_i_Sortir.Text = "Desar i sortir"
         Me.btnDesar_i_Sortir.UseVisualStyleBackColor = False
@@ -262,7 +273,7 @@ Partial Class frmCCDescompte
         Me.btnSortir.Location = New System.Drawing.Point(790, 472)
         Me.btnSortir.Name = "btnSortir"
         Me.btnSortir.Size = New System.Drawing.Size(98, 36)
-        Me.btnSortir.TabIndex = 22
+        Me.btnSortir.TabIndex = 23
         Me.btnSortir.Tag = "Sortir{ES}Salir"
         Me.btnSortir.Text = "Sortir"
         '
@@ -292,6 +303,7 @@ Partial Class frmCCDescompte
         Me.Controls.Add(Me.dgv1)
         Me.Controls.Add(Me.btnNouEfecte)
         Me.Controls.Add(Me.btnEliminarEfecte)
+        Me.Controls.Add(Me.btnComptabilitzar)
         Me.Controls.Add(Me.btnDesar_i_Sortir)
         Me.Controls.Add(Me.btnSortir)
         Me.Name = "frmCCDescompte"
@@ -324,6 +336,7 @@ Partial Class frmCCDescompte
     Friend WithEvents dgv1 As System.Windows.Forms.DataGridView
     Friend WithEvents btnNouEfecte As System.Windows.Forms.Button
     Friend WithEvents btnEliminarEfecte As System.Windows.Forms.Button
+    Friend WithEvents btnComptabilitzar As System.Windows.Forms.Button
     Friend WithEvents btnDesar_i_Sortir As System.Windows.Forms.Button
     Friend WithEvents btnSortir As System.Windows.Forms.Button
 

@@ -80,6 +80,10 @@ Public Class frmCCDescompte
         End Try
     End Sub
 
+    Private Sub btnComptabilitzar_Click(sender As Object, e As EventArgs) Handles btnComptabilitzar.Click
+        If zDesarRemesa() Then zComptabilitzar()
+    End Sub
+
     Private Sub btnDesar_i_Sortir_Click(sender As Object, e As EventArgs) Handles btnDesar_i_Sortir.Click
         If zDesarRemesa() Then Me.Close()
     End Sub
@@ -128,6 +132,7 @@ Public Class frmCCDescompte
             ' Una remesa comptabilitzada ja no canvia d'efectes.
             btnNouEfecte.Enabled = (.DescCapAscIdCap = 0)
             btnEliminarEfecte.Enabled = (.DescCapAscIdCap = 0)
+            btnComptabilitzar.Enabled = (.DescCapAscIdCap = 0)
         End With
         zMostrarComptes()
         zCarregarEfectes()
@@ -189,6 +194,92 @@ Public Class frmCCDescompte
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         Return xResultat
+    End Function
+
+    ''' <summary>
+    ''' Un sol assentament a la data de la remesa: cada efecte passa del compte del client al de
+    ''' efectes descomptats de la factura (FacDescompte), i el banc rep l'import amb el deute pel
+    ''' descompte (DescCapDescompte), que frmCCBaixaCobramentDescomptats salda al venciment.
+    ''' Els efectes queden en situació "D".
+    ''' </summary>
+    Private Function zComptabilitzar() As Boolean
+        Dim xMissatge As String = ""
+        Dim xCompte As New clsGwCompte
+        Try
+            With mClsDescompte
+                If Not LaActual.ÉsExercici(.DescCapData) Then
+                    xMissatge = "(" & .DescCapData & ")" & fCR(1) & Trad(8.014, "La data és fora de l'exercici.")
+                ElseIf LaActual.DataBloqueig <> pbDataBuida AndAlso .DescCapData <= LaActual.DataBloqueig Then
+                    xMissatge = Trad(6110.11, "Bloquejar qualsevol moviment fins a la data:") & "  " & LaActual.DataBloqueig
+                ElseIf .ColEfectes.Count = 0 Then
+                    xMissatge = Trad("Has de seleccionar algun efecte{ES}Tienes que seleccionar algún efecto", "", False)
+                End If
+                Dim xComptes As New List(Of String) From {.DescCapCaixa, .DescCapDescompte}
+                For Each xEfecte As clsGwCCEfecte In .ColEfectes
+                    xComptes.Add(xEfecte.ClsFactura.FacClient)
+                    xComptes.Add(xEfecte.ClsFactura.FacDescompte)
+                Next
+                For Each xCodi As String In xComptes
+                    If xMissatge <> "" Then Exit For
+                    xCompte.Carregar(LaActual, xCodi, Nothing)
+                    If Not xCompte.ComÉsOperatiu Then xMissatge = Trad("El compte no és operatiu: {ES}La cuenta no es operativa: ", "", False) & xCodi
+                Next
+                If xMissatge <> "" Then
+                    MsgBox(xMissatge & fCR(1) & Trad(3.002, "Procés cancel·lat."), MsgBoxStyle.Exclamation)
+                    Return False
+                End If
+                If Not EscollirDiariActiu(LaActual) Then Return False
+
+                Dim xCap As New clsGwAssentCap
+                xCap.Buidar()
+                xCap.ClsComptabilitat = LaActual
+                xCap.BuscarNouAscNúmero(LaActual.DiariActiuId, False, Nothing)
+                xCap.AscData = .DescCapData
+                xCap.AscDiari = LaActual.DiariActiuId
+                xCap.AscDescripció = Strings.Left(.DescCapDescripció, 35)
+                If Not xCap.CrearNouAssentCap() Then
+                    MsgBox(Trad(3.002, "Procés cancel·lat."), MsgBoxStyle.Exclamation)
+                    Return False
+                End If
+                Dim xLínia As Integer = 0
+                Dim xApunt = Function(xCodi As String, xDH As String, xImport As Double, xControl As String, xTipus As String) As Boolean
+                                 Dim xDet As New clsGwAssentDet
+                                 xLínia += 1
+                                 xDet.Buidar()
+                                 xDet.clsAssentCap = xCap
+                                 xDet.AsdIdCap = xCap.AscIdCap
+                                 xDet.AsdLínia = xLínia
+                                 xDet.AsdCompte = xCodi
+                                 xDet.AsdCentreCost = ""
+                                 xDet.AsdDH = xDH
+                                 xDet.AsdDescripció = Strings.Left(Trim(.DescCapDescripció) & " " & Trim(.DescCapBanc), 35)
+                                 xDet.AsdControl = Strings.Left(xControl, 60)
+                                 xDet.AsdImport = Math.Round(xImport, 2)
+                                 xDet.AsdIdDivisa = ""
+                                 xDet.AsdImportDivisa = 0
+                                 xDet.AsdTipus = xTipus
+                                 Return xDet.CrearNouAssentDet(Nothing) AndAlso xDet.AcumularAssentament(1)
+                             End Function
+                For Each xEfecte As clsGwCCEfecte In .ColEfectes
+                    Dim xControl As String = LTrim(Trim(xEfecte.ClsFactura.FacSerie) & "/" & Trim(xEfecte.ClsFactura.FacNúmero))
+                    If Not (xApunt(xEfecte.ClsFactura.FacDescompte, "D", xEfecte.CarImport, xControl, "C") AndAlso
+                            xApunt(xEfecte.ClsFactura.FacClient, "H", xEfecte.CarImport, xControl, "C")) Then Exit Try
+                    xEfecte.CarSituació = "D"
+                    xEfecte.CarDataSituació = .DescCapData
+                    xEfecte.Desar(LaActual)
+                Next
+                If Not (xApunt(.DescCapCaixa, "D", .xEfectesSuma, "", "") AndAlso xApunt(.DescCapDescompte, "H", .xEfectesSuma, "", "")) Then Exit Try
+                .DescCapAscIdCap = xCap.AscIdCap
+                .Desar(LaActual)
+            End With
+            MsgBox(Trad(201, "Procés finalitzat"))
+            zCarregarRemesa()
+            Return True
+        Catch ex As Exception
+            MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+        MsgBox(Trad(3.002, "Procés cancel·lat."), MsgBoxStyle.Exclamation)
+        Return False
     End Function
 
     ''' <summary>

@@ -78,8 +78,25 @@ Module modValteRen
     Public pbMySqlConnectionString As String = "server=" & pbMySqlServer & ";database=" & pbMySqlDatabase & ";user id=" & pbMySqlUsuari & ";password=" & pbMySqlParaulaDePas & ";Convert Zero Datetime=True"
 
 
-#Disable Warning BC42105 ' Finalitza amb una expressió de retorn
+    ' Descarrega a xFtpFile la còpia de la comptabilitat actual que hi ha a la seva carpeta FTP
+    ' (DadFtpServidor/User/Password) i la carrega a xClsComptab. Retorna True si l'ha carregada.
     Function DescarregarAuxiliarFTP(xClsComptab As clsGwComptabilitat, xFtpFile As String) As Boolean
+        Try
+            Dim lpCliente As Net.FtpWebRequest = Net.WebRequest.Create(New Uri(LaActual.FtpServidor & "/" & LaActual.NomArxiu))
+            lpCliente.Credentials = New Net.NetworkCredential(LaActual.FtpUser, LaActual.FtpPassword)
+            lpCliente.KeepAlive = False
+            lpCliente.Timeout = 20000
+            lpCliente.UseBinary = True
+            lpCliente.Method = Net.WebRequestMethods.Ftp.DownloadFile
+            Using lpResposta = lpCliente.GetResponse(), lpFs = File.Create(xFtpFile)
+                lpResposta.GetResponseStream().CopyTo(lpFs)
+            End Using
+            xClsComptab.Buidar()
+            Return xClsComptab.Carregar(xFtpFile, False, False, True, "")
+        Catch ex As Exception
+            MsgBox("DescarregarAuxiliarFTP" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+            Return False
+        End Try
     End Function
 
     Public Sub Descomprimir(directorio As String, Optional zipFic As String = "", Optional eliminar As Boolean = False, Optional renombrar As Boolean = False)
