@@ -79,6 +79,10 @@ Public Module Fixture
             ' The test host's own arguments, which Load took, are not a command line of the program.
             pbComLinArgCamí = "" : pbComLinArgProcés = "" : pbComLinArgOpció1 = "" : pbComLinArgOpció2 = "" : pbComLinArgOpció3 = ""
         End If
+        ' Windows an earlier test left open would make the jobs that need the others closed refuse.
+        For Each xForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot pbfrmMenúGeneral AndAlso f IsNot pbfrmlogo).ToArray()
+            xForm.Close()
+        Next
         Return pbfrmMenúGeneral
     End Function
 

@@ -83,7 +83,7 @@ Public Class frmImportarContaPlus
         txtArxiuSubcomptesCamí.Text = GetSetting(Application.ProductName, "ImportarContaPlus", "FitxerSubcuentas", "")
 
         txtImportarNumAssA.Text = GetSetting(Application.ProductName, "ImportarContaPlus", "PrimerAss", "0")
-        txtImportarNumAssA.Text = GetSetting(Application.ProductName, "ImportarContaPlus", "UltimAss", "999999")
+        txtImportarNumAssZ.Text = GetSetting(Application.ProductName, "ImportarContaPlus", "UltimAss", "999999")
         ' The range group stays hidden until a journal file has been read.
         grpNúmerosAssent.Visible = False
 

@@ -47,15 +47,16 @@ Partial Public Class frmImportarExcelFactures
             xlWorkBook = xlApp.Workbooks.Open(txtArxiuExcelCamí.Text)
             Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet = xlWorkBook.Worksheets.Item(CInt(Val(Microsoft.VisualBasic.Left(comboFulls.Text, 2))))
             Dim lFila As Long
-            ' A cell by the column letter of a template box; no letter gives Nothing.
+            ' The cell by the column letter of a template box; no letter gives Nothing.
             Dim lCel = Function(xCol As TextBox) As Object
                            If Trim(xCol.Text) = "" Then Return Nothing
-                           Return xlWorkSheet.Cells(lFila, XlsColAZtoNum(xCol.Text)).Value
+                           Return xlWorkSheet.Cells(lFila, XlsColAZtoNum(xCol.Text))
                        End Function
-            Dim lText = Function(xCol As TextBox) Trim(lCel(xCol) & "")
-            Dim lImport = Function(xCol As TextBox) Math.Round(fObjToDbl(lCel(xCol)), 2)
+            Dim lValor = Function(xCol As TextBox) If(lCel(xCol) Is Nothing, Nothing, lCel(xCol).Value)
+            Dim lText = Function(xCol As TextBox) Trim(lValor(xCol) & "")
+            Dim lImport = Function(xCol As TextBox) If(lCel(xCol) Is Nothing, 0, Math.Round(fObjToDbl(lCel(xCol)), 2))
             Dim lData = Function(xCol As TextBox) As Date
-                            Dim o As Object = lCel(xCol)
+                            Dim o As Object = lValor(xCol)
                             If IsDate(o) Then Return CDate(o)
                             If IsNumeric(o) Then Return Date.FromOADate(CDbl(o))
                             Return pbDataBuida
@@ -107,7 +108,7 @@ Partial Public Class frmImportarExcelFactures
                               IIf(chkRectificatives.Checked, lText(txtColRecSerie), ""), IIf(chkRectificatives.Checked, lText(txtColRecNumFac), ""),
                               IIf(chkRectificatives.Checked, lImport(txtColRecBase), 0), IIf(chkRectificatives.Checked, lImport(txtColRecImportIVA), 0),
                               IIf(chkRectificatives.Checked, lImport(txtColRecImpRecEq), 0),
-                              IIf(chkDivisa.Checked, UCase(lText(txtColDivisaMoneda)), ""), IIf(chkDivisa.Checked, fObjToDbl(lCel(txtColDivisaCanvi)), 0), "",
+                              IIf(chkDivisa.Checked, UCase(lText(txtColDivisaMoneda)), ""), IIf(chkDivisa.Checked, lImport(txtColDivisaCanvi), 0), "",
                               lVenCom(0), lVenCom(1), lVenCom(2), lCCost(0), lCCost(1), lCCost(2), lSupl, lSuplCC, lIva(0), lIva(1), lIva(2))
                 lFila += 1
             Loop

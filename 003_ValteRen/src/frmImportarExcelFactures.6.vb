@@ -21,11 +21,11 @@ Partial Public Class frmImportarExcelFactures
         DGV1.Rows.Clear()
 
         With DGV1
-            ' The index sequence below ends at 63, so this count must grow with every block added.
-            ' Columns(I) past the count throws. When the grid already has 64 columns they are
+            ' The index sequence below ends at 64, so this count must grow with every block added.
+            ' Columns(I) past the count throws. When the grid already has 65 columns they are
             ' reused, not recreated. Any property this method does not set keeps the value from
             ' the previous call.
-            .ColumnCount = 64
+            .ColumnCount = 65
 
             ' Theme visual styles are turned off so the header cell styles set here are not
             ' overridden by the system look.
@@ -698,6 +698,7 @@ Partial Public Class frmImportarExcelFactures
             .ReadOnly = True
             .Visible = False
         End With
+        I = I + 1
 
         With DGV1.Columns(I)
             .Name = "SuplertsCompte0XLS"

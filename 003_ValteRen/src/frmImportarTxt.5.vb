@@ -331,7 +331,7 @@ Partial Public Class frmImportarTxt
                                     ' FerSubCost runs only while wErrorCrític is False.
                                     If Not wErrorCrític Then
                                         Dim m_clsGwComptes As New clsGwCentreCost
-                                        m_clsGwComptes.ClsComptabilitat = LaActual
+                                        m_clsGwComptes.Carregar(LaActual, .Item("Txt_CentreCost"), Nothing)
                                         If m_clsGwComptes.FerSubCost(.Item("Txt_Compte"), Nothing) = False Then
                                             pbErrorText = "Impossible generar el compte de costos " & .Item("Txt_CentreCost") & .Item("Txt_Compte")
                                             xLlistarError(7, pbErrorText)

@@ -311,7 +311,7 @@ Public Class frmImportarTxtKais
         zGenerarMSupresDig()
     End Sub
 
-    Private Sub chkDg2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDg3.CheckedChanged
+    Private Sub chkDg2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDg2.CheckedChanged
         zGenerarMSupresDig()
     End Sub
 
