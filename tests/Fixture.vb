@@ -82,6 +82,8 @@ Public Module Fixture
         ' Windows an earlier test left open would make the jobs that need the others closed refuse.
         For Each xForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot pbfrmMenúGeneral AndAlso f IsNot pbfrmlogo).ToArray()
             xForm.Close()
+            Application.DoEvents()
+            If Not xForm.IsDisposed Then xForm.Dispose()
         Next
         Return pbfrmMenúGeneral
     End Function
