@@ -85,8 +85,17 @@ Public Module Fixture
             Application.DoEvents()
             If Not xForm.IsDisposed Then xForm.Dispose()
         Next
+        zDesmarcar(pbfrmMenúGeneral.MenuStrip1.Items)
         Return pbfrmMenúGeneral
     End Function
+
+    ' The menu marks an item Checked while its window is open; with the windows closed, none is.
+    Private Sub zDesmarcar(ByVal xItems As ToolStripItemCollection)
+        For Each xItem In xItems.OfType(Of ToolStripMenuItem)()
+            xItem.Checked = False
+            zDesmarcar(xItem.DropDownItems)
+        Next
+    End Sub
 
     ''' <summary>
     ''' Creates an empty accounting with the job and returns its path; LaActual holds it loaded. The

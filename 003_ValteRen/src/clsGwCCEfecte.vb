@@ -293,7 +293,7 @@ Public Class clsGwCCEfecte
             CarCryRepBanc = Left(CarCryRepBanc, 4)
             CarCryRepXecBanc = Left(CarCryRepXecBanc, 4)
             CarIbanPrefix = Left(CarIbanPrefix, 4)
-            CarBic = Left(CarBic, 4)
+            CarBic = Left(CarBic, 11)
             CarMandatReferència = Left(CarMandatReferència, 35)
             CarConcepteDescriptiuRebut = Left(CarConcepteDescriptiuRebut, 140)
 

@@ -78,7 +78,7 @@ Partial Public Class clsGwComptabilitat
                 For Each Trr In Trt.Rows
                     ' VB's & treats a DBNull name as an empty string, so a NIF with no fiscal data
                     ' ends with " · ".
-                    IvaSupNifs(r) = Trr("IvSNif") & " · " & Trr("xDadFisNom")
+                    IvaSupNifs.SetValue(Trr("IvSNif") & " · " & Trr("xDadFisNom"), r)
                     r = r + 1
                 Next
             End If
@@ -116,7 +116,7 @@ Partial Public Class clsGwComptabilitat
                 ReDim IvaSupPaïsos(Trt.Rows.Count - 1)
                 Dim Trr As DataRow = Nothing
                 For Each Trr In Trt.Rows
-                    IvaSupPaïsos(r) = Trr("xPaís")
+                    IvaSupPaïsos.SetValue(Trr("xPaís"), r)
                     r = r + 1
                 Next
             End If
@@ -152,7 +152,7 @@ Partial Public Class clsGwComptabilitat
                 Dim Trr As DataRow = Nothing
                 For Each Trr In Trt.Rows
                     ' Rounded to two decimals before being stored as Single.
-                    IvaSupPerc(r) = Math.Round(Trr("TpIPercent"), 2)
+                    IvaSupPerc.SetValue(CSng(Math.Round(Trr("TpIPercent"), 2)), r)
                     r = r + 1
                 Next
             End If
@@ -189,7 +189,7 @@ Partial Public Class clsGwComptabilitat
                 For Each Trr In Trt.Rows
                     ' & "" turns a Null summary into an empty string, so a group of Null values
                     ' appears as "".
-                    IvaSupResums(r) = Trr("IvSResum") & ""
+                    IvaSupResums.SetValue(Trr("IvSResum") & "", r)
                     r = r + 1
                 Next
             End If
@@ -293,7 +293,7 @@ Partial Public Class clsGwComptabilitat
                     ' The bank code is padded with spaces and cut to exactly 5 characters, so the
                     ' name always starts at position 8. Code "12" becomes "12   - " followed by
                     ' the name, and a code longer than 5 characters loses its tail.
-                    RemesesBancs(r) = Left(CStr(Trr("RemCapBanc") & Space(5)), 5) & "- " & Trr("xBanNom")
+                    RemesesBancs.SetValue(Left(CStr(Trr("RemCapBanc") & Space(5)), 5) & "- " & Trr("xBanNom"), r)
                     r = r + 1
                 Next
             End If
@@ -373,7 +373,7 @@ Partial Public Class clsGwComptabilitat
                 ReDim RetenIrpfNifs(Trt.Rows.Count - 1)
                 Dim Trr As DataRow = Nothing
                 For Each Trr In Trt.Rows
-                    RetenIrpfNifs(r) = Trr("RetNif") & " · " & Trr("xDadFisNom")
+                    RetenIrpfNifs.SetValue(Trr("RetNif") & " · " & Trr("xDadFisNom"), r)
                     r = r + 1
                 Next
             End If
@@ -450,7 +450,7 @@ Partial Public Class clsGwComptabilitat
                 For Each Trr In Trt.Rows
                     ' & "" turns a Null bank code into an empty string, so that group appears as
                     ' "".
-                    VencimCobrBancs(r) = Trr("VenCobBanc") & ""
+                    VencimCobrBancs.SetValue(Trr("VenCobBanc") & "", r)
                     r = r + 1
                 Next
             End If

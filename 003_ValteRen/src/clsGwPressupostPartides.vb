@@ -218,7 +218,7 @@ Public Class clsGwPressupostPartides
             ' An empty id deletes nothing and returns False, but a connection is still opened and
             ' closed.
             If Not xId = "" Then
-                Dim Cmd As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand("Delete From Pressupost Where PrePIdAI = " & aSqlString(xId, False), Conn)
+                Dim Cmd As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand("Delete From PressupostPartides Where PrePIdAI = " & aSqlString(xId, False), Conn)
                 Dim nf As Long = Cmd.ExecuteNonQuery()
                 ' True whenever the command ran, whatever the number of rows removed.
                 Eliminar = True

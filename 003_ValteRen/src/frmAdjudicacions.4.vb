@@ -125,7 +125,7 @@ Partial Public Class frmAdjudicacions
         End Try
     End Sub
     Private Sub frmAdjuducacions_Closed(sender As Object, e As System.EventArgs) Handles Me.Closed
-        dgv1.DataSource = ""
+        dgv1.DataSource = Nothing
     End Sub
 
     Private Sub frmAssentaments_MdiChildActivate(sender As Object, e As System.EventArgs) Handles Me.MdiChildActivate

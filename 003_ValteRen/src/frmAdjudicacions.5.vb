@@ -1149,7 +1149,7 @@ ON ((consulta_pagos.ControlPago = ad.AsdControl))
                     End With
 
 
-                    With dgv1.Columns("ComNIF")
+                    With dgv1.Columns("ComNif")
                         xi += 1
                         .DisplayIndex = xi
                         .HeaderText = Trad("Proveïdor{ES}Proveedor")

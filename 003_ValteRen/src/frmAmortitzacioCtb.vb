@@ -133,7 +133,7 @@ Public Class frmAmortitzacioCtb
             Next
             Dim mOrdre As Integer = 0
 
-            With dgvDet.Columns("ADID")
+            With dgvDet.Columns("ADId")
                 .DisplayIndex = mOrdre
                 .Visible = True
                 .Width = 40
@@ -202,7 +202,7 @@ Public Class frmAmortitzacioCtb
                 'Posem el CurrentRow.
                 Dim xRowIndex As Integer = mDataTable.DefaultView.Find(xAdId)
                 If xRowIndex >= 0 Then
-                    dgvDet.CurrentCell = dgvDet.Item(dgvDet.Columns("AdId").Index, Math.Max(0, xRowIndex))
+                    dgvDet.CurrentCell = dgvDet.Item(dgvDet.Columns("ADId").Index, Math.Max(0, xRowIndex))
                 End If
             End If
         Catch ex As Exception
@@ -255,7 +255,7 @@ Public Class frmAmortitzacioCtb
         Try
             'Si la línea del que estem situats és =0 avortem el procès
             If Not IsNothing(dgvDet.CurrentRow) Then
-                Dim mId As Long = dgvDet.CurrentRow.Cells("AdId").Value
+                Dim mId As Long = dgvDet.CurrentRow.Cells("ADId").Value
                 Dim mAmortDet As New clsGWAmortDet
                 Dim mAmortDetAux As New clsGWAmortDet
                 With mAmortDet

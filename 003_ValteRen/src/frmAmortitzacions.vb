@@ -104,7 +104,7 @@ Public Class frmAmortitzacions
             dgv1.EnableHeadersVisualStyles = False
 
             Dim nCol As Integer = 0
-            With dgv1.Columns("ACID")
+            With dgv1.Columns("ACId")
                 .DisplayIndex = nCol
                 .Visible = True
                 .Width = 40
@@ -149,7 +149,7 @@ Public Class frmAmortitzacions
             End With
 
             nCol += 1
-            With dgv1.Columns("xACVAlorAdquisicio")
+            With dgv1.Columns("xACValorAdquisicio")
                 .DisplayIndex = nCol
                 .Visible = True
                 .Width = 80
@@ -371,7 +371,7 @@ Public Class frmAmortitzacions
             dgvDet.DataSource = BS_Detall
 
             nCol = 0
-            With dgvDet.Columns("ADID")
+            With dgvDet.Columns("ADId")
                 .DisplayIndex = nCol
                 .Visible = True
                 .Width = 40
@@ -380,7 +380,7 @@ Public Class frmAmortitzacions
             End With
 
             nCol += 1
-            With dgvDet.Columns("ADACID")
+            With dgvDet.Columns("ADACId")
                 .DisplayIndex = nCol
                 .Visible = False
                 .Width = 40
@@ -446,7 +446,7 @@ Public Class frmAmortitzacions
             If mDtDetall.Rows.Count > 0 Then
                 Dim QuinaFila21 As Integer = mDtDetall.DefaultView.Find(xAdId)
                 If QuinaFila21 >= 0 Then
-                    dgvDet.CurrentCell = dgvDet(dgvDet.Columns("AdId").Index, Math.Max(0, QuinaFila21))
+                    dgvDet.CurrentCell = dgvDet(dgvDet.Columns("ADId").Index, Math.Max(0, QuinaFila21))
                 End If
             End If
 
@@ -602,7 +602,7 @@ Public Class frmAmortitzacions
     Private Sub xEliminar()
         Try
             If Not IsNothing(dgv1.CurrentRow) Then
-                Dim mAcId As Long = dgv1.CurrentRow.Cells("AcId").Value
+                Dim mAcId As Long = dgv1.CurrentRow.Cells("ACId").Value
                 Dim mClsAmortCap As New clsGwAmortCap
                 Dim mEliminat As Boolean
 
@@ -649,7 +649,7 @@ Public Class frmAmortitzacions
                 If IsNothing(dgv1.CurrentRow) Then
                     mAcId = 0
                 Else
-                    mAcId = IIf(IsDBNull(dgv1.CurrentRow.Cells("AcId").Value), 0, dgv1.CurrentRow.Cells("AcId").Value)
+                    mAcId = IIf(IsDBNull(dgv1.CurrentRow.Cells("ACId").Value), 0, dgv1.CurrentRow.Cells("ACId").Value)
                 End If
 
                 Dim Finestra As New frmAmortitzacio
@@ -724,7 +724,7 @@ Public Class frmAmortitzacions
         Try
             ' Lines with ADAsdIdDet = 0 are the unposted ones, and every cell of such a row turns
             ' yellow. Lines marked -1 are not highlighted.
-            If dgvDet.Rows(e.RowIndex).Cells("ADAsdiddet").Value = 0 Then e.CellStyle.BackColor = Color.Yellow
+            If dgvDet.Rows(e.RowIndex).Cells("ADAsdIdDet").Value = 0 Then e.CellStyle.BackColor = Color.Yellow
         Catch ex As Exception
             MsgBox(Name & " dgvDet_CellFormatting" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -738,9 +738,9 @@ Public Class frmAmortitzacions
 
         Try
             If Not IsNothing(dgv1.CurrentRow) Then
-                mAcId = IIf(IsDBNull(dgv1.CurrentRow.Cells("AcId").Value), 0, dgv1.CurrentRow.Cells("AcId").Value)
+                mAcId = IIf(IsDBNull(dgv1.CurrentRow.Cells("ACId").Value), 0, dgv1.CurrentRow.Cells("ACId").Value)
                 If mAcId <> 0 Then
-                    If dgv1.CurrentRow.Cells("xACBAIXA").Value = False Then
+                    If dgv1.CurrentRow.Cells("xACBaixa").Value = False Then
 
                         Dim mClsAmortDet As New clsGWAmortDet
                         Dim mClsAmortCap As New clsGwAmortCap
@@ -761,7 +761,7 @@ Public Class frmAmortitzacions
                             IdNou = .CrearNouRegistre(LaActual, mAcId)
                             If IdNou <> 0 Then
                                 zCarregarDGV(mAcId, 0)
-                                Dim AdId0 As Long = dgvDet.CurrentRow.Cells("AdId").Value
+                                Dim AdId0 As Long = dgvDet.CurrentRow.Cells("ADId").Value
                                 .Carregar(LaActual, AdId0)
 
                                 mClsAmortCap.Carregar(LaActual, .ADACId)
@@ -808,7 +808,7 @@ Public Class frmAmortitzacions
 
         Try
             If Not IsNothing(dgvDet.CurrentRow) Then
-                Dim mAdId As Long = dgvDet.CurrentRow.Cells("AdId").Value
+                Dim mAdId As Long = dgvDet.CurrentRow.Cells("ADId").Value
                 Dim mClsAmortDet As New clsGWAmortDet
                 Dim mClsAmortDetParam As New clsGWAmortDet
                 Dim mClsAmortCap As New clsGwAmortCap
@@ -817,7 +817,7 @@ Public Class frmAmortitzacions
                     .Carregar(LaActual, mAdId)
                     If .ADId <> 0 Then
                         ' Lines of a finished or retired asset cannot be deleted.
-                        If dgv1.CurrentRow.Cells("xACBAIXA").Value = False And dgv1.CurrentRow.Cells("xACFinalitzada").Value = False Then
+                        If dgv1.CurrentRow.Cells("xACBaixa").Value = False And dgv1.CurrentRow.Cells("xACFinalitzada").Value = False Then
                             Dim Text As String
                             Text = Trad("Segur que voleu eliminar TOTA aquesta amortització ?{ES}Seguro que desea eliminar TODA esta amortización ?") & fCR(1)
                             Text += "Num. " & .ADId & fCR(1) & .ADData & fCR(1) & .ADObservacio & Format(.ADImport, "#,0.00") & " " & LaActual.SímbolMoneda
@@ -825,7 +825,7 @@ Public Class frmAmortitzacions
                                 ' Only the asset's last line, as returned by UltimaAmortitzacio
                                 ' ordered on ADid, can be deleted, and only while its ADAsdIdDet
                                 ' <= 0. Posted lines, and lines that have later ones, are kept.
-                                mClsAmortDetParam = mClsAmortCap.UltimaAmortitzacio(LaActual, dgvDet.CurrentRow.Cells("AdACId").Value, "ADid")
+                                mClsAmortDetParam = mClsAmortCap.UltimaAmortitzacio(LaActual, dgvDet.CurrentRow.Cells("ADACId").Value, "ADid")
                                 ' ADACId is a Long used as a condition. A value of 0, meaning no
                                 ' last line was found, skips the block without a message.
                                 If mClsAmortDetParam.ADACId Then
@@ -889,7 +889,7 @@ Public Class frmAmortitzacions
             ' Every selected row is checked before anything is deleted or generated, so a single
             ' finished or retired asset cancels the batch.
             For Each mRow As DataGridViewRow In dgv1.SelectedRows
-                mClsAmortCap.Carregar(LaActual, mRow.Cells("ACid").Value)
+                mClsAmortCap.Carregar(LaActual, mRow.Cells("ACId").Value)
                 If mClsAmortCap.ACBaixa Or mClsAmortCap.ACFinalitzada Then
                     MsgBox(Trad("Hi ha algun immobilitzat seleccionat que esta finalitzat o donat de baixa{ES}Hay algún inmovilizado seleccionado que esta finalizado o dado de baja"))
                     Exit Sub
@@ -931,8 +931,8 @@ Public Class frmAmortitzacions
 
                 'Comprovant que les no tinguin d'amortitzacions amb una data igual o superior
                 For Each mRow As DataGridViewRow In dgv1.SelectedRows
-                    mClsAmortDet = mClsAmortCap.UltimaAmortitzacio(LaActual, mRow.Cells("ACid").Value, "ADID")
-                    mClsAmortCap.Carregar(LaActual, mRow.Cells("ACid").Value)
+                    mClsAmortDet = mClsAmortCap.UltimaAmortitzacio(LaActual, mRow.Cells("ACId").Value, "ADID")
+                    mClsAmortCap.Carregar(LaActual, mRow.Cells("ACId").Value)
                     If mClsAmortDet.ADId <> 0 Then
                         ' The proposed date must be strictly later than the last line's ADData.
                         ' With no lines, it must be strictly later than ACIniciAmortitzacio. An
@@ -957,7 +957,7 @@ Public Class frmAmortitzacions
             ' Each asset is loaded into the same mClsAmortCap before CrearNovaAmortitzacio, so the
             ' call acts on that row's asset.
             For Each mRow As DataGridViewRow In dgv1.SelectedRows
-                mClsAmortCap.Carregar(LaActual, mRow.Cells("ACid").Value)
+                mClsAmortCap.Carregar(LaActual, mRow.Cells("ACId").Value)
                 If Not mClsAmortCap.ACBaixa And Not mClsAmortCap.ACFinalitzada Then
                     mClsAmortCap.CrearNovaAmortitzacio(LaActual, pData)
                 End If

@@ -233,7 +233,7 @@ Public Class frmBalEstruImport
             mConn.Open()
 
             If mCostos Then
-                mCapSel = "Select EstrCapCId as EstrCapId, EstrCapCDescripció as EstrCapDescripció From EstruBalCap Order by EstrCapCId"
+                mCapSel = "Select EstrCapCId as EstrCapId, EstrCapCDescripció as EstrCapDescripció From EstruBalCapC Order by EstrCapCId"
             Else
                 mCapSel = "Select * From EstruBalCap Order by EstrCapId"
             End If

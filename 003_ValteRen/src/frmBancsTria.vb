@@ -104,8 +104,7 @@ Public Class frmBancsTria
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             End With
 
-            ' Column lookup by name ignores case, so this finds BanBic.
-            With dgv1.Columns("BanBIC")
+            With dgv1.Columns("BanBic")
                 .Width = 100
                 .HeaderText = "BIC"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

@@ -548,7 +548,7 @@ Public Class frmCCCarteraTria
                 Dim num As Integer = 0
 
                 For Each DR As DataGridViewRow In dgv1.Rows
-                    If DR.Cells("Carid").Value = mCarId Then
+                    If DR.Cells("CarId").Value = mCarId Then
                         num = DR.Index
                         dgv1.CurrentCell = dgv1(dgv1.Columns("FacNúmero").Index, num)
                         Exit For
@@ -1385,7 +1385,7 @@ Public Class frmCCCarteraTria
                 '
                 iFila = 0
                 For Each DR As DataGridViewRow In dgv1.Rows
-                    If DR.Cells("Carid").Value = mCarId Then
+                    If DR.Cells("CarId").Value = mCarId Then
                         iFila = DR.Index
                         dgv1.CurrentCell = dgv1(dgv1.Columns("FacNúmero").Index, iFila)
                         Exit For

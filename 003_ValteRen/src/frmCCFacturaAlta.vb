@@ -166,7 +166,7 @@ Public Class frmCCFacturaAlta
                 If mId = 0 Then
                     Dim SèriesActuals As Array
                     Dim ExisteixSèrie As Boolean
-                    SèriesActuals = LaActual.ccFacturesSèries()
+                    SèriesActuals = If(LaActual.ccFacturesSèries(), New String() {})
                     ExisteixSèrie = True
                     Dim Serie As String
                     For Each Serie In SèriesActuals

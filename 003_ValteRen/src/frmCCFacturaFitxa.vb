@@ -550,6 +550,7 @@ Public Class frmCCFacturaFitxa
           If Fila.Cells("CarFacturaEfecte").Value = xNou Then
             dgv1.CurrentCell = dgv1(dgv1.Columns("CarFacturaEfecte").Index, Fila.Index)
             zModificarEfecte()
+            Exit For
           End If
         Next Fila
       End With

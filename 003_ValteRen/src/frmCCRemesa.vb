@@ -858,7 +858,7 @@ Public Class frmCCRemesa
                 For Each xCarId In pbTriats
                     xNou = True
                     For Each xRow As DataGridViewRow In dgv1.Rows
-                        If xRow.Cells("CarId").Value = xCarId Then xCarId = 0 : Exit For 'Sortim quan el trobem
+                        If xRow.Cells("CarId").Value = xCarId Then xNou = False : Exit For 'Sortim quan el trobem
                     Next
 
                     If xNou Then xCol.Add(xCarId)

@@ -118,9 +118,8 @@ Public Class frmCCRemeses
 #Region " DGV Remeses "
     Private Sub dgv1_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgv1.CellFormatting
 
-        ' Rows whose hidden RemCapAscIdCap is 0 are drawn yellow. Column lookup by name ignores
-        ' case, so this matches the column hidden in zCarregarDGV.
-        If dgv1.Rows(e.RowIndex).Cells("RemCapAsCIdCap").Value = 0 Then
+        ' Rows whose hidden RemCapAscIdCap is 0 are drawn yellow.
+        If dgv1.Rows(e.RowIndex).Cells("RemCapAscIdCap").Value = 0 Then
             e.CellStyle.BackColor = Color.Yellow
         End If
 

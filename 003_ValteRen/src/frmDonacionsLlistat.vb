@@ -105,10 +105,9 @@ Public Class frmDonacionsLlistat
 
       lNifSeleccionat = comboNif.Text
       If lNifSeleccionat = comboNif.Items(0) Then lNifSeleccionat = "Tots"
-      ' InStr is 1-based, so Left keeps the NIF plus the space before the separator. For example,
-      ' "12345678Z · Nom" gives 10, which yields "12345678Z ".
+      ' InStr is 1-based: "12345678Z · Nom" gives 10, which yields "12345678Z".
       PosSeparadorNIFnom = InStr(lNifSeleccionat, " · ")
-      If PosSeparadorNIFnom <> 0 Then lNifSeleccionat = Strings.Left(lNifSeleccionat, PosSeparadorNIFnom)
+      If PosSeparadorNIFnom <> 0 Then lNifSeleccionat = Strings.Left(lNifSeleccionat, PosSeparadorNIFnom - 1)
 
       PasParamCR(lForm.mCryRpt, "pClave", Trim(lClaveFilter))
       PasParamCR(lForm.mCryRpt, "pDataImpressió", pbDataImpressió)

@@ -44,15 +44,11 @@ Partial Public Class frmIvaRepEdit
     Public mClsAssentCap As clsGwAssentCap      ' Classe de la capçalera d'assentament
     Public mClsAssentDet As clsGwAssentDet      ' Classe de les línies d'assentament
 
-    ''' <summary>
-    ''' Private, so only code in this class can assign these helper objects; they stay Nothing until
-    ''' it does.
-    ''' </summary>
-    Private mClsIvaRep As clsGwIvaRep        ' Classe de les declaracions trimestrals per l'IVA
-    Private mClsPaís As clsPaís     ' Classe dels països
+    Private mClsIvaRep As New clsGwIvaRep        ' Classe de les declaracions trimestrals per l'IVA
+    Private mClsPaís As New clsPaís     ' Classe dels països
 
     ' Per a la gestió de SII
-    Private mClsSiiTaulesDet As clsGwSiiTaulesDet      ' Classe de les Línies de taules SII
+    Private mClsSiiTaulesDet As New clsGwSiiTaulesDet      ' Classe de les Línies de taules SII
 
     ''' <summary>
     ''' Declared without bounds, so the array is Nothing until it is ReDim'd. Indexing it before

@@ -23,9 +23,9 @@ Partial Public Class frmIvaSupEdit
     Public mClsAssentCap As clsGwAssentCap
     Public mClsAssentDet As clsGwAssentDet
 
-    Private mClsIvaSup As clsGwIvaSup
-    Private mClsPaís As clsPaís
-    Private mClsSiiTaulesDet As clsGwSiiTaulesDet
+    Private mClsIvaSup As New clsGwIvaSup
+    Private mClsPaís As New clsPaís
+    Private mClsSiiTaulesDet As New clsGwSiiTaulesDet
     ''' <summary>
     ''' Declared without bounds, so the array is Nothing until it is dimensioned or assigned.
     ''' Indexing it or reading its Length before then throws NullReferenceException. Single holds

@@ -413,7 +413,7 @@ Public Class frmPressupostPartides
     
 ) AS diferencia
 , " &
-            "IIf([pp.PrePImport] <> 0 AND (SELECT IIF(
+            "IIf(pp.PrePImport <> 0 AND (SELECT IIF(
                                 SUM(IIF(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) IS NULL, 
                                 0, 
                                 SUM(IIF(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1))

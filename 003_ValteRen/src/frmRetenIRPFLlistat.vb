@@ -35,7 +35,7 @@ Public Class frmRetenIRPFLlistat
 
             comboNif.Items.Add(Trad(113, "Tots", False))
             vntNifs = LaActual.RetenIrpfNifs()
-            intMaxNifs = vntNifs.Count - 1
+            intMaxNifs = If(vntNifs Is Nothing, -1, vntNifs.Count - 1)
             intBucle = 0
             Do Until intBucle > intMaxNifs
                 comboNif.Items.Add(vntNifs(intBucle))
@@ -145,9 +145,8 @@ Public Class frmRetenIRPFLlistat
             If Nif = comboNif.Items(0) Then Nif = "Tots"
 
             pos = InStr(Nif, " · ")
-            ' InStr is 1-based and 0 means not found. Left keeps the space before the separator,
-            ' so "X123 · Name" gives "X123 " with a trailing space, and Nif is not trimmed.
-            If pos Then Nif = Microsoft.VisualBasic.Left(Nif, pos)
+            ' InStr is 1-based and 0 means not found, so "X123 · Name" gives "X123".
+            If pos Then Nif = Microsoft.VisualBasic.Left(Nif, pos - 1)
 
             PasParamCR(CrViewer.mCryRpt, "pClave", Trim(Clave))
             PasParamCR(CrViewer.mCryRpt, "pDataImpressió", pbDataImpressió)

@@ -305,8 +305,8 @@ Public Class frmVencimCobrFitxa
             End If
             .VenCobClient = txtVenCobClient.Text
             .VenCobBanc = txtVenCobBanc.Text
-            ' Stores the whole combo text, not only the two characters used for matching on load.
-            .VenCobFormaPaga = comboForPag.Text & ""
+            ' Stores the two-character code, which Load matches against the combo entries.
+            .VenCobFormaPaga = Strings.Left(comboForPag.Text, 2)
             .VenCobImport = CDbl(txtVenCobImport.Text)
             .VenCobDivisa = txtVenCobDivisa.Text
             .VenCobImportDivisa = CDbl(txtVenCobImportDivisa.Text)

@@ -317,7 +317,7 @@ Public Class frmVencimPagaFitxa
             End If
             .VenPagProveidor = txtVenPagProveidor.Text
             .VenPagBanc = txtVenPagBanc.Text
-            .VenPagFormaPaga = comboForPag.Text & ""
+            .VenPagFormaPaga = Strings.Left(comboForPag.Text, 2)
             .VenPagImport = txtVenPagImport.Text
             .VenPagDivisa = txtVenPagDivisa.Text
             .VenPagImportDivisa = txtVenPagImportDivisa.Text

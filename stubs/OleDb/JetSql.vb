@@ -291,7 +291,9 @@ Namespace Global.System.Data.OleDb
                 Case "LEFT"
                     If args.Count <> 2 Then Return False
                     args.Insert(1, New List(Of JetTok) From {New JetTok("N"c, "1")})
-                    r.Add(New JetTok("W"c, "substr", t.Pre)) : r.Add(G(Join(args), ""))
+                    ' Cast to TEXT, so that the result compares with a number as Jet's does (Left(c,1) = 6).
+                    r.Add(New JetTok("W"c, "CAST", t.Pre))
+                    r.Add(G(New List(Of JetTok) From {New JetTok("W"c, "substr", ""), G(Join(args), ""), New JetTok("W"c, "AS"), New JetTok("W"c, "TEXT")}, ""))
                 Case "RIGHT"
                     r.Add(New JetTok("W"c, "jright", t.Pre)) : r.Add(grp)
                 Case "MID", "MID$"

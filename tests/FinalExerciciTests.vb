@@ -1,0 +1,106 @@
+Imports System.Globalization
+Imports System.Threading
+
+''' <summary>
+''' The year end (jobs 41 and 42), opened from the main menu's Final d'Exercici on an accounting the
+''' program created, its entries posted in its first month.
+''' </summary>
+<Collection("Programa")>
+Public Class FinalExerciciTests
+    Implements IDisposable
+
+    Private ReadOnly mMenú As frmValteRenMenúGeneral
+    Private ReadOnly mCultura As CultureInfo = Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        mMenú = MenúGeneral()
+        NovaComptabilitat()
+        mMenú.zActivarMenú(True)
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("ca-ES")
+        CrearAssentament(LaActual.DataInici, "Capital", {"572000001", "D", 1000}, {"100000001", "H", 1000})
+        MsgBoxes.Vigilar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.OfType(Of frmCrViewer).ToArray()
+            f.Close()
+        Next
+        Thread.CurrentThread.CurrentCulture = mCultura
+    End Sub
+
+    Private Shared Function zSaldo(xCompte As String) As Double
+        Return CDbl(ConsultaActual("Select Round(ComDeure13 - ComHaver13, 2) From Comptes Where ComCodi = ?", xCompte))
+    End Function
+
+    ' Closing, as the user runs it from the menu: the closing entry is made on the last day.
+    Private Sub zTancament()
+        QuanSObri(Of frmFinalExerciciTancament)(Sub(f) f.btnAcceptar.PerformClick())
+        Clicar(mMenú.mnuFinalTancament)
+    End Sub
+
+    ' Regularització 6 i 7: the expenses' and sales' balances go to the P&L account in a 'R' entry
+    ' on the last day of the year.
+    <Fact>
+    Public Sub RegularitzacióDelsGrups6i7()
+        CrearAssentament(LaActual.DataInici.AddDays(4), "Venda", {"430000001", "D", 121}, {"700000001", "H", 121})
+        CrearAssentament(LaActual.DataInici.AddDays(9), "Material", {"629000001", "D", 250}, {"572000001", "H", 250})
+        CrearCompte("129000001", "Resultat de l'exercici")
+        QuanSObri(Of frmFinalExerciciRegularitzar6i7)(Sub(f)
+                                                          f.txtCompte.Text = "129000001"
+                                                          f.btnAcceptar.PerformClick()
+                                                      End Sub)
+        Clicar(mMenú.mnuFinalRegularització)
+
+        Assert.StartsWith("El procés de regularització dels grups 6 i 7 ha finalitzat.", MsgBoxes.Vistos.Single())
+        Assert.Equal(0.0, zSaldo("629000001"))
+        Assert.Equal(0.0, zSaldo("700000001"))
+        Assert.Equal(129.0, zSaldo("129000001"))
+        Assert.Equal(LaActual.DataFi, CDate(ConsultaActual("Select AscData From AssentCap Where AscTipus = ?", "R")))
+    End Sub
+
+    ' Tancament: accounts 6 and 7 with a balance (not regularised) stop the closing.
+    <Fact>
+    Public Sub TancamentAmbComptes6i7AmbSaldoEsRefusa()
+        CrearAssentament(LaActual.DataInici.AddDays(9), "Material", {"629000001", "D", 250}, {"572000001", "H", 250})
+        zTancament()
+
+        Assert.StartsWith("Hi ha comptes del grup 6 o 7 amb saldo.", MsgBoxes.Vistos.Single())
+        Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From AssentCap Where AscTipus = ?", "T")))
+    End Sub
+
+    ' Tancament: the closing entry brings every balance to zero.
+    <Fact>
+    Public Sub TancamentDeixaElsSaldosAZero()
+        zTancament()
+
+        Assert.Equal({"Ha finalitzat el procés de tancament."}, MsgBoxes.Vistos)
+        Assert.Equal(0.0, zSaldo("572000001"))
+        Assert.Equal(0.0, zSaldo("100000001"))
+        Assert.Equal(2L, CLng(ConsultaActual("Select Count(*) From AssentDet Inner Join AssentCap On AsdIdCap = AscIdCap Where AscTipus = ?", "T")))
+    End Sub
+
+    ' Obertura (nova comptabilitat): after the closing, next year's accounting is made from GwMod.GW
+    ' beside the current one, with the chart and an opening entry that reverses the closing, and it
+    ' becomes the current accounting.
+    <Fact>
+    Public Sub OberturaDelNouExercici()
+        Dim xVella = LaActual.Camí
+        zTancament()
+        MsgBoxes.Vigilar()
+        QuanSObri(Of frmReacumulació)(Sub(r) r.btnAcceptar.PerformClick())
+        QuanSObri(Of frmFinalExerciciObertura)(Sub(f)
+                                                   f.txtNomEmpresa.Text = "Fusteria Prova SL"
+                                                   f.btnAcceptar.PerformClick()
+                                               End Sub)
+        Clicar(mMenú.mnuFinalOberturaNova)
+
+        Dim xNova = Path.Combine(Path.GetDirectoryName(xVella), "XXXX2025.mdb")
+        Assert.Equal({"Procés d'Obertura Finalitzat.", "Esteu sobre la Comptabilitat: Fusteria Prova SL", "Procés acabat"}, MsgBoxes.Vistos)
+        Assert.Equal(xNova, LaActual.Camí)
+        Assert.Equal(2025, LaActual.AnyInici)
+        Assert.Equal(1000.0, zSaldo("572000001"))
+        Assert.Equal(-1000.0, zSaldo("100000001"))
+        Assert.Equal(#1/1/2025#, CDate(ConsultaActual("Select AscData From AssentCap Where AscTipus = ?", "O")))
+    End Sub
+
+End Class

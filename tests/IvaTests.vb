@@ -1,0 +1,182 @@
+''' <summary>
+''' The VAT books (jobs 17-19), opened from the main menu on an accounting the program created.
+''' </summary>
+<Collection("Programa")>
+Public Class IvaTests
+    Implements IDisposable
+    Private ReadOnly mCultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        MenúGeneral()
+        NovaComptabilitat()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ca-ES")
+        MsgBoxes.Vigilar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = mCultura
+    End Sub
+
+    ' A sale posted as the entry editor posts it: client, sales and VAT lines; the VAT line opens
+    ' frmIvaRepEdit for a new record, which is saved as filled in.
+    Friend Shared Function zFacturaEmesa(xFactura As String, xBase As Double) As clsGwAssentDet
+        Compte("430000001", "Client Prova")
+        Dim xDets = Assentament(LaActual.DataInici.AddDays(9), {"430000001", "D", xBase * 1.21, xFactura},
+                                {"700000001", "H", xBase, xFactura}, {"477000001", "H", xBase * 0.21, xFactura})
+        Dim xF As New frmIvaRepEdit With {.mAlta = True, .mClsAssentCap = xDets(2).clsAssentCap, .mClsAssentDet = xDets(2)}
+        AddHandler xF.Shown, Sub() xF.BeginInvoke(New MethodInvoker(
+            Sub()
+                xF.btnDesar_i_Sortir.PerformClick()
+                If xF.Visible Then xF.Close()
+            End Sub))
+        xF.ShowDialog()
+        xF.Dispose()
+        Return xDets(2)
+    End Function
+
+    ' Registre d'IVA > IVA Repercutit: the records made from two sales are listed; the two selected
+    ' are locked as a block.
+    <Fact>
+    Public Sub IvaRepercutitBloquejaUnBloc()
+        Dim xDet1 = zFacturaEmesa("F-1", 100)
+        zFacturaEmesa("F-2", 200)
+        Assert.Equal(New String() {}, MsgBoxes.Vistos)
+        Assert.Equal(100.0, CDbl(ConsultaActual("Select IvRBase From IvaRep Where IvRAsdIdDet = ?", xDet1.AsdIdDet)))
+        Assert.Equal(21.0, CDbl(ConsultaActual("Select IvRPercent From IvaRep Where IvRAsdIdDet = ?", xDet1.AsdIdDet)))
+        Assert.Equal("Client Prova", ConsultaActual("Select IvRNom From IvaRep Where IvRAsdIdDet = ?", xDet1.AsdIdDet))
+        Assert.Equal("R", ConsultaActual("Select AsdTipus From AssentDet Where AsdIdDet = ?", xDet1.AsdIdDet))
+
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmIvaRep)(Sub() pbfrmMenúGeneral.mnuArxiusIvaRep.PerformClick(),
+                            Sub(f)
+                                Assert.Equal(2, f.dgv1.Rows.Count)
+                                For Each xRow As DataGridViewRow In f.dgv1.Rows : xRow.Selected = True : Next
+                                f.mnuEditarBloquejarUnBloc.PerformClick()
+                            End Sub)
+
+        Assert.Equal({"Segur que voleu bloquejar les 2 línies seleccionades ?", "S'han bloquejat 2 nous registres"}, MsgBoxes.Vistos)
+        Assert.Equal(2, CInt(ConsultaActual("Select Count(*) From IvaRep Where IvRBloquejat")))
+    End Sub
+
+    ' A locked record cannot be deleted: locked from its card (Modificar), then Eliminar refuses it.
+    <Fact>
+    Public Sub IvaRepercutitNoEsborraUnRegistreBloquejat()
+        zFacturaEmesa("F-3", 50)
+        Modal(Of frmIvaRep)(Sub() pbfrmMenúGeneral.mnuArxiusIvaRep.PerformClick(),
+                            Sub(f)
+                                Modal(Of frmIvaRepEdit)(Sub() f.mnuEditarModificar.PerformClick(),
+                                                        Sub(e)
+                                                            Assert.Equal(50.0, CDbl(e.txtIvRBase.Text))
+                                                            e.chkIvRBloquejat.Checked = True
+                                                            e.btnDesar_i_Sortir.PerformClick()
+                                                        End Sub)
+                                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                                f.mnuEditarEliminar1.PerformClick()
+                            End Sub)
+
+        Assert.Equal({"registre bloquejat"}, MsgBoxes.Vistos)
+        Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From IvaRep Where IvRBloquejat")))
+    End Sub
+
+    ' A parameter the report got, as the Crystal stand-in keeps it.
+    Friend Shared Function Paràmetre(xVisor As frmCrViewer, xNom As String) As Object
+        Dim xPar = xVisor.mCryRpt.DataDefinition.ParameterFields.Single(Function(p) p.Name = xNom)
+        Return CType(xPar.CurrentValues.Single(), CrystalDecisions.Shared.ParameterDiscreteValue).Value
+    End Function
+
+    ' Llistats > Registre d'IVA > IVA Repercutit by number range, then the VAT log: the viewer gets
+    ' IvaRepercutit.rpt with the range, and the log lists what the records' saving wrote.
+    <Fact>
+    Public Sub LlistatIvaRepercutitPerNúmerosILogIva()
+        zFacturaEmesa("F-1", 100)
+        zFacturaEmesa("F-2", 200)
+        Dim xLlistat = ValteRen.My.MyProject.Forms.frmIvaRepLlistat
+        pbfrmMenúGeneral.mnuLlistatsIvaRep.PerformClick()
+        Application.DoEvents()
+        xLlistat.optNúmero.Checked = True
+        xLlistat.txtNúmeroA.Text = "2"
+        xLlistat.txtNúmeroZ.Text = "2"
+        xLlistat.btnLlistar.PerformClick()
+        Dim xVisor = Application.OpenForms.OfType(Of frmCrViewer).Single()
+        xVisor.Close()
+        xLlistat.Close()
+        Assert.False(pbfrmMenúGeneral.mnuLlistatsIvaRep.Checked)
+        Assert.Equal("IvaRepercutit.rpt", Path.GetFileName(xVisor.mCryRpt.FileName))
+        Assert.Equal("N", Paràmetre(xVisor, "pSeleccióDataNúmero"))
+        Assert.Equal(2L, Paràmetre(xVisor, "pNúmeroA"))
+        Assert.Equal(2L, Paràmetre(xVisor, "pNúmeroZ"))
+        Assert.Equal("", Paràmetre(xVisor, "pCodiResum"))
+        Assert.Equal("*TOTS*", Paràmetre(xVisor, "pNif"))
+        Assert.Equal("Fusteria Prova SL", Paràmetre(xVisor, "pNomEmpresa"))
+
+        pbfrmMenúGeneral.mnuLogIVA.PerformClick()
+        Application.DoEvents()
+        Dim xLog = ValteRen.My.MyProject.Forms.frmIVALog
+        Dim xFiles = xLog.dgv1.Rows.Count
+        xLog.Close()
+        Assert.Equal(New String() {}, MsgBoxes.Vistos)
+        Assert.Equal(CInt(ConsultaActual("Select Count(*) From LogIVA")), xFiles)
+        Assert.True(xFiles >= 2)
+    End Sub
+
+    ' A purchase posted as the entry editor posts it (supplier, expense, VAT), whose VAT line opens
+    ' frmIvaSupEdit for a new record, saved as filled in.
+    Private Shared Function zFacturaRebuda() As clsGwAssentDet
+        Compte("400000001", "Proveïdor Prova")
+        Dim xDets = Assentament(LaActual.DataInici.AddDays(14), {"400000001", "H", 363.0, "P-7"},
+                                {"600000001", "D", 300.0, "P-7"}, {"472000001", "D", 63.0, "P-7"})
+        Dim xF As New frmIvaSupEdit With {.mAlta = True, .mClsAssentCap = xDets(2).clsAssentCap, .mClsAssentDet = xDets(2)}
+        AddHandler xF.Shown, Sub() xF.BeginInvoke(New MethodInvoker(
+            Sub()
+                xF.btnDesar_i_Sortir.PerformClick()
+                If xF.Visible Then xF.Close()
+            End Sub))
+        xF.ShowDialog()
+        xF.Dispose()
+        Return xDets(2)
+    End Function
+
+    ' IVA Suportat listing by number with a range that is not a number: the message and no report.
+    <Fact>
+    Public Sub LlistatIvaSuportatAmbNúmeroNoVàlidNoObreElVisor()
+        zFacturaRebuda()
+        MsgBoxes.Vigilar()
+        pbfrmMenúGeneral.mnuLlistatsIvaSup.PerformClick()
+        Application.DoEvents()
+        Dim xLlistat = ValteRen.My.MyProject.Forms.frmIvaSupLlistat
+        xLlistat.optNúmero.Checked = True
+        xLlistat.txtNúmeroA.Text = "u"
+        xLlistat.btnLlistar.PerformClick()
+        Dim xVisors = Application.OpenForms.OfType(Of frmCrViewer).Count()
+        xLlistat.Close()
+        Assert.Equal(0, xVisors)
+        Assert.Equal(1, MsgBoxes.Vistos.Count)
+    End Sub
+
+    ' Registre d'IVA > IVA Suportat: a purchase's record, made from its VAT line, gets a new
+    ' registration date through "Modificar la data de registre d'un bloc".
+    <Fact>
+    Public Sub IvaSuportatCanviaLaDataDeRegistreDUnBloc()
+        Dim xDet = zFacturaRebuda()
+        Assert.Equal(300.0, CDbl(ConsultaActual("Select IvSBase From IvaSup Where IvSAsdIdDet = ?", xDet.AsdIdDet)))
+        Assert.Equal(21.0, CDbl(ConsultaActual("Select IvSPercent From IvaSup Where IvSAsdIdDet = ?", xDet.AsdIdDet)))
+        Assert.Equal(#1/15/2024#, CDate(ConsultaActual("Select IvSDataRegistreComptable From IvaSup")))
+
+        MsgBoxes.Vigilar()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                            Sub(f)
+                                f.dgv1.Rows(0).Selected = True
+                                Modal(Of Form)(Sub() f.mnuUtilitatsModificarDataRegistreBloc.PerformClick(),
+                                               Sub(i)
+                                                   i.Controls.OfType(Of TextBox).Single().Text = "05/02/2024"
+                                                   i.AcceptButton.PerformClick()
+                                               End Sub,
+                                               Function(i) Not TypeOf i Is frmIvaSup AndAlso Not TypeOf i Is frmValteRenMenúGeneral)
+                            End Sub)
+
+        Assert.Equal({"Voleu aplicar la data 05/02/2024 com a data de registre comptable als 1 registres seleccionats?"}, MsgBoxes.Vistos)
+        Assert.Equal(#2/5/2024#, CDate(ConsultaActual("Select IvSDataRegistreComptable From IvaSup")))
+    End Sub
+
+End Class

@@ -1,0 +1,245 @@
+''' <summary>
+''' Budget items, budgets and their reports (jobs 34-36), opened from the main menu's toolbar and
+''' the cost listings of an accounting made with the cost option (centres of 2 characters).
+''' </summary>
+<Collection("Programa")>
+Public Class PressupostsTests
+    Implements IDisposable
+
+    Private ReadOnly mMenú As frmValteRenMenúGeneral
+
+    Public Sub New()
+        mMenú = MenúGeneral()
+        NovaComptabilitat(xOpcions:=Sub(f)
+                                        f.chkCostos.Checked = True
+                                        f.txtQuantsNivellsCostos.Text = "1"
+                                        f.txtNivellsCostos1.Text = "2"
+                                    End Sub)
+        mMenú.zActivarMenú(True)
+        MsgBoxes.Vigilar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.OfType(Of frmCrViewer).ToArray()
+            f.Close()
+        Next
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.MdiParent Is mMenú).ToArray()
+            f.Close()
+        Next
+    End Sub
+
+    ' The messages the job showed, less Mono's refusal of a grid column narrower than its minimum
+    ' (.NET widens it to the minimum): the lists hide their id column with Width = 0.
+    Private Shared Function zAvisos() As String()
+        Return MsgBoxes.Vistos.Where(Function(m) Not m.Contains("Width is less than MinimumWidth")).ToArray()
+    End Function
+
+    ' Budget "OBRA1" with item P1 and centre A1, made by the program's classes; returns its id.
+    Private Shared Function zPressupost() As Long
+        Dim xPartida As New clsGwPartides
+        Assert.True(xPartida.Crear(LaActual, "P1") > 0)
+        xPartida.ParCodi = "P1"
+        xPartida.ParDesc = "Material"
+        Assert.True(xPartida.Desar(LaActual))
+        If CLng(ConsultaActual("Select Count(*) From Centres Where CenCodi = ?", "A1")) = 0 Then
+            Dim xCentre As New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "A1", .CenDescripció = "Taller"}
+            Assert.True(xCentre.Crear())
+        End If
+        Dim xPre As New clsGwPressupost
+        xPre.PreId = xPre.CrearNouRegistre(LaActual)
+        Assert.NotEqual(0L, xPre.PreId)
+        xPre.PreCodi = "OBRA1"
+        xPre.PreDesc = "Obra u"
+        xPre.PreDataInici = LaActual.DataInici
+        xPre.PreDataFi = LaActual.DataFi
+        Assert.True(xPre.Desar(LaActual))
+        Return xPre.PreId
+    End Function
+
+    ' Partides Pressupostaries > Nou: the code asked for makes the item, whose card opens to give it
+    ' its description.
+    <Fact>
+    Public Sub PartidaNovaAmbLaSevaDescripció()
+        QuanSObri(Of frmPartides)(Sub(f)
+                                      QuanSObri(Of frmCodiNou)(Sub(c)
+                                                                   c.txtParCodi.Text = "p-1"
+                                                                   c.btnAcceptar.PerformClick()
+                                                               End Sub)
+                                      QuanSObri(Of frmPartidesFitxa)(Sub(c)
+                                                                         c.txtParDesc.Text = "Material"
+                                                                         c.btnSortir.PerformClick()
+                                                                     End Sub)
+                                      f.tsbtnNou.PerformClick()
+                                  End Sub)
+        Clicar(mMenú.ToolStripButton1)
+
+        Assert.Empty(zAvisos())
+        Assert.Equal("Material", ConsultaActual("Select ParDesc From Partides Where ParCodi = ?", "P1"))
+    End Sub
+
+    ' Pressupostos > Partides > Nou and Centres > Nou: the budget gets item P1 with its amount and
+    ' centre A1.
+    <Fact(Skip:="Now and then (2 runs in 8) frmPressupost's modal loop goes on after the step has closed it (Mono), and the run hangs.")>
+    Public Sub PressupostAmbPartidaICentre()
+        Dim xPreId = zPressupost()
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        QuanSObri(Of frmPressupostPartides)(Sub(p)
+                                                                                QuanSObri(Of frmPressupostPartidesFitxaX)(Sub(x)
+                                                                                                                              x.txtPreCodi.Text = "P1"
+                                                                                                                              x.txtPreImport.Text = "1000"
+                                                                                                                              x.btnSortir.PerformClick()
+                                                                                                                          End Sub)
+                                                                                p.tsbtnNou.PerformClick()
+                                                                            End Sub)
+                                        f.btnSeleccionaPartida.PerformClick()
+                                        QuanSObri(Of frmPressupostCentre)(Sub(p)
+                                                                              QuanSObri(Of frmPressupostCentreFitxaX)(Sub(x)
+                                                                                                                          x.txtAsdCentreCost.Text = "A1"
+                                                                                                                          x.btnSortir.PerformClick()
+                                                                                                                      End Sub)
+                                                                              p.tsbtnNou.PerformClick()
+                                                                          End Sub)
+                                        f.btnSeleccionaCentreCost.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+
+        Assert.Empty(zAvisos())
+        Dim xParId = ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")
+        Assert.Equal(1000.0, CDbl(ConsultaActual("Select PrePImport From PressupostPartides Where PrePPreId = ? And PrePParId = ?", xPreId, xParId)))
+        Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostPartides")))
+        Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
+    End Sub
+
+    ' Budget OBRA1 with P1 (1000) and A1 among its items and centres, as the budget windows leave it,
+    ' and an expense of 250 for centre A1 posted on account 629000001.
+    Private Shared Function zPressupostAmbDespesa() As Long
+        CostosTests.zDespesaAlCentre()
+        Dim xPreId = zPressupost()
+        Dim xPP As New clsGwPressupostPartides With {.PrePPreId = xPreId}
+        xPP.PrePIdAI = xPP.CrearNouRegistre(LaActual)
+        xPP.PrePParId = CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1"))
+        xPP.PrePImport = 1000
+        Assert.True(xPP.Desar1(LaActual))
+        Dim xPC As New clsGwPressupostCentre With {.PreCenPreId = xPreId}
+        xPC.PreCenId = xPC.CrearNouRegistre(LaActual)
+        xPC.PreCenCodi = "A1"
+        Assert.True(xPC.Desar1(LaActual))
+        Return xPreId
+    End Function
+
+    ' The last report viewer opened.
+    Private Shared Function zVisor() As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Return Application.OpenForms.OfType(Of frmCrViewer).Last().mCryRpt
+    End Function
+
+    ' Extracte de moviments per Pressupost: the centres' range and the budget chosen go to the report.
+    <Fact>
+    Public Sub ExtracteDeMovimentsPerPressupost()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmExtractesPressupostCentres)(Sub(f)
+                                                        f.txtPressupostA.Text = "OBRA1"
+                                                        f.btnLlistar.PerformClick()
+                                                    End Sub)
+        Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
+
+        Assert.Empty(zAvisos())
+        Dim xRpt = zVisor()
+        Assert.Equal("ExtractesPressupost.rpt", Path.GetFileName(xRpt.FileName))
+        Assert.Equal("A1", Paràmetre(xRpt, "pCompteA"))
+        Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostA"))
+        Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostZ"))
+    End Sub
+
+    ' With no budget given the statement warns, and the report goes without a budget range.
+    <Fact>
+    Public Sub ExtracteSensePressupostAvisa()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmExtractesPressupostCentres)(Sub(f) f.btnLlistar.PerformClick())
+        Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
+
+        Assert.Equal({"Ompliu els camps de pressupost."}, zAvisos())
+        Assert.DoesNotContain(zVisor().DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition), Function(p) p.Name = "pPressupostA" AndAlso p.CurrentValues.Count > 0)
+    End Sub
+
+    ' Extracte de moviments per Partida: the item range, and with "per pressupost" ticked the budget
+    ' range, go to the item report.
+    <Fact>
+    Public Sub ExtracteDeMovimentsPerPartida()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmExtractesPartida)(Sub(f)
+                                              f.chkPressupost.Checked = True
+                                              f.txtPartidaA.Text = "P1"
+                                              f.txtPressupostA.Text = "OBRA1"
+                                              f.btnLlistar.PerformClick()
+                                          End Sub)
+        Clicar(mMenú.ExtracteDeMovimentsPerPartidaToolStripMenuItem)
+
+        Assert.Empty(zAvisos())
+        Dim xRpt = zVisor()
+        Assert.Equal("ExtractesPressupostPartida.rpt", Path.GetFileName(xRpt.FileName))
+        Assert.Equal("P1", Paràmetre(xRpt, "pPartidaZ"))
+        Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostZ"))
+    End Sub
+
+    ' Pèrdues i Guanys per Pressupost: the accounts set for each P&L heading (registry ComptesGastos)
+    ' reach the report with the budget.
+    <Fact>
+    Public Sub PerduesIGuanysPerPressupost()
+        zPressupostAmbDespesa()
+        SaveSetting("ValteRen", "ComptesGastos", "CompteAprovisionament", "600, 629000001")
+        QuanSObri(Of frmPerduesIGuanysPressupost)(Sub(f)
+                                                      f.txtPressupostA.Text = "OBRA1"
+                                                      f.btnLlistar.PerformClick()
+                                                  End Sub)
+        Clicar(mMenú.PerduesIGuanysPerPressupostToolStripMenuItem)
+
+        Assert.Empty(zAvisos())
+        Dim xRpt = zVisor()
+        Assert.Equal("ExtractesPerduesIGuanysPressupost.rpt", Path.GetFileName(xRpt.FileName))
+        Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostA"))
+        Dim xAprov = xRpt.DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition).Single(Function(p) p.Name = "pCompteAprovisionament")
+        Assert.Equal({"600", "629000001"}, xAprov.CurrentValues.Cast(Of CrystalDecisions.Shared.ParameterDiscreteValue).Select(Function(v) CStr(v.Value)))
+    End Sub
+
+    ' Adjudicacions > Assignar: with all lines loaded, the selected expense line is given the
+    ' budget, its item and centre.
+    <Fact>
+    Public Sub AdjudicacióDUnaDespesaAlPressupost()
+        Dim xPreId = zPressupostAmbDespesa()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        QuanSObri(Of frmAdjudicacions)(Sub(f)
+                                           f.chkCarregarTots.Checked = True
+                                           f.mnuRefrescar.PerformClick()
+                                           Assert.Equal(1, f.dgv1.Rows.Count)
+                                           f.dgv1.Rows(0).Selected = True
+                                           f.txtAssignaCentre.Text = "A1"
+                                           f.txtAssignaPressupost.Text = "OBRA1"
+                                           f.txtAssignaPartida.Text = "P1"
+                                           f.btnAssignaValors.PerformClick()
+                                       End Sub)
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Equal({"Segur que voleu actualitzar les 1 línies seleccionades ?"}, zAvisos())
+        Assert.Equal(xPreId, CLng(ConsultaActual("Select PreId From AssentDet Where AsdCompte = ?", "629000001")))
+        Assert.Equal(CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")), CLng(ConsultaActual("Select PrePParId From AssentDet Where AsdCompte = ?", "629000001")))
+    End Sub
+
+    ' An unknown centre to assign is refused before any line is touched.
+    <Fact>
+    Public Sub AdjudicacióAUnCentreQueNoExisteixEsRefusa()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmAdjudicacions)(Sub(f)
+                                           f.chkCarregarTots.Checked = True
+                                           f.mnuRefrescar.PerformClick()
+                                           f.dgv1.Rows(0).Selected = True
+                                           f.txtAssignaCentre.Text = "Z9"
+                                           f.txtAssignaPressupost.Text = "OBRA1"
+                                           f.btnAssignaValors.PerformClick()
+                                       End Sub)
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Equal({"El Centre no esxisteix."}, zAvisos())
+        Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From AssentDet Where PreId <> 0")))
+    End Sub
+
+End Class
