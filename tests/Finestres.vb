@@ -5,7 +5,7 @@ Imports System.Reflection
 ''' themselves and show them modally. A timer of the UI thread, which keeps ticking inside their
 ''' modal loops, watches the open forms; a step queued with QuanSObri runs once on the first form of
 ''' its type that shows, after the activation a window manager would give it (Xvfb has none), and a
-''' form still open after it is closed. A dialog left open 30 seconds is disposed, so that no test
+''' form still open after it is closed. A dialog left open 30 seconds is cancelled, so that no test
 ''' waits on it for ever.
 ''' </summary>
 Public Module Finestres
@@ -30,6 +30,15 @@ Public Module Finestres
                 End Sub)
     End Sub
 
+    ''' <summary>Answers the next InputBox (a plain form with one text box) with xResposta.</summary>
+    Public Sub RespondreInputBox(ByVal xResposta As String)
+        zAfegir(Function(f) f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox).Count() = 1,
+                Sub(f)
+                    f.Controls.OfType(Of TextBox).Single().Text = xResposta
+                    f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                End Sub)
+    End Sub
+
     ''' <summary>Clicks a menu item as the user does, and lets the windows it opens settle.</summary>
     Public Sub Clicar(ByVal xItem As ToolStripItem)
         Assert.True(xItem.Enabled, xItem.Name & " is disabled")
@@ -38,6 +47,11 @@ Public Module Finestres
         Dim xError = mError
         mError = Nothing
         If xError IsNot Nothing Then Throw New Exception("A step on a window failed: " & xError.Message, xError)
+    End Sub
+
+    ''' <summary>Forgets the steps whose form never showed.</summary>
+    Public Sub Oblidar()
+        mPendents.Clear()
     End Sub
 
     ''' <summary>The box loses the focus, as when the user leaves it: its LostFocus check runs.</summary>
@@ -63,7 +77,8 @@ Public Module Finestres
             If Not f.Visible OrElse f Is pbfrmMenúGeneral OrElse f.MdiParent IsNot Nothing Then Continue For
             If Not mOberts.ContainsKey(f) Then mOberts(f) = Now
             If Now > mOberts(f).AddSeconds(30) AndAlso f.Modal Then
-                f.Dispose()
+                f.DialogResult = DialogResult.Cancel
+                f.Close()
                 Continue For
             End If
             If mVistes.Contains(f) Then Continue For

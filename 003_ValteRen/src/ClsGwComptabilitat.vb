@@ -207,6 +207,7 @@ Partial Public Class clsGwComptabilitat
         OpcióNomésConsulta = False
         OpcióRecents = False
         OpcióCarCli = False
+        PasswordB = "" : PasswordC = "" : PasswordE = "" : PasswordI = ""
         PerdGuanyCompte = ""
         PGC = ""
         Població = ""

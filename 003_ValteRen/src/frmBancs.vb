@@ -87,7 +87,7 @@ Public Class frmBancs
                     .HeaderText = "C.C."
                     .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                 End With
-                With .Columns("BanBIC")
+                With .Columns("BanBic")
                     .Width = 100
                     .HeaderText = "BIC"
                     .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

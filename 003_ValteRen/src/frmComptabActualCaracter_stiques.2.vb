@@ -7,11 +7,7 @@ Partial Public Class frmComptabActualCaracterístiques
     Friend WithEvents frameContrasGemWin As System.Windows.Forms.GroupBox
     
 #Region "Windows Form Designer generated code "
-    ''' <summary>
-    ''' Has no Handles clause, so this runs only if it is attached with AddHandler; otherwise
-    ''' pbTriatBoolean is never set when the window closes.
-    ''' </summary>
-    Private Sub Me_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Me_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' The result is read from btnModificar's visibility at the moment of closing: hidden gives
         ' True and visible gives False. Anything that shows or hides btnModificar must therefore

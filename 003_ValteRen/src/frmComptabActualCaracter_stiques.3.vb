@@ -2,7 +2,7 @@ Partial Public Class frmComptabActualCaracterístiques
     Inherits System.Windows.Forms.Form
 
     Private Sub Me_Load(ByVal sender As Object,
-                        ByVal e As System.EventArgs)
+                        ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             Me.Text = Trad(Me.Tag, Me.Text, False)

@@ -133,5 +133,5 @@ Partial Class frmComptabActualCaracterístiques
     Friend WithEvents Label30 As System.Windows.Forms.Label
     Friend WithEvents btnTriaPaís As System.Windows.Forms.Button
     Friend WithEvents lblPaís As System.Windows.Forms.Label
-    Private mClsPaís As clsPaís
+    Private mClsPaís As New clsPaís
 End Class

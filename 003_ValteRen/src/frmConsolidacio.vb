@@ -263,13 +263,13 @@ Public Class frmConsolidacio
         ' consolidation.
         If mActualitzar Then
             LaActual.PasswordB = mClsAnexa.PasswordB
-            LaActual.DesarClau("PasswordB", mClsAnexa.PasswordB, xCnx)
+            LaActual.DesarClau("DadDrowssapB", mClsAnexa.PasswordB, xCnx)
             LaActual.PasswordC = mClsAnexa.PasswordC
-            LaActual.DesarClau("PasswordC", mClsAnexa.PasswordC, xCnx)
+            LaActual.DesarClau("DadDrowssapC", mClsAnexa.PasswordC, xCnx)
             LaActual.PasswordE = mClsAnexa.PasswordE
-            LaActual.DesarClau("PasswordE", mClsAnexa.PasswordE, xCnx)
+            LaActual.DesarClau("DadDrowssapE", mClsAnexa.PasswordE, xCnx)
             LaActual.PasswordI = mClsAnexa.PasswordI
-            LaActual.DesarClau("PasswordI", mClsAnexa.PasswordI, xCnx)
+            LaActual.DesarClau("DadDrowssapI", mClsAnexa.PasswordI, xCnx)
 
         Else
         End If

@@ -1081,7 +1081,7 @@ Public Class frmExtracteFitxa
         Try
             ' If the list form is already open, which the menu check shows, it is only focused.
             ' Otherwise it opens for this account.
-            If pbfrmMenúGeneral.mnuLlistatsExtractesDeCompte.Checked Then
+            If pbfrmMenúGeneral.mnuLlistatsExtractesDeCompteLlistats.Checked Then
                 My.Forms.frmExtractesDeCompteLlistat.Focus()
             Else
                 My.Forms.frmExtractesDeCompteLlistat.MdiParent = Me.MdiParent

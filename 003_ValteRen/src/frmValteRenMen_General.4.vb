@@ -115,7 +115,7 @@ Partial Public Class frmValteRenMenúGeneral
     Private Sub mnuLlistatsExtractesDeCompteLlistats_Click(ByVal sender As System.Object,
                                                            ByVal e As System.EventArgs) Handles mnuLlistatsExtractesDeCompteLlistats.Click
         Try
-            If mnuLlistatsExtractesDeCompte.Checked Then
+            If mnuLlistatsExtractesDeCompteLlistats.Checked Then
                 frmExtractesDeCompteLlistat.Focus()
             Else
                 frmExtractesDeCompteLlistat.MdiParent = Me

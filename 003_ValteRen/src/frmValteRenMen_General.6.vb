@@ -176,8 +176,8 @@ Partial Public Class frmValteRenMenúGeneral
                 .ShowDialog()
                 .Dispose()
 
-                ' This reloads from Camí after Buidar, so Buidar must leave Camí intact. The other
-                ' consolidation handler copies the path to a local first.
+                ' Buidar empties Camí; the dialog's FormClosing puts the consolidation's file back
+                ' in it, so this reloads the consolidation.
                 LaActual.Carregar(LaActual.Camí, False, False, True, "")
                 pbfrmlogo.lblEmpresaNom.Text = LaActual.Nom
                 Text = Tag & Space(20) & LaActual.Nom

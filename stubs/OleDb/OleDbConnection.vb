@@ -93,8 +93,9 @@ Namespace Global.System.Data.OleDb
         Public Overrides Sub Close()
             If mInner Is Nothing Then Return
             Try
-                ' Keep the main file up to date, so that copying it (File.Copy) copies the data.
-                If Wrote Then Exec(mInner, "PRAGMA wal_checkpoint(PASSIVE)")
+                ' Keep the main file up to date, so that copying it (File.Copy) copies the data, and
+                ' empty the WAL: a file put in its place (File.Move, Rename) must not read it back.
+                If Wrote Then Exec(mInner, "PRAGMA busy_timeout=0") : Exec(mInner, "PRAGMA wal_checkpoint(TRUNCATE)")
             Catch
             End Try
             mInner.Dispose()
