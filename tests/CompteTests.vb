@@ -107,9 +107,7 @@ Public Class CompteTests
                        f.comboMesos.Text = pbMesosCA(0)
                        f.txtQuantsNivells.Text = "4"
                        f.txtNivells1.Text = "2" : f.txtNivells2.Text = "3" : f.txtNivells3.Text = "4" : f.txtNivells4.Text = "9"
-                       f.chkCostos.Checked = True
-                       f.txtQuantsNivellsCostos.Text = "1"
-                       f.txtNivellsCostos1.Text = "2"
+                       AmbCostos(f)
                        f.chkRecents.Checked = False
                        f.txtNovaCarpeta.Text = xCarpeta
                        f.txtNouFitxer.Text = "Costos.mdb"

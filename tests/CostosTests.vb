@@ -4,28 +4,14 @@
 ''' </summary>
 <Collection("Programa")>
 Public Class CostosTests
-    Implements IDisposable
 
     Private ReadOnly mMenú As frmValteRenMenúGeneral
 
     Public Sub New()
         mMenú = MenúGeneral()
-        NovaComptabilitat(xOpcions:=Sub(f)
-                                        f.chkCostos.Checked = True
-                                        f.txtQuantsNivellsCostos.Text = "1"
-                                        f.txtNivellsCostos1.Text = "2"
-                                    End Sub)
+        NovaComptabilitat(xOpcions:=AddressOf AmbCostos)
         mMenú.zActivarMenú(True)
         MsgBoxes.Vigilar()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.OfType(Of frmCrViewer).ToArray()
-            f.Close()
-        Next
-        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.MdiParent Is mMenú).ToArray()
-            f.Close()
-        Next
     End Sub
 
     ' Centre A1 "Taller" and an entry of 250 on expense account 629000001 for that centre, paid

@@ -123,6 +123,13 @@ Public Module Fixture
         Return Path.Combine(xCarpeta, "Prova.mdb")
     End Function
 
+    ''' <summary>The create job's cost option, with cost centres of 2 characters.</summary>
+    Public Sub AmbCostos(ByVal f As frmComptabilitatCrearBuida)
+        f.chkCostos.Checked = True
+        f.txtQuantsNivellsCostos.Text = "1"
+        f.txtNivellsCostos1.Text = "2"
+    End Sub
+
     ''' <summary>A new empty folder under the temp folder, deleted when the tests end.</summary>
     Public Function CarpetaTemporal() As String
         Dim xCarpeta = Path.Combine(Path.GetTempPath(), "valteren-" & Guid.NewGuid.ToString("N"))

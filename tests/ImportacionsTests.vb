@@ -177,11 +177,7 @@ Public Class ImportacionsTests
     ' account that asks for a cost centre posts with its centre, whose sub-cost rows are made.
     <Fact>
     Public Sub TxtAmbCentreDeCostIDadesFiscals()
-        zComptabilitat(Sub(f)
-                           f.chkCostos.Checked = True
-                           f.txtQuantsNivellsCostos.Text = "1"
-                           f.txtNivellsCostos1.Text = "2"
-                       End Sub)
+        zComptabilitat(AddressOf AmbCostos)
         Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "A1", .CenDescripció = "Taller"}.Crear())
         CrearCompte("629000001", "Material")
         CrearCompte("572000001", "Banc")
