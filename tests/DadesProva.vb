@@ -4,8 +4,8 @@
 ''' </summary>
 Public Module DadesProva
 
-    ''' <summary>The account xCodi, and each missing account above it, with the description given.</summary>
-    Public Sub CrearCompte(ByVal xCodi As String, Optional ByVal xDescripció As String = "")
+    ''' <summary>The account xCodi, and each missing account above it, with the description and NIF given.</summary>
+    Public Sub CrearCompte(ByVal xCodi As String, Optional ByVal xDescripció As String = "", Optional ByVal xNif As String = "")
         Dim xC As New clsGwCompte
         For n As Integer = 0 To LaActual.NivellsQuants - 1
             If LaActual.Nivells(n) > Len(xCodi) Then Exit For
@@ -14,6 +14,7 @@ Public Module DadesProva
             If xC.ComCodi = "" Then
                 xC.ComCodi = xNivell
                 xC.ComDescripció = If(xNivell = xCodi AndAlso xDescripció <> "", xDescripció, "Compte " & xNivell)
+                If xNivell = xCodi Then xC.ComNif = xNif
                 Assert.True(xC.Crear())
             End If
         Next

@@ -20,7 +20,7 @@ Public Class IvaTests
     ' A sale posted as the entry editor posts it: client, sales and VAT lines; the VAT line opens
     ' frmIvaRepEdit for a new record, which is saved as filled in.
     Friend Shared Function zFacturaEmesa(xFactura As String, xBase As Double) As clsGwAssentDet
-        Compte("430000001", "Client Prova")
+        CrearCompte("430000001", "Client Prova")
         Dim xDets = Assentament(LaActual.DataInici.AddDays(9), {"430000001", "D", xBase * 1.21, xFactura},
                                 {"700000001", "H", xBase, xFactura}, {"477000001", "H", xBase * 0.21, xFactura})
         Dim xF As New frmIvaRepEdit With {.mAlta = True, .mClsAssentCap = xDets(2).clsAssentCap, .mClsAssentDet = xDets(2)}
@@ -122,7 +122,7 @@ Public Class IvaTests
     ' A purchase posted as the entry editor posts it (supplier, expense, VAT), whose VAT line opens
     ' frmIvaSupEdit for a new record, saved as filled in.
     Private Shared Function zFacturaRebuda() As clsGwAssentDet
-        Compte("400000001", "Proveïdor Prova")
+        CrearCompte("400000001", "Proveïdor Prova")
         Dim xDets = Assentament(LaActual.DataInici.AddDays(14), {"400000001", "H", 363.0, "P-7"},
                                 {"600000001", "D", 300.0, "P-7"}, {"472000001", "D", 63.0, "P-7"})
         Dim xF As New frmIvaSupEdit With {.mAlta = True, .mClsAssentCap = xDets(2).clsAssentCap, .mClsAssentDet = xDets(2)}

@@ -49,20 +49,6 @@ Public Module Llibres
         GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(xForm, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>An account and the accounts above it, at the accounting's levels.</summary>
-    Public Sub Compte(ByVal xCodi As String, Optional ByVal xNom As String = "", Optional ByVal xNif As String = "")
-        Dim xC As New clsGwCompte
-        For n As Integer = 0 To LaActual.NivellsQuants - 1
-            xC.Carregar(LaActual, Left(xCodi, LaActual.Nivells(n)))
-            If xC.ComCodi = "" Then
-                xC.ComCodi = Left(xCodi, LaActual.Nivells(n))
-                xC.ComDescripció = If(xNom <> "" AndAlso xC.ComCodi = xCodi, xNom, "Compte " & xC.ComCodi)
-                If xC.ComCodi = xCodi Then xC.ComNif = xNif
-                Assert.True(xC.Crear())
-            End If
-        Next
-    End Sub
-
     ''' <summary>A new entry on xData with one line per {account, "D"/"H", amount, document}.</summary>
     Public Function Assentament(ByVal xData As Date, ParamArray xLínies()() As Object) As List(Of clsGwAssentDet)
         Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
@@ -72,7 +58,7 @@ Public Module Llibres
         Assert.True(xCap.CrearNouAssentCap())
         Dim xDets As New List(Of clsGwAssentDet)
         For Each xL In xLínies
-            Compte(xL(0))
+            CrearCompte(xL(0))
             Dim xDet As New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = xDets.Count + 1,
                 .AsdCompte = xL(0), .AsdDH = xL(1), .AsdImport = xL(2), .AsdControl = xL(3), .AsdDescripció = "Prova " & xL(3)}
             Assert.True(xDet.CrearNouAssentDet())

@@ -44,7 +44,7 @@ Public Class ModelsTests
     <Fact>
     Public Sub RetencionsIRPFAltaILlistatPerPerceptor()
         zDadesFiscals("B12345678", "Assessoria Prova", "08001")
-        Compte("410000001", "Assessoria Prova", "B12345678")
+        CrearCompte("410000001", "Assessoria Prova", "B12345678")
         Dim xDets = Assentament(LaActual.DataInici.AddDays(20), {"623000001", "D", 1000.0, "H-1"},
                                 {"410000001", "H", 850.0, "H-1"}, {"475100001", "H", 150.0, "H-1"})
         Dim xF As New frmRetenIRPFEdit With {.mAlta = True, .mClsAssentCap = xDets(2).clsAssentCap, .mClsAssentDet = xDets(2)}
@@ -116,7 +116,7 @@ Public Class ModelsTests
     <Fact>
     Public Sub Model347CalculaExportaILlistaCartes()
         zDadesFiscals("B12345678", "Client Gran SL", "08001")
-        Compte("430000001", "Client Gran SL", "B12345678")
+        CrearCompte("430000001", "Client Gran SL", "B12345678")
         IvaTests.zFacturaEmesa("F-1", 3000)
         IvaTests.zFacturaEmesa("F-2", 1000)
         Dim xFitxer = Path.Combine(LaActual.CarpetaUbicació, "Exp347.txt")
@@ -155,7 +155,7 @@ Public Class ModelsTests
     <Fact>
     Public Sub Model347NoExportaElsImportsSotaElMínim()
         zDadesFiscals("B12345678", "Client Petit SL", "17001")
-        Compte("430000001", "Client Petit SL", "B12345678")
+        CrearCompte("430000001", "Client Petit SL", "B12345678")
         IvaTests.zFacturaEmesa("F-1", 1000)
         Dim xFiles As Integer
         Modal(Of frmResum347)(Sub() pbfrmMenúGeneral.mnuResum347.PerformClick(),

@@ -25,7 +25,7 @@ Public Class VencimentsTests
     ' due dates; the listing (relation) hands the viewer the client and the date range.
     <Fact>
     Public Sub EfectesACobrarNouFraccionatILlistat()
-        Compte("430000001", "Client Prova")
+        CrearCompte("430000001", "Client Prova")
         Dim xVisor As frmCrViewer = Nothing
         Modal(Of frmVencimCobr)(Sub() pbfrmMenúGeneral.mnuArxiusVencimCobr.PerformClick(),
             Sub(f)
@@ -66,7 +66,7 @@ Public Class VencimentsTests
     ' Fraccionar refuses parts that do not add up to the effect's amount, and changes nothing.
     <Fact>
     Public Sub EfecteACobrarNoEsFraccionaSiLesPartsNoSumen()
-        Compte("430000001", "Client Prova")
+        CrearCompte("430000001", "Client Prova")
         Dim xV As New clsGwVencimCobr
         xV.Buidar()
         xV.VenCobId = xV.CrearNouRegistre(LaActual)
@@ -93,8 +93,8 @@ Public Class VencimentsTests
     ' the kind of payment); the listing goes to PagaRelac.rpt.
     <Fact>
     Public Sub EfectesAPagarNouPagatILlistat()
-        Compte("400000001", "Proveïdor Prova")
-        Compte("572000001", "Banc Prova")
+        CrearCompte("400000001", "Proveïdor Prova")
+        CrearCompte("572000001", "Banc Prova")
         pbUltimaDataPagament = "20/02/2024"
         Dim xVisor As frmCrViewer = Nothing
         Modal(Of frmVencimPaga)(Sub() pbfrmMenúGeneral.mnuArxiusVencimPagaManteniment.PerformClick(),
@@ -146,7 +146,7 @@ Public Class VencimentsTests
         EscrDadGen("DadesGenerals", "DadClau", "DadValor", "DadNif", "B99999999", LaActual, False)
         EscrDadGen("DadesGenerals", "DadClau", "DadValor", "DadNomFiscal", "Fusteria Prova SL", LaActual, False)
         Assert.True(LaActual.Carregar(LaActual.Camí))
-        Compte("572000001", "Banc Prova")
+        CrearCompte("572000001", "Banc Prova")
         Dim xBanc As New clsGwBanc With {.BanCodi = "BP", .BanNom = "Banc Prova", .BanCompte = "572000001", .BanCCEntitat = "2100",
             .BanCCOficina = "0418", .BanCCControl = "45", .BanCCCompte = "0200051332", .BanIbanPrefix = "ES91", .BanSufix = "000", .BanBIC = "CAIXESBBXXX"}
         Assert.True(xBanc.Crear(LaActual))
@@ -155,7 +155,7 @@ Public Class VencimentsTests
         xDF.DAN_iban = "ES7620770024003102575766"
         xDF.DAN_bic = "CVALESVVXXX"
         Assert.True(xDF.Desar(LaActual))
-        Compte("400000001", "Proveïdor Prova", "B12345678")
+        CrearCompte("400000001", "Proveïdor Prova", "B12345678")
         Dim xV As New clsGwVencimPaga
         xV.Buidar()
         xV.VenPagId = xV.CrearNouRegistre(LaActual)
