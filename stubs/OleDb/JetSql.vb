@@ -3,10 +3,11 @@
 ' (cached by its text): #date# literals, & concatenation, True/False as -1/0, Left/Right/IsNull/
 ' Mid/Len, TOP n, / as real division, @@IDENTITY, DELETE [t.]* FROM, UPDATE ... JOIN ... SET and
 ' tables of another file (IN '<file>', [;DATABASE=...].T), which the command attaches.
-' The Jet functions SQLite lacks are registered below as SQLite functions, with NOCASE redefined
+' The Jet functions SQLite lacks are bound below as SQLite functions, with NOCASE redefined
 ' as Jet's case- and accent-insensitive text compare.
 Imports System.Collections.Generic
 Imports System.Globalization
+Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
@@ -57,7 +58,6 @@ Namespace Global.System.Data.OleDb
             "JOIN", "INNER", "LEFT", "RIGHT", "OUTER", "FULL", "CROSS", "ORDER", "GROUP", "BY", "HAVING", "ASC",
             "DESC", "DISTINCT", "UNION", "ALL", "INTO", "VALUES", "UPDATE", "DELETE", "INSERT", "CASE", "WHEN",
             "THEN", "ELSE", "END", "LIMIT", "TOP", "EXISTS"}
-        Private mFunctions As Boolean
 
         Public Function Translate(sql As String) As JetPlan
             Dim p As JetPlan = Nothing
@@ -604,15 +604,127 @@ Namespace Global.System.Data.OleDb
             Return sb.ToString()
         End Function
 
-        Public Sub RegisterFunctions()
-            If mFunctions Then Return
-            mFunctions = True
-            For Each t In {GetType(JetNoCase), GetType(JetLike), GetType(JetCat), GetType(JetRight), GetType(JetUCase), GetType(JetLCase),
-                           GetType(JetFormat), GetType(JetCStr), GetType(JetCDate), GetType(JetYear), GetType(JetMonth), GetType(JetDay),
-                           GetType(JetNow), GetType(JetSpace), GetType(JetFirst), GetType(JetLast)}
-                SqliteFunction.RegisterFunction(t)
+        ' Mono.Data.Sqlite binds its functions anew on every open, through delegates whose native thunks
+        ' Mono frees on the finalizer thread, which now and then corrupts the heap. The Jet functions are
+        ' bound here instead, on each open connection, through four static callbacks made once.
+        <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Private Delegate Sub SqlFunc(ctx As IntPtr, argc As Integer, argv As IntPtr)
+        <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Private Delegate Sub SqlFinal(ctx As IntPtr)
+        <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Private Delegate Function SqlCompare(arg As IntPtr, len1 As Integer, p1 As IntPtr, len2 As Integer, p2 As IntPtr) As Integer
+        Private ReadOnly Functions As SqliteFunction() = {New JetNoCase, New JetLike, New JetCat, New JetRight, New JetUCase, New JetLCase,
+            New JetFormat, New JetCStr, New JetCDate, New JetYear, New JetMonth, New JetDay, New JetNow, New JetSpace, New JetFirst, New JetLast}
+        Private ReadOnly InvokeCb As New SqlFunc(AddressOf zInvoke), StepCb As New SqlFunc(AddressOf zStep)
+        Private ReadOnly FinalCb As New SqlFinal(AddressOf zFinal), CompareCb As New SqlCompare(AddressOf zCompare)
+        Private ReadOnly Aggregates As New Dictionary(Of IntPtr, Object())
+        Private ReadOnly HandleField As Reflection.FieldInfo = GetType(CriticalHandle).GetField("handle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+        Private Declare Function sqlite3_create_function Lib "sqlite3" (db As IntPtr, name As Byte(), nArg As Integer, eTextRep As Integer, pApp As IntPtr, xFunc As SqlFunc, xStep As SqlFunc, xFinal As SqlFinal) As Integer
+        Private Declare Function sqlite3_create_collation Lib "sqlite3" (db As IntPtr, name As Byte(), eTextRep As Integer, pArg As IntPtr, xCompare As SqlCompare) As Integer
+        Private Declare Function sqlite3_user_data Lib "sqlite3" (ctx As IntPtr) As IntPtr
+        Private Declare Function sqlite3_aggregate_context Lib "sqlite3" (ctx As IntPtr, nBytes As Integer) As IntPtr
+        Private Declare Function sqlite3_value_type Lib "sqlite3" (v As IntPtr) As Integer
+        Private Declare Function sqlite3_value_int64 Lib "sqlite3" (v As IntPtr) As Long
+        Private Declare Function sqlite3_value_double Lib "sqlite3" (v As IntPtr) As Double
+        Private Declare Function sqlite3_value_blob Lib "sqlite3" (v As IntPtr) As IntPtr
+        Private Declare Function sqlite3_value_bytes Lib "sqlite3" (v As IntPtr) As Integer
+        Private Declare Sub sqlite3_result_null Lib "sqlite3" (ctx As IntPtr)
+        Private Declare Sub sqlite3_result_int64 Lib "sqlite3" (ctx As IntPtr, v As Long)
+        Private Declare Sub sqlite3_result_double Lib "sqlite3" (ctx As IntPtr, v As Double)
+        Private Declare Sub sqlite3_result_text Lib "sqlite3" (ctx As IntPtr, v As Byte(), n As Integer, destructor As IntPtr)
+        Private Declare Sub sqlite3_result_blob Lib "sqlite3" (ctx As IntPtr, v As Byte(), n As Integer, destructor As IntPtr)
+        Private Declare Sub sqlite3_result_error Lib "sqlite3" (ctx As IntPtr, v As Byte(), n As Integer)
+
+        Public Sub BindFunctions(c As SqliteConnection)
+            Dim base = c.GetType().GetField("_sql", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c)
+            Dim db = CType(HandleField.GetValue(base.GetType().GetField("_sql", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(base)), IntPtr)
+            For i = 0 To Functions.Length - 1
+                Dim a = CType(Attribute.GetCustomAttribute(Functions(i).GetType(), GetType(SqliteFunctionAttribute)), SqliteFunctionAttribute)
+                Dim name = Encoding.UTF8.GetBytes(a.Name & ChrW(0))
+                Select Case a.FuncType
+                    Case FunctionType.Collation : sqlite3_create_collation(db, name, 1, New IntPtr(i), CompareCb)
+                    Case FunctionType.Aggregate : sqlite3_create_function(db, name, a.Arguments, 1, New IntPtr(i), Nothing, StepCb, FinalCb)
+                    Case Else : sqlite3_create_function(db, name, a.Arguments, 1, New IntPtr(i), InvokeCb, Nothing, Nothing)
+                End Select
             Next
         End Sub
+
+        Private Function zBytes(p As IntPtr, n As Integer) As Byte()
+            Dim b(n - 1) As Byte
+            If n > 0 Then Marshal.Copy(p, b, 0, n)
+            Return b
+        End Function
+
+        Private Function zArgs(argc As Integer, argv As IntPtr) As Object()
+            Dim args(argc - 1) As Object
+            For i = 0 To argc - 1
+                Dim v = Marshal.ReadIntPtr(argv, i * IntPtr.Size)
+                Select Case sqlite3_value_type(v)
+                    Case 1 : args(i) = sqlite3_value_int64(v)
+                    Case 2 : args(i) = sqlite3_value_double(v)
+                    Case 3 : args(i) = Encoding.UTF8.GetString(zBytes(sqlite3_value_blob(v), sqlite3_value_bytes(v)))
+                    Case 4 : args(i) = zBytes(sqlite3_value_blob(v), sqlite3_value_bytes(v))
+                    Case Else : args(i) = DBNull.Value
+                End Select
+            Next
+            Return args
+        End Function
+
+        Private Sub zResult(ctx As IntPtr, r As Object)
+            If r Is Nothing OrElse TypeOf r Is DBNull Then
+                sqlite3_result_null(ctx)
+            ElseIf TypeOf r Is Double OrElse TypeOf r Is Single OrElse TypeOf r Is Decimal Then
+                sqlite3_result_double(ctx, CDbl(r))
+            ElseIf TypeOf r Is Byte() Then
+                sqlite3_result_blob(ctx, CType(r, Byte()), CType(r, Byte()).Length, New IntPtr(-1))
+            ElseIf TypeOf r Is String Then
+                Dim b = Encoding.UTF8.GetBytes(CStr(r))
+                sqlite3_result_text(ctx, b, b.Length, New IntPtr(-1))
+            Else
+                sqlite3_result_int64(ctx, Convert.ToInt64(r))
+            End If
+        End Sub
+
+        Private Sub zError(ctx As IntPtr, ex As Exception)
+            Dim b = Encoding.UTF8.GetBytes(ex.Message)
+            sqlite3_result_error(ctx, b, b.Length)
+        End Sub
+
+        Private Sub zInvoke(ctx As IntPtr, argc As Integer, argv As IntPtr)
+            Try
+                zResult(ctx, Functions(sqlite3_user_data(ctx).ToInt32()).Invoke(zArgs(argc, argv)))
+            Catch ex As Exception
+                zError(ctx, ex)
+            End Try
+        End Sub
+
+        ' An aggregate keeps its step count and data under the context SQLite gives each group.
+        Private Sub zStep(ctx As IntPtr, argc As Integer, argv As IntPtr)
+            Try
+                Dim key = sqlite3_aggregate_context(ctx, 1), st As Object() = Nothing
+                SyncLock Aggregates
+                    If Not Aggregates.TryGetValue(key, st) Then st = {0, Nothing} : Aggregates(key) = st
+                End SyncLock
+                st(0) = CInt(st(0)) + 1
+                Functions(sqlite3_user_data(ctx).ToInt32()).Step(zArgs(argc, argv), CInt(st(0)), st(1))
+            Catch ex As Exception
+                zError(ctx, ex)
+            End Try
+        End Sub
+
+        Private Sub zFinal(ctx As IntPtr)
+            Try
+                Dim key = sqlite3_aggregate_context(ctx, 0), st As Object() = Nothing
+                SyncLock Aggregates
+                    If key <> IntPtr.Zero AndAlso Aggregates.TryGetValue(key, st) Then Aggregates.Remove(key)
+                End SyncLock
+                zResult(ctx, Functions(sqlite3_user_data(ctx).ToInt32()).Final(If(st Is Nothing, Nothing, st(1))))
+            Catch ex As Exception
+                zError(ctx, ex)
+            End Try
+        End Sub
+
+        Private Function zCompare(arg As IntPtr, len1 As Integer, p1 As IntPtr, len2 As Integer, p2 As IntPtr) As Integer
+            Return Functions(arg.ToInt32()).Compare(Encoding.UTF8.GetString(zBytes(p1, len1)), Encoding.UTF8.GetString(zBytes(p2, len2)))
+        End Function
     End Module
 
     ' Jet compares and sorts text without regard to case or accents; the data files declare text

@@ -195,10 +195,10 @@ Namespace Global.System.Data.OleDb
         Friend Shared Function OpenFile(keys As Dictionary(Of String, String), pwd As String, writable As Boolean, ByRef file As String) As SqliteConnection
             file = FilePath(keys)
             If Not IO.File.Exists(file) Then Throw New Exception("Could not find file '" & file & "'.")
-            JetSql.RegisterFunctions()
             Dim c As New SqliteConnection("Data Source=" & file & ";Version=3;Pooling=False;Journal Mode=Default;Default Timeout=15")
             c.Open()
             Try
+                JetSql.BindFunctions(c)
                 Exec(c, "PRAGMA busy_timeout=15000")
                 Dim stored = CInt(Scalar(c, "PRAGMA user_version"))
                 If stored <> 0 AndAlso stored <> JetPassword(pwd) Then Throw New Exception("Not a valid password.")
