@@ -97,7 +97,7 @@ Partial Public Class frmCCCobrament
             End If
             '- si és de centre de cost
             If lCompte.ComCalCentreCost Then
-                pClientCentreCost = zAplicarCentreCost(lCobrament.CobrCapClient, LaActual)
+                pClientCentreCost = frmCCXecsIngressosFitxa.zAplicarCentreCost(lCobrament.CobrCapClient, LaActual)
                 ' An empty result from the cost-centre step stops posting here with no message of
                 ' its own.
                 If pClientCentreCost = "" Then Exit Sub
@@ -111,7 +111,7 @@ Partial Public Class frmCCCobrament
             End If
             '- si és de centre de cost
             If lCompte.ComCalCentreCost Then
-                pCaixaCentreCost = zAplicarCentreCost(lCobrament.CobrCapCaixa, LaActual)
+                pCaixaCentreCost = frmCCXecsIngressosFitxa.zAplicarCentreCost(lCobrament.CobrCapCaixa, LaActual)
                 If pCaixaCentreCost = "" Then Exit Sub
             End If
             ' Only the local alias is cleared. The steps below keep using mClsCobrament.

@@ -107,33 +107,6 @@ Partial Public Class frmCCCobrament
         txtAsdDescripcióCaixa.Text = Strings.Left(Trad("Cobrament{ES}Cobro") & " " & lData & " " & lblClientNom.Text, 35)
     End Sub
 
-    ''' <summary>
-    ''' Shows a message either way. Returns the company's default cost centre, or "" when none is
-    ''' set, and the caller treats "" as a reason to stop.
-    ''' </summary>
-    Private Function zAplicarCentreCost(xCompte As String, xComptabilitat As clsGwComptabilitat) As String
-        Dim mCentreCost As String = ""
-        Dim missatge As String = ""
-        Try
-            If xComptabilitat.CentreCostPredeterminat <> "" Then
-                missatge = "Al compte # li cal un centre de cost." & fCR(1) &
-                        "se li aplicarà el centre de cost {ES}La cuenta # precisa de un centro de coste." & fCR(1) &
-                        "se le aplicará el centro de coste "
-                missatge = Replace(Trad(missatge), "#", xCompte)
-                MsgBox(missatge & xComptabilitat.CentreCostPredeterminat, MsgBoxStyle.Exclamation)
-                mCentreCost = xComptabilitat.CentreCostPredeterminat
-            Else
-                missatge = "Al compte # li cal un centre de cost i aquesta comptabilitat no té cap centre de cost predeterminat." &
-                        "{ES}La cuenta # precisa de un centro de coste y esta contabilidad no cuenta con ningún centro de coste predeterminado."
-                missatge = Replace(Trad(missatge), "#", xCompte)
-                MsgBox(missatge, MsgBoxStyle.Exclamation)
-            End If
-        Catch ex As Exception
-            MsgBox(Me.Name & " zAplicarCentreCost" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
-        End Try
-        Return mCentreCost
-    End Function
-
     Private Sub btnTriaCaixa_Click(sender As Object, e As EventArgs) Handles btnTriaCaixa.Click
         Dim lCodi As String = TriaCompte(IIf(txtCobrCapCaixa.Text = "", "57", txtCobrCapCaixa.Text))
         If lCodi <> "" Then

@@ -294,7 +294,7 @@ Public Class frmCCXecsIngressosFitxa
     ''' Shows a message either way. Returns the company's default cost centre, or "" when none is
     ''' set, and the caller treats "" as a reason to stop.
     ''' </summary>
-    Private Function zAplicarCentreCost(xCompte As String,
+    Friend Shared Function zAplicarCentreCost(xCompte As String,
                 xComptabilitat As clsGwComptabilitat) As String
         Dim mCentreCost As String = ""
         Dim missatge As String = ""
@@ -315,7 +315,7 @@ Public Class frmCCXecsIngressosFitxa
                 mCentreCost = ""
                 End If
         Catch ex As Exception
-            MsgBox(Me.Name & " zAplicarCentreCost" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            MsgBox("frmCCXecsIngressosFitxa zAplicarCentreCost" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
         Return mCentreCost
