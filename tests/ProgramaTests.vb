@@ -77,6 +77,28 @@ Public Class ProgramaTests
         End Try
     End Sub
 
+    ' The news of the new versions open in the browser, in the program's language: xdg-open hands the
+    ' URL to the browser that BROWSER names, here a script that writes it down.
+    <Fact>
+    Public Sub NovetatsSObrenAlNavegador()
+        Dim xUrl = Path.Combine(CarpetaTemporal(), "url")
+        File.WriteAllText(xUrl & ".sh", "echo ""$1"" > " & xUrl & ".tmp && mv " & xUrl & ".tmp " & xUrl & vbLf)
+        Dim xIdioma = pbIdiomaActual, xNavegador = Environment.GetEnvironmentVariable("BROWSER")
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & xUrl & ".sh")
+        pbIdiomaActual = "ES"
+        Try
+            Clicar(pbfrmMenúGeneral.mnuConsultarNovetats)
+            For i = 1 To 100
+                If File.Exists(xUrl) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal("http://www.calvanor.example/downloads/NovedadesGW.pdf", File.ReadAllText(xUrl).Trim())
+        Finally
+            pbIdiomaActual = xIdioma
+            Environment.SetEnvironmentVariable("BROWSER", xNavegador)
+        End Try
+    End Sub
+
     Private Shared Function zValor(ByVal xVisor As frmCrViewer, ByVal xNom As String) As Object
         Return CType(xVisor.mCryRpt.DataDefinition.ParameterFields(xNom).CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value
     End Function

@@ -29,6 +29,15 @@ Public Class SuportTests
         End Try
     End Sub
 
+    ' Utilitats > Altres > IP Pública shows the address the public-IP service sees the program come
+    ' from: the stand-in answers each client with its own address.
+    <Fact>
+    Public Sub IPPúblicaEsLaQueVeuElServei()
+        Clicar(mMenú.mnuIPPublica)
+
+        Assert.Equal({"La IP pública és: 127.0.0.1"}, MsgBoxes.Vistos)
+    End Sub
+
     ' The periodic version check asks the server only once its interval has passed since the last
     ' check: checked today, a newer version on the server is not announced.
     <Fact>

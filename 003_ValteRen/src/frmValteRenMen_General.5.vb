@@ -510,9 +510,9 @@ Partial Public Class frmValteRenMenúGeneral
 
         Cursor = Cursors.WaitCursor
         Dim pURLMsi As String = "http://www.software-vendor.example/downloads/CRRuntime_32bit_13_0_29.msi"
-        ' Process.Start on a URL uses the shell, so the download opens in the default browser. The
+        ' zObrirUrl hands the URL to the default browser, so the download opens there. The
         ' wait cursor covers only this call.
-        System.Diagnostics.Process.Start(pURLMsi)
+        zObrirUrl(pURLMsi)
         Cursor = Cursors.Default
 
     End Sub
