@@ -31,10 +31,10 @@ Public Class BalançosTests
         Next
     End Sub
 
-    ' A fresh accounting, loaded as the current one, with an entry of xImport from 629000001 to
-    ' 572000001 in its first month.
-    Private Function zComptabilitat(xNom As String, xImport As Double) As String
-        Dim xCamí = NovaComptabilitat(xNom)
+    ' A fresh accounting of chart xPGC, loaded as the current one, with an entry of xImport from
+    ' 629000001 to 572000001 in its first month.
+    Private Function zComptabilitat(xNom As String, xImport As Double, Optional xPGC As String = "2008") As String
+        Dim xCamí = NovaComptabilitat(xNom, xPGC:=xPGC)
         mMenú.zActivarMenú(True)
         CrearAssentament(LaActual.DataInici.AddDays(9), "Material", {"629000001", "D", xImport}, {"572000001", "H", xImport})
         MsgBoxes.Vigilar()
@@ -172,6 +172,30 @@ Public Class BalançosTests
         Assert.Equal(-750.0, xImport("AB300000"))
         Assert.Equal(250.0, xImport("AP407000"))
         Assert.Equal(250.0, xImport("AP495000"))
+    End Sub
+
+    ' The normal model ('N…' lines), the one the form offers a 2013FUND accounting (non-profit
+    ' entities): the year's surplus reaches the balance sheet's line IV, so both totals agree.
+    <Fact>
+    Public Sub ComptesAnualsNormalsEntitatsSenseFinalitatLucrativa()
+        zComptabilitat("Fundació Prova", 250, "2013FUND")
+        CrearAssentament(LaActual.DataInici, "Dotació", {"572000001", "D", 1000}, {"100000001", "H", 1000})
+        QuanSObri(Of frmComptesAnuals)(
+            Sub(f)
+                QuanSObri(Of frmBalOficialImportació)(Sub(i) i.btnAcceptar.PerformClick())
+                f.mnuImportarModel.PerformClick()
+                QuanSObri(Of frmComptesAnualsOpcionsImpressió)(Sub(o) o.btnLlistar.PerformClick())
+                f.mnuExecutar.PerformClick()
+            End Sub)
+        Clicar(mMenú.mnuLlistatsComptesAnualsOficials)
+
+        Assert.Equal({"Procés finalitzat"}, MsgBoxes.Vistos)
+        Dim xImport = Function(xId As String) CDbl(CostosTests.zConsultaTemporal("Select BOImportA From BalOficial Where BOId = ? And BONivell <> 9", xId))
+        Assert.Equal(750.0, xImport("NB100000"))
+        Assert.Equal(250.0, xImport("NB211072"))
+        Assert.Equal(-750.0, xImport("NB300000"))
+        Assert.Equal(250.0, xImport("NP409000"))
+        Assert.Equal(250.0, xImport("NP495000"))
     End Sub
 
 End Class

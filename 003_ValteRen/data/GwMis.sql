@@ -1,7 +1,8 @@
 -- GwMis.GW: messages and lookup lists, the official charts of accounts, VAT rates, SII keys and
--- countries: the reference data opened read-only when the main menu loads (clsGwMissatges). Of the
--- official annual-accounts models (BalOficial, BOSumes, BOComptes) only the abridged balance sheet
--- and P&L of PGC 2008 and 2008PYME are given, at their main headings (see the end).
+-- countries: the reference data opened read-only when the main menu loads (clsGwMissatges). The
+-- official annual-accounts models (BalOficial, BOSumes, BOComptes) are given, at their main
+-- headings, for each chart and model the annual-accounts job offers (see the end): 1990 and 2008
+-- abridged and normal, 2008PYME abridged, 2013FUND normal.
 -- The build makes the SQLite file GwMis.GW beside ValteRen.exe from this script (sqlite3 CLI, target
 -- GwDataFiles in src/ValteRen.vbproj). Conventions shared with the OleDb replacement (see the top of
 -- stubs/OleDb/OleDbConnection.vb): Yes/No columns are BIT holding -1/0, and a NULL written to one
@@ -2299,12 +2300,12 @@ INSERT INTO Missatges (MisId, MisCA) VALUES
  (7150.001, 'Dimensions i posició dels formularis en pantalla :'),
  (7150.002, 'Restituir valors per defecte');
 
--- The abridged annual accounts (BOId 'A…'; 'N…' would be the full model) of PGC 2008, at their main
+-- The abridged annual accounts (BOId 'A…'; 'N…' is the normal model) of PGC 2008, at their main
 -- headings, also used for 2008PYME. BOId: model letter, B balance sheet / P profit and loss, then a
 -- line code; 2 characters are a statement's title, 3 a part of it. BOPartida is the line's code in the
 -- filing models. BOFase 1 lines add up the balances (debit minus credit) of their accounts in
--- BOComptes, phase 2 to 4 lines their sumands in BOSumes; AB211072 also gets the year's result of
--- groups 6 and 7 (frmComptesAnuals).
+-- BOComptes, lines of phase 2 up to 7 their sumands in BOSumes, lower phases first; AB211072 also
+-- gets the year's result of groups 6 and 7 (frmComptesAnuals).
 INSERT INTO BalOficial (BOPGC, BOId, BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, BODescripcióCA, BODescripcióES, BODescripcióFòrmula) VALUES
  ('2008', 'AB', '01', 1, '', '', 0, '', 'BALANÇ ABREUJAT', 'BALANCE ABREVIADO', ''),
  ('2008', 'ABA', '02', 2, '', '', 0, '', 'ACTIU', 'ACTIVO', ''),
@@ -2360,6 +2361,176 @@ INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) VALUES
 INSERT INTO BalOficial SELECT '2008PYME', BOId, BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, BODescripcióCA, BODescripcióES, BODescripcióFòrmula FROM BalOficial WHERE BOPGC = '2008';
 INSERT INTO BOSumes SELECT '2008PYME', BOSumSumand, BOSumTotal FROM BOSumes WHERE BOSumPGC = '2008';
 INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) SELECT '2008PYME', BOComBO, BOComCom, BOComSigne FROM BOComptes WHERE BOComPGC = '2008';
+-- The other models the annual-accounts job offers (frmComptesAnuals, frmBalOficialImportació):
+-- 1990 abridged and normal, 2008 normal and 2013FUND normal, at their main headings as above.
+-- 1990 (RD 1643/1990): the code shown is BOId's characters 3 to 8, so these rows leave BOPartida
+-- empty; balance sheet 1xxxxx assets, 2xxxxx liabilities (AB216000 gets the year's result), P&L in
+-- the model's two columns, 3xxxxx debit (APD) and 4xxxxx credit (APH), its lines numbered in order.
+INSERT INTO BalOficial (BOPGC, BOId, BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, BODescripcióCA, BODescripcióES, BODescripcióFòrmula) VALUES
+ ('1990', 'AB', '01', 1, '', '', 0, '', 'BALANÇ ABREUJAT', 'BALANCE ABREVIADO', ''),
+ ('1990', 'ABA', '02', 2, '', '', 0, '', 'ACTIU', 'ACTIVO', ''),
+ ('1990', 'AB110000', '03', 4, 'A)', '', 1, '', 'ACCIONISTES (SOCIS) PER DESEMBORSAMENTS NO EXIGITS', 'ACCIONISTAS (SOCIOS) POR DESEMBOLSOS NO EXIGIDOS', ''),
+ ('1990', 'AB120000', '04', 4, 'B)', '', 1, '', 'IMMOBILITZAT', 'INMOVILIZADO', ''),
+ ('1990', 'AB130000', '05', 4, 'C)', '', 1, '', 'DESPESES A DISTRIBUIR EN DIVERSOS EXERCICIS', 'GASTOS A DISTRIBUIR EN VARIOS EJERCICIOS', ''),
+ ('1990', 'AB140000', '06', 4, 'D)', '', 1, '', 'ACTIU CIRCULANT', 'ACTIVO CIRCULANTE', ''),
+ ('1990', 'AB100000', '07', 3, '', '', 2, '', 'TOTAL ACTIU', 'TOTAL ACTIVO', 'A + B + C + D'),
+ ('1990', 'ABP', '08', 2, '', '', 0, '', 'PASSIU', 'PASIVO', ''),
+ ('1990', 'AB211000', '09', 5, 'I.', '', 1, '', 'Capital subscrit', 'Capital suscrito', ''),
+ ('1990', 'AB216000', '10', 5, 'VI.', '', 1, '', 'Pèrdues i guanys (benefici o pèrdua)', 'Pérdidas y ganancias (beneficio o pérdida)', ''),
+ ('1990', 'AB210000', '11', 4, 'A)', '', 2, '', 'FONS PROPIS', 'FONDOS PROPIOS', 'I + VI'),
+ ('1990', 'AB220000', '12', 4, 'B)', '', 1, '', 'INGRESSOS A DISTRIBUIR EN DIVERSOS EXERCICIS', 'INGRESOS A DISTRIBUIR EN VARIOS EJERCICIOS', ''),
+ ('1990', 'AB230000', '13', 4, 'C)', '', 1, '', 'PROVISIONS PER A RISCOS I DESPESES', 'PROVISIONES PARA RIESGOS Y GASTOS', ''),
+ ('1990', 'AB240000', '14', 4, 'D)', '', 1, '', 'CREDITORS A LLARG TERMINI', 'ACREEDORES A LARGO PLAZO', ''),
+ ('1990', 'AB250000', '15', 4, 'E)', '', 1, '', 'CREDITORS A CURT TERMINI', 'ACREEDORES A CORTO PLAZO', ''),
+ ('1990', 'AB200000', '16', 3, '', '', 3, '', 'TOTAL PASSIU', 'TOTAL PASIVO', 'A + B + C + D + E'),
+ ('1990', 'AP', '20', 1, '', '', 0, '', 'COMPTE DE PÈRDUES I GUANYS ABREUJAT', 'CUENTA DE PÉRDIDAS Y GANANCIAS ABREVIADA', ''),
+ ('1990', 'APD', '21', 2, '', '', 0, '', 'DEURE', 'DEBE', ''),
+ ('1990', 'AP301000', '22', 5, '', '', 1, '', 'Consums d''explotació', 'Consumos de explotación', ''),
+ ('1990', 'AP302000', '23', 5, '', '', 1, '', 'Despeses de personal', 'Gastos de personal', ''),
+ ('1990', 'AP303000', '24', 5, '', '', 1, '', 'Dotacions per a amortitzacions d''immobilitzat', 'Dotaciones para amortizaciones de inmovilizado', ''),
+ ('1990', 'AP304000', '25', 5, '', '', 1, '', 'Altres despeses d''explotació', 'Otros gastos de explotación', ''),
+ ('1990', 'AP305000', '26', 5, '', '', 1, '', 'Despeses financeres i despeses assimilades', 'Gastos financieros y gastos asimilados', ''),
+ ('1990', 'AP306000', '27', 5, '', '', 1, '', 'Pèrdues procedents de l''immobilitzat i despeses excepcionals', 'Pérdidas procedentes del inmovilizado y gastos excepcionales', ''),
+ ('1990', 'AP307000', '28', 5, '', '', 1, '', 'Impost sobre societats', 'Impuesto sobre Sociedades', ''),
+ ('1990', 'AP300000', '29', 4, 'A)', '', 2, '', 'DESPESES', 'GASTOS', '301000 a 307000'),
+ ('1990', 'APH', '30', 2, '', '', 0, '', 'HAVER', 'HABER', ''),
+ ('1990', 'AP401000', '31', 5, '', '', 1, '', 'Import net de la xifra de negocis', 'Importe neto de la cifra de negocios', ''),
+ ('1990', 'AP402000', '32', 5, '', '', 1, '', 'Treballs efectuats per l''empresa per a l''immobilitzat', 'Trabajos efectuados por la empresa para el inmovilizado', ''),
+ ('1990', 'AP403000', '33', 5, '', '', 1, '', 'Altres ingressos d''explotació', 'Otros ingresos de explotación', ''),
+ ('1990', 'AP404000', '34', 5, '', '', 1, '', 'Ingressos financers', 'Ingresos financieros', ''),
+ ('1990', 'AP405000', '35', 5, '', '', 1, '', 'Beneficis procedents de l''immobilitzat i ingressos excepcionals', 'Beneficios procedentes del inmovilizado e ingresos excepcionales', ''),
+ ('1990', 'AP400000', '36', 4, 'B)', '', 2, '', 'INGRESSOS', 'INGRESOS', '401000 a 405000'),
+ ('1990', 'AP490000', '37', 3, 'VI.', '', 3, '', 'RESULTAT DE L''EXERCICI', 'RESULTADO DEL EJERCICIO', 'A + B');
+INSERT INTO BOSumes (BOSumPGC, BOSumSumand, BOSumTotal) VALUES
+ ('1990', 'AB110000', 'AB100000'), ('1990', 'AB120000', 'AB100000'), ('1990', 'AB130000', 'AB100000'),
+ ('1990', 'AB140000', 'AB100000'),
+ ('1990', 'AB211000', 'AB210000'), ('1990', 'AB216000', 'AB210000'),
+ ('1990', 'AB210000', 'AB200000'), ('1990', 'AB220000', 'AB200000'), ('1990', 'AB230000', 'AB200000'),
+ ('1990', 'AB240000', 'AB200000'), ('1990', 'AB250000', 'AB200000'),
+ ('1990', 'AP301000', 'AP300000'), ('1990', 'AP302000', 'AP300000'), ('1990', 'AP303000', 'AP300000'),
+ ('1990', 'AP304000', 'AP300000'), ('1990', 'AP305000', 'AP300000'), ('1990', 'AP306000', 'AP300000'),
+ ('1990', 'AP307000', 'AP300000'),
+ ('1990', 'AP401000', 'AP400000'), ('1990', 'AP402000', 'AP400000'), ('1990', 'AP403000', 'AP400000'),
+ ('1990', 'AP404000', 'AP400000'), ('1990', 'AP405000', 'AP400000'),
+ ('1990', 'AP300000', 'AP490000'), ('1990', 'AP400000', 'AP490000');
+INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) VALUES
+ ('1990', 'AB110000', '190', ''), ('1990', 'AB110000', '192', ''), ('1990', 'AB110000', '196', ''),
+ ('1990', 'AB120000', '20', ''), ('1990', 'AB120000', '21', ''), ('1990', 'AB120000', '22', ''),
+ ('1990', 'AB120000', '23', ''), ('1990', 'AB120000', '24', ''), ('1990', 'AB120000', '25', ''),
+ ('1990', 'AB120000', '26', ''), ('1990', 'AB120000', '28', ''), ('1990', 'AB120000', '29', ''),
+ ('1990', 'AB130000', '27', ''),
+ ('1990', 'AB140000', '30', ''), ('1990', 'AB140000', '31', ''), ('1990', 'AB140000', '32', ''),
+ ('1990', 'AB140000', '33', ''), ('1990', 'AB140000', '34', ''), ('1990', 'AB140000', '35', ''),
+ ('1990', 'AB140000', '36', ''), ('1990', 'AB140000', '39', ''), ('1990', 'AB140000', '43', ''),
+ ('1990', 'AB140000', '44', ''), ('1990', 'AB140000', '47', '+'), ('1990', 'AB140000', '53', ''),
+ ('1990', 'AB140000', '54', ''), ('1990', 'AB140000', '57', ''),
+ ('1990', 'AB211000', '10', ''), ('1990', 'AB216000', '129', ''),
+ ('1990', 'AB220000', '13', ''), ('1990', 'AB230000', '14', ''),
+ ('1990', 'AB240000', '15', ''), ('1990', 'AB240000', '16', ''), ('1990', 'AB240000', '17', ''),
+ ('1990', 'AB240000', '18', ''),
+ ('1990', 'AB250000', '40', ''), ('1990', 'AB250000', '41', ''), ('1990', 'AB250000', '47', '-'),
+ ('1990', 'AB250000', '50', ''), ('1990', 'AB250000', '51', ''), ('1990', 'AB250000', '52', ''),
+ ('1990', 'AP301000', '60', ''), ('1990', 'AP301000', '61', ''), ('1990', 'AP302000', '64', ''),
+ ('1990', 'AP303000', '68', ''), ('1990', 'AP304000', '62', ''), ('1990', 'AP304000', '631', ''),
+ ('1990', 'AP304000', '65', ''), ('1990', 'AP305000', '66', ''), ('1990', 'AP306000', '67', ''),
+ ('1990', 'AP307000', '630', ''),
+ ('1990', 'AP401000', '70', ''), ('1990', 'AP402000', '73', ''), ('1990', 'AP403000', '74', ''),
+ ('1990', 'AP403000', '75', ''), ('1990', 'AP404000', '76', ''), ('1990', 'AP405000', '77', '');
+-- The normal models ('N…') coincide at these headings with the abridged ones: all of 1990, and the
+-- balance sheet of 2008 (its accounts too, also those of the P&L lines both models have).
+INSERT INTO BalOficial SELECT BOPGC, 'N' || substr(BOId, 2), BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, replace(BODescripcióCA, ' ABREUJAT', ''), replace(replace(BODescripcióES, ' ABREVIADO', ''), ' ABREVIADA', ''), BODescripcióFòrmula FROM BalOficial WHERE BOPGC = '1990' OR (BOPGC = '2008' AND BOId LIKE 'AB%');
+INSERT INTO BOSumes SELECT BOSumPGC, 'N' || substr(BOSumSumand, 2), 'N' || substr(BOSumTotal, 2) FROM BOSumes WHERE BOSumPGC = '1990' OR (BOSumPGC = '2008' AND BOSumTotal LIKE 'AB%');
+INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) SELECT BOComPGC, 'N' || substr(BOComBO, 2), BOComCom, BOComSigne FROM BOComptes WHERE BOComPGC IN ('1990', '2008');
+-- The P&L of the 2008 normal model.
+INSERT INTO BalOficial (BOPGC, BOId, BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, BODescripcióCA, BODescripcióES, BODescripcióFòrmula) VALUES
+ ('2008', 'NP', '20', 1, '', '', 0, '', 'COMPTE DE PÈRDUES I GUANYS', 'CUENTA DE PÉRDIDAS Y GANANCIAS', ''),
+ ('2008', 'NPC', '21', 2, '', '', 0, '', 'OPERACIONS CONTINUADES', 'OPERACIONES CONTINUADAS', ''),
+ ('2008', 'NP401000', '22', 5, '1.', '40100', 1, '', 'Import net de la xifra de negocis', 'Importe neto de la cifra de negocios', ''),
+ ('2008', 'NP402000', '23', 5, '2.', '40200', 1, '', 'Variació d''existències de productes acabats i en curs de fabricació', 'Variación de existencias de productos terminados y en curso de fabricación', ''),
+ ('2008', 'NP403000', '24', 5, '3.', '40300', 1, '', 'Treballs realitzats per l''empresa per al seu actiu', 'Trabajos realizados por la empresa para su activo', ''),
+ ('2008', 'NP404000', '25', 5, '4.', '40400', 1, '', 'Aprovisionaments', 'Aprovisionamientos', ''),
+ ('2008', 'NP405000', '26', 5, '5.', '40500', 1, '', 'Altres ingressos d''explotació', 'Otros ingresos de explotación', ''),
+ ('2008', 'NP406000', '27', 5, '6.', '40600', 1, '', 'Despeses de personal', 'Gastos de personal', ''),
+ ('2008', 'NP407000', '28', 5, '7.', '40700', 1, '', 'Altres despeses d''explotació', 'Otros gastos de explotación', ''),
+ ('2008', 'NP408000', '29', 5, '8.', '40800', 1, '', 'Amortització de l''immobilitzat', 'Amortización del inmovilizado', ''),
+ ('2008', 'NP409000', '30', 5, '9.', '40900', 1, '', 'Imputació de subvencions d''immobilitzat no financer i altres', 'Imputación de subvenciones de inmovilizado no financiero y otras', ''),
+ ('2008', 'NP410000', '31', 5, '10.', '41000', 1, '', 'Excessos de provisions', 'Excesos de provisiones', ''),
+ ('2008', 'NP411000', '32', 5, '11.', '41100', 1, '', 'Deteriorament i resultat per alienacions de l''immobilitzat', 'Deterioro y resultado por enajenaciones del inmovilizado', ''),
+ ('2008', 'NP491000', '33', 4, 'A)', '49100', 2, '', 'RESULTAT D''EXPLOTACIÓ', 'RESULTADO DE EXPLOTACIÓN', '1 + 2 + 3 + 4 + 5 + 6 + 7 + 8 + 9 + 10 + 11'),
+ ('2008', 'NP414000', '34', 5, '12.', '41400', 1, '', 'Ingressos financers', 'Ingresos financieros', ''),
+ ('2008', 'NP415000', '35', 5, '13.', '41500', 1, '', 'Despeses financeres', 'Gastos financieros', ''),
+ ('2008', 'NP492000', '36', 4, 'B)', '49200', 2, '', 'RESULTAT FINANCER', 'RESULTADO FINANCIERO', '12 + 13'),
+ ('2008', 'NP493000', '37', 4, 'C)', '49300', 3, '', 'RESULTAT ABANS D''IMPOSTOS', 'RESULTADO ANTES DE IMPUESTOS', 'A + B'),
+ ('2008', 'NP419000', '38', 5, '17.', '41900', 1, '', 'Impostos sobre beneficis', 'Impuestos sobre beneficios', ''),
+ ('2008', 'NP494000', '39', 4, 'D)', '49400', 4, '', 'RESULTAT DE L''EXERCICI PROCEDENT D''OPERACIONS CONTINUADES', 'RESULTADO DEL EJERCICIO PROCEDENTE DE OPERACIONES CONTINUADAS', 'C + 17'),
+ ('2008', 'NPI', '40', 2, '', '', 0, '', 'OPERACIONS INTERROMPUDES', 'OPERACIONES INTERRUMPIDAS', ''),
+ ('2008', 'NP420000', '41', 5, '18.', '42000', 1, '', 'Resultat de l''exercici procedent d''operacions interrompudes net d''impostos', 'Resultado del ejercicio procedente de operaciones interrumpidas neto de impuestos', ''),
+ ('2008', 'NP495000', '42', 4, 'E)', '49500', 5, '', 'RESULTAT DE L''EXERCICI', 'RESULTADO DEL EJERCICIO', 'D + 18');
+INSERT INTO BOSumes (BOSumPGC, BOSumSumand, BOSumTotal) VALUES
+ ('2008', 'NP401000', 'NP491000'), ('2008', 'NP402000', 'NP491000'), ('2008', 'NP403000', 'NP491000'),
+ ('2008', 'NP404000', 'NP491000'), ('2008', 'NP405000', 'NP491000'), ('2008', 'NP406000', 'NP491000'),
+ ('2008', 'NP407000', 'NP491000'), ('2008', 'NP408000', 'NP491000'), ('2008', 'NP409000', 'NP491000'),
+ ('2008', 'NP410000', 'NP491000'), ('2008', 'NP411000', 'NP491000'),
+ ('2008', 'NP414000', 'NP492000'), ('2008', 'NP415000', 'NP492000'),
+ ('2008', 'NP491000', 'NP493000'), ('2008', 'NP492000', 'NP493000'),
+ ('2008', 'NP493000', 'NP494000'), ('2008', 'NP419000', 'NP494000'),
+ ('2008', 'NP494000', 'NP495000'), ('2008', 'NP420000', 'NP495000');
+INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) VALUES
+ ('2008', 'NP402000', '71', ''), ('2008', 'NP403000', '73', ''), ('2008', 'NP405000', '740', ''),
+ ('2008', 'NP405000', '747', ''), ('2008', 'NP409000', '746', ''), ('2008', 'NP410000', '795', ''),
+ ('2008', 'NP411000', '67', ''), ('2008', 'NP411000', '77', '');
+-- 2013FUND (non-profit entities, normal model): the 2008 normal balance sheet, its line codes
+-- included, but for the endowment and the year's surplus (NB211072 adds the accounts of groups 6
+-- and 7 to 129), with the historical heritage (24) among the non-current assets; its own P&L
+-- (cuenta de resultados), its lines coded in the 2008 models' scheme.
+INSERT INTO BalOficial SELECT '2013FUND', BOId, BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, BODescripcióCA, BODescripcióES, BODescripcióFòrmula FROM BalOficial WHERE BOPGC = '2008' AND BOId LIKE 'NB%' AND BOId NOT IN ('NB211000', 'NB211072', 'NB200000');
+INSERT INTO BOSumes SELECT '2013FUND', BOSumSumand, BOSumTotal FROM BOSumes WHERE BOSumPGC = '2008' AND BOSumTotal LIKE 'NB%';
+INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) SELECT '2013FUND', BOComBO, BOComCom, BOComSigne FROM BOComptes WHERE BOComPGC = '2008' AND BOComBO LIKE 'NB%';
+INSERT INTO BalOficial (BOPGC, BOId, BOOrdre, BONivell, BOPrefix, BOPartida, BOFase, BOSigne, BODescripcióCA, BODescripcióES, BODescripcióFòrmula) VALUES
+ ('2013FUND', 'NB211000', '07', 5, 'I.', '21100', 1, '', 'Dotació fundacional/Fons social', 'Dotación fundacional/Fondo social', ''),
+ ('2013FUND', 'NB211072', '08', 5, 'IV.', '21700', 1, '', 'Excedent de l''exercici', 'Excedente del ejercicio', ''),
+ ('2013FUND', 'NB200000', '09', 4, 'A)', '20000', 2, '', 'PATRIMONI NET', 'PATRIMONIO NETO', 'I + IV'),
+ ('2013FUND', 'NP', '20', 1, '', '', 0, '', 'COMPTE DE RESULTATS', 'CUENTA DE RESULTADOS', ''),
+ ('2013FUND', 'NPA', '21', 2, 'A)', '', 0, '', 'EXCEDENT DE L''EXERCICI', 'EXCEDENTE DEL EJERCICIO', ''),
+ ('2013FUND', 'NP401000', '22', 5, '1.', '40100', 1, '', 'Ingressos de l''activitat pròpia', 'Ingresos de la actividad propia', ''),
+ ('2013FUND', 'NP402000', '23', 5, '2.', '40200', 1, '', 'Vendes i altres ingressos ordinaris de l''activitat mercantil', 'Ventas y otros ingresos ordinarios de la actividad mercantil', ''),
+ ('2013FUND', 'NP403000', '24', 5, '3.', '40300', 1, '', 'Despeses per ajuts i altres', 'Gastos por ayudas y otros', ''),
+ ('2013FUND', 'NP404000', '25', 5, '4.', '40400', 1, '', 'Variació d''existències de productes acabats i en curs de fabricació', 'Variación de existencias de productos terminados y en curso de fabricación', ''),
+ ('2013FUND', 'NP405000', '26', 5, '5.', '40500', 1, '', 'Treballs realitzats per l''entitat per al seu actiu', 'Trabajos realizados por la entidad para su activo', ''),
+ ('2013FUND', 'NP406000', '27', 5, '6.', '40600', 1, '', 'Aprovisionaments', 'Aprovisionamientos', ''),
+ ('2013FUND', 'NP407000', '28', 5, '7.', '40700', 1, '', 'Altres ingressos de l''activitat', 'Otros ingresos de la actividad', ''),
+ ('2013FUND', 'NP408000', '29', 5, '8.', '40800', 1, '', 'Despeses de personal', 'Gastos de personal', ''),
+ ('2013FUND', 'NP409000', '30', 5, '9.', '40900', 1, '', 'Altres despeses de l''activitat', 'Otros gastos de la actividad', ''),
+ ('2013FUND', 'NP410000', '31', 5, '10.', '41000', 1, '', 'Amortització de l''immobilitzat', 'Amortización del inmovilizado', ''),
+ ('2013FUND', 'NP411000', '32', 5, '11.', '41100', 1, '', 'Subvencions, donacions i llegats de capital traspassats a l''excedent de l''exercici', 'Subvenciones, donaciones y legados de capital traspasados al excedente del ejercicio', ''),
+ ('2013FUND', 'NP412000', '33', 5, '12.', '41200', 1, '', 'Excessos de provisions', 'Excesos de provisiones', ''),
+ ('2013FUND', 'NP413000', '34', 5, '13.', '41300', 1, '', 'Deteriorament i resultat per alienacions d''immobilitzat', 'Deterioro y resultado por enajenaciones de inmovilizado', ''),
+ ('2013FUND', 'NP491000', '35', 4, 'A.1)', '49100', 2, '', 'EXCEDENT DE L''ACTIVITAT', 'EXCEDENTE DE LA ACTIVIDAD', '1 + 2 + 3 + 4 + 5 + 6 + 7 + 8 + 9 + 10 + 11 + 12 + 13'),
+ ('2013FUND', 'NP414000', '36', 5, '14.', '41400', 1, '', 'Ingressos financers', 'Ingresos financieros', ''),
+ ('2013FUND', 'NP415000', '37', 5, '15.', '41500', 1, '', 'Despeses financeres', 'Gastos financieros', ''),
+ ('2013FUND', 'NP492000', '38', 4, 'A.2)', '49200', 2, '', 'EXCEDENT DE LES OPERACIONS FINANCERES', 'EXCEDENTE DE LAS OPERACIONES FINANCIERAS', '14 + 15'),
+ ('2013FUND', 'NP493000', '39', 4, 'A.3)', '49300', 3, '', 'EXCEDENT ABANS D''IMPOSTOS', 'EXCEDENTE ANTES DE IMPUESTOS', 'A.1 + A.2'),
+ ('2013FUND', 'NP419000', '40', 5, '19.', '41900', 1, '', 'Impostos sobre beneficis', 'Impuestos sobre beneficios', ''),
+ ('2013FUND', 'NP495000', '41', 4, 'A.4)', '49500', 4, '', 'VARIACIÓ DEL PATRIMONI NET RECONEGUDA EN L''EXCEDENT DE L''EXERCICI', 'VARIACIÓN DE PATRIMONIO NETO RECONOCIDA EN EL EXCEDENTE DEL EJERCICIO', 'A.3 + 19');
+INSERT INTO BOSumes (BOSumPGC, BOSumSumand, BOSumTotal) VALUES
+ ('2013FUND', 'NP401000', 'NP491000'), ('2013FUND', 'NP402000', 'NP491000'), ('2013FUND', 'NP403000', 'NP491000'),
+ ('2013FUND', 'NP404000', 'NP491000'), ('2013FUND', 'NP405000', 'NP491000'), ('2013FUND', 'NP406000', 'NP491000'),
+ ('2013FUND', 'NP407000', 'NP491000'), ('2013FUND', 'NP408000', 'NP491000'), ('2013FUND', 'NP409000', 'NP491000'),
+ ('2013FUND', 'NP410000', 'NP491000'), ('2013FUND', 'NP411000', 'NP491000'), ('2013FUND', 'NP412000', 'NP491000'),
+ ('2013FUND', 'NP413000', 'NP491000'),
+ ('2013FUND', 'NP414000', 'NP492000'), ('2013FUND', 'NP415000', 'NP492000'),
+ ('2013FUND', 'NP491000', 'NP493000'), ('2013FUND', 'NP492000', 'NP493000'),
+ ('2013FUND', 'NP493000', 'NP495000'), ('2013FUND', 'NP419000', 'NP495000');
+INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) VALUES
+ ('2013FUND', 'NB110000', '24', ''),
+ ('2013FUND', 'NP401000', '72', ''), ('2013FUND', 'NP401000', '740', ''), ('2013FUND', 'NP401000', '747', ''),
+ ('2013FUND', 'NP402000', '70', ''), ('2013FUND', 'NP403000', '65', ''), ('2013FUND', 'NP404000', '71', ''),
+ ('2013FUND', 'NP405000', '73', ''), ('2013FUND', 'NP406000', '60', ''), ('2013FUND', 'NP406000', '61', ''),
+ ('2013FUND', 'NP407000', '75', ''), ('2013FUND', 'NP408000', '64', ''), ('2013FUND', 'NP409000', '62', ''),
+ ('2013FUND', 'NP409000', '631', ''), ('2013FUND', 'NP410000', '68', ''), ('2013FUND', 'NP411000', '746', ''),
+ ('2013FUND', 'NP412000', '795', ''), ('2013FUND', 'NP413000', '67', ''), ('2013FUND', 'NP413000', '77', ''),
+ ('2013FUND', 'NP414000', '76', ''), ('2013FUND', 'NP415000', '66', ''), ('2013FUND', 'NP419000', '630', '');
+INSERT INTO BOComptes (BOComPGC, BOComBO, BOComCom, BOComSigne) SELECT '2013FUND', 'NB211072', ComCodi, '' FROM Comptes WHERE ComPGC = '2013FUND' AND length(ComCodi) = 2 AND substr(ComCodi, 1, 1) IN ('6', '7');
 
 -- The other captions and messages the forms translate by number, whose Catalan text is the code's
 -- own (with the refresh flag, Trad reads the row even in Catalan).
