@@ -32,10 +32,27 @@ Public Class FinalExerciciTests
         Return CDbl(ConsultaActual("Select Round(ComDeure13 - ComHaver13, 2) From Comptes Where ComCodi = ?", xCompte))
     End Function
 
-    ' Closing, as the user runs it from the menu: the closing entry is made on the last day.
-    Private Sub zTancament()
-        QuanSObri(Of frmFinalExerciciTancament)(Sub(f) f.btnAcceptar.PerformClick())
+    ' Closing, as the user runs it from the menu: the closing entry is made on the last day, its lines
+    ' for centre xCentre where the cost option asks for one.
+    Private Sub zTancament(Optional ByVal xCentre As String = "")
+        QuanSObri(Of frmFinalExerciciTancament)(Sub(f)
+                                                    f.txtCentre.Text = xCentre
+                                                    f.btnAcceptar.PerformClick()
+                                                End Sub)
         Clicar(mMenú.mnuFinalTancament)
+    End Sub
+
+    ' Obertura, as the user runs it from the menu after the closing: next year's accounting is made
+    ' beside the current one and becomes the current accounting.
+    Private Sub zObertura(Optional ByVal xCentre As String = "")
+        zTancament(xCentre)
+        MsgBoxes.Vigilar()
+        QuanSObri(Of frmReacumulació)(Sub(r) r.btnAcceptar.PerformClick())
+        QuanSObri(Of frmFinalExerciciObertura)(Sub(f)
+                                                   f.txtNomEmpresa.Text = "Fusteria Prova SL"
+                                                   f.btnAcceptar.PerformClick()
+                                               End Sub)
+        Clicar(mMenú.mnuFinalOberturaNova)
     End Sub
 
     ' Regularització 6 i 7: the expenses' and sales' balances go to the P&L account in a 'R' entry
@@ -85,14 +102,7 @@ Public Class FinalExerciciTests
     <Fact>
     Public Sub OberturaDelNouExercici()
         Dim xVella = LaActual.Camí
-        zTancament()
-        MsgBoxes.Vigilar()
-        QuanSObri(Of frmReacumulació)(Sub(r) r.btnAcceptar.PerformClick())
-        QuanSObri(Of frmFinalExerciciObertura)(Sub(f)
-                                                   f.txtNomEmpresa.Text = "Fusteria Prova SL"
-                                                   f.btnAcceptar.PerformClick()
-                                               End Sub)
-        Clicar(mMenú.mnuFinalOberturaNova)
+        zObertura()
 
         Dim xNova = Path.Combine(Path.GetDirectoryName(xVella), "XXXX2025.mdb")
         Assert.Equal({"Procés d'Obertura Finalitzat.", "Esteu sobre la Comptabilitat: Fusteria Prova SL", "Procés acabat"}, MsgBoxes.Vistos)
@@ -101,6 +111,69 @@ Public Class FinalExerciciTests
         Assert.Equal(1000.0, zSaldo("572000001"))
         Assert.Equal(-1000.0, zSaldo("100000001"))
         Assert.Equal(#1/1/2025#, CDate(ConsultaActual("Select AscData From AssentCap Where AscTipus = ?", "O")))
+    End Sub
+
+    ' Obertura (actualització): an entry added to the old year after the opening, closed again, reaches
+    ' next year's accounting when its opening is updated from the old year; each closing entry gives
+    ' an opening entry on next year's first day.
+    <Fact>
+    Public Sub ActualitzacióDeLObertura()
+        Dim xVella = LaActual.Camí
+        zObertura()
+        Dim xNova = LaActual.Camí
+        Assert.True(LaActual.Carregar(xVella, False, False, True, ""))
+        CrearAssentament(LaActual.DataInici.AddDays(30), "Ampliació", {"572000001", "D", 500}, {"100000001", "H", 500})
+        zTancament()
+        MsgBoxes.Vigilar()
+        Using xDialegs As New Dialegs
+            xDialegs.TriarFitxer(xNova)
+            MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+            QuanSObri(Of frmReacumulació)(Sub(r) r.btnAcceptar.PerformClick())
+            Clicar(mMenú.mnuFinalOberturaActualització)
+        End Using
+
+        Assert.Equal({"Esteu sobre la Comptabilitat: Fusteria Prova SL", "Procés acabat"}, MsgBoxes.Vistos.Skip(1))
+        Assert.Equal(xNova, LaActual.Camí)
+        Assert.Equal(1500.0, zSaldo("572000001"))
+        Assert.Equal(-1500.0, zSaldo("100000001"))
+        Assert.Equal(2L, CLng(ConsultaActual("Select Count(*) From AssentCap Where AscTipus = ?", "O")))
+        Assert.Equal(#1/1/2025#, CDate(ConsultaActual("Select Max(AscData) From AssentCap Where AscTipus = ?", "O")))
+    End Sub
+
+    ' Obertura with the cost option: the centres and the budgets chosen in the two windows that follow
+    ' go to next year's accounting, each budget's item linked to the item of the same code there.
+    <Fact>
+    Public Sub OberturaAmbCentresIPressupostos()
+        NovaComptabilitat(xOpcions:=AddressOf AmbCostos)
+        mMenú.zActivarMenú(True)
+        CrearAssentament(LaActual.DataInici, "Capital", {"572000001", "D", 1000}, {"100000001", "H", 1000})
+        Dim xCentre As New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "A1", .CenDescripció = "Taller"}
+        Assert.True(xCentre.Crear())
+        Assert.True(New clsGwPartides().Crear(LaActual, "P0") > 0)
+        Dim xPre As New clsGwPressupost
+        xPre.PreId = xPre.CrearNouRegistre(LaActual)
+        xPre.PreCodi = "OBRA1"
+        xPre.PreDataInici = LaActual.DataInici
+        xPre.PreDataFi = LaActual.DataFi
+        Assert.True(xPre.Desar(LaActual))
+        Dim xPP As New clsGwPressupostPartides With {.PrePPreId = xPre.PreId}
+        xPP.PrePIdAI = xPP.CrearNouRegistre(LaActual)
+        xPP.PrePParId = New clsGwPartides().Crear(LaActual, "P1")
+        xPP.PrePImport = 1000
+        Assert.True(xPP.Desar1(LaActual))
+        QuanSObri(Of frmFinalExerciciOberturaCentresdeCost)(Sub(c)
+                                                               QuanSObri(Of frmFinalExerciciOberturaPressuposts)(Sub(p)
+                                                                                                                    p.dgv1.Rows(0).Selected = True
+                                                                                                                    p.btnAcceptar.PerformClick()
+                                                                                                                End Sub)
+                                                               c.btnAcceptar.PerformClick()
+                                                           End Sub)
+        zObertura("A1")
+
+        Assert.Equal({"Procés d'Obertura Finalitzat.", "Esteu sobre la Comptabilitat: Fusteria Prova SL", "Procés acabat"}, MsgBoxes.Vistos)
+        Assert.Equal(2025, LaActual.AnyInici)
+        Assert.Equal("A1", ConsultaActual("Select CenCodi From Centres"))
+        Assert.Equal("OBRA1 P1 1000", ConsultaActual("Select PreCodi & ' ' & ParCodi & ' ' & PrePImport From (Pressupost Inner Join PressupostPartides On PrePPreId = PreId) Inner Join Partides On ParId = PrePParId"))
     End Sub
 
 End Class

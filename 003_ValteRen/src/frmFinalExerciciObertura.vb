@@ -648,6 +648,7 @@ Public Class frmFinalExerciciObertura
                         StrDup(25, "·"), 25)
                     lblBarraProgrés.Refresh()
                     If xNumAssentsVellData <> xDR("AscNúmero") Then
+                        xNumAssentsVellData = CLng(xDR("AscNúmero"))
                         ' Per si els assentes de balanç es van
                         ' fer abans que els de pèrdues i guanys
                         ' i es va fer servir el mateix número
@@ -661,11 +662,12 @@ Public Class frmFinalExerciciObertura
                         If xComptesAsCap.Rows.Count > 0 Then
                             xAssentCap.Carregar(LaNova, CLng(xComptesAsCap.Rows(0)("AscIdCap")), mConnNova)
                         Else
-                            xNumAssentsVellData = CLng(xDR("AscNúmero"))
+                            xAssentCap.AscIdCap = 0
                             xAssentCap.BuscarNouAscNúmero("", False)
+                            xAssentCap.AscData = LaNova.DataInici
                             xAssentCap.CrearNouAssentCap()
                         End If
-                        xComptesAsCap.Dispose()
+                        xComptesAsCap.Clear()
                         xAdaptadorAsCap.Dispose()
                     End If
                     lblValorActual.Text = CStr(xNumAssentsVellNum) & "." & xDR("AsdLínia") & _
@@ -676,8 +678,8 @@ Public Class frmFinalExerciciObertura
                     xCantAssentDet.AsdLínia = CDbl(xDR("AsdLínia"))
                     xCantAssentDet.AsdCompte = CStr(xDR("AsdCompte") & "")
                     xCantAssentDet.AsdCentreCost = CStr(xDR("AsdCentreCost") & "")
-                    xCantAssentDet.PreId = CStr(xDR("PreId"))
-                    xCantAssentDet.PrePParId = CStr(xDR("PrePParId"))
+                    xCantAssentDet.PreId = CStr(xDR("PreId") & "")
+                    xCantAssentDet.PrePParId = CStr(xDR("PrePParId") & "")
                     If Not IsDBNull(xDR("AsdComentari")) Then
                         xCantAssentDet.AsdComentari = CStr(xDR("AsdComentari"))
                     End If

@@ -413,8 +413,8 @@ Public Class frmFinalExerciciOberturaCentresdeCost
 
                             wcc = wr("CenCodi") & ""
 
-                            If Not IsDBNull(wr("PreId")) Then xPreId = wr("PreId")
-                            If Not IsDBNull(wr("PrePParId")) Then xParId = wr("PrePParId")
+                            xPreId = NullToZero(wr("PreId"))
+                            xParId = NullToZero(wr("PrePParId"))
 
                             wCompte = Mid(wcc, LaActual.LongitudCentreCostOperatiu + 1, 9)
                             wCentre = Mid(wcc, LaActual.LongitudCentreCostOperatiu + 1, 1)

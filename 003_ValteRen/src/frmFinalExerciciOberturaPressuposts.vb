@@ -340,10 +340,9 @@ Public Class frmFinalExerciciOberturaPressuposts
                         ' Only lines whose code was found in Partides are copied, the same set
                         ' created above.
                         If Not IsDBNull(myReader.Item(0)) And myReader.Item(0).GetType Is GetType(String) Then
-                            ' PrePParId is written as read from the current year. It links
-                            ' correctly only if the new database holds that line under the same
-                            ' ParId.
-                            mSql = "INSERT INTO PressupostPartides (PrePPreId, PrePParId, PrePImport) VALUES (" & myReader.Item(2) & ", " & myReader.Item(3) & ", " & aSqlPunt(Strings.Left(myReader.Item(4) & "", 255)) & ")"
+                            ' PrePParId is the id the line's code got when it was created in
+                            ' the new database above.
+                            mSql = "INSERT INTO PressupostPartides (PrePPreId, PrePParId, PrePImport) VALUES (" & myReader.Item(2) & ", " & mLlistaParId(wLlistaPartides.IndexOf(myReader.Item(0))) & ", " & aSqlPunt(Strings.Left(myReader.Item(4) & "", 255)) & ")"
                             mCmd = New OleDb.OleDbCommand(mSql, mConnNova)
                             myReader1 = mCmd.ExecuteNonQuery()
                         End If

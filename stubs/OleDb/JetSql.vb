@@ -261,7 +261,7 @@ Namespace Global.System.Data.OleDb
                 End If
                 i += 1
             End While
-            r = Concat(r)
+            r = Concat(Plus(r))
             r = TopToLimit(r)
             SelectAliases(r)
             Return r
@@ -307,6 +307,41 @@ Namespace Global.System.Data.OleDb
                     Return False
             End Select
             Return True
+        End Function
+
+        ' column + column  ->  jplus(column, column): Jet's + joins two texts and adds numbers.
+        Private Function Plus(toks As List(Of JetTok)) As List(Of JetTok)
+            For k = toks.Count - 2 To 1 Step -1
+                If Not toks(k).IsO("+") Then Continue For
+                Dim s = ColumnStart(toks, k - 1), e = ColumnEnd(toks, k + 1)
+                If s < 0 OrElse e < 0 Then Continue For
+                If s > 0 AndAlso toks(s - 1).Kind = "O"c AndAlso "*/\^-+".Contains(toks(s - 1).Text) Then Continue For
+                If e + 1 < toks.Count AndAlso toks(e + 1).Kind = "O"c AndAlso "*/\^".Contains(toks(e + 1).Text) Then Continue For
+                Dim args = Join(New List(Of List(Of JetTok)) From {toks.GetRange(s, k - s), toks.GetRange(k + 1, e - k)})
+                Dim pre = toks(s).Pre
+                toks.RemoveRange(s, e - s + 1)
+                toks.InsertRange(s, {New JetTok("W"c, "jplus", pre), G(args, "")})
+                k = s
+            Next
+            Return toks
+        End Function
+
+        ' The first and last token of a column name (c, [c], t.c) ending or starting at i; -1 if none.
+        Private Function ColumnStart(toks As List(Of JetTok), i As Integer) As Integer
+            If Not IsName(toks(i)) Then Return -1
+            If i >= 2 AndAlso toks(i - 1).IsO(".") AndAlso IsName(toks(i - 2)) Then Return i - 2
+            Return i
+        End Function
+
+        Private Function ColumnEnd(toks As List(Of JetTok), i As Integer) As Integer
+            If Not IsName(toks(i)) Then Return -1
+            If i + 2 < toks.Count AndAlso toks(i + 1).IsO(".") AndAlso IsName(toks(i + 2)) Then i += 2
+            If i + 1 < toks.Count AndAlso toks(i + 1).Kind = "G"c Then Return -1
+            Return i
+        End Function
+
+        Private Function IsName(t As JetTok) As Boolean
+            Return t.Kind = "B"c OrElse (t.Kind = "W"c AndAlso Not Keywords.Contains(t.Text))
         End Function
 
         ' a & b & c  ->  jcat(a, b, c); & binds looser than arithmetic and tighter than comparisons.
@@ -611,7 +646,7 @@ Namespace Global.System.Data.OleDb
         <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Private Delegate Sub SqlFinal(ctx As IntPtr)
         <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Private Delegate Function SqlCompare(arg As IntPtr, len1 As Integer, p1 As IntPtr, len2 As Integer, p2 As IntPtr) As Integer
         Private ReadOnly Functions As SqliteFunction() = {New JetNoCase, New JetLike, New JetCat, New JetRight, New JetUCase, New JetLCase,
-            New JetFormat, New JetCStr, New JetCDate, New JetYear, New JetMonth, New JetDay, New JetNow, New JetSpace, New JetFirst, New JetLast}
+            New JetFormat, New JetCStr, New JetCDate, New JetYear, New JetMonth, New JetDay, New JetNow, New JetSpace, New JetFirst, New JetLast, New JetPlus}
         Private ReadOnly InvokeCb As New SqlFunc(AddressOf zInvoke), StepCb As New SqlFunc(AddressOf zStep)
         Private ReadOnly FinalCb As New SqlFinal(AddressOf zFinal), CompareCb As New SqlCompare(AddressOf zCompare)
         Private ReadOnly Aggregates As New Dictionary(Of IntPtr, Object())
@@ -758,6 +793,16 @@ Namespace Global.System.Data.OleDb
             Dim sb As New StringBuilder
             For Each a In args : sb.Append(JetStr(a)) : Next
             Return sb.ToString()
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="jplus", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Friend Class JetPlus : Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If TypeOf args(0) Is DBNull OrElse TypeOf args(1) Is DBNull Then Return DBNull.Value
+            If TypeOf args(0) Is String AndAlso TypeOf args(1) Is String Then Return CStr(args(0)) & CStr(args(1))
+            If TypeOf args(0) Is Long AndAlso TypeOf args(1) Is Long Then Return CLng(args(0)) + CLng(args(1))
+            Return Convert.ToDouble(args(0), CultureInfo.InvariantCulture) + Convert.ToDouble(args(1), CultureInfo.InvariantCulture)
         End Function
     End Class
 

@@ -452,7 +452,13 @@ Namespace Global.System.Data.OleDb
         ' Single): it is read as Double.
         Public Overrides Function GetValue(ordinal As Integer) As Object
             If mR.IsDBNull(ordinal) Then Return DBNull.Value
-            Dim v = mR.GetValue(ordinal)
+            Dim v As Object
+            Try
+                v = mR.GetValue(ordinal)
+            Catch ex As FormatException
+                ' A date written as text in another format: Jet would have stored the date it reads.
+                v = If(JetSql.ToDate(mR.GetString(ordinal)), CObj(mR.GetString(ordinal)))
+            End Try
             Dim t = GetFieldType(ordinal)
             If t Is GetType(Double) AndAlso (TypeOf v Is Single OrElse TypeOf v Is Long) Then Return mR.GetDouble(ordinal)
             If t Is GetType(Integer) AndAlso TypeOf v Is Long Then Return CInt(v)
