@@ -81,7 +81,7 @@ Public Module Finestres
                 f.Close()
                 Continue For
             End If
-            If mVistes.Contains(f) Then Continue For
+            If mVistes.Contains(f) OrElse Not f.Enabled Then Continue For
             Dim i = mPendents.FindIndex(Function(p) p.Key(f))
             If i < 0 Then Continue For
             Dim xFer = mPendents(i).Value

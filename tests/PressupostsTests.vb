@@ -14,12 +14,6 @@ Public Class PressupostsTests
         MsgBoxes.Vigilar()
     End Sub
 
-    ' The messages the job showed, less Mono's refusal of a grid column narrower than its minimum
-    ' (.NET widens it to the minimum): the lists hide their id column with Width = 0.
-    Private Shared Function zAvisos() As String()
-        Return MsgBoxes.Vistos.Where(Function(m) Not m.Contains("Width is less than MinimumWidth")).ToArray()
-    End Function
-
     ' Budget "OBRA1" with item P1 and centre A1, made by the program's classes; returns its id.
     Private Shared Function zPressupost() As Long
         Dim xPartida As New clsGwPartides
@@ -59,13 +53,14 @@ Public Class PressupostsTests
                                   End Sub)
         Clicar(mMenú.ToolStripButton1)
 
-        Assert.Empty(zAvisos())
+        Assert.Empty(MsgBoxes.Vistos)
         Assert.Equal("Material", ConsultaActual("Select ParDesc From Partides Where ParCodi = ?", "P1"))
     End Sub
 
     ' Pressupostos > Partides > Nou and Centres > Nou: the budget gets item P1 with its amount and
-    ' centre A1.
-    <Fact(Skip:="Now and then (2 runs in 8) frmPressupost's modal loop goes on after the step has closed it (Mono), and the run hangs.")>
+    ' centre A1. Each step ends its list through its DialogResult, which the list's loop honours even
+    ' when Mono has dropped a WM_CLOSE.
+    <Fact>
     Public Sub PressupostAmbPartidaICentre()
         Dim xPreId = zPressupost()
         QuanSObri(Of frmPressupost)(Sub(f)
@@ -76,6 +71,7 @@ Public Class PressupostsTests
                                                                                                                               x.btnSortir.PerformClick()
                                                                                                                           End Sub)
                                                                                 p.tsbtnNou.PerformClick()
+                                                                                p.DialogResult = DialogResult.Cancel
                                                                             End Sub)
                                         f.btnSeleccionaPartida.PerformClick()
                                         QuanSObri(Of frmPressupostCentre)(Sub(p)
@@ -84,12 +80,13 @@ Public Class PressupostsTests
                                                                                                                           x.btnSortir.PerformClick()
                                                                                                                       End Sub)
                                                                               p.tsbtnNou.PerformClick()
+                                                                              p.DialogResult = DialogResult.Cancel
                                                                           End Sub)
                                         f.btnSeleccionaCentreCost.PerformClick()
                                     End Sub)
         Clicar(mMenú.ToolStripButton3)
 
-        Assert.Empty(zAvisos())
+        Assert.Empty(MsgBoxes.Vistos)
         Dim xParId = ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")
         Assert.Equal(1000.0, CDbl(ConsultaActual("Select PrePImport From PressupostPartides Where PrePPreId = ? And PrePParId = ?", xPreId, xParId)))
         Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostPartides")))
@@ -128,7 +125,7 @@ Public Class PressupostsTests
                                                     End Sub)
         Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
 
-        Assert.Empty(zAvisos())
+        Assert.Empty(MsgBoxes.Vistos)
         Dim xRpt = zVisor()
         Assert.Equal("ExtractesPressupost.rpt", Path.GetFileName(xRpt.FileName))
         Assert.Equal("A1", Paràmetre(xRpt, "pCompteA"))
@@ -143,7 +140,7 @@ Public Class PressupostsTests
         QuanSObri(Of frmExtractesPressupostCentres)(Sub(f) f.btnLlistar.PerformClick())
         Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
 
-        Assert.Equal({"Ompliu els camps de pressupost."}, zAvisos())
+        Assert.Equal({"Ompliu els camps de pressupost."}, MsgBoxes.Vistos)
         Assert.DoesNotContain(zVisor().DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition), Function(p) p.Name = "pPressupostA" AndAlso p.CurrentValues.Count > 0)
     End Sub
 
@@ -160,7 +157,7 @@ Public Class PressupostsTests
                                           End Sub)
         Clicar(mMenú.ExtracteDeMovimentsPerPartidaToolStripMenuItem)
 
-        Assert.Empty(zAvisos())
+        Assert.Empty(MsgBoxes.Vistos)
         Dim xRpt = zVisor()
         Assert.Equal("ExtractesPressupostPartida.rpt", Path.GetFileName(xRpt.FileName))
         Assert.Equal("P1", Paràmetre(xRpt, "pPartidaZ"))
@@ -179,7 +176,7 @@ Public Class PressupostsTests
                                                   End Sub)
         Clicar(mMenú.PerduesIGuanysPerPressupostToolStripMenuItem)
 
-        Assert.Empty(zAvisos())
+        Assert.Empty(MsgBoxes.Vistos)
         Dim xRpt = zVisor()
         Assert.Equal("ExtractesPerduesIGuanysPressupost.rpt", Path.GetFileName(xRpt.FileName))
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostA"))
@@ -188,11 +185,14 @@ Public Class PressupostsTests
     End Sub
 
     ' Adjudicacions > Assignar: with all lines loaded, the selected expense line is given the
-    ' budget, its item and centre.
+    ' budget, its item and centre; Exportar a Excel then writes the line under the column of the
+    ' budget and centre.
     <Fact>
     Public Sub AdjudicacióDUnaDespesaAlPressupost()
         Dim xPreId = zPressupostAmbDespesa()
+        Dim xFitxer = Path.Combine(CarpetaTemporal(), "Adjudicacions.xls")
         MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        MsgBoxes.Respostes.Enqueue(DialogResult.No)
         QuanSObri(Of frmAdjudicacions)(Sub(f)
                                            f.chkCarregarTots.Checked = True
                                            f.mnuRefrescar.PerformClick()
@@ -202,12 +202,23 @@ Public Class PressupostsTests
                                            f.txtAssignaPressupost.Text = "OBRA1"
                                            f.txtAssignaPartida.Text = "P1"
                                            f.btnAssignaValors.PerformClick()
+                                           f.SaveFileDialog1.InitialDirectory = Path.GetDirectoryName(xFitxer)
+                                           TriarFitxer(f.SaveFileDialog1, xFitxer)
+                                           f.btnGenerarExcel.PerformClick()
                                        End Sub)
         Clicar(mMenú.ToolStripButton2)
 
-        Assert.Equal({"Segur que voleu actualitzar les 1 línies seleccionades ?"}, zAvisos())
+        Assert.Equal({"Segur que voleu actualitzar les 1 línies seleccionades ?", "Voleu visualitzar el document excel creat ?"}, MsgBoxes.Vistos)
         Assert.Equal(xPreId, CLng(ConsultaActual("Select PreId From AssentDet Where AsdCompte = ?", "629000001")))
         Assert.Equal(CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")), CLng(ConsultaActual("Select PrePParId From AssentDet Where AsdCompte = ?", "629000001")))
+        Using xLlibre As New ClosedXML.Excel.XLWorkbook(New MemoryStream(File.ReadAllBytes(xFitxer)))
+            Dim xFull = xLlibre.Worksheet(1)
+            Assert.Equal("OBRA1", xFull.Cell("O2").GetString())
+            Assert.Equal("A1", xFull.Cell("O3").GetString())
+            Assert.Equal("629000001", xFull.Cell("B12").GetString())
+            Assert.Equal(250.0, xFull.Cell("O12").GetDouble())
+            Assert.True(xFull.Cell("N12").IsEmpty())
+        End Using
     End Sub
 
     ' An unknown centre to assign is refused before any line is touched.
@@ -224,7 +235,7 @@ Public Class PressupostsTests
                                        End Sub)
         Clicar(mMenú.ToolStripButton2)
 
-        Assert.Equal({"El Centre no esxisteix."}, zAvisos())
+        Assert.Equal({"El Centre no esxisteix."}, MsgBoxes.Vistos)
         Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From AssentDet Where PreId <> 0")))
     End Sub
 

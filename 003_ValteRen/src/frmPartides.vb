@@ -96,12 +96,12 @@ Public Class frmPartides
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             End With
 
-            ' ParId has zero width but stays in the grid because the delete check reads it from
+            ' ParId is as narrow as the grid allows but stays in the grid because the delete check reads it from
             ' the current row.
             With Me.dgv1.Columns("ParId")
                 xNumCol += 1
                 .DisplayIndex = xNumCol
-                .Width = 0
+                .Width = .MinimumWidth
                 .HeaderText = "ID"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .DefaultCellStyle.BackColor = Color.Gray

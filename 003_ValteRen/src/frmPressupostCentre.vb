@@ -111,7 +111,7 @@ Partial Public Class frmPressupostCentre
             With dgv1.Columns("PreCenId")
                 i = i + 1
                 .DisplayIndex = i
-                .Width = 0
+                .Width = .MinimumWidth
                 .HeaderText = "Número"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .DefaultCellStyle.BackColor = Color.Gray

@@ -174,7 +174,7 @@ Public Class frmPressupostPartides
                 .Width = 60
                 .HeaderText = "Número"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-                .Width = 0
+                .Width = .MinimumWidth
                 .DefaultCellStyle.BackColor = Color.Gray
 
             End With

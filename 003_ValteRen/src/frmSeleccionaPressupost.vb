@@ -90,7 +90,7 @@ Public pbCommandBuilder As OleDb.OleDbCommandBuilder
         With dgv1.Columns("PreId")
             mNumColumnes += 1
             .DisplayIndex = mNumColumnes
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderText = "ID"
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         End With
