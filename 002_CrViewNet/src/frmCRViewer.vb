@@ -174,7 +174,8 @@ Public Class frmCrViewer
 				xMsg += "Proceso finalizado.  Desea visualizar el documento creado ?"
 			End If
 			If MsgBox(xMsg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-				Process.Start(Fichero.DiskFileName)
+				' Mono's Process.Start of a document starts no program for it: there xdg-open gets it.
+				If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & Fichero.DiskFileName & """") Else Process.Start(Fichero.DiskFileName)
 			End If
 
 		Catch ex As Exception

@@ -269,7 +269,7 @@ Partial Public Class frmAdjudicacions
             exLibre.Close()
             exApp.Quit()
             Dim MissatgeStr = modGemWinComú.Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?", "", False)
-            If MsgBox(MissatgeStr, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then System.Diagnostics.Process.Start(sfilexls)
+            If MsgBox(MissatgeStr, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then ObrirAmbElSistema(sfilexls)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             lblProcésEnCurs.Visible = False

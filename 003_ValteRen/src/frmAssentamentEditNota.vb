@@ -208,7 +208,7 @@ Public Class frmAssentamentEditNota
                 Latitut = InStr(xLink, vbCr)
                 If Latitut > 0 Then xLink = Strings.Left(xLink, Latitut - 1)
 
-                Diagnostics.Process.Start(xLink)
+                ObrirAmbElSistema(xLink)
 
             End If
 

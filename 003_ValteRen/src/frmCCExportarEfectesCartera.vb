@@ -354,8 +354,8 @@ Public Class frmCCExportarEfectesCartera
             xlApp.Quit()
             Dim mMessage As String = Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?", "", False)
             If MsgBox(mMessage, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                ' Process.Start opens the file with whatever program is associated with .xls.
-                System.Diagnostics.Process.Start(mExcelPath)
+                ' ObrirAmbElSistema opens the file with whatever program is associated with .xls.
+                ObrirAmbElSistema(mExcelPath)
             End If
         Catch ex As Exception
             ' On failure the workbook is closed and Excel is quit, so the instance started here

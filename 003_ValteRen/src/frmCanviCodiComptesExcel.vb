@@ -316,7 +316,7 @@ Public Class frmCanviCodiComptesExcel
     Private Sub pictVeureDocument_Click(sender As Object, e As EventArgs) Handles pictVeureDocument.Click
         If txtArxiutxtCamí.Text <> "" Then
             If System.IO.File.Exists(txtArxiutxtCamí.Text) Then
-                System.Diagnostics.Process.Start(txtArxiutxtCamí.Text)
+                ObrirAmbElSistema(txtArxiutxtCamí.Text)
             Else
                 MsgBox(Trad(9010.002, "L'arxiu no existeix.")) ' L'arxiu no existeix
             End If

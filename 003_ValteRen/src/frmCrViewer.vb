@@ -156,7 +156,7 @@ Public Class frmCrViewer
 
             Me.Cursor = Cursors.Default
 
-            Process.Start(xDiskFileDestinationOptions.DiskFileName)
+            ObrirAmbElSistema(xDiskFileDestinationOptions.DiskFileName)
 
         Catch ex As Exception
 

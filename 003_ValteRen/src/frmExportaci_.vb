@@ -1043,7 +1043,7 @@ Public Class frmExportació
             lMissatge = mNouCamí & fCR(2) & Trad(201.001, "Procés finalitzat. Voleu visualitzar el document creat ?")
 
             ' Starting a file path opens it with the program associated with its extension.
-            If MsgBox(lMissatge, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then System.Diagnostics.Process.Start(mNouCamí)
+            If MsgBox(lMissatge, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then ObrirAmbElSistema(mNouCamí)
 
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)

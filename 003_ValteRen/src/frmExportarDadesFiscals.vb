@@ -242,7 +242,7 @@ Public Class frmExportarDadesFiscals
 
             xMissatge = mNouCamí & fCR(2) & Trad(201.001, "Procés finalitzat. Voleu visualitzar el document creat ?", False)
             If MsgBox(xMissatge, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                Process.Start(mNouCamí)
+                ObrirAmbElSistema(mNouCamí)
             End If
 
 

@@ -31,13 +31,13 @@ Public Class frmGWnetUpdComprova
         Select Case mOpcioLink
             Case 0
                 'connector mysql
-                Process.Start("http://www.descarregues.example/downloads/mysql-connector-net-9.0.0.msi")
+                ObrirAmbElSistema("http://www.descarregues.example/downloads/mysql-connector-net-9.0.0.msi")
             Case 1
                 'crystal
-                Process.Start("http://www.descarregues.example/downloads/CRRuntime_32bit_13_0_29.msi")
+                ObrirAmbElSistema("http://www.descarregues.example/downloads/CRRuntime_32bit_13_0_29.msi")
             Case 2
                 'framework
-                Process.Start("http://www.descarregues.example/downloads/Framework.msi")
+                ObrirAmbElSistema("http://www.descarregues.example/downloads/Framework.msi")
         End Select
 
         Me.Close()

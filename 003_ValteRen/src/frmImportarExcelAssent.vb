@@ -541,7 +541,7 @@ Public Class frmImportarExcelAssent
         If txtArxiutxtCamí.Text = "" Then
         Else
             If System.IO.File.Exists(txtArxiutxtCamí.Text) Then
-                System.Diagnostics.Process.Start(txtArxiutxtCamí.Text)
+                ObrirAmbElSistema(txtArxiutxtCamí.Text)
             Else
                 MsgBox(Trad(9010.002, "L'arxiu no existeix.", False))
             End If

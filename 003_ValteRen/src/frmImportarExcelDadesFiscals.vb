@@ -649,7 +649,7 @@ Public Class frmImportarExcelDadesFiscals
             If txtArxiutxtCamí.Text <> "" Then
                 If File.Exists(txtArxiutxtCamí.Text) Then
                     ' Opens the file with the program associated with its extension.
-                    System.Diagnostics.Process.Start(txtArxiutxtCamí.Text)
+                    ObrirAmbElSistema(txtArxiutxtCamí.Text)
                 Else
                     MsgBox(Trad(9010.002, "L'arxiu no existeix.", False))
                 End If

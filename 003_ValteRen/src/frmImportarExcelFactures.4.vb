@@ -11,9 +11,9 @@ Partial Public Class frmImportarExcelFactures
             ' File.Exists also returns False for a path that is badly formed or cannot be read, so
             ' those cases show the missing-file message too.
             If File.Exists(txtArxiuExcelCamí.Text) Then
-                ' Process.Start with a file path opens it in the program associated with its
+                ' ObrirAmbElSistema with a file path opens it in the program associated with its
                 ' extension. The form does not wait for that program or close the file afterwards.
-                Process.Start(txtArxiuExcelCamí.Text)
+                ObrirAmbElSistema(txtArxiuExcelCamí.Text)
             Else
                 MsgBox(Trad(9010.002, "L'arxiu no existeix.", False))
             End If

@@ -877,7 +877,7 @@ Public Class frmImportarExtracteBanc
         If txtArxiutxtCamí.Text <> "" Then
             If System.IO.File.Exists(txtArxiutxtCamí.Text) Then
                 ' Opens the workbook with the application Windows associates with its extension.
-                Process.Start(txtArxiutxtCamí.Text)
+                ObrirAmbElSistema(txtArxiutxtCamí.Text)
             Else
                 MsgBox(Trad(9010.002, "L'arxiu no existeix.", False))
             End If

@@ -113,7 +113,7 @@ Partial Public Class frmImportarTxt
 			If comboArxius.Text = "" Then Return
 			If File.Exists(comboArxius.Text) Then
 				' Opens the file with the program Windows associates with its type.
-				Process.Start(comboArxius.Text)
+				ObrirAmbElSistema(comboArxius.Text)
 			Else
 				MsgBox(Trad(9010.002, "L'arxiu no existeix."))
 			End If

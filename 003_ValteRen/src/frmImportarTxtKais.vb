@@ -102,7 +102,7 @@ Public Class frmImportarTxtKais
         If txtArxiuTxtCamí.Text <> "" Then
             If File.Exists(txtArxiuTxtCamí.Text) Then
                 ' Opens the file with the program Windows associates with it.
-                System.Diagnostics.Process.Start(txtArxiuTxtCamí.Text)
+                ObrirAmbElSistema(txtArxiuTxtCamí.Text)
             Else
                 MsgBox(Trad(9010.002, "L'arxiu no existeix.", False))
             End If

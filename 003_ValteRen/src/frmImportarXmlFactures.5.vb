@@ -206,7 +206,7 @@ Partial Public Class frmImportarXmlFactures
         If txtArxiuXmlCamí.Text <> "" Then
             If System.IO.File.Exists(txtArxiuXmlCamí.Text) Then
                 ' Opens the file with whatever program Windows associates with its extension.
-                Call Process.Start(txtArxiuXmlCamí.Text)
+                Call ObrirAmbElSistema(txtArxiuXmlCamí.Text)
             Else
                 MsgBox(Trad(9010.002, "L'arxiu no existeix.", False))
             End If

@@ -514,7 +514,7 @@ Partial Public Class frmIvaRepSiiExcel
             ' Obrir l'arxiu creat.
             Dim Msg As String = Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?")
             If MsgBox(Msg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                System.Diagnostics.Process.Start(Fitxer)
+                ObrirAmbElSistema(Fitxer)
             End If
             ' Stored only after the file has been written without error.
             mExcelCami = Fitxer

@@ -477,7 +477,7 @@ Partial Public Class frmIvaRepSiiExcel
             If MsgBox(fStmNastyStr, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1) = MsgBoxResult.Yes Then
                 ' Opens the saved file with the program associated with .xls, independently of the
                 ' Excel instance used to build it.
-                Process.Start(fExcelCami)
+                ObrirAmbElSistema(fExcelCami)
             End If
             ' Set only when the save succeeds.
             mExcelCami = fExcelCami

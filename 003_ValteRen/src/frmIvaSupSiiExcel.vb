@@ -1168,7 +1168,7 @@ Public Class frmIvaSupSiiExcel
 
             ' Hacemos visible a Excel y mostramos los datos guardados en el libro
             Dim MsgExcel As String = Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?", "", False)
-            If MsgBox(MsgExcel, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then System.Diagnostics.Process.Start(mFicheroCsv)
+            If MsgBox(MsgExcel, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then ObrirAmbElSistema(mFicheroCsv)
 
             ' Remembered for btnSii_Click only after the file has been closed.
             mExcelCami = mFicheroCsv
@@ -1610,7 +1610,7 @@ Public Class frmIvaSupSiiExcel
 
             ' Hacemos visible a Excel y mostramos los datos guardados en el libro
             Dim MsgExcel As String = Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?", "", False)
-            If MsgBox(MsgExcel, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then System.Diagnostics.Process.Start(mNomFitxer)
+            If MsgBox(MsgExcel, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then ObrirAmbElSistema(mNomFitxer)
 
             ' Remembered for btnSii_Click only after the workbook has been saved and Excel closed.
             mExcelCami = mNomFitxer

@@ -510,9 +510,9 @@ Partial Public Class frmValteRenMenúGeneral
 
         Cursor = Cursors.WaitCursor
         Dim pURLMsi As String = "http://www.software-vendor.example/downloads/CRRuntime_32bit_13_0_29.msi"
-        ' zObrirUrl hands the URL to the default browser, so the download opens there. The
+        ' ObrirAmbElSistema hands the URL to the default browser, so the download opens there. The
         ' wait cursor covers only this call.
-        zObrirUrl(pURLMsi)
+        ObrirAmbElSistema(pURLMsi)
         Cursor = Cursors.Default
 
     End Sub

@@ -138,14 +138,8 @@ Partial Public Class frmValteRenMenúGeneral
         Dim lPDF As String
         lPDF = IIf(pbIdiomaActual = "ES", "NovedadesGW.pdf", "NovetatsGW.pdf")
         Me.Cursor = Cursors.WaitCursor
-        zObrirUrl("http://www.calvanor.example/downloads/" & lPDF)
+        ObrirAmbElSistema("http://www.calvanor.example/downloads/" & lPDF)
         Me.Cursor = Cursors.Default
-    End Sub
-
-    ' Hands a URL to the default browser. Mono's Process.Start of a URL opens none (its shell execute
-    ' never runs the desktop's opener), so there xdg-open gets it.
-    Private Sub zObrirUrl(ByVal xUrl As String)
-        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", xUrl) Else Process.Start(xUrl)
     End Sub
 
     Private Sub mnuVersions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVersions.Click
@@ -250,7 +244,7 @@ Partial Public Class frmValteRenMenúGeneral
     End Sub
 
     Private Sub mnuUtilitatsInstalarmysqlconnectornet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUtilitatsInstalarmysqlconnectornet.Click
-        zObrirUrl("https://www.calvanor.example/downloads/mysql-connector-net.msi")
+        ObrirAmbElSistema("https://www.calvanor.example/downloads/mysql-connector-net.msi")
     End Sub
 
 #Region "Estàndards"

@@ -1642,4 +1642,11 @@ fiPuntToComa:
         White = 2
         Yellow = 6
     End Enum
+    ' Opens a document or a URL with the program the system has for it. Mono's Process.Start of a
+    ' document or URL starts none (its shell execute never runs the desktop's opener), so there
+    ' xdg-open gets it.
+    Public Sub ObrirAmbElSistema(ByVal xCamí As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & xCamí & """") Else Process.Start(xCamí)
+    End Sub
+
 End Module
