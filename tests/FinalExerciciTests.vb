@@ -142,13 +142,15 @@ Public Class FinalExerciciTests
 
     ' Obertura with the cost option: the centres and the budgets chosen in the two windows that follow
     ' go to next year's accounting, each budget's item linked to the item of the same code there.
+    ' Centre A1, given transfer type 3, carries its expense on the budget into an entry "Obertura
+    ' Cent.Cost." against the centre chosen as counterpart, on the item of the same code.
     <Fact>
     Public Sub OberturaAmbCentresIPressupostos()
         NovaComptabilitat(xOpcions:=AddressOf AmbCostos)
         mMenú.zActivarMenú(True)
         CrearAssentament(LaActual.DataInici, "Capital", {"572000001", "D", 1000}, {"100000001", "H", 1000})
-        Dim xCentre As New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "A1", .CenDescripció = "Taller"}
-        Assert.True(xCentre.Crear())
+        CostosTests.zDespesaAlCentre()
+        Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "B2", .CenDescripció = "Oficina"}.Crear())
         Assert.True(New clsGwPartides().Crear(LaActual, "P0") > 0)
         Dim xPre As New clsGwPressupost
         xPre.PreId = xPre.CrearNouRegistre(LaActual)
@@ -161,19 +163,41 @@ Public Class FinalExerciciTests
         xPP.PrePParId = New clsGwPartides().Crear(LaActual, "P1")
         xPP.PrePImport = 1000
         Assert.True(xPP.Desar1(LaActual))
+        Dim xDet As New clsGwAssentDet With {.clsAssentCap = New clsGwAssentCap With {.ClsComptabilitat = LaActual}}
+        xDet.Carregar(CLng(ConsultaActual("Select AsdIdDet From AssentDet Where AsdCompte = ?", "629000001")))
+        xDet.PreId = xPre.PreId
+        xDet.PrePParId = xPP.PrePParId
+        xDet.Desar()
+        CrearCompte("129000001")
+        QuanSObri(Of frmFinalExerciciRegularitzar6i7)(Sub(f)
+                                                          f.txtCompte.Text = "129000001"
+                                                          f.txtCentre.Text = "A1"
+                                                          f.btnAcceptar.PerformClick()
+                                                      End Sub)
+        Clicar(mMenú.mnuFinalRegularització)
+        QuanSObri(Of frmCentresTria)(Sub(t)
+                                         t.TreeView1.SelectedNode = t.TreeView1.Nodes.Find("B2", True).Single()
+                                         t.btnAcceptar.PerformClick()
+                                     End Sub)
         QuanSObri(Of frmFinalExerciciOberturaCentresdeCost)(Sub(c)
                                                                QuanSObri(Of frmFinalExerciciOberturaPressuposts)(Sub(p)
                                                                                                                     p.dgv1.Rows(0).Selected = True
                                                                                                                     p.btnAcceptar.PerformClick()
                                                                                                                 End Sub)
+                                                               c.dgv1.Rows(0).Cells("Tipus").Value = c.comboTots.Items(2)
+                                                               MsgBoxes.Respostes.Enqueue(DialogResult.OK)
                                                                c.btnAcceptar.PerformClick()
                                                            End Sub)
         zObertura("A1")
 
-        Assert.Equal({"Procés d'Obertura Finalitzat.", "Esteu sobre la Comptabilitat: Fusteria Prova SL", "Procés acabat"}, MsgBoxes.Vistos)
+        Assert.Equal({"Ara, escolliu el Centre de Cost que actuarà de contrapartida a l'Obertura.", "Procés d'Obertura Finalitzat.", "Esteu sobre la Comptabilitat: Fusteria Prova SL", "Procés acabat"}, MsgBoxes.Vistos)
         Assert.Equal(2025, LaActual.AnyInici)
-        Assert.Equal("A1", ConsultaActual("Select CenCodi From Centres"))
+        Assert.Equal("A1 B2", ConsultaActual("Select Min(CenCodi) & ' ' & Max(CenCodi) From Centres Where Len(CenCodi) = 2"))
         Assert.Equal("OBRA1 P1 1000", ConsultaActual("Select PreCodi & ' ' & ParCodi & ' ' & PrePImport From (Pressupost Inner Join PressupostPartides On PrePPreId = PreId) Inner Join Partides On ParId = PrePParId"))
+        Assert.Equal(2L, CLng(ConsultaActual("Select Count(*) From AssentDet Inner Join AssentCap On AsdIdCap = AscIdCap Where AscDescripció = ? And AscTipus = ?", "Obertura Cent.Cost.", "O")))
+        For Each xL In {({"A1", "250"}), ({"B2", "-250"})}
+            Assert.Equal("629000001 D " & xL(1) & " OBRA1 P1", ConsultaActual("Select AsdCompte & ' ' & AsdDH & ' ' & AsdImport & ' ' & PreCodi & ' ' & ParCodi From (AssentDet Inner Join Pressupost On Pressupost.PreId = AssentDet.PreId) Inner Join Partides On ParId = PrePParId Where AsdCentreCost = ? And AsdDescripció = ?", xL(0), "Obertura Cent.Cost."))
+        Next
     End Sub
 
 End Class

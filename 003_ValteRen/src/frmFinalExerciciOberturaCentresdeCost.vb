@@ -209,6 +209,7 @@ Public Class frmFinalExerciciOberturaCentresdeCost
             Dim wFrm As frmFinalExerciciOberturaPressuposts
             Dim wllistaPreId As List(Of Int32)
             Dim wllistaParId As List(Of Int32)
+            Dim wllistaParIdVell As List(Of Int32)
             Dim adapter As System.Data.OleDb.OleDbDataAdapter
             Dim xDt As DataTable
             Dim wSql As String
@@ -261,6 +262,7 @@ Public Class frmFinalExerciciOberturaCentresdeCost
             wllistaParId = New List(Of Int32)
             wllistaPreId = wFrm.mllistaPreId
             wllistaParId = wFrm.mLlistaParId
+            wllistaParIdVell = wFrm.mLlistaParIdVell
             wFrm.Close()
             wFrm.Dispose()
 
@@ -415,6 +417,7 @@ Public Class frmFinalExerciciOberturaCentresdeCost
 
                             xPreId = NullToZero(wr("PreId"))
                             xParId = NullToZero(wr("PrePParId"))
+                            xParId = If(wllistaParIdVell.Contains(xParId), wllistaParId(wllistaParIdVell.IndexOf(xParId)), 0)
 
                             wCompte = Mid(wcc, LaActual.LongitudCentreCostOperatiu + 1, 9)
                             wCentre = Mid(wcc, LaActual.LongitudCentreCostOperatiu + 1, 1)

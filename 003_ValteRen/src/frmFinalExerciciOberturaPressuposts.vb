@@ -27,6 +27,10 @@ Public Class frmFinalExerciciOberturaPressuposts
     ''' new database.
     ''' </summary>
     Public mLlistaParId As New List(Of Integer)
+    ''' <summary>
+    ''' The current year's ParId of each of those codes, at the same index as in mLlistaParId.
+    ''' </summary>
+    Public mLlistaParIdVell As New List(Of Integer)
     Private Sub Me_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'https://learn.microsoft.com/en-us/dotnet/visual-basic/developing-apps/programming/computer-resources/how-to-determine-when-a-form-is-closing
 
@@ -280,6 +284,7 @@ Public Class frmFinalExerciciOberturaPressuposts
                 End If
                 Dim mparId1 As Long = clsCP.Crear(Nothing, mpartida, mConnNova, True, mConnVella)
                 mLlistaParId.Add(mparId1)
+                mLlistaParIdVell.Add(parsolestaId)
             Next
             For Each row As DataGridViewRow In dgv1.SelectedRows
                 dgv1.CurrentCell = row.Cells("PreCodi")
