@@ -194,6 +194,7 @@ Public Class FinalExerciciTests
         Assert.Equal(2025, LaActual.AnyInici)
         Assert.Equal("A1 B2", ConsultaActual("Select Min(CenCodi) & ' ' & Max(CenCodi) From Centres Where Len(CenCodi) = 2"))
         Assert.Equal("OBRA1 P1 1000", ConsultaActual("Select PreCodi & ' ' & ParCodi & ' ' & PrePImport From (Pressupost Inner Join PressupostPartides On PrePPreId = PreId) Inner Join Partides On ParId = PrePParId"))
+        Assert.Equal("OBRA1", ConsultaActual("Select PreCodi From Pressupost Where PreDataFi = ?", xPre.PreDataFi))
         Assert.Equal(2L, CLng(ConsultaActual("Select Count(*) From AssentDet Inner Join AssentCap On AsdIdCap = AscIdCap Where AscDescripció = ? And AscTipus = ?", "Obertura Cent.Cost.", "O")))
         For Each xL In {({"A1", "250"}), ({"B2", "-250"})}
             Assert.Equal("629000001 D " & xL(1) & " OBRA1 P1", ConsultaActual("Select AsdCompte & ' ' & AsdDH & ' ' & AsdImport & ' ' & PreCodi & ' ' & ParCodi From (AssentDet Inner Join Pressupost On Pressupost.PreId = AssentDet.PreId) Inner Join Partides On ParId = PrePParId Where AsdCentreCost = ? And AsdDescripció = ?", xL(0), "Obertura Cent.Cost."))

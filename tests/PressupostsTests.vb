@@ -93,6 +93,32 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Pressupostos > Nou twice, each budget dated in its card: the one that ended a year ago is listed
+    ' among the inactive budgets, the one that ends in a year among the active ones.
+    <Fact>
+    Public Sub PressupostsActiusIInactius()
+        Dim xLlistes As New List(Of String)
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        For Each xNou In {({"VELL", Today.AddYears(-2), Today.AddYears(-1)}), ({"NOU", Today, Today.AddYears(1)})}
+                                            QuanSObri(Of frmPressupostFitxa)(Sub(x)
+                                                                                 x.txtPreCodi.Text = CStr(xNou(0))
+                                                                                 x.txtPreDataInici.Text = CStr(xNou(1))
+                                                                                 x.txtPreDataFi.Text = CStr(xNou(2))
+                                                                                 x.btnSortir.PerformClick()
+                                                                             End Sub)
+                                            f.tsbtnNou.PerformClick()
+                                        Next
+                                        For Each xVigència In {1, 2}
+                                            f.ComboBox1.SelectedIndex = xVigència
+                                            xLlistes.Add(String.Join(" ", f.dgv1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("PreCodi").Value))))
+                                        Next
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal({"NOU", "VELL"}, xLlistes)
+    End Sub
+
     ' Budget OBRA1 with P1 (1000) and A1 among its items and centres, as the budget windows leave it,
     ' and an expense of 250 for centre A1 posted on account 629000001.
     Private Shared Function zPressupostAmbDespesa() As Long

@@ -3,6 +3,8 @@
 ' (cached by its text): #date# literals, & concatenation, True/False as -1/0, Left/Right/IsNull/
 ' Mid/Len, TOP n, / as real division, @@IDENTITY, DELETE [t.]* FROM, UPDATE ... JOIN ... SET and
 ' tables of another file (IN '<file>', [;DATABASE=...].T), which the command attaches.
+' The plan notes the column each value of INSERT ... VALUES and UPDATE ... SET is written to, so
+' that the command stores a text written to a Date/Time column as the date Jet reads in it.
 ' The Jet functions SQLite lacks are bound below as SQLite functions, with NOCASE redefined
 ' as Jet's case- and accent-insensitive text compare.
 Imports System.Collections.Generic
@@ -48,6 +50,10 @@ Namespace Global.System.Data.OleDb
         Public Tokens As List(Of JetTok)
         ' The table whose row key the text names jet_rowid (UPDATE/DELETE over joins).
         Public KeyTable As String
+        ' The {table, column} each ? writes, by its index (a text literal written there is bound as
+        ' the ? of index -n, Literals(n - 1)).
+        Public Targets As New Dictionary(Of Integer, String())
+        Public Literals As New List(Of String)
     End Class
 
     Friend Module JetSql
@@ -66,6 +72,7 @@ Namespace Global.System.Data.OleDb
             End SyncLock
             p = New JetPlan
             Dim toks = Rewrite(Tree(Tokenize(sql)), True, p)
+            Written(toks, p)
             toks = Statement(toks, p)
             p.Tokens = toks
             Dim sb As New StringBuilder
@@ -475,6 +482,37 @@ Namespace Global.System.Data.OleDb
             End If
             Return t
         End Function
+
+        ' INSERT INTO T (c, ...) VALUES (v, ...) and UPDATE <from> SET [a.]c = v, ...: the column each
+        ' ? or text that could be a date is written to.
+        Private Sub Written(t As List(Of JetTok), p As JetPlan)
+            If t.Count = 6 AndAlso t(0).IsW("INSERT") AndAlso t(3).Kind = "G"c AndAlso t(4).IsW("VALUES") AndAlso t(5).Kind = "G"c Then
+                Dim cols = SplitAt(t(3).Items, ","), vals = SplitAt(t(5).Items, ",")
+                For k = 0 To Math.Min(cols.Count, vals.Count) - 1
+                    If cols(k).Count = 1 Then WrittenTo(p, t(2).Text, cols(k)(0).Text, vals(k))
+                Next
+            ElseIf t.Count > 3 AndAlso t(0).IsW("UPDATE") Then
+                Dim iset = IndexOfW(t, "SET")
+                If iset < 2 Then Return
+                Dim iwh = IndexOfW(t, "WHERE", iset)
+                Dim src = Sources(t.GetRange(1, iset - 1))
+                For Each a In SplitAt(t.GetRange(iset + 1, If(iwh < 0, t.Count, iwh) - iset - 1), ",")
+                    Dim eq = a.FindIndex(Function(x) x.IsO("="))
+                    If eq < 1 OrElse src.Count = 0 Then Continue For
+                    WrittenTo(p, If(eq >= 3 AndAlso a(eq - 2).IsO("."), TableOf(src, a(eq - 3).Text), src(0)(1)), a(eq - 1).Text, a.GetRange(eq + 1, a.Count - eq - 1))
+                Next
+            End If
+        End Sub
+
+        Private Sub WrittenTo(p As JetPlan, table As String, column As String, value As List(Of JetTok))
+            If table Is Nothing OrElse value.Count <> 1 Then Return
+            Dim v = value(0)
+            If v.Kind = "S"c AndAlso ToDate(Unquote(v)) IsNot Nothing Then
+                p.Literals.Add(Unquote(v))
+                v.Kind = "P"c : v.Text = "?" : v.Ord = -p.Literals.Count
+            End If
+            If v.Kind = "P"c Then p.Targets(v.Ord) = {table, column.Trim("["c, "]"c)}
+        End Sub
 
         Private Function SplitWhere(t As List(Of JetTok)) As List(Of JetTok)()
             Dim k = IndexOfW(t, "WHERE")

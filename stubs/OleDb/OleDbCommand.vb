@@ -1,6 +1,7 @@
 ' Stand-in for System.Data.OleDb over SQLite (Mono.Data.Sqlite): command, parameters and reader.
 ' The command translates its Jet SQL (JetSql.vb) and binds its parameters by position, whatever
-' their names, as Jet does.
+' their names, as Jet does. A text written to a column declared DATETIME is stored as the date it
+' reads as (JetSql.DateFormat), as Jet converts it; text that is no date stays as it came.
 Imports System.Collections
 Imports System.Collections.Generic
 Imports System.Data.Common
@@ -101,9 +102,6 @@ Namespace Global.System.Data.OleDb
             Dim c = mConn.Inner.CreateCommand()
             c.CommandText = plan.Sql
             If plan.KeyTable IsNot Nothing Then c.CommandText = plan.Sql.Replace("jet_rowid", JetSql.RowKey(mConn.Inner, plan.KeyTable))
-            For Each k In plan.ParamMap
-                c.Parameters.Add(New SqliteParameter() With {.Value = JetSql.ToDb(If(k < mParams.Count, mParams(k).Value, Nothing))})
-            Next
             For Each a In plan.Attach
                 Dim keys As New Dictionary(Of String, String) From {{"data source", a(1)}}
                 Dim file = OleDbConnection.FilePath(keys)
@@ -115,8 +113,33 @@ Namespace Global.System.Data.OleDb
                     Throw New Exception("Not a valid password.")
                 End If
             Next
+            For Each k In plan.ParamMap
+                Dim v = JetSql.ToDb(If(k < 0, plan.Literals(-k - 1), If(k < mParams.Count, mParams(k).Value, Nothing)))
+                Dim col As String() = Nothing
+                If TypeOf v Is String AndAlso plan.Targets.TryGetValue(k, col) AndAlso DateColumn(col) Then v = JetSql.ToDb(If(JetSql.ToDate(v), v))
+                c.Parameters.Add(New SqliteParameter() With {.Value = v})
+            Next
             If Not plan.Sql.StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then mConn.Wrote = True
             Return c
+        End Function
+
+        ' Whether the column {table, column} is declared DATETIME; the connection keeps what it read
+        ' for its own tables (those of an attached file are named jetdbN.T).
+        Private Function DateColumn(col As String()) As Boolean
+            Dim type As String = Nothing
+            If Not mConn.ColumnTypes.TryGetValue(col(0) & "." & col(1), type) Then
+                Dim dot = col(0).LastIndexOf("."c)
+                Using c = mConn.Inner.CreateCommand()
+                    c.CommandText = "PRAGMA " & col(0).Substring(0, dot + 1) & "table_info([" & col(0).Substring(dot + 1).Trim("["c, "]"c) & "])"
+                    Using r = c.ExecuteReader()
+                        While r.Read()
+                            If String.Equals(CStr(r("name")), col(1), StringComparison.OrdinalIgnoreCase) Then type = CStr(r("type"))
+                        End While
+                    End Using
+                End Using
+                If dot < 0 AndAlso type IsNot Nothing Then mConn.ColumnTypes(col(0) & "." & col(1)) = type
+            End If
+            Return String.Equals(type, "DATETIME", StringComparison.OrdinalIgnoreCase)
         End Function
 
         Friend Sub Detach(plan As JetPlan)

@@ -30,6 +30,8 @@ Namespace Global.System.Data.OleDb
         Private mInner As SqliteConnection
         Private mPath As String = ""
         Friend Wrote As Boolean
+        ' The declared type of each column a command has written text to ("T.c").
+        Friend ReadOnly ColumnTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
         Public Sub New()
         End Sub
@@ -88,6 +90,7 @@ Namespace Global.System.Data.OleDb
             mInner = OpenFile(keys, pwd, Not ro, mPath)
             If ro Then Exec(mInner, "PRAGMA query_only=1")
             Wrote = False
+            ColumnTypes.Clear()
         End Sub
 
         Public Overrides Sub Close()
