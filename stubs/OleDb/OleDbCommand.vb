@@ -183,8 +183,9 @@ Namespace Global.System.Data.OleDb
             Dim plan As JetPlan = Nothing
             Dim c = Make(plan)
             Try
-                Return New OleDbDataReader(c.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), plan, Me, behavior)
+                Return New OleDbDataReader(c.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), c, plan, Me, behavior)
             Catch
+                c.Dispose()
                 Detach(plan)
                 Throw
             End Try
@@ -362,14 +363,17 @@ Namespace Global.System.Data.OleDb
         Inherits DbDataReader
 
         Private ReadOnly mR As SqliteDataReader
+        Private ReadOnly mSql As SqliteCommand
         Private ReadOnly mPlan As JetPlan
         Private ReadOnly mCmd As OleDbCommand
+        Private ReadOnly mConn As OleDbConnection
         Private ReadOnly mBehavior As CommandBehavior
         Private mNames As String()
         Private mTypes As Type()
 
-        Friend Sub New(r As SqliteDataReader, plan As JetPlan, cmd As OleDbCommand, behavior As CommandBehavior)
-            mR = r : mPlan = plan : mCmd = cmd : mBehavior = behavior
+        Friend Sub New(r As SqliteDataReader, sql As SqliteCommand, plan As JetPlan, cmd As OleDbCommand, behavior As CommandBehavior)
+            mR = r : mSql = sql : mPlan = plan : mCmd = cmd : mConn = cmd.Connection : mBehavior = behavior
+            mConn.Readers.Add(Me)
         End Sub
 
         ' Column names, with Jet's "<alias>.<column>" for a name the result holds twice.
@@ -392,9 +396,18 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Sub Close()
             If mR.IsClosed Then Return
+            Release()
+            If (mBehavior And CommandBehavior.CloseConnection) <> 0 Then mConn.Close()
+        End Sub
+
+        ' Frees the SQLite statement here, at the latest when the connection closes: one left to the
+        ' finalizer thread, while its connection works on, now and then corrupted the heap.
+        Friend Sub Release()
+            If mR.IsClosed Then Return
             mR.Close()
+            mSql.Dispose()
             mCmd.Detach(mPlan)
-            If (mBehavior And CommandBehavior.CloseConnection) <> 0 Then mCmd.Connection.Close()
+            mConn.Readers.Remove(Me)
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)

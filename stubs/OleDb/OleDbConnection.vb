@@ -30,6 +30,8 @@ Namespace Global.System.Data.OleDb
         Private mInner As SqliteConnection
         Private mPath As String = ""
         Friend Wrote As Boolean
+        ' The readers still open on the connection, closed with it.
+        Friend ReadOnly Readers As New List(Of OleDbDataReader)
         ' The declared type of each column a command has written text to ("T.c").
         Friend ReadOnly ColumnTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
@@ -95,6 +97,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Sub Close()
             If mInner Is Nothing Then Return
+            For Each r In Readers.ToArray() : r.Release() : Next
             Try
                 ' Keep the main file up to date, so that copying it (File.Copy) copies the data, and
                 ' empty the WAL: a file put in its place (File.Move, Rename) must not read it back.
