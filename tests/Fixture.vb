@@ -163,12 +163,10 @@ Public Module Fixture
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ca-ES")
         Try
             Dim xForm As New frmComptabilitatCrearBuida
-            AddHandler xForm.Shown, Sub() xForm.BeginInvoke(New MethodInvoker(
-                Sub()
-                    xOmplir(xForm)
-                    xForm.btnAcceptar.PerformClick()
-                    If Not xForm.IsDisposed AndAlso xForm.Visible Then xForm.Close()
-                End Sub))
+            QuanSObri(Of frmComptabilitatCrearBuida)(Sub(f)
+                                                         xOmplir(f)
+                                                         f.btnAcceptar.PerformClick()
+                                                     End Sub)
             xForm.ShowDialog()
             xForm.Dispose()
         Finally
