@@ -16,25 +16,13 @@ Public Class AmortitzacionsTests
         Assert.True(LaActual.Carregar(LaActual.Camí))
         mMenú.zActivarMenú(True)
         For Each xCodi In {"213000001", "281300001", "681000001"}
-            zCompte(xCodi)
+            CrearCompte(xCodi)
         Next
         MsgBoxes.Vigilar()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mDialegs.Dispose()
-    End Sub
-
-    Private Shared Sub zCompte(xCodi As String)
-        Dim xC As New clsGwCompte
-        For n As Integer = 0 To LaActual.NivellsQuants - 1
-            xC.Carregar(LaActual, Left(xCodi, LaActual.Nivells(n)))
-            If xC.ComCodi = "" Then
-                xC.ComCodi = Left(xCodi, LaActual.Nivells(n))
-                xC.ComDescripció = "Compte " & xC.ComCodi
-                Assert.True(xC.Crear())
-            End If
-        Next
     End Sub
 
     ' Amortitzacions > Nou: an installation of 12,000 at 10% a year, depreciated from 1 January; the

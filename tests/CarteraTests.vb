@@ -15,8 +15,8 @@ Public Class CarteraTests
         LaActual.DesarClau("DadOpCarCli", "True")
         Assert.True(LaActual.Carregar(LaActual.Camí))
         mMenú.zActivarMenú(True)
-        zCompte("430000001")
-        zCompte("572000001")
+        CrearCompte("430000001")
+        CrearCompte("572000001")
         MsgBoxes.Vigilar()
     End Sub
 
@@ -24,18 +24,6 @@ Public Class CarteraTests
         mDialegs.Dispose()
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.MdiParent Is mMenú).ToArray()
             f.Close()
-        Next
-    End Sub
-
-    Private Shared Sub zCompte(xCodi As String)
-        Dim xC As New clsGwCompte
-        For n As Integer = 0 To LaActual.NivellsQuants - 1
-            xC.Carregar(LaActual, Left(xCodi, LaActual.Nivells(n)))
-            If xC.ComCodi = "" Then
-                xC.ComCodi = Left(xCodi, LaActual.Nivells(n))
-                xC.ComDescripció = "Compte " & xC.ComCodi
-                Assert.True(xC.Crear())
-            End If
         Next
     End Sub
 
@@ -109,7 +97,7 @@ Public Class CarteraTests
     End Sub
 
     Private Shared Sub zBanc()
-        zCompte("572000001")
+        CrearCompte("572000001")
         Dim xB As New clsGwBanc With {.BanCodi = "B1", .BanNom = "Banc Prova", .BanCompte = "572000001", .BanCCEntitat = "2100",
             .BanCCOficina = "0418", .BanCCControl = "45", .BanCCCompte = "0200051332", .BanIbanPrefix = "ES91", .BanBIC = "CAIXESBBXXX",
             .BanSufix = "000", .BanIdentificadorSEPA = "ES12000B12345678", .BanDescompte = "520800001", .BanDiposit = "", .BanRiscMaxim = 10000}
@@ -122,7 +110,7 @@ Public Class CarteraTests
     <Fact>
     Public Sub XecIngressatAlBanc()
         zBanc()
-        zCompte("570000001")
+        CrearCompte("570000001")
         Dim xData = LaActual.DataInici.AddDays(40)
         mDialegs.EnObrir(Of frmCCXec)(
             Sub(f)
@@ -320,8 +308,8 @@ Public Class CarteraTests
     ' the remittance's discount account and marked collected.
     <Fact>
     Public Sub EfecteDescomptatDonatDeBaixa()
-        zCompte("431100001")
-        zCompte("520800001")
+        CrearCompte("431100001")
+        CrearCompte("520800001")
         Dim xBo = zEfecte(7, 300, "D", "431100001")
         Dim xSense = zEfecte(8, 50, "D")
         Dim xRem As New clsGwCCDescompte

@@ -31,36 +31,6 @@ Public Class FormsTests
         xForm.GetType().GetMethod(xNom, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, xArgs)
     End Sub
 
-    Private Shared Sub zCompte(xCodi As String)
-        Dim xC As New clsGwCompte
-        For n As Integer = 0 To LaActual.NivellsQuants - 1
-            xC.Carregar(LaActual, Left(xCodi, LaActual.Nivells(n)))
-            If xC.ComCodi = "" Then
-                xC.ComCodi = Left(xCodi, LaActual.Nivells(n))
-                xC.ComDescripció = "Compte " & xC.ComCodi
-                Assert.True(xC.Crear())
-            End If
-        Next
-    End Sub
-
-    ' A new entry with one line per {account, "D"/"H", amount, invoice}.
-    Private Shared Function zAssentament(ParamArray xLínies()() As Object) As List(Of clsGwAssentDet)
-        Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
-        xCap.BuscarNouAscNúmero("")
-        xCap.AscData = LaActual.DataInici.AddDays(9)
-        xCap.AscDescripció = "Prova"
-        Assert.True(xCap.CrearNouAssentCap())
-        Dim xDets As New List(Of clsGwAssentDet)
-        For Each xL In xLínies
-            zCompte(xL(0))
-            Dim xDet As New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = xDets.Count + 1,
-                .AsdCompte = xL(0), .AsdDH = xL(1), .AsdImport = xL(2), .AsdControl = xL(3), .AsdDescripció = "Prova"}
-            Assert.True(xDet.CrearNouAssentDet())
-            xDets.Add(xDet)
-        Next
-        Return xDets
-    End Function
-
     Private Shared Function zLínia(xAsdIdDet As Long) As clsGwAssentDet
         Dim xDet As New clsGwAssentDet
         xDet.clsAssentCap.ClsComptabilitat = LaActual
@@ -87,7 +57,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub SaldosReacumulatsDesprésDeCanviarUnAssentament()
-        Dim xDet = zAssentament({"629000001", "D", 100.0, ""})(0)
+        Dim xDet = Assentament(LaActual.DataInici.AddDays(9), {"629000001", "D", 100.0, ""})(0)
         Assert.True(xDet.AcumularAssentament(1))
         xDet.AsdImport = 250
         xDet.Desar()
@@ -169,7 +139,7 @@ Public Class FormsTests
         xFac.FacDescompte = "431100001"
         Assert.True(xFac.CrearNovaFactura(LaActual))
         For Each xCodi In {"430000001", "431100001", "572000001", "520800001"}
-            zCompte(xCodi)
+            CrearCompte(xCodi)
         Next
         Dim xEfectes As New List(Of Long)
         For Each xImport In {300.0, 200.5}
@@ -270,7 +240,7 @@ Public Class FormsTests
     Public Sub VencimentCobratDesDUnAssentament()
         Dim xCobrat = zCobrament("430000001", 100, "F-7")
         Dim xAltre = zCobrament("430000001", 40, "F-8")
-        Dim xDet = zAssentament({"572000001", "D", 100.0, "F-7"}, {"430000001", "H", 100.0, "F-7"})(1)
+        Dim xDet = Assentament(LaActual.DataInici.AddDays(9), {"572000001", "D", 100.0, "F-7"}, {"430000001", "H", 100.0, "F-7"})(1)
         Dim xF As New frmVencimCobrCobr
         With xF
             .mClsAssentCap = xDet.clsAssentCap
@@ -294,7 +264,7 @@ Public Class FormsTests
 
     ' frmAssentamentEdit opens frmVencimPagaPaga for a debit on a payables account; xTriar picks rows.
     Private Shared Function zPagar(xImport As Double, xFactura As String, Optional xTriar As Integer = -1) As clsGwAssentDet
-        Dim xDet = zAssentament({"400000001", "D", xImport, xFactura}, {"572000001", "H", xImport, xFactura})(0)
+        Dim xDet = Assentament(LaActual.DataInici.AddDays(9), {"400000001", "D", xImport, xFactura}, {"572000001", "H", xImport, xFactura})(0)
         Dim xF As New frmVencimPagaPaga
         With xF
             .mClsAssentCap = xDet.clsAssentCap
@@ -409,7 +379,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub DetallDeLAssentamentDesDUnaLíniaDAdjudicacions()
-        Dim xDets = zAssentament({"629000001", "D", 60.0, ""}, {"629000001", "D", 40.0, ""}, {"572000001", "H", 100.0, ""})
+        Dim xDets = Assentament(LaActual.DataInici.AddDays(9), {"629000001", "D", 60.0, ""}, {"629000001", "D", 40.0, ""}, {"572000001", "H", 100.0, ""})
         Dim xP As New clsGwPressupost
         xP.PreId = xP.CrearNouRegistre(LaActual)
         xP.PreCodi = "OBRA"
@@ -429,7 +399,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub PartidaSensePressupostNoEsDesa()
-        Dim xDets = zAssentament({"629000001", "D", 100.0, ""}, {"572000001", "H", 100.0, ""})
+        Dim xDets = Assentament(LaActual.DataInici.AddDays(9), {"629000001", "D", 100.0, ""}, {"572000001", "H", 100.0, ""})
         Dim xF = zDetall(xDets, "629000001", Sub(f)
                                                   f.dgv1.Rows(0).Cells("ParCodi").Value = "MAT"
                                                   f.btnAcceptar.PerformClick()

@@ -14,19 +14,6 @@ Public Class OleDbTests
         MsgBoxes.Vigilar()
     End Sub
 
-    ' The account and each missing account above it.
-    Private Shared Sub zCompte(xCodi As String)
-        Dim xC As New clsGwCompte
-        For n As Integer = 0 To LaActual.NivellsQuants - 1
-            xC.Carregar(LaActual, Left(xCodi, LaActual.Nivells(n)))
-            If xC.ComCodi = "" Then
-                xC.ComCodi = Left(xCodi, LaActual.Nivells(n))
-                xC.ComDescripció = "Compte " & xC.ComCodi
-                Assert.True(xC.Crear())
-            End If
-        Next
-    End Sub
-
     ' An entry dated xData with a debit and a credit line of xImport, posted to the chart.
     Private Shared Function zAssentament(xData As Date, xDeure As String, xHaver As String, xImport As Double, Optional xControl As String = "") As List(Of clsGwAssentDet)
         Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
@@ -36,7 +23,7 @@ Public Class OleDbTests
         Assert.True(xCap.CrearNouAssentCap())
         Dim xDets As New List(Of clsGwAssentDet)
         For Each xL In {({xDeure, "D"}), ({xHaver, "H"})}
-            zCompte(xL(0))
+            CrearCompte(xL(0))
             Dim xDet As New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = xDets.Count + 1,
                 .AsdCompte = xL(0), .AsdDH = xL(1), .AsdImport = xImport, .AsdDescripció = "Cobrament", .AsdTipus = "", .AsdControl = xControl}
             Assert.True(xDet.CrearNouAssentDet())
