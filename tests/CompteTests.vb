@@ -11,16 +11,8 @@ Public Class CompteTests
 
     ' The account and each missing account above it, as the chart's "new account" job leaves them.
     Private Shared Function zCrear(xCodi As String) As clsGwCompte
+        CrearCompte(xCodi)
         Dim xC As New clsGwCompte
-        For n As Integer = 0 To LaActual.NivellsQuants - 1
-            If LaActual.Nivells(n) > Len(xCodi) Then Exit For
-            xC.Carregar(LaActual, Left(xCodi, LaActual.Nivells(n)))
-            If xC.ComCodi = "" Then
-                xC.ComCodi = Left(xCodi, LaActual.Nivells(n))
-                xC.ComDescripció = "Compte " & xC.ComCodi
-                Assert.True(xC.Crear())
-            End If
-        Next
         xC.Carregar(LaActual, xCodi)
         Return xC
     End Function
