@@ -689,6 +689,10 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly FinalCb As New SqlFinal(AddressOf zFinal), CompareCb As New SqlCompare(AddressOf zCompare)
         Private ReadOnly Aggregates As New Dictionary(Of IntPtr, Object())
         Private ReadOnly HandleField As Reflection.FieldInfo = GetType(CriticalHandle).GetField("handle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Private ReadOnly ConnectionField As Reflection.FieldInfo = GetType(SqliteConnection).GetField("_sql", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Private ReadOnly Attributes As SqliteFunctionAttribute() =
+            Functions.Select(Function(f) CType(Attribute.GetCustomAttribute(f.GetType(), GetType(SqliteFunctionAttribute)), SqliteFunctionAttribute)).ToArray()
+        Private ReadOnly FunctionNames As Byte()() = Attributes.Select(Function(a) Encoding.UTF8.GetBytes(a.Name & ChrW(0))).ToArray()
 
         Private Declare Function sqlite3_create_function Lib "sqlite3" (db As IntPtr, name As Byte(), nArg As Integer, eTextRep As Integer, pApp As IntPtr, xFunc As SqlFunc, xStep As SqlFunc, xFinal As SqlFinal) As Integer
         Private Declare Function sqlite3_create_collation Lib "sqlite3" (db As IntPtr, name As Byte(), eTextRep As Integer, pArg As IntPtr, xCompare As SqlCompare) As Integer
@@ -707,11 +711,10 @@ Namespace Global.System.Data.OleDb
         Private Declare Sub sqlite3_result_error Lib "sqlite3" (ctx As IntPtr, v As Byte(), n As Integer)
 
         Public Sub BindFunctions(c As SqliteConnection)
-            Dim base = c.GetType().GetField("_sql", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c)
+            Dim base = ConnectionField.GetValue(c)
             Dim db = CType(HandleField.GetValue(base.GetType().GetField("_sql", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(base)), IntPtr)
             For i = 0 To Functions.Length - 1
-                Dim a = CType(Attribute.GetCustomAttribute(Functions(i).GetType(), GetType(SqliteFunctionAttribute)), SqliteFunctionAttribute)
-                Dim name = Encoding.UTF8.GetBytes(a.Name & ChrW(0))
+                Dim a = Attributes(i), name = FunctionNames(i)
                 Select Case a.FuncType
                     Case FunctionType.Collation : sqlite3_create_collation(db, name, 1, New IntPtr(i), CompareCb)
                     Case FunctionType.Aggregate : sqlite3_create_function(db, name, a.Arguments, 1, New IntPtr(i), Nothing, StepCb, FinalCb)
