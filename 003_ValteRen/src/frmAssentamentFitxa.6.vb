@@ -510,7 +510,7 @@ Partial Public Class frmAssentamentFitxa
     End Sub
 
     Private Sub frmAssentamentFitxa_Closed(sender As Object, e As EventArgs) Handles Me.Closed
-        dgv1.DataSource = ""
+        dgv1.DataSource = Nothing
     End Sub
 
 #End Region

@@ -895,7 +895,7 @@ Public Class frmAssentaments
     End Sub
 
     Private Sub frmAssentaments_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
-        dgvAssentaments.DataSource = ""
+        dgvAssentaments.DataSource = Nothing
     End Sub
 
     Private Sub frmAssentaments_MdiChildActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
