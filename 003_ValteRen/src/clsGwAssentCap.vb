@@ -61,10 +61,9 @@ Public Class clsGwAssentCap
             ' proposal is 58; an empty journal gives 1.
             AscNúmero = IIf(rNúm = 0, 1, rNúm + 1)
             AscData = Today()
-            If xOmplirData Then
-                ' This reuses the date of the journal's last entry. When the journal is empty rNúm
-                ' is 0, no row matches, and AscData takes what NullToDataBuida returns for an
-                ' empty result instead of today.
+            ' This reuses the date of the journal's last entry. An empty journal (rNúm 0) has
+            ' none, and keeps today.
+            If xOmplirData And rNúm <> 0 Then
                 rSQL = "SELECT AscData FROM AssentCap WHERE AscDiari & '' = " & aSqlString(xDiari, False) &
                 " AND AscNúmero = " & rNúm
                 rCmd = New OleDbCommand(rSQL, Conn)
