@@ -633,7 +633,7 @@ Public Class frmAssentamentsEliminar
                             End If
                         End If
                         ' Pressupostos
-                        If xRow("PreBaixa") = True Then
+                        If NullToZero(xRow("PreBaixa")) = True Then
                             Me.Cursor = Cursors.Default
                             MsgBox(Trad(1360.011, "Modificació bloquejada.", False) & fCR(1) & Replace(Trad("El pressupost # està bloquejat{ES}El presupuesto # está bloqueado", "", False), "#", xRow("PreCodi")), MsgBoxStyle.Exclamation)
                             xResultat = True
