@@ -333,6 +333,7 @@ Partial Public Class frmAssentamentEdit
         Me.Cursor = Cursors.Default
         wAuxiliars(IIf(vCanviAux, "B", "M"))
         Me.Cursor = Cursors.WaitCursor
+        If vCanviAux Then mClsAssentDet.AsdTipus = ""
         If mAcumular Then
           If LaActual.OpcióCostos Then
             If Len(mClsAssentDet.AsdCentreCost) > 0 Then mClsCentreCost.FerSubCost(mClsAssentDet.AsdCompte)
@@ -340,7 +341,6 @@ Partial Public Class frmAssentamentEdit
           mClsAssentDet.AcumularAssentament(1)
         End If
         If vCanviAux Then
-          mClsAssentDet.AsdTipus = ""
           mClsAssentDet.Desar()
           wAuxiliars("A", mClsAssentDet.AsdCompte, mClsAssentDet.AsdDH, mClsAssentDet.AsdControl)
         End If
@@ -404,6 +404,7 @@ Partial Public Class frmAssentamentEdit
           Me.Cursor = Cursors.Default
           wAuxiliars(IIf(vCanviAux, "B", "M"))
           Me.Cursor = Cursors.WaitCursor
+          If vCanviAux Then mClsAssentDet.AsdTipus = ""
           If mAcumular Then
             If LaActual.OpcióCostos Then
               If Len(mClsAssentDet.AsdCentreCost) > 0 Then mClsCentreCost.FerSubCost(mClsAssentDet.AsdCompte)
@@ -411,7 +412,6 @@ Partial Public Class frmAssentamentEdit
             mClsAssentDet.AcumularAssentament(1)
           End If
           If vCanviAux Then
-            mClsAssentDet.AsdTipus = ""
             mClsAssentDet.Desar()
             wAuxiliars("A", mClsAssentDet.AsdCompte, mClsAssentDet.AsdDH, mClsAssentDet.AsdControl)
           End If
