@@ -5,7 +5,8 @@
 -- stubs/OleDb/OleDbConnection.vb): Yes/No columns are BIT holding -1/0, and a NULL written to one
 -- becomes 0, as in Jet; dates are DATETIME holding the text 'yyyy-MM-dd HH:mm:ss'; autonumbers are
 -- INTEGER PRIMARY KEY AUTOINCREMENT; text is TEXT COLLATE NOCASE; Double columns are DOUBLE (Mono's
--- SQLite provider reads a REAL column back as Single, Jet's Single), Long columns INTEGER. No password
+-- SQLite provider reads a REAL column back as Single, Jet's Single), Long columns INTEGER, with Access's
+-- DEFAULT 0 where the code reads one back from a row inserted without it. No password
 -- (user_version 0). The tables and columns are those the code reads or writes.
 
 CREATE TABLE [AssentCap] (
@@ -142,8 +143,8 @@ CREATE TABLE [Partides] (
 CREATE TABLE [PressupostPartides] (
   [PrePIdAI] INTEGER PRIMARY KEY AUTOINCREMENT,
   [PrePImport] DOUBLE DEFAULT 0,
-  [PrePParId] INTEGER,
-  [PrePPreId] INTEGER
+  [PrePParId] INTEGER DEFAULT 0,
+  [PrePPreId] INTEGER DEFAULT 0
 );
 
 CREATE TABLE [PressupostCentres] (
@@ -163,18 +164,19 @@ CREATE TABLE [PreAssentCap] (
   [PreAscParàmetre2] TEXT COLLATE NOCASE
 );
 
+-- In the order frmAssentamentsPredef reads its grid's columns by position.
 CREATE TABLE [PreAssentDet] (
+  [PreAsdIdCap] INTEGER,
   [PreAsdIdDet] INTEGER PRIMARY KEY AUTOINCREMENT,
-  [PreAsdCentreCost] TEXT COLLATE NOCASE,
+  [PreAsdLínia] INTEGER DEFAULT 0,
   [PreAsdCompte] TEXT COLLATE NOCASE,
-  [PreAsdControl] TEXT COLLATE NOCASE,
+  [PreAsdCentreCost] TEXT COLLATE NOCASE,
   [PreAsdDH] TEXT COLLATE NOCASE,
   [PreAsdDescripció] TEXT COLLATE NOCASE,
-  [PreAsdIdCap] INTEGER,
-  [PreAsdIdDivisa] TEXT COLLATE NOCASE,
+  [PreAsdControl] TEXT COLLATE NOCASE,
   [PreAsdImport] TEXT COLLATE NOCASE,
-  [PreAsdImportDivisa] TEXT COLLATE NOCASE,
-  [PreAsdLínia] INTEGER
+  [PreAsdIdDivisa] TEXT COLLATE NOCASE,
+  [PreAsdImportDivisa] TEXT COLLATE NOCASE
 );
 
 CREATE TABLE [DadesGenerals] (
