@@ -5,9 +5,11 @@
 <Collection("Programa")>
 Public Class AssentamentTests
 
+    Private ReadOnly mMenú As frmValteRenMenúGeneral
+
     Public Sub New()
-        MenúGeneral()
-        NovaComptabilitat()
+        mMenú = MenúGeneral()
+        NovaComptabilitat(xAny:=Today.Year)
         MsgBoxes.Vigilar()
     End Sub
 
@@ -103,6 +105,186 @@ Public Class AssentamentTests
         Assert.True(xObert)
         Assert.Equal("", xDet.AsdCompte)
         Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("F-1"))
+    End Sub
+
+    ' A double-click of the user on a cell of xGrid.
+    Private Shared Sub zDobleClic(xGrid As DataGridView, xColumna As String, xFila As Integer)
+        xGrid.CurrentCell = xGrid.Rows(xFila).Cells(xColumna)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(xGrid, {New DataGridViewCellEventArgs(xGrid.Columns(xColumna).Index, xFila)})
+    End Sub
+
+    ' A predefined entry as its editor leaves it: a header asking for n1, and one line per
+    ' {account, "D"/"H", amount or formula}.
+    Private Shared Sub zPredefinit(xDescripció As String, ParamArray xLínies()() As Object)
+        Dim xCap As New clsGwAssentPredCap
+        Dim xId = xCap.CrearNouRegistre(LaActual)
+        xCap.Carregar(LaActual, xId)
+        xCap.PreAscDescripció = xDescripció
+        xCap.PreAscParàmQuant1 = "Base"
+        Assert.True(xCap.Desar(LaActual))
+        For Each xL In xLínies
+            CrearCompte(CStr(xL(0)))
+            Dim xDet As New clsGwAssentPredDet With {.PreAsdIdCap = xId, .PreAsdLínia = Array.IndexOf(xLínies, xL) + 1,
+                .PreAsdCompte = xL(0), .PreAsdDH = xL(1), .PreAsdImport = xL(2), .PreAsdDescripció = xDescripció}
+            xDet.PreAsdIdDet = xDet.CrearNouRegistre(LaActual, xId)
+            Assert.True(xDet.Desar(LaActual))
+        Next
+    End Sub
+
+    ' Extractes > a double-click on a line's balance opens its entry card, which closes cleanly; so
+    ' does the journal window (Arxius > Assentaments).
+    <Fact>
+    Public Sub FinestresDAssentamentEsTanquenSenseError()
+        CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"572000001", "H", 100.0})
+        Clicar(mMenú.mnuLlistatsExtractesDeCompteExtracteIndividual)
+        Dim f = Application.OpenForms.OfType(Of frmExtracteFitxa).Single()
+        f.txtCompte.Text = "572000001"
+        GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtCompte, {EventArgs.Empty})
+        Dim xFitxa As String = ""
+        QuanSObri(Of frmAssentamentFitxa)(Sub(c) xFitxa = c.txtAscNúmero.Text)
+        zDobleClic(f.dgv1, "Extr_Saldo", 0)
+        f.Close()
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Application.OpenForms.OfType(Of frmAssentaments).Single().Close()
+
+        Assert.Equal("1", xFitxa)
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.True(mMenú.mnuArxiusAssentaments.Enabled)
+    End Sub
+
+    ' Arxius > Assentaments > Nou on a new accounting: the first entry opens dated today.
+    <Fact>
+    Public Sub PrimerAssentamentAmbDataDAvui()
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        Dim xData As Date
+        QuanSObri(Of frmAssentamentFitxa)(Sub(c) xData = c.dtpAscData.Value)
+        Clicar(j.mnuEditarNou)
+        j.Close()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(Today, xData.Date)
+        Assert.Equal(Today, CDate(ConsultaActual("SELECT AscData FROM AssentCap")).Date)
+    End Sub
+
+    ' Arxius > Assentaments > Eliminar, range 1-1, of two entries: the first goes, the second becomes
+    ' number 1, and the chart's balances lose the first one's amounts.
+    <Fact>
+    Public Sub EliminarElPrimerDeDosAssentaments()
+        CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"572000001", "H", 100.0})
+        CrearAssentament(LaActual.DataInici.AddDays(19), "Venda", {"572000001", "D", 30.0}, {"700000001", "H", 30.0})
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        j.dgvAssentaments.CurrentCell = j.dgvAssentaments.Rows(0).Cells("AscNúmero")
+        QuanSObri(Of frmAssentamentsEliminar)(Sub(f)
+                                                  f.txtNúmeroZ.Text = "1"
+                                                  Respostes.Enqueue(DialogResult.Yes)
+                                                  f.btnAcceptar.PerformClick()
+                                              End Sub)
+        Clicar(j.mnuEditarEliminarGrup)
+        j.Close()
+
+        Assert.Equal(1, MsgBoxes.Vistos.Count)
+        Assert.Equal("Venda", ConsultaActual("SELECT AscDescripció FROM AssentCap WHERE AscNúmero = 1"))
+        Assert.Equal(1L, CLng(ConsultaActual("SELECT Count(*) FROM AssentCap")))
+        Dim xC As New clsGwCompte
+        xC.Carregar(LaActual, "572000001")
+        Assert.Equal("30 0", xC.ComDeure(13) & " " & xC.ComHaver(13))
+        xC.Carregar(LaActual, "629000001")
+        Assert.Equal(0.0, xC.ComDeure(13))
+    End Sub
+
+    ' Assentaments predefinits > Utilitats > Importar, from another accounting: the lines come over
+    ' as they are there, with no box.
+    <Fact>
+    Public Sub ImportarPredefinitsDUnaAltraComptabilitat()
+        zPredefinit("Venda", {"430000001", "D", "=[N1] x 1,21"}, {"700000001", "H", "[n1]"})
+        Dim xOrigen = LaActual.Camí
+        NovaComptabilitat("Empresa B SL")
+        MsgBoxes.Vigilar()
+        QuanSObri(Of frmAssentamentsPredefTria)(
+            Sub(t)
+                QuanSObri(Of frmAssentamentsPredefImport)(Sub(f)
+                                                              TriarFitxer(f.OpenFileDialog1, xOrigen)
+                                                              f.btnExplorar.PerformClick()
+                                                              Respostes.Enqueue(DialogResult.Yes)
+                                                              f.btnAcceptar.PerformClick()
+                                                          End Sub)
+                t.mnuUtilitatsImportar.PerformClick()
+            End Sub)
+        Clicar(mMenú.mnuArxiusAssentamentsPredefinits)
+
+        Assert.Equal(1, MsgBoxes.Vistos.Count)
+        Assert.Equal("Venda", ConsultaActual("SELECT PreAscDescripció FROM PreAssentCap"))
+        Assert.Equal("430000001 D =[N1] x 1,21", ConsultaActual("SELECT PreAsdCompte & ' ' & PreAsdDH & ' ' & PreAsdImport FROM PreAssentDet WHERE PreAsdLínia = 1"))
+        Assert.Equal("700000001 H [n1]", ConsultaActual("SELECT PreAsdCompte & ' ' & PreAsdDH & ' ' & PreAsdImport FROM PreAssentDet WHERE PreAsdLínia = 2"))
+    End Sub
+
+    ' Arxius > Assentaments > Nou > Importar a predefined entry with formulas, n1 = 1.250,40: each line,
+    ' validated in turn, moves its account's balance.
+    <Fact>
+    Public Sub PredefinitAmbFórmulesMouElsSaldos()
+        zPredefinit("Venda", {"430000001", "D", "=[N1] x 1,21"}, {"700000001", "H", "[n1]"}, {"477000001", "H", "=[N1] x 0,21"})
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        QuanSObri(Of frmAssentamentFitxa)(
+            Sub(c)
+                QuanSObri(Of frmAssentamentsPredefTria)(Sub(t)
+                                                            t.chkValidacióIndividual.Checked = True
+                                                            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t.dgv1, {EventArgs.Empty})
+                                                        End Sub)
+                QuanSObri(Of frmAssentamentsPredefParametres)(Sub(p)
+                                                                  p.txtN1.Text = CStr(1250.4)
+                                                                  p.btnAcceptar.PerformClick()
+                                                              End Sub)
+                For i = 1 To 3
+                    QuanSObri(Of frmAssentamentEdit)(Sub(e) e.btnSortir.PerformClick())
+                Next
+                QuanSObri(Of frmIvaRepEdit)(Sub(x) x.Close())
+                c.btnImportar.PerformClick()
+            End Sub)
+        Clicar(j.mnuEditarNou)
+        j.Close()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Dim xC As New clsGwCompte
+        xC.Carregar(LaActual, "430000001")
+        Assert.Equal(1512.98, xC.ComDeure(13), 2)
+        xC.Carregar(LaActual, "700000001")
+        Assert.Equal(1250.4, xC.ComHaver(13), 2)
+        xC.Carregar(LaActual, "477000001")
+        Assert.Equal(262.58, xC.ComHaver(13), 2)
+    End Sub
+
+    ' Assentaments predefinits > Nou: in the editor, a double-click on a line's account opens the
+    ' account picker, and a right-click on its description offers [a1].
+    <Fact>
+    Public Sub EditorDePredefinitsPerColumnes()
+        Dim xSelector As Boolean
+        Dim xDescripció As String = ""
+        QuanSObri(Of frmAssentamentsPredefTria)(
+            Sub(t)
+                QuanSObri(Of frmAssentamentsPredef)(
+                    Sub(p)
+                        p.txtPreAscDescripció.Text = "Cobrament"
+                        p.tsbtnNou.PerformClick()
+                        QuanSObri(Of frmComptesTria)(Sub(x) xSelector = True)
+                        zDobleClic(p.dgvDet, "PreAsdCompte", 0)
+                        p.dgvDet.CurrentCell = p.dgvDet.Rows(0).Cells("PreAsdDescripció")
+                        GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                            Invoke(p.dgvDet, {New DataGridViewCellMouseEventArgs(p.dgvDet.Columns("PreAsdDescripció").Index, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+                        p.A1ToolStripMenuItem.PerformClick()
+                        xDescripció = p.dgvDet.Rows(0).Cells("PreAsdDescripció").Value & ""
+                        p.btnSortir.PerformClick()
+                    End Sub)
+                t.mnuEditarNou.PerformClick()
+            End Sub)
+        Clicar(mMenú.mnuArxiusAssentamentsPredefinits)
+
+        Assert.True(xSelector)
+        Assert.Equal(" [a1]", xDescripció)
+        Assert.Empty(MsgBoxes.Vistos)
     End Sub
 
 End Class
