@@ -11,6 +11,7 @@ Imports GWnetUpd
 ''' </summary>
 <Collection("Programa")>
 Public Class ServersTests
+    Implements IDisposable
 
     <DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <MarshalAs(UnmanagedType.LPArray, ArraySubType:=UnmanagedType.LPStr)> ByVal argv As String()) As Integer
@@ -19,6 +20,10 @@ Public Class ServersTests
     ' The program's settings: its code reads them under its own product name (under Mono, with no
     ' entry assembly here, Application.ProductName is the calling assembly's).
     Private Const mProducte As String = "ValteRen"
+
+    ' The update web server's folder of zips, and the codes this test named its rows and zips with.
+    Private Shared ReadOnly mZips As String = Path.Combine(If(Environment.GetEnvironmentVariable("GW_SERVERS_DIR"), "/tmp/gw-servers"), "www", "GW_Update")
+    Private ReadOnly mCodis As New List(Of String)
 
     ' Runs xFer with the program's setting xClau set to xValor, then puts the old value back.
     Private Shared Sub zAmbSetting(ByVal xClau As String, ByVal xValor As String, ByVal xFer As Action)
@@ -31,9 +36,18 @@ Public Class ServersTests
         End Try
     End Sub
 
-    Private Shared Function zNou() As String
-        Return "T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
+    Private Function zNou() As String
+        mCodis.Add("T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper)
+        Return mCodis.Last
     End Function
+
+    ' The test leaves the stand-in as it found it: the rows and zips named with its codes go.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each xCodi In mCodis
+            zSql("DELETE FROM empreses WHERE EmpCodi=@p0; DELETE FROM peticions WHERE CodiEmpresa=@p0; DELETE FROM actualitzacions WHERE ActEmpCodi=@p0; DELETE FROM versions WHERE VerZip=@p0", xCodi)
+            File.Delete(Path.Combine(mZips, xCodi & ".zip"))
+        Next
+    End Sub
 
     ' Runs SQL on the server, with the program's own connection string; returns the first value.
     Private Shared Function zSql(ByVal xSql As String, ParamArray xValors() As Object) As Object
@@ -152,7 +166,7 @@ Public Class ServersTests
         File.WriteAllText(Path.Combine(xApp, "Centres.rpt"), "costos")
         File.WriteAllText(Path.Combine(xApp, "ccCartera.rpt"), "cartera")
         Dim xZip = zNou() & ".zip"
-        Using xZipStream As New ZipOutputStream(File.Create(Path.Combine(If(Environment.GetEnvironmentVariable("GW_SERVERS_DIR"), "/tmp/gw-servers"), "www", "GW_Update", xZip)))
+        Using xZipStream As New ZipOutputStream(File.Create(Path.Combine(mZips, xZip)))
             xZipStream.PutNextEntry(New ZipEntry("ValteRen.exe"))
             Dim xBytes = Text.Encoding.ASCII.GetBytes("nova")
             xZipStream.Write(xBytes, 0, xBytes.Length)
@@ -200,8 +214,7 @@ Public Class ServersTests
     Public Sub ConsultaDeVersionsTrobaLaMésNova()
         IniciarPrograma()
         MsgBoxes.Vigilar()
-        zSql("DELETE FROM versions WHERE VerPrograma='GemWin'")
-        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '98.01.00', 'a.zip', 1), ('GemWin', '98.02.00', 'b.zip', 1), ('GemWin', '99.00.00', 'c.zip', 0)")
+        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '98.01.00', @p0, 1), ('GemWin', '98.02.00', @p0, 1), ('GemWin', '99.00.00', @p0, 0)", zNou())
         SaveSetting(mProducte, "Settings", "ConsultarActualitzacionsDies", "15")
         zAmbSetting("ConsultaActualitzacióÚltima", "", AddressOf pbfrmMenúGeneral.zConsultarVersionsDisponibles)
         Assert.Contains(MsgBoxes.Vistos, Function(x) x.Contains("98.02.00"))
