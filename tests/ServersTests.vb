@@ -209,6 +209,31 @@ Public Class ServersTests
         Assert.Equal("OK", zSql("SELECT ActResultat FROM actualitzacions WHERE ActEmpCodi=@p0 and ActVersioDesc='25.01.02'", xEmpresa))
     End Sub
 
+    ' Ctrl+F1 in the updater lists every version on offer, the withdrawn ones too, under the grid's
+    ' headers; the refused identification is logged as after Connectar.
+    <Fact>
+    Public Sub ControlF1LlistaTotesLesVersions()
+        IniciarPrograma()
+        MsgBoxes.Vigilar()
+        Dim xCodi = zNou()
+        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '97.01.00', @p0, 1), ('GemWin', '97.02.00', @p0, 0)", xCodi)
+        Dim xVersions As New List(Of String), xCapçaleres As New List(Of String)
+        ' An error window, should one show, is closed so that the test goes on to fail.
+        QuanSObri(Of frmGWnetUpdComprova)(Sub(f) f.Close())
+        Dim xForm As New frmGWnetUpdMain
+        zMostrar(xForm, Sub()
+                            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, {EventArgs.Empty})
+                            xForm.txtLicEmpCodi.Text = xCodi
+                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, {New KeyEventArgs(Keys.Control Or Keys.F1)})
+                            xVersions = xForm.dgv1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells("VerZip").Value = xCodi).Select(Function(r) CStr(r.Cells("VerVersio").Value)).ToList()
+                            xCapçaleres = xForm.dgv1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToList()
+                        End Sub)
+        Oblidar()
+        Assert.Equal({"97.02.00", "97.01.00"}, xVersions)
+        Assert.Equal({"Programa", "VersióWeb", "mVerZip", "VersióLocal"}, xCapçaleres)
+        Assert.Equal("EmpUsr0", zSql("SELECT ActResultat FROM actualitzacions WHERE ActEmpCodi=@p0", xCodi))
+    End Sub
+
     ' The periodic check finds the newest available version and tells the user.
     <Fact>
     Public Sub ConsultaDeVersionsTrobaLaMésNova()

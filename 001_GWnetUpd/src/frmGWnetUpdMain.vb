@@ -599,14 +599,14 @@ Public Class frmGWnetUpdMain
             End With
 
             i += 1
-            With dgv1.Columns("verversio")
+            With dgv1.Columns(mMySqlversTable.Columns("verversio").ColumnName)
                 .DisplayIndex = i : .Visible = True : .Width = 80 : .HeaderText = "VersióWeb"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
             End With
             i += 1
 
-            With dgv1.Columns("verzip")
+            With dgv1.Columns(mMySqlversTable.Columns("verzip").ColumnName)
                 .DisplayIndex = i : .Visible = True : .Width = 150 : .HeaderText = "mVerZip"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
