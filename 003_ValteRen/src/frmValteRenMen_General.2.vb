@@ -97,6 +97,7 @@ Partial Public Class frmValteRenMenúGeneral
                     If frm.mNoTancarValteRen = False Then
                         pbTancarSenseCondicions = True
                         Me.Close()
+                        Exit Sub
                     End If
                     ' A form shown with ShowDialog is not disposed on close, so it is disposed
                     ' explicitly.
