@@ -131,8 +131,8 @@ Public Class frmGWnetUpdMain
 
 #End Region
 
-            Me.MaximumSize = New Size(600, 260)
-            Me.MinimumSize = New Size(600, 260)
+            Me.MaximumSize = New Size(Me.Width, 260)
+            Me.MinimumSize = New Size(Me.Width, 260)
 
             Dim i As Integer = 0
             mPrimeraActivació = True
@@ -631,8 +631,8 @@ Public Class frmGWnetUpdMain
             lblQuePassa.Text = ""
             lblQuePassa.Refresh()
             If lblEmpActiu_Actualitzable.Text.StartsWith("Actuali") And lblLlicVal.Text.StartsWith("Actuali") Then
-                Me.MaximumSize = New Size(600, 440)
-                Me.MinimumSize = New Size(600, 440)
+                Me.MaximumSize = New Size(Me.Width, 440)
+                Me.MinimumSize = New Size(Me.Width, 440)
             Else
                 Dim ClsActu As New clsMySqlActualització
                 Dim strVersió As String
@@ -674,8 +674,8 @@ Public Class frmGWnetUpdMain
     Private Sub btnConectar_Click(sender As Object, e As EventArgs) Handles btnConectar.Click
         ' Neteja de pantalla
         Try
-            Me.MaximumSize = New Size(600, 260)
-            Me.MinimumSize = New Size(600, 260)
+            Me.MaximumSize = New Size(Me.Width, 260)
+            Me.MinimumSize = New Size(Me.Width, 260)
             mEmpCostos = False
             mEmpCartera = False
             mEmpAmortitzacions = False
