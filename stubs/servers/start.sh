@@ -29,8 +29,9 @@ fi
 mariadb --socket="$D/mysql.sock" -uroot < "$HERE/gw.sql"
 
 # nginx: the update folder behind GWnetUpd's Basic credentials, the download placeholders, the public-IP
-# echo, https for the hosts the code reaches over https (self-signed certificate, trusted for Mono with
-# cert-sync).
+# echo, https for the hosts the code reaches over https (self-signed certificate, trusted for the whole
+# machine: added to the system's CA list, which Debian's ca-certificates-mono hook copies into Mono's
+# machine store, so every user's programs trust it).
 for f in TeamGestSoft.exe NovetatsGW.pdf NovedadesGW.pdf mysql-connector-net.msi mysql-connector-net-9.0.0.msi CRRuntime_32bit_13_0_29.msi Framework.msi; do
   [ -f "$D/www/downloads/$f" ] || echo "Placeholder for the vendor's $f" > "$D/www/downloads/$f"
 done
@@ -39,7 +40,10 @@ if ! openssl x509 -in "$D/cert.pem" -noout -ext subjectAltName 2>/dev/null | gre
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=gw-servers" \
     -addext "subjectAltName=DNS:www.calvanor.example,DNS:updates.example,DNS:ifconfig.me" -keyout "$D/key.pem" -out "$D/cert.pem" 2>/dev/null
 fi
-cert-sync --quiet --user "$D/cert.pem" >/dev/null 2>&1 || true
+if ! cmp -s "$D/cert.pem" /usr/local/share/ca-certificates/gw-servers.crt; then
+  cp "$D/cert.pem" /usr/local/share/ca-certificates/gw-servers.crt
+  update-ca-certificates >/dev/null 2>&1
+fi
 sed "s#@D@#$D#g" "$HERE/nginx.conf" > "$D/nginx.conf"
 mkdir -p "$D/nginx"
 if viu "$D/nginx.pid"; then nginx -p "$D/nginx" -c "$D/nginx.conf" -s reload; else nginx -p "$D/nginx" -c "$D/nginx.conf"; fi
