@@ -21,8 +21,10 @@ Public Class ServersTests
     ' entry assembly here, Application.ProductName is the calling assembly's).
     Private Const mProducte As String = "ValteRen"
 
-    ' The update web server's folder of zips, and the codes this test named its rows and zips with.
-    Private Shared ReadOnly mZips As String = Path.Combine(If(Environment.GetEnvironmentVariable("GW_SERVERS_DIR"), "/tmp/gw-servers"), "www", "GW_Update")
+    ' The stand-ins' folder and the update web server's folder of zips, and the codes this test named
+    ' its rows and zips with.
+    Private Shared ReadOnly mServidors As String = If(Environment.GetEnvironmentVariable("GW_SERVERS_DIR"), "/tmp/gw-servers")
+    Private Shared ReadOnly mZips As String = Path.Combine(mServidors, "www", "GW_Update")
     Private ReadOnly mCodis As New List(Of String)
 
     ' Runs xFer with the program's setting xClau set to xValor, then puts the old value back.
@@ -96,6 +98,7 @@ Public Class ServersTests
         Assert.True(DescarregarAuxiliarFTP(LaComparada, xFitxer))
         Assert.Equal(xNom, LaComparada.Nom)
         Assert.Equal(xFitxer, LaComparada.Camí)
+        File.Delete(Path.Combine(mServidors, "ftp", Path.GetFileName(xCamí)))
     End Sub
 
     ' First start: the registration form sends the request, which waits on the server as pending.

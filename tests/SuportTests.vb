@@ -56,6 +56,7 @@ Public Class SuportTests
             Assert.Equal(Today & "", GetSetting("ValteRen", "Settings", "ConsultaActualitzacióÚltima", ""))
         Finally
             SaveSetting("ValteRen", "Settings", "ConsultaActualitzacióÚltima", xÚltima)
+            MySqlHelper.ExecuteNonQuery(pbMySqlConnectionString, "DELETE FROM versions WHERE VerVersio='99.01.00' and VerZip='a.zip'")
         End Try
     End Sub
 
