@@ -11,6 +11,7 @@ Imports GWnetUpd
 ''' </summary>
 <Collection("Programa")>
 Public Class ServersTests
+    Implements IDisposable
 
     <DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, <MarshalAs(UnmanagedType.LPArray, ArraySubType:=UnmanagedType.LPStr)> ByVal argv As String()) As Integer
@@ -19,6 +20,12 @@ Public Class ServersTests
     ' The program's settings: its code reads them under its own product name (under Mono, with no
     ' entry assembly here, Application.ProductName is the calling assembly's).
     Private Const mProducte As String = "ValteRen"
+
+    ' The stand-ins' folder and the update web server's folder of zips, and the codes this test named
+    ' its rows and zips with.
+    Private Shared ReadOnly mServidors As String = If(Environment.GetEnvironmentVariable("GW_SERVERS_DIR"), "/tmp/gw-servers")
+    Private Shared ReadOnly mZips As String = Path.Combine(mServidors, "www", "GW_Update")
+    Private ReadOnly mCodis As New List(Of String)
 
     ' Runs xFer with the program's setting xClau set to xValor, then puts the old value back.
     Private Shared Sub zAmbSetting(ByVal xClau As String, ByVal xValor As String, ByVal xFer As Action)
@@ -31,9 +38,18 @@ Public Class ServersTests
         End Try
     End Sub
 
-    Private Shared Function zNou() As String
-        Return "T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
+    Private Function zNou() As String
+        mCodis.Add("T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper)
+        Return mCodis.Last
     End Function
+
+    ' The test leaves the stand-in as it found it: the rows and zips named with its codes go.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each xCodi In mCodis
+            zSql("DELETE FROM empreses WHERE EmpCodi=@p0; DELETE FROM peticions WHERE CodiEmpresa=@p0; DELETE FROM actualitzacions WHERE ActEmpCodi=@p0; DELETE FROM versions WHERE VerZip=@p0", xCodi)
+            File.Delete(Path.Combine(mZips, xCodi & ".zip"))
+        Next
+    End Sub
 
     ' Runs SQL on the server, with the program's own connection string; returns the first value.
     Private Shared Function zSql(ByVal xSql As String, ParamArray xValors() As Object) As Object
@@ -82,6 +98,7 @@ Public Class ServersTests
         Assert.True(DescarregarAuxiliarFTP(LaComparada, xFitxer))
         Assert.Equal(xNom, LaComparada.Nom)
         Assert.Equal(xFitxer, LaComparada.Camí)
+        File.Delete(Path.Combine(mServidors, "ftp", Path.GetFileName(xCamí)))
     End Sub
 
     ' First start: the registration form sends the request, which waits on the server as pending.
@@ -152,7 +169,7 @@ Public Class ServersTests
         File.WriteAllText(Path.Combine(xApp, "Centres.rpt"), "costos")
         File.WriteAllText(Path.Combine(xApp, "ccCartera.rpt"), "cartera")
         Dim xZip = zNou() & ".zip"
-        Using xZipStream As New ZipOutputStream(File.Create(Path.Combine(If(Environment.GetEnvironmentVariable("GW_SERVERS_DIR"), "/tmp/gw-servers"), "www", "GW_Update", xZip)))
+        Using xZipStream As New ZipOutputStream(File.Create(Path.Combine(mZips, xZip)))
             xZipStream.PutNextEntry(New ZipEntry("ValteRen.exe"))
             Dim xBytes = Text.Encoding.ASCII.GetBytes("nova")
             xZipStream.Write(xBytes, 0, xBytes.Length)
@@ -195,13 +212,37 @@ Public Class ServersTests
         Assert.Equal("OK", zSql("SELECT ActResultat FROM actualitzacions WHERE ActEmpCodi=@p0 and ActVersioDesc='25.01.02'", xEmpresa))
     End Sub
 
+    ' Ctrl+F1 in the updater lists every version on offer, the withdrawn ones too, under the grid's
+    ' headers; the refused identification is logged as after Connectar.
+    <Fact>
+    Public Sub ControlF1LlistaTotesLesVersions()
+        IniciarPrograma()
+        MsgBoxes.Vigilar()
+        Dim xCodi = zNou()
+        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '97.01.00', @p0, 1), ('GemWin', '97.02.00', @p0, 0)", xCodi)
+        Dim xVersions As New List(Of String), xCapçaleres As New List(Of String)
+        ' An error window, should one show, is closed so that the test goes on to fail.
+        QuanSObri(Of frmGWnetUpdComprova)(Sub(f) f.Close())
+        Dim xForm As New frmGWnetUpdMain
+        zMostrar(xForm, Sub()
+                            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, {EventArgs.Empty})
+                            xForm.txtLicEmpCodi.Text = xCodi
+                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, {New KeyEventArgs(Keys.Control Or Keys.F1)})
+                            xVersions = xForm.dgv1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells("VerZip").Value = xCodi).Select(Function(r) CStr(r.Cells("VerVersio").Value)).ToList()
+                            xCapçaleres = xForm.dgv1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToList()
+                        End Sub)
+        Oblidar()
+        Assert.Equal({"97.02.00", "97.01.00"}, xVersions)
+        Assert.Equal({"Programa", "VersióWeb", "mVerZip", "VersióLocal"}, xCapçaleres)
+        Assert.Equal("EmpUsr0", zSql("SELECT ActResultat FROM actualitzacions WHERE ActEmpCodi=@p0", xCodi))
+    End Sub
+
     ' The periodic check finds the newest available version and tells the user.
     <Fact>
     Public Sub ConsultaDeVersionsTrobaLaMésNova()
         IniciarPrograma()
         MsgBoxes.Vigilar()
-        zSql("DELETE FROM versions WHERE VerPrograma='GemWin'")
-        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '98.01.00', 'a.zip', 1), ('GemWin', '98.02.00', 'b.zip', 1), ('GemWin', '99.00.00', 'c.zip', 0)")
+        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '98.01.00', @p0, 1), ('GemWin', '98.02.00', @p0, 1), ('GemWin', '99.00.00', @p0, 0)", zNou())
         SaveSetting(mProducte, "Settings", "ConsultarActualitzacionsDies", "15")
         zAmbSetting("ConsultaActualitzacióÚltima", "", AddressOf pbfrmMenúGeneral.zConsultarVersionsDisponibles)
         Assert.Contains(MsgBoxes.Vistos, Function(x) x.Contains("98.02.00"))
