@@ -87,6 +87,35 @@ Public Class ImportacionsTests
         Assert.Equal("F-22", ConsultaActual("Select AsdControl From AssentDet Where AsdCompte = ? And AsdDH = 'H' And AsdImport = 300", "400000001"))
     End Sub
 
+    ' Tax data from Excel: each row of two makes the fiscal data of its NIF, with the name and town
+    ' of the columns given.
+    <Fact>
+    Public Sub ExcelDadesFiscalsDeDuesFiles()
+        zComptabilitat()
+        Dim xCamí = Path.Combine(Path.GetDirectoryName(LaActual.Camí), "DadesFiscals.xlsx")
+        Using xLlibre As New XLWorkbook
+            Dim xFull = xLlibre.AddWorksheet("Clients")
+            xFull.Cell(2, 1).Value = "B17000003" : xFull.Cell(2, 2).Value = "Fustes del Ter SL" : xFull.Cell(2, 3).Value = "Girona"
+            xFull.Cell(3, 1).Value = "B17000004" : xFull.Cell(3, 2).Value = "Serradora Fluvià SL" : xFull.Cell(3, 3).Value = "Besalú"
+            xLlibre.SaveAs(xCamí)
+        End Using
+        SaveSetting("ValteRen", "ImportarDadesFiscals", "Arxiu", xCamí)
+
+        QuanSObri(Of frmImportarExcelDadesFiscals)(Sub(f)
+                                                       f.txtFilaPrimer.Text = "2" : f.txtFilaÚltim.Text = "3"
+                                                       For Each xCol In {"Nif:A", "Nom:B", "Població:C", "Carrer:", "CodiPostal:", "País:", "Clave:", "Observacions:", "ComCodi:", "Contacte:", "Email:", "Telèfon:", "IBAN:", "BIC:"}
+                                                           f.Controls.Find("txtCol" & xCol.Split(":"c)(0), True)(0).Text = xCol.Split(":"c)(1)
+                                                       Next
+                                                       f.btnLlegir.PerformClick()
+                                                       f.btnAnexionar.PerformClick()
+                                                   End Sub)
+        Clicar(mMenú.mnuUtilsActualImportarDadesFiscalsIComplementàries)
+
+        Assert.Equal({"Procés finalitzat"}, MsgBoxes.Vistos)
+        Assert.Equal("Fustes del Ter SL", ConsultaActual("Select DadFisNom From DadesFiscals Where DadFisNif = ?", "B17000003"))
+        Assert.Equal("Besalú", ConsultaActual("Select DadFisPoblació From DadesFiscals Where DadFisNif = ?", "B17000004"))
+    End Sub
+
     ' ContaPlus: the sub-account file brings the customer missing from the chart, with its tax
     ' data; the output-VAT line becomes a VAT record whose name and NIF come from its counterpart.
     <Fact>
@@ -207,6 +236,35 @@ Public Class ImportacionsTests
         Assert.Equal("A1", ConsultaActual("Select AsdCentreCost From AssentDet Where AsdCompte = ? And AsdDH = 'D' And AsdImport = 250", "629000001"))
         Assert.Equal("Material", ConsultaActual("Select CenDescripció From Centres Where CenCodi = ?", "A1629000001"))
         Assert.StartsWith("##COMPTABILITZAT##", File.ReadAllLines(xCamí)(0))
+    End Sub
+
+    ' Fixed-format txt with a client's due date: the preview shows the due-date line's date in its
+    ' column, and posting makes the entry and the client's due-date record.
+    <Fact>
+    Public Sub TxtAmbVencimentDelClient()
+        zComptabilitat(Sub(f) f.chkVenCli.Checked = True)
+        CrearCompte("430000001", "Client u")
+        CrearCompte("700000001", "Vendes")
+        Dim xLínia = Function(xCompte As String, xDH As String, xTipusCor As String)
+                         Return zLínia(1, "   1", 6, " ", 8, "12/03/2024", 19, xCompte, 39, xDH, 41, "Factura 7", 77, "F-7", 93, "000000012100", 123, xTipusCor)
+                     End Function
+        Dim xCamí = zFitxer("Traspas.txt", zLínia(1, "GEMWIN", 19, "V03.01"), xLínia("430000001", "D", "V"),
+                            zLínia(1, "   1", 6, "V", 8, "12/03/2024", 19, "12/04/2024", 30, "430000001", 45, "000000012100", 75, "F-7"),
+                            xLínia("700000001", "H", ""))
+        SaveSetting("ValteRen", "Settings", "FileTxt", xCamí)
+        Dim xVenciment As Object = Nothing
+
+        QuanSObri(Of frmImportarTxt)(Sub(f)
+                                         f.btnAcceptar0.PerformClick()
+                                         If f.dgvAssentaments.Columns("Txt_Venciment").Visible Then xVenciment = f.dgvAssentaments.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Txt_TipusLin").Value) = "V").Cells("Txt_Venciment").Value
+                                         f.btnAcceptar2.PerformClick()
+                                     End Sub)
+        Clicar(mMenú.mnuUtilsActualImportarArxiuTxt)
+
+        Assert.DoesNotContain(MsgBoxes.Vistos, Function(m) m.Contains("zConfigurarDgvAssentaments"))
+        Assert.Equal(#4/12/2024#, xVenciment)
+        Assert.Equal(121.0, zSuma("430000001", "D"))
+        Assert.Equal(121.0, CDbl(ConsultaActual("Select VenCobImport From VencimCobr Where VenCobClient = ?", "430000001")))
     End Sub
 
 End Class

@@ -197,7 +197,7 @@ Public Class frmImportarExcelDadesFiscals
             'BIC
             mColBIC = XlsColAZtoNum(txtColBIC.Text)
             'Mostrar només les columnes trobades
-            DGV1.Columns("NOM").Visible = If(mColNom = 0, False, True)
+            DGV1.Columns("Nom").Visible = If(mColNom = 0, False, True)
             ' A column number of 0 is treated as not mapped: the grid column is hidden here, and
             ' the field is neither read below nor written by btnAnexionar_Click.
             DGV1.Columns("Carrer").Visible = If(mColCarrer = 0, False, True)

@@ -269,7 +269,7 @@ Partial Public Class frmImportarTxt
             End With
 
             i += 1
-            With dgvAssentaments.Columns("txt_Venciment")
+            With dgvAssentaments.Columns("Txt_Venciment")
                 .DisplayIndex = i : .Visible = True : .Width = 70 : .HeaderText = Trad(80, "Venciment", True)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             End With
