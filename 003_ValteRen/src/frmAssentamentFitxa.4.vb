@@ -379,7 +379,7 @@ Partial Public Class frmAssentamentFitxa
 
         ' - Agafem el valor de la clau de la línia a modificar. AsdIdDet
         lAsdIdDet = dgv1.CurrentRow.Cells("AsdIdDet").Value
-        lLínia = dgv1.CurrentRow.Cells("Asdlínia").Value
+        lLínia = dgv1.CurrentRow.Cells("AsdLínia").Value
 
         mProvisional = ((dgv1.CurrentRow.Cells("AsdTipus").Value & "") = "0")
 

@@ -106,9 +106,9 @@ Public Class frmCCCobraments
     End Sub
 
     Private Sub dgv1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgv1.CellFormatting
-        ' CobrCapAsCIdCap is hidden at load but still drives this colour. Rows where it is 0 are
+        ' CobrCapAscIdCap is hidden at load but still drives this colour. Rows where it is 0 are
         ' painted yellow.
-        If dgv1.Rows(e.RowIndex).Cells("CobrCapAsCIdCap").Value = 0 Then
+        If dgv1.Rows(e.RowIndex).Cells("CobrCapAscIdCap").Value = 0 Then
             e.CellStyle.BackColor = Color.Yellow
         End If
     End Sub

@@ -93,9 +93,8 @@ Public Class frmCCDescomptes
     End Sub
 
     Private Sub dgv1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgv1.CellFormatting
-        ' Remittances whose DescCapAscIdCap is 0 are painted yellow. The column name lookup is
-        ' case-insensitive.
-        If dgv1.Rows(e.RowIndex).Cells("DescCapAsCIdCap").Value = 0 Then
+        ' Remittances whose DescCapAscIdCap is 0 are painted yellow.
+        If dgv1.Rows(e.RowIndex).Cells("DescCapAscIdCap").Value = 0 Then
             e.CellStyle.BackColor = Color.Yellow
         End If
     End Sub

@@ -329,7 +329,7 @@ Public Class frmDadesFiscals
             If dgv1.Columns(e.ColumnIndex).Name = "DadFisTipusId" Then
                 If e.Value & "" = "02" And
                    dgv1.Rows(e.RowIndex).Cells("DadFisPaís").Value & "" = "ES" And
-                   Len(dgv1.Rows(e.RowIndex).Cells("DadFisNIF").Value & "") = 9 Then
+                   Len(dgv1.Rows(e.RowIndex).Cells("DadFisNif").Value & "") = 9 Then
                     e.CellStyle.BackColor = Color.PeachPuff
                 End If
             End If

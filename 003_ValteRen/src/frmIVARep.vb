@@ -171,8 +171,8 @@ Public Class frmIvaRep
                 Case "IvRTipusIdentificació"
                     ' Flagged when the type is "02" for a Spanish 9-character NIF, or empty for a
                     ' non-Spanish party or a NIF of any other length.
-                    If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNIF").Value) = 9 Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
-                    If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvRNIF").Value) <> 9) Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
+                    If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) = 9 Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
+                    If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) <> 9) Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
                 Case "IvRNoExemptaTipus"
                     ' This type is required only when the line is neither non-subject nor exempt.
                     If dgv1.Rows(e.RowIndex).Cells("IvRNoSubjecta").Value = False And dgv1.Rows(e.RowIndex).Cells("IvRExempta").Value = False Then

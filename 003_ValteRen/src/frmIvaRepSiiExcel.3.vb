@@ -392,13 +392,13 @@ Partial Public Class frmIvaRepSiiExcel
         Case "IvRTipusIdentificació"
 
           ' A type of "02" is flagged for a Spanish 9-character NIF.
-          If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNIF").Value) = 9 Then
+          If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) = 9 Then
             e.CellStyle.BackColor = Color.Red
           End If
 
           ' An empty type is flagged when the country is not ES or the NIF is not 9 characters
           ' long, so only a Spanish 9-character NIF may leave it blank.
-          If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value <> "ES" Or Not (Len(dgv1.Rows(e.RowIndex).Cells("IvRNIF").Value) = 9)) Then
+          If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value <> "ES" Or Not (Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) = 9)) Then
             e.CellStyle.BackColor = Color.Red
           End If
 
