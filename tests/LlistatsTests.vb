@@ -51,6 +51,23 @@ Public Class LlistatsTests
         Assert.Equal(True, Paràmetre(xRpt, "pSM"))
     End Sub
 
+    ' A year from July 2023 to June 2024: the report's period text names both years.
+    <Fact>
+    Public Sub ValorsAcumulats14PeriodesDUnExerciciDeJuliol()
+        NovaComptabilitat(xAny:=2023, xMes:=7)
+        mMenú.zActivarMenú(True)
+        CrearAssentament(LaActual.DataInici.AddDays(4), "Venda", {"430000001", "D", 121}, {"700000001", "H", 121})
+        MsgBoxes.Vigilar()
+        QuanSObri(Of frmLlistatAcum14Per)(Sub(f)
+                                              f.chkSaldoMensual.Checked = True
+                                              f.btnLlistar.PerformClick()
+                                          End Sub)
+        Clicar(mMenú.mnuLlistatsValorsAcumulats14Periodes)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("2023-2024", Paràmetre(zVisor(), "pPeriodeText"))
+    End Sub
+
     ' With no concept ticked the listing is refused.
     <Fact>
     Public Sub ValorsAcumulatsSenseConcepteEsRefusa()

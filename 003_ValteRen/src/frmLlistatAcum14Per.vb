@@ -175,7 +175,7 @@ Public Class frmLlistatAcum14Per
             If LaActual.MesInici = 1 Then
                 PasParamCR(frm.mCryRpt, "pPeriodeText", CStr(LaActual.PeriodesAny(1)))
             Else
-                PasParamCR(frm.mCryRpt, "pPeriodeText", LaActual.PeriodesAny(1) & "-" & LaActual.PeriodesAny(14))
+                PasParamCR(frm.mCryRpt, "pPeriodeText", LaActual.PeriodesAny(1) & "-" & LaActual.PeriodesAny(13))
             End If
             ' Kept globally so the next opening of this form starts with the same print date.
             pbDataImpressió = DateTimePicker1.Value
