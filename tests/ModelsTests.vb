@@ -150,6 +150,38 @@ Public Class ModelsTests
         Assert.Equal("CA", Left(CStr(IvaTests.Paràmetre(xVisor, "pIdioma")), 2))
     End Sub
 
+    ' The letters get their body, with the minimum amount and the year put in, and their farewell;
+    ' the export's advice on a contact person typed here, which the accounting lacks, reads in full.
+    <Fact>
+    Public Sub Model347CartesAmbElTextIElComiat()
+        zDadesFiscals("B12345678", "Client Gran SL", "08001")
+        CrearCompte("430000001", "Client Gran SL", "B12345678")
+        IvaTests.zFacturaEmesa("F-1", 4000)
+        Dim xVisor As frmCrViewer = Nothing
+        Modal(Of frmResum347)(Sub() pbfrmMenúGeneral.mnuResum347.PerformClick(),
+            Sub(f)
+                Activar(f)
+                f.btnContinuar.PerformClick()
+                f.txtPersona.Text = "Anna Puig"
+                TriarFitxer(f.SaveFileDialog1, Path.Combine(LaActual.CarpetaUbicació, "Exp347.txt"))
+                f.btnExportar.PerformClick()
+                f.btnSelCartaTots.PerformClick()
+                Modal(Of frmResum347EditCarta)(Sub() f.btnLlistarCarta.PerformClick(),
+                    Sub(c)
+                        Activar(c)
+                        c.btnDesar_i_Sortir.PerformClick()
+                    End Sub)
+                xVisor = Application.OpenForms.OfType(Of frmCrViewer).Single()
+                xVisor.Close()
+            End Sub)
+
+        Assert.DoesNotContain(MsgBoxes.Vistos, Function(m) m.Contains("¿"))
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("la persona i el telèfon de contacte"))
+        Assert.Contains("de l'any 2024 les operacions", CStr(IvaTests.Paràmetre(xVisor, "pText1")))
+        Assert.Contains("3.005,06 euros", CStr(IvaTests.Paràmetre(xVisor, "pText1")))
+        Assert.EndsWith("Atentament,", CStr(IvaTests.Paràmetre(xVisor, "pComiat")))
+    End Sub
+
     ' A client under the minimum amount (3005,06) is computed and shown, but the export file holds
     ' only its header, with no parties and a zero total.
     <Fact>

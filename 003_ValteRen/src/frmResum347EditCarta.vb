@@ -80,7 +80,7 @@ Partial Public Class frmResum347EditCarta
                     pbCarta347Salutació_CA = Trad(1039.171, "Benvolguts Srs.")
                 End If
                 If pbCarta347Text_CA & "" = "" Then
-                    pbCarta347Text_CA = Trad(1039.172) & Trad(1039.173) & Trad(1039.174)
+                    pbCarta347Text_CA = Trad(1039.172, "", True) & Trad(1039.173, "", True) & Trad(1039.174, "", True)
 
                     ' Placeholders are filled only while a default is built, so a saved edited
                     ' text keeps its old figure if mImportMinim changes. "standard" gives two
@@ -89,7 +89,7 @@ Partial Public Class frmResum347EditCarta
                     pbCarta347Text_CA = Replace(pbCarta347Text_CA, "#2#", LaActual.AnyInici)
                 End If
                 If pbCarta347Comiat_CA & "" = "" Then
-                    pbCarta347Comiat_CA = Trad(1039.191) & fCR(2) & Trad(1039.192)
+                    pbCarta347Comiat_CA = Trad(1039.191, "", True) & fCR(2) & Trad(1039.192, "", True)
                 End If
 
                 txtText0.Text = pbCarta347Salutació_CA
