@@ -194,6 +194,25 @@ Public Class VencimentsTests
         Return xFitxer
     End Function
 
+    ' Efectes a Pagar > Transferències > Llistats: the transfer of the current row goes to
+    ' Transferencia.rpt, as from its card.
+    <Fact>
+    Public Sub TransferènciaLlistadaDesDeLaLlista()
+        Dim xId = New clsGWTransferBancCap().CrearNouRegistre(LaActual)
+        Dim xVisor As frmCrViewer = Nothing
+        Modal(Of frmTransferenciesBancaries)(Sub() pbfrmMenúGeneral.mnuArxiusVencimPagaTransferencies.PerformClick(),
+            Sub(f)
+                Activar(f)
+                f.mnuLlistats.PerformClick()
+                xVisor = Application.OpenForms.OfType(Of frmCrViewer).SingleOrDefault()
+                xVisor?.Close()
+            End Sub)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("Transferencia.rpt", Path.GetFileName(xVisor?.mCryRpt.FileName))
+        Assert.Equal(xId, CLng(IvaTests.Paràmetre(xVisor, "pTransferencia")))
+    End Sub
+
     ' The SEPA 34-14 TXT file: header with the company's NIF and IBAN, the beneficiary's record,
     ' totals.
     <Fact>

@@ -82,7 +82,17 @@ Public Class frmTransferenciaBancaria
 
 
     Private Sub btnLlistar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLlistar.Click
-        Me.Cursor = Cursors.WaitCursor
+        ' The report reads the data from the database, so the header is saved first. A failed
+        ' save stops the printing.
+        If zDesarTransfer() Then zLlistar(Me, mClsTransfer.TrBnCapId)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the transfer xTrBnCapId on Transferencia.rpt, from its card or from the list window
+    ''' (frmTransferenciesBancaries) xForm.
+    ''' </summary>
+    Friend Shared Sub zLlistar(ByVal xForm As Form, ByVal xTrBnCapId As Long)
+        xForm.Cursor = Cursors.WaitCursor
         Dim fViewer As New frmCrViewer
         Dim TLInfos As New CrystalDecisions.Shared.TableLogOnInfos
         Dim TLInfo As New CrystalDecisions.Shared.TableLogOnInfo
@@ -90,10 +100,6 @@ Public Class frmTransferenciaBancaria
         Dim CrTables As CrystalDecisions.CrystalReports.Engine.Tables
 
         Try
-
-            ' The report reads the data from the database, so the header is saved first. A failed
-            ' save stops the printing.
-            If Not zDesarTransfer() Then Exit Sub
 
             ' The report file is expected next to the executable.
             fViewer.mCryRpt.Load(Application.StartupPath & "\Transferencia.rpt")
@@ -113,22 +119,22 @@ Public Class frmTransferenciaBancaria
 
             PasParamCR(fViewer.mCryRpt, "pIdioma", LaActual.Idioma)
             PasParamCR(fViewer.mCryRpt, "pNomEmpresa", LaActual.Nom)
-            PasParamCR(fViewer.mCryRpt, "pTransferencia", mClsTransfer.TrBnCapId)
+            PasParamCR(fViewer.mCryRpt, "pTransferencia", xTrBnCapId)
 
             With fViewer.CrystalReportViewer1
                 .ToolPanelView = CrystalDecisions.Windows.Forms.ToolPanelViewType.None
                 .ReportSource = fViewer.mCryRpt
                 .Refresh()
             End With
-            fViewer.Text = fViewer.Text & ":   " & Me.Text
+            fViewer.Text = fViewer.Text & ":   " & xForm.Text
             ' The viewer is shown modeless, so it can stay open alongside this form.
             fViewer.Show()
 
-            Me.Cursor = Cursors.Default
+            xForm.Cursor = Cursors.Default
 
         Catch ex As Exception
-            Me.Cursor = Cursors.Default
-            MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            xForm.Cursor = Cursors.Default
+            MsgBox(xForm.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 

@@ -520,6 +520,7 @@ Public Class frmTransferenciesBancaries
     End Sub
 
     Private Sub mnuLlistats_Click(sender As Object, e As EventArgs) Handles mnuLlistats.Click
-
+        ' The batch in the current row, listed as its card's Llistar button lists it.
+        If Not IsNothing(dgv1.CurrentRow) Then frmTransferenciaBancaria.zLlistar(Me, dgv1.CurrentRow.Cells("TrBnCapId").Value)
     End Sub
 End Class
