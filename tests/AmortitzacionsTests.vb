@@ -62,7 +62,7 @@ Public Class AmortitzacionsTests
         Assert.Equal({"Nombre d'amortitzacions seleccionades: 1" & vbCrLf & vbCrLf & "Voleu fer-ne la comptabilització?", "Procés finalitzat"}, MsgBoxes.Vistos)
         Assert.Equal("Instal·lació elèctrica 213000001 12000 120 10", ConsultaActual("Select ACDescripcioBe & ' ' & ACCompteImmob & ' ' & ACValorAdquisicio & ' ' & ACMesos & ' ' & ACPercentAnual From AmortCap"))
         Assert.Equal(1196.72, CDbl(ConsultaActual("Select ADImport From AmortDet")))
-        Assert.Equal("681000001 D 1196.72|281300001 H 1196.72", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
+        Assert.Equal("681000001 D 1196,72|281300001 H 1196,72", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
             "Select AsdCompte & ' ' & AsdDH & ' ' & AsdImport From AssentDet Where AsdLínia = ?", n))))
     End Sub
 

@@ -35,6 +35,13 @@ Public Module Fixture
     ''' </summary>
     Public Sub IniciarPrograma()
         SyncLock mLock
+            ' The program runs under its users' culture (LANG=ca_ES), from which its module takes its
+            ' number formats when it starts (Mono may start it before this line runs): pbSeparadorDecimal
+            ' is "," and amounts are typed as 850,40.
+            CultureInfo.DefaultThreadCurrentCulture = New CultureInfo("ca-ES")
+            Thread.CurrentThread.CurrentCulture = CultureInfo.DefaultThreadCurrentCulture
+            pbSeparadorDecimal = NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
+            pbSeparadorMilers = NumberFormatInfo.CurrentInfo.NumberGroupSeparator
             Dim xArgs = Environment.GetCommandLineArgs()
             xArgs(0) = New Uri(GetType(clsGwComptabilitat).Assembly.CodeBase).LocalPath
             mono_runtime_set_main_args(xArgs.Length, xArgs)

@@ -216,7 +216,7 @@ Public Class MestresTests
             pbGwDadCamí = xGwDad
         End Try
 
-        Assert.Equal("XTS Divisa de prova 0.800000 €", xLlistada)
+        Assert.Equal("XTS Divisa de prova 0,800000 €", xLlistada)
         Assert.Single(MsgBoxes.Vistos)
         Assert.Equal(0, xQueden)
     End Sub
