@@ -159,15 +159,18 @@ Public Class PressupostsTests
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostZ"))
     End Sub
 
-    ' With no budget given the statement warns, and the report goes without a budget range.
+    ' With no budget given the statement per budget warns and opens no report; so does the one per
+    ' item with no item.
     <Fact>
     Public Sub ExtracteSensePressupostAvisa()
         zPressupostAmbDespesa()
         QuanSObri(Of frmExtractesPressupostCentres)(Sub(f) f.btnLlistar.PerformClick())
         Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
+        QuanSObri(Of frmExtractesPartida)(Sub(f) f.btnLlistar.PerformClick())
+        Clicar(mMenú.ExtracteDeMovimentsPerPartidaToolStripMenuItem)
 
-        Assert.Equal({"Ompliu els camps de pressupost."}, MsgBoxes.Vistos)
-        Assert.DoesNotContain(zVisor().DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition), Function(p) p.Name = "pPressupostA" AndAlso p.CurrentValues.Count > 0)
+        Assert.Equal({"Ompliu els camps de pressupost.", "Ompliu els camps de partida."}, MsgBoxes.Vistos)
+        Assert.Empty(Application.OpenForms.OfType(Of frmCrViewer))
     End Sub
 
     ' Extracte de moviments per Partida: the item range, and with "per pressupost" ticked the budget
@@ -208,6 +211,24 @@ Public Class PressupostsTests
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostA"))
         Dim xAprov = xRpt.DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition).Single(Function(p) p.Name = "pCompteAprovisionament")
         Assert.Equal({"600", "629000001"}, xAprov.CurrentValues.Cast(Of CrystalDecisions.Shared.ParameterDiscreteValue).Select(Function(v) CStr(v.Value)))
+    End Sub
+
+    ' Pèrdues i Guanys per Pressupost grouped by centre, with the centres' range given from T1 down
+    ' to B2: the report gets it in order.
+    <Fact>
+    Public Sub PerduesIGuanysOrdenaElRangDeCentres()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmPerduesIGuanysPressupost)(Sub(f)
+                                                      f.chkCompta.Checked = True
+                                                      f.txtCodiA.Text = "T1"
+                                                      f.txtCodiZ.Text = "B2"
+                                                      f.txtPressupostA.Text = "OBRA1"
+                                                      f.btnLlistar.PerformClick()
+                                                  End Sub)
+        Clicar(mMenú.PerduesIGuanysPerPressupostToolStripMenuItem)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("B2 T1", Paràmetre(zVisor(), "pCompteA") & " " & Paràmetre(zVisor(), "pCompteZ"))
     End Sub
 
     ' Adjudicacions > Assignar: with all lines loaded, the selected expense line is given the

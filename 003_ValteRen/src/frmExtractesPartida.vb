@@ -112,9 +112,10 @@ Public Class frmExtractesPartida
 
 
             ' After the copying above, both codes are empty only if the user left both blank. In
-            ' that case pPartidaA and pPartidaZ are not passed.
+            ' that case the user is warned and no report opens.
             If txtPartidaA.Text = "" And txtPartidaZ.Text = "" Then
                 MsgBox(Trad("Ompliu els camps de partida.{ES}Rellene los campos de partida.", "", False), MsgBoxStyle.Exclamation)
+                Cursor = Cursors.Default : Exit Sub
             Else
                 ' Codes compare as strings, not numbers. For example, bounds "9" and "10" are
                 ' swapped, because "10" sorts before "9".
@@ -130,6 +131,7 @@ Public Class frmExtractesPartida
             ' Budget bounds are required and passed only when grouping by budget.
             If (txtPressupostA.Text = "" Or txtPressupostZ.Text = "") And chkPressupost.Checked Then
                 MsgBox(Trad("Ompliu els camps de pressupost.{ES}Rellene los campos de presupuesto.", "", False), MsgBoxStyle.Exclamation)
+                Cursor = Cursors.Default : Exit Sub
             Else
                 If txtPressupostA.Text <> "" And txtPressupostZ.Text <> "" And chkPressupost.Checked Then
                     If vPa > vPz Then

@@ -159,6 +159,7 @@ Public Class frmExtractesPressupostCentres
 
             If txtPressupostA.Text = "" And txtPressupostZ.Text = "" Then
                 MsgBox(Trad("Ompliu els camps de pressupost.{ES}Rellene los campos de presupuesto.", "", False), MsgBoxStyle.Exclamation)
+                Cursor = Cursors.Default : Exit Sub
             Else
                 ' Budget codes are also ordered as text before being passed, so pPressupostA is
                 ' never above pPressupostZ.

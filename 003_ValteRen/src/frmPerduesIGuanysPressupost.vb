@@ -74,9 +74,6 @@ Public Class frmPerduesIGuanysPressupost
         Dim pVeureSumesAnteriors As Boolean
         Dim paCta, paCtaMax As String
         If chkCompta.Checked Then paCtaMax &= "999999999"
-        If paCta > paCtaMax Then
-            pTmp = paCta : paCta = paCtaMax : paCtaMax = pTmp
-        End If
 
         Dim paPresupost, paPresupostMax As String
         Dim paData As DateTime = dtpA.Value, paDataMax As DateTime = dtpZ.Value
@@ -140,6 +137,9 @@ Public Class frmPerduesIGuanysPressupost
             End If
 
             paCta = txtCodiA.Text : paCtaMax = txtCodiZ.Text
+            If paCta > paCtaMax Then
+                pTmp = paCta : paCta = paCtaMax : paCtaMax = pTmp
+            End If
             paPresupost = txtPressupostA.Text : paPresupostMax = txtPressupostZ.Text
 
             Dim txtIngresosCaso As String = GetSetting(Application.ProductName, "ComptesIngressos", "CompteAltresIngressosActivitatPròpia")
