@@ -93,6 +93,31 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Pressupostos > Partides > Nou on a budget that has item P1: the new line, refused for its
+    ' unknown item ZZ and then for its amount "abc", is left by closing its window and leaves nothing.
+    <Fact>
+    Public Sub LíniaRefusadaNoDeixaRes()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        QuanSObri(Of frmPressupostPartides)(Sub(p)
+                                                                                QuanSObri(Of frmPressupostPartidesFitxaX)(Sub(x)
+                                                                                                                              x.txtPreCodi.Text = "ZZ"
+                                                                                                                              x.txtPreImport.Text = "850,40"
+                                                                                                                              x.btnSortir.PerformClick()
+                                                                                                                              x.txtPreImport.Text = "abc"
+                                                                                                                              x.btnSortir.PerformClick()
+                                                                                                                          End Sub)
+                                                                                p.tsbtnNou.PerformClick()
+                                                                                p.DialogResult = DialogResult.Cancel
+                                                                            End Sub)
+                                        f.btnSeleccionaPartida.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+
+        Assert.Equal({"El codi no existeix", "Només es permetesn valors numèrics al Import"}, MsgBoxes.Vistos)
+        Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostPartides")))
+    End Sub
+
     ' Pressupostos > Nou twice, each budget dated in its card: the one that ended a year ago is listed
     ' among the inactive budgets, the one that ends in a year among the active ones.
     <Fact>
