@@ -95,6 +95,24 @@ Public Class AmortitzacionsTests
         Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From AmortDet")))
     End Sub
 
+    ' Amortitzacions > Nou (detail) on an asset whose last line is posted: the manual line opens,
+    ' and its date and amount typed as a user types them are saved.
+    <Fact>
+    Public Sub LíniaManualDesada()
+        Dim xId = zImmobilitzat()
+        mDialegs.EnObrir(Of frmAmortitzacioDet)(
+            Sub(f)
+                f.txtADData.Text = CStr(LaActual.DataFi)
+                f.txtADImport.Text = "600,50"
+                f.btnDesar_i_Sortir.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmAmortitzacions)(Sub(f) f.tsbtnNouDet.PerformClick())
+        mMenú.mnuAmortitzacions.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(600.5, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = -1", xId)))
+    End Sub
+
     Private Shared Function zParàmetre(xRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument, xNom As String) As Object
         Return CType(xRpt.DataDefinition.ParameterFields.Single(Function(p) p.Name = xNom).CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value
     End Function
