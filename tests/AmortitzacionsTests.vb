@@ -62,7 +62,7 @@ Public Class AmortitzacionsTests
         Assert.Equal({"Nombre d'amortitzacions seleccionades: 1" & vbCrLf & vbCrLf & "Voleu fer-ne la comptabilització?", "Procés finalitzat"}, MsgBoxes.Vistos)
         Assert.Equal("Instal·lació elèctrica 213000001 12000 120 10", ConsultaActual("Select ACDescripcioBe & ' ' & ACCompteImmob & ' ' & ACValorAdquisicio & ' ' & ACMesos & ' ' & ACPercentAnual From AmortCap"))
         Assert.Equal(1196.72, CDbl(ConsultaActual("Select ADImport From AmortDet")))
-        Assert.Equal("681000001 D 1196.72|281300001 H 1196.72", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
+        Assert.Equal("681000001 D 1196,72|281300001 H 1196,72", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
             "Select AsdCompte & ' ' & AsdDH & ' ' & AsdImport From AssentDet Where AsdLínia = ?", n))))
     End Sub
 
@@ -93,6 +93,24 @@ Public Class AmortitzacionsTests
 
         Assert.Equal({"El immobilitzat " & xId & " ja té una amortització amb una data igual o superior a la proposada"}, MsgBoxes.Vistos)
         Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From AmortDet")))
+    End Sub
+
+    ' Amortitzacions > Nou (detail) on an asset whose last line is posted: the manual line opens,
+    ' and its date and amount typed as a user types them are saved.
+    <Fact>
+    Public Sub LíniaManualDesada()
+        Dim xId = zImmobilitzat()
+        mDialegs.EnObrir(Of frmAmortitzacioDet)(
+            Sub(f)
+                f.txtADData.Text = CStr(LaActual.DataFi)
+                f.txtADImport.Text = "600,50"
+                f.btnDesar_i_Sortir.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmAmortitzacions)(Sub(f) f.tsbtnNouDet.PerformClick())
+        mMenú.mnuAmortitzacions.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(600.5, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = -1", xId)))
     End Sub
 
     Private Shared Function zParàmetre(xRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument, xNom As String) As Object

@@ -93,6 +93,31 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Pressupostos > Partides > Nou on a budget that has item P1: the new line, refused for its
+    ' unknown item ZZ and then for its amount "abc", is left by closing its window and leaves nothing.
+    <Fact>
+    Public Sub LíniaRefusadaNoDeixaRes()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        QuanSObri(Of frmPressupostPartides)(Sub(p)
+                                                                                QuanSObri(Of frmPressupostPartidesFitxaX)(Sub(x)
+                                                                                                                              x.txtPreCodi.Text = "ZZ"
+                                                                                                                              x.txtPreImport.Text = "850,40"
+                                                                                                                              x.btnSortir.PerformClick()
+                                                                                                                              x.txtPreImport.Text = "abc"
+                                                                                                                              x.btnSortir.PerformClick()
+                                                                                                                          End Sub)
+                                                                                p.tsbtnNou.PerformClick()
+                                                                                p.DialogResult = DialogResult.Cancel
+                                                                            End Sub)
+                                        f.btnSeleccionaPartida.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+
+        Assert.Equal({"El codi no existeix", "Només es permetesn valors numèrics al Import"}, MsgBoxes.Vistos)
+        Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostPartides")))
+    End Sub
+
     ' Pressupostos > Nou twice, each budget dated in its card: the one that ended a year ago is listed
     ' among the inactive budgets, the one that ends in a year among the active ones.
     <Fact>
@@ -159,15 +184,18 @@ Public Class PressupostsTests
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostZ"))
     End Sub
 
-    ' With no budget given the statement warns, and the report goes without a budget range.
+    ' With no budget given the statement per budget warns and opens no report; so does the one per
+    ' item with no item.
     <Fact>
     Public Sub ExtracteSensePressupostAvisa()
         zPressupostAmbDespesa()
         QuanSObri(Of frmExtractesPressupostCentres)(Sub(f) f.btnLlistar.PerformClick())
         Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
+        QuanSObri(Of frmExtractesPartida)(Sub(f) f.btnLlistar.PerformClick())
+        Clicar(mMenú.ExtracteDeMovimentsPerPartidaToolStripMenuItem)
 
-        Assert.Equal({"Ompliu els camps de pressupost."}, MsgBoxes.Vistos)
-        Assert.DoesNotContain(zVisor().DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition), Function(p) p.Name = "pPressupostA" AndAlso p.CurrentValues.Count > 0)
+        Assert.Equal({"Ompliu els camps de pressupost.", "Ompliu els camps de partida."}, MsgBoxes.Vistos)
+        Assert.Empty(Application.OpenForms.OfType(Of frmCrViewer))
     End Sub
 
     ' Extracte de moviments per Partida: the item range, and with "per pressupost" ticked the budget
@@ -208,6 +236,24 @@ Public Class PressupostsTests
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostA"))
         Dim xAprov = xRpt.DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition).Single(Function(p) p.Name = "pCompteAprovisionament")
         Assert.Equal({"600", "629000001"}, xAprov.CurrentValues.Cast(Of CrystalDecisions.Shared.ParameterDiscreteValue).Select(Function(v) CStr(v.Value)))
+    End Sub
+
+    ' Pèrdues i Guanys per Pressupost grouped by centre, with the centres' range given from T1 down
+    ' to B2: the report gets it in order.
+    <Fact>
+    Public Sub PerduesIGuanysOrdenaElRangDeCentres()
+        zPressupostAmbDespesa()
+        QuanSObri(Of frmPerduesIGuanysPressupost)(Sub(f)
+                                                      f.chkCompta.Checked = True
+                                                      f.txtCodiA.Text = "T1"
+                                                      f.txtCodiZ.Text = "B2"
+                                                      f.txtPressupostA.Text = "OBRA1"
+                                                      f.btnLlistar.PerformClick()
+                                                  End Sub)
+        Clicar(mMenú.PerduesIGuanysPerPressupostToolStripMenuItem)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("B2 T1", Paràmetre(zVisor(), "pCompteA") & " " & Paràmetre(zVisor(), "pCompteZ"))
     End Sub
 
     ' Adjudicacions > Assignar: with all lines loaded, the selected expense line is given the
