@@ -239,7 +239,7 @@ Public Class ImportacionsTests
     End Sub
 
     ' Fixed-format txt with a client's due date: the preview shows the due-date line's date in its
-    ' column, and posting makes the entry and the client's due-date record.
+    ' column, and posting makes the entry and the client's due-date record, due on that date.
     <Fact>
     Public Sub TxtAmbVencimentDelClient()
         zComptabilitat(Sub(f) f.chkVenCli.Checked = True)
@@ -265,6 +265,7 @@ Public Class ImportacionsTests
         Assert.Equal(#4/12/2024#, xVenciment)
         Assert.Equal(121.0, zSuma("430000001", "D"))
         Assert.Equal(121.0, CDbl(ConsultaActual("Select VenCobImport From VencimCobr Where VenCobClient = ?", "430000001")))
+        Assert.Equal(#4/12/2024#, CDate(ConsultaActual("Select VenCobVenciment From VencimCobr Where VenCobClient = ?", "430000001")))
     End Sub
 
 End Class

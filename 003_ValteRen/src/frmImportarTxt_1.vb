@@ -253,7 +253,7 @@ Partial Public Class frmImportarTxt
                                     lVenciment.Buidar()
                                     lVenciment.VenCobId = lVenciment.CrearNouRegistre(LaActual)
                                     lVenciment.VenCobData = .Item("Txt_Data")
-                                    lVenciment.VenCobVenciment = .Item("Txt_Data")
+                                    lVenciment.VenCobVenciment = .Item("Txt_Venciment")
                                     lVenciment.VenCobClient = .Item("Txt_Compte")
                                     lVenciment.VenCobBanc = ""
                                     lVenciment.VenCobImport = .Item("Txt_Import")
@@ -274,7 +274,7 @@ Partial Public Class frmImportarTxt
                                     lVenciment.Buidar()
                                     lVenciment.VenPagId = lVenciment.CrearNouRegistre(LaActual)
                                     lVenciment.VenPagData = .Item("Txt_Data")
-                                    lVenciment.VenPagVenciment = .Item("Txt_Data")
+                                    lVenciment.VenPagVenciment = .Item("Txt_Venciment")
                                     lVenciment.VenPagProveidor = .Item("Txt_Compte")
                                     lVenciment.VenPagBanc = ""
                                     lVenciment.VenPagImport = .Item("Txt_Import")
