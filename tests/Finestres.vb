@@ -81,17 +81,23 @@ Public Module Finestres
                 f.Close()
                 Continue For
             End If
-            If mVistes.Contains(f) OrElse Not f.Enabled Then Continue For
+            If zOcupat(f) OrElse mVistes.Contains(f) OrElse Not f.Enabled Then Continue For
             Dim i = mPendents.FindIndex(Function(p) p.Key(f))
             If i < 0 Then Continue For
-            Dim xFer = mPendents(i).Value
+            Dim xPendent = mPendents(i)
             mPendents.RemoveAt(i)
             mVistes.Add(f)
             f.BeginInvoke(New MethodInvoker(
                 Sub()
+                    If zOcupat(f) Then
+                        ' The form's Shown (its checks, a box) comes first: the step waits for it.
+                        mVistes.Remove(f)
+                        mPendents.Insert(Math.Min(i, mPendents.Count), xPendent)
+                        Return
+                    End If
                     Try
                         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
-                        xFer(f)
+                        xPendent.Value.Invoke(f)
                     Catch ex As Exception
                         If mError Is Nothing Then mError = ex
                     Finally
@@ -104,4 +110,11 @@ Public Module Finestres
             mOberts.Remove(f)
         Next
     End Sub
+
+    ' A user acts on a form once its Shown has run (Mono raises it inside the showing, so a box it opens
+    ' runs first), and not while a message box is open over it.
+    Private ReadOnly mMostrat As FieldInfo = GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Private Function zOcupat(ByVal f As Form) As Boolean
+        Return Not CBool(mMostrat.GetValue(f)) OrElse Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "MessageBoxForm")
+    End Function
 End Module
