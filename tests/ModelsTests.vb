@@ -150,14 +150,15 @@ Public Class ModelsTests
         Assert.Equal("CA", Left(CStr(IvaTests.Paràmetre(xVisor, "pIdioma")), 2))
     End Sub
 
-    ' The letters get their body, with the minimum amount and the year put in, and their farewell;
+    ' The letters get their body, with the minimum amount and the year put in, and their farewell,
+    ' and the Spanish one its Spanish greeting;
     ' the export's advice on a contact person typed here, which the accounting lacks, reads in full.
     <Fact>
     Public Sub Model347CartesAmbElTextIElComiat()
         zDadesFiscals("B12345678", "Client Gran SL", "08001")
         CrearCompte("430000001", "Client Gran SL", "B12345678")
         IvaTests.zFacturaEmesa("F-1", 4000)
-        Dim xVisor As frmCrViewer = Nothing
+        Dim xVisor As frmCrViewer = Nothing, xVisorES As frmCrViewer = Nothing
         Modal(Of frmResum347)(Sub() pbfrmMenúGeneral.mnuResum347.PerformClick(),
             Sub(f)
                 Activar(f)
@@ -173,8 +174,17 @@ Public Class ModelsTests
                     End Sub)
                 xVisor = Application.OpenForms.OfType(Of frmCrViewer).Single()
                 xVisor.Close()
+                f.comboIdioma.Text = CStr(f.comboIdioma.Items(1))
+                Modal(Of frmResum347EditCarta)(Sub() f.btnLlistarCarta.PerformClick(),
+                    Sub(c)
+                        Activar(c)
+                        c.btnDesar_i_Sortir.PerformClick()
+                    End Sub)
+                xVisorES = Application.OpenForms.OfType(Of frmCrViewer).Single()
+                xVisorES.Close()
             End Sub)
 
+        Assert.Equal("Estimados Sres.", CStr(IvaTests.Paràmetre(xVisorES, "pSalutació")))
         Assert.DoesNotContain(MsgBoxes.Vistos, Function(m) m.Contains("¿"))
         Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("la persona i el telèfon de contacte"))
         Assert.Contains("de l'any 2024 les operacions", CStr(IvaTests.Paràmetre(xVisor, "pText1")))

@@ -166,22 +166,31 @@ Public Class PressupostsTests
         Return Application.OpenForms.OfType(Of frmCrViewer).Last().mCryRpt
     End Function
 
-    ' Extracte de moviments per Pressupost: the centres' range and the budget chosen go to the report.
+    ' Extracte de moviments per Pressupost: the centres' range and the budget chosen go to the report;
+    ' grouped by centre, a range given from T1 down to B2 reaches it padded (the typed upper code B2
+    ' with nines) and then in order.
     <Fact>
     Public Sub ExtracteDeMovimentsPerPressupost()
         zPressupostAmbDespesa()
+        Dim xRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
         QuanSObri(Of frmExtractesPressupostCentres)(Sub(f)
                                                         f.txtPressupostA.Text = "OBRA1"
+                                                        f.btnLlistar.PerformClick()
+                                                        xRpt = zVisor()
+                                                        f.chkCompta.Checked = True
+                                                        f.txtCodiA.Text = "T1"
+                                                        f.txtCodiZ.Text = "B2"
                                                         f.btnLlistar.PerformClick()
                                                     End Sub)
         Clicar(mMenú.ExtracteDeMovimentsPerPressupostToolStripMenuItem)
 
         Assert.Empty(MsgBoxes.Vistos)
-        Dim xRpt = zVisor()
         Assert.Equal("ExtractesPressupost.rpt", Path.GetFileName(xRpt.FileName))
         Assert.Equal("A1", Paràmetre(xRpt, "pCompteA"))
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostA"))
         Assert.Equal("OBRA1", Paràmetre(xRpt, "pPressupostZ"))
+        Assert.Equal("ExtractesPressupostCCentre.rpt", Path.GetFileName(zVisor().FileName))
+        Assert.Equal("B2999999999 T1", Paràmetre(zVisor(), "pCompteA") & " " & Paràmetre(zVisor(), "pCompteZ"))
     End Sub
 
     ' With no budget given the statement per budget warns and opens no report; so does the one per
@@ -239,7 +248,7 @@ Public Class PressupostsTests
     End Sub
 
     ' Pèrdues i Guanys per Pressupost grouped by centre, with the centres' range given from T1 down
-    ' to B2: the report gets it in order.
+    ' to B2: the report gets it padded and in order, as the statement per budget does.
     <Fact>
     Public Sub PerduesIGuanysOrdenaElRangDeCentres()
         zPressupostAmbDespesa()
@@ -253,7 +262,7 @@ Public Class PressupostsTests
         Clicar(mMenú.PerduesIGuanysPerPressupostToolStripMenuItem)
 
         Assert.Empty(MsgBoxes.Vistos)
-        Assert.Equal("B2 T1", Paràmetre(zVisor(), "pCompteA") & " " & Paràmetre(zVisor(), "pCompteZ"))
+        Assert.Equal("B2999999999 T1", Paràmetre(zVisor(), "pCompteA") & " " & Paràmetre(zVisor(), "pCompteZ"))
     End Sub
 
     ' Adjudicacions > Assignar: with all lines loaded, the selected expense line is given the

@@ -2821,7 +2821,6 @@ INSERT INTO Missatges (MisId, MisCA) VALUES
  (1039.16, 'Carta de notificació'),
  (1039.161, 'selec. TOTS'),
  (1039.162, 'selec. CAP'),
- (1039.171, 'Benvolguts Srs.'),
  (1039.201, 'Exportar arxiu 347'),
  (1039.202, 'Cal depurar el contingut del fitxer'),
  (1039.203, 'amb l''aplicació ''Modelo 347'' que proporciona gratuitament'),
@@ -3505,13 +3504,15 @@ INSERT INTO Missatges (MisId, MisCA) VALUES
  (9510, 'Clave'),
  (9511, 'Clau d''operació (mod.340)');
 
--- The 347 job's texts (frmResum347EditCarta, frmResum347.6): the letter's default body, whose three
--- pieces are joined as they are, #1# becoming the minimum amount and #2# the year; its farewell, two
--- lines; the export's advice when a contact person or telephone is typed that the accounting lacks.
+-- The 347 job's texts (frmResum347EditCarta, frmResum347.6): the letter's greeting; its default body,
+-- whose three pieces are joined as they are, #1# becoming the minimum amount and #2# the year; its
+-- farewell, two lines; the export's advice when a contact person or telephone is typed that the
+-- accounting lacks.
 INSERT INTO Missatges (MisId, MisCA, MisES) VALUES
  (1015.272, ' la persona i el telèfon de contacte que heu escrit', ' la persona y el teléfono de contacto que ha escrito'),
  (1015.273, 'a les característiques de la comptabilitat actual (pestanya Identificació).', 'en las características de la contabilidad actual (pestaña Identificación).'),
  (1015.274, 'Així es proposaran en el proper resum d''operacions amb tercers.', 'Así se propondrán en el próximo resumen de operaciones con terceros.'),
+ (1039.171, 'Benvolguts Srs.', 'Estimados Sres.'),
  (1039.172, 'Us comuniquem que, d''acord amb la normativa vigent, inclourem en la declaració anual d''operacions amb terceres persones (model 347) de l''any #2# ', 'Les comunicamos que, de acuerdo con la normativa vigente, incluiremos en la declaración anual de operaciones con terceras personas (modelo 347) del año #2# '),
  (1039.173, 'les operacions que hem fet amb vosaltres, ja que en conjunt superen l''import de #1# euros. ', 'las operaciones que hemos realizado con ustedes, ya que en conjunto superan el importe de #1# euros. '),
  (1039.174, 'Us preguem que en comproveu l''import i que ens comuniqueu qualsevol diferència que hi trobeu.', 'Les rogamos que comprueben su importe y que nos comuniquen cualquier diferencia que encuentren.'),

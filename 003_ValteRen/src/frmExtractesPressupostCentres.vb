@@ -142,8 +142,6 @@ Public Class frmExtractesPressupostCentres
                     txtPressupostA.Text = txtPressupostZ.Text
                 End If
             End If
-            vCompteA = txtCodiA.Text
-            vCompteZ = txtCodiZ.Text
             vPressupostA = txtPressupostA.Text
             vPressupostZ = txtPressupostZ.Text
             PasParamCR(mfrmCrViewer.mCryRpt, "pCompteA", Trim(vCompteA))

@@ -73,7 +73,6 @@ Public Class frmPerduesIGuanysPressupost
         Dim pTmp As Object
         Dim pVeureSumesAnteriors As Boolean
         Dim paCta, paCtaMax As String
-        If chkCompta.Checked Then paCtaMax &= "999999999"
 
         Dim paPresupost, paPresupostMax As String
         Dim paData As DateTime = dtpA.Value, paDataMax As DateTime = dtpZ.Value
@@ -137,6 +136,7 @@ Public Class frmPerduesIGuanysPressupost
             End If
 
             paCta = txtCodiA.Text : paCtaMax = txtCodiZ.Text
+            If chkCompta.Checked Then paCtaMax &= "999999999"
             If paCta > paCtaMax Then
                 pTmp = paCta : paCta = paCtaMax : paCtaMax = pTmp
             End If
