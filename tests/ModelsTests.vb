@@ -158,7 +158,7 @@ Public Class ModelsTests
         zDadesFiscals("B12345678", "Client Gran SL", "08001")
         CrearCompte("430000001", "Client Gran SL", "B12345678")
         IvaTests.zFacturaEmesa("F-1", 4000)
-        Dim xVisor As frmCrViewer = Nothing, xVisorES As frmCrViewer = Nothing
+        Dim xVisors As New List(Of frmCrViewer)
         Modal(Of frmResum347)(Sub() pbfrmMenúGeneral.mnuResum347.PerformClick(),
             Sub(f)
                 Activar(f)
@@ -167,24 +167,20 @@ Public Class ModelsTests
                 TriarFitxer(f.SaveFileDialog1, Path.Combine(LaActual.CarpetaUbicació, "Exp347.txt"))
                 f.btnExportar.PerformClick()
                 f.btnSelCartaTots.PerformClick()
-                Modal(Of frmResum347EditCarta)(Sub() f.btnLlistarCarta.PerformClick(),
-                    Sub(c)
-                        Activar(c)
-                        c.btnDesar_i_Sortir.PerformClick()
-                    End Sub)
-                xVisor = Application.OpenForms.OfType(Of frmCrViewer).Single()
-                xVisor.Close()
-                f.comboIdioma.Text = CStr(f.comboIdioma.Items(1))
-                Modal(Of frmResum347EditCarta)(Sub() f.btnLlistarCarta.PerformClick(),
-                    Sub(c)
-                        Activar(c)
-                        c.btnDesar_i_Sortir.PerformClick()
-                    End Sub)
-                xVisorES = Application.OpenForms.OfType(Of frmCrViewer).Single()
-                xVisorES.Close()
+                For Each xIdioma In f.comboIdioma.Items.Cast(Of String).ToList()
+                    f.comboIdioma.Text = xIdioma
+                    Modal(Of frmResum347EditCarta)(Sub() f.btnLlistarCarta.PerformClick(),
+                        Sub(c)
+                            Activar(c)
+                            c.btnDesar_i_Sortir.PerformClick()
+                        End Sub)
+                    xVisors.Add(Application.OpenForms.OfType(Of frmCrViewer).Single())
+                    xVisors.Last().Close()
+                Next
             End Sub)
 
-        Assert.Equal("Estimados Sres.", CStr(IvaTests.Paràmetre(xVisorES, "pSalutació")))
+        Dim xVisor = xVisors(0)
+        Assert.Equal("Estimados Sres.", CStr(IvaTests.Paràmetre(xVisors(1), "pSalutació")))
         Assert.DoesNotContain(MsgBoxes.Vistos, Function(m) m.Contains("¿"))
         Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("la persona i el telèfon de contacte"))
         Assert.Contains("de l'any 2024 les operacions", CStr(IvaTests.Paràmetre(xVisor, "pText1")))
