@@ -325,8 +325,11 @@ Public Class frmGWnetUpdMain
                             End If
 
                         Case "GemCar".ToUpper
-                            If zDescarregar(mVersióGemCarInstalada) Then _
+                            If zDescarregar(mVersióGemCarInstalada) Then
                                 zGestionarResultats("OK")
+                            Else
+                                zGestionarResultats("NOK")
+                            End If
                         Case "SII".ToUpper
                             If zDescarregar(mVersióSiiInstalada) Then
                                 zGestionarResultats("OK")
@@ -359,6 +362,7 @@ Public Class frmGWnetUpdMain
 
             lblQuePassa.Text = IIf(mIdioma = "CA", "Obrint connexió MySql", "Abriendo conexión MySQL")
             lblQuePassa.Refresh()
+            If mMySqlConn IsNot Nothing Then mMySqlConn.Dispose()
             mMySqlConn = New MySql.Data.MySqlClient.MySqlConnection()
             mMySqlConn.ConnectionString = pbMySqlConnectionString
             mMySqlConn.Open()
@@ -508,6 +512,8 @@ Public Class frmGWnetUpdMain
                 Else
                     QuantsFitx -= 1
                 End If
+            Else
+                QuantsFitx -= 1
             End If
 
             '- ValteRen
@@ -540,6 +546,8 @@ Public Class frmGWnetUpdMain
                 Else
                     QuantsFitx -= 1
                 End If
+            Else
+                QuantsFitx -= 1
             End If
 
             '- GWReport
@@ -574,11 +582,12 @@ Public Class frmGWnetUpdMain
             If mVersionsTotes Then
                 consultaVers = "select verprograma,verversio, verzip FROM versions " & SQLSelect & " Order BY verprograma, verversio DESC"
             Else
-                consultaVers = "Select verprograma, Max(verversio) as verversio, MAX(verzip) as verzip From versions " & SQLSelect & " Group by verprograma Order BY verprograma"
+                consultaVers = "Select verprograma, Max(verversio) as verversio, MAX(verzip) as verzip From versions " & SQLSelect & " and verversio = (Select Max(v2.verversio) From versions v2 Where v2.verprograma = versions.verprograma and v2.VerDisponible=1) Group by verprograma Order BY verprograma"
             End If
             Dim mMySqlVersAdapt As New MySql.Data.MySqlClient.MySqlDataAdapter(consultaVers, MySqlConnVers)
             Dim mMySqlversTable As New DataTable
             mMySqlVersAdapt.Fill(mMySqlversTable)
+            MySqlConnVers.Dispose()
             dgv1.DataSource = mMySqlversTable
             If dgv1.Columns.Item("VersióLocal") Is Nothing Then
                 dgv1.Columns.Add("VersióLocal", "VersióLocal")
@@ -699,6 +708,13 @@ Public Class frmGWnetUpdMain
 #End Region
 
 #Region " Funcions "
+
+    Private Function zVersióMésNova(ByVal xA As String, ByVal xB As String) As Boolean
+        Dim vA As Version = Nothing
+        Dim vB As Version = Nothing
+        If Version.TryParse(xA, vA) AndAlso Version.TryParse(xB, vB) Then Return vA > vB
+        Return xA > xB
+    End Function
 
     Public Function VersióFormat(ByVal xVersió As String) As String
         VersióFormat = ""
@@ -833,7 +849,7 @@ Public Class frmGWnetUpdMain
             NomFitx = mPrograma
         End If
 
-        If Not (mVersióDisponible > xVersióInstalada) Then
+        If Not zVersióMésNova(mVersióDisponible, xVersióInstalada) Then
             txtMissatge = IIf(mIdioma = "CA", "Ja teniu instal·lada la versió més moderna.", "Ya tiene instalada la versió más moderna.")
         Else
             txtMissatge = IIf(mIdioma = "CA", "Hi ha disponible una versió més moderna.", "Está disponible una versión más moderna.")
