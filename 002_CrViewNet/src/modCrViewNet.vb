@@ -51,6 +51,7 @@ Module modCrViewNet
             Dim xFich As Integer
             xFich = FreeFile()
             FileOpen(xFich, xParamVal, OpenMode.Input)
+            Try
             'Pasar el contenido de los campos
             Do While Not EOF(xFich)
                 xLinea = LineInput(xFich)
@@ -90,7 +91,9 @@ Module modCrViewNet
                         End If
                 End Select
             Loop
+            Finally
             FileClose(xFich)
+            End Try
             '''''''''''''''''''''''''''''''''''''''''
             If Len(pbMDB) = 0 Then
                 If pbIdioma = "CA" Then
@@ -148,7 +151,7 @@ Module modCrViewNet
                 Next 'xCrReportObject
             Next 'xSection
             '''''''''''''''''''''''''''''''''''''''''
-            For i As Integer = 0 To xIdxPar - 1 'posición del primer párametro = 0 en el conjunto
+            For i As Integer = 0 To Math.Min(CInt(xIdxPar), 25) - 1 'posición del primer párametro = 0 en el conjunto
                 ' Entries with an empty name are skipped.
                 If xCamp(i) <> "" Then  'si hay parámetros
                     ' A type other than these six is skipped without any message.
