@@ -44,6 +44,7 @@ Public Class clsGwBOCompte
         Try
             ' Afegir Clau
             If IsNothing(xConn) Then
+                mConn = Nothing
                 mConn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 mConn.Open()
             Else
@@ -75,13 +76,13 @@ Public Class clsGwBOCompte
 
             rc = mNewId
 
-            If IsNothing(xConn) Then
+        Catch ex As Exception
+            MsgBox("ERROR clsGwBOCompte.CrearNouRegistre" & fCR(2) & ex.Message)
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(mConn) Then
                 mConn.Close()
                 mConn.Dispose()
             End If
-
-        Catch ex As Exception
-            MsgBox("ERROR clsGwBOCompte.CrearNouRegistre" & fCR(2) & ex.Message)
         End Try
 
         Return rc
@@ -116,6 +117,7 @@ Public Class clsGwBOCompte
                     " Where BOComId = " & aSqlPunt(BOComId)
 
             If IsNothing(xConn) Then
+                mConn = Nothing
                 mConn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 mConn.Open()
             Else
@@ -138,13 +140,13 @@ Public Class clsGwBOCompte
                 rc = False
             End If
 
-            If IsNothing(xConn) Then
+        Catch ex As Exception
+            MsgBox("ERROR clsGwBOCompte.Desar" & fCR(2) & ex.Message)
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(mConn) Then
                 mConn.Close()
                 mConn.Dispose()
             End If
-
-        Catch ex As Exception
-            MsgBox("ERROR clsGwBOCompte.Desar" & fCR(2) & ex.Message)
         End Try
 
         Return rc
@@ -166,6 +168,7 @@ Public Class clsGwBOCompte
         Try
 
             If IsNothing(xConn) Then
+                mConn = Nothing
                 mConn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 mConn.Open()
             Else
@@ -186,13 +189,13 @@ Public Class clsGwBOCompte
                 MsgBox(mError, MsgBoxStyle.Exclamation)
             End If
 
-            If IsNothing(xConn) Then
+        Catch ex As Exception
+            MsgBox("ERROR ClsGwBOCompte.Eliminar" & fCR(2) & ex.Message)
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(mConn) Then
                 mConn.Close()
                 mConn.Dispose()
             End If
-
-        Catch ex As Exception
-            MsgBox("ERROR ClsGwBOCompte.Eliminar" & fCR(2) & ex.Message)
         End Try
 
         Return rc
