@@ -110,6 +110,10 @@ Public Class clsGwBanc
 
             Catch ex As Exception
                 MessageBox.Show("ERROR ClsGwBanc.Carregar (BanCodi = '" & xId & "')" & fCR(1) & ClsComptabilitat.Camí & fCR(2) & ex.Message)
+            Finally
+                If mTaulaRegistre IsNot Nothing Then mTaulaRegistre.Dispose()
+                If mDA IsNot Nothing Then mDA.Dispose()
+                If mConn IsNot Nothing Then mConn.Dispose()
             End Try
         End If
 
@@ -182,6 +186,9 @@ Public Class clsGwBanc
                    Trad("Error intentant crear el banc: {ES}Error intentando crear el banco: ") &
                    BanCodi &
                    fCR(1) & ex.Message)
+        Finally
+            If mDA IsNot Nothing Then mDA.Dispose()
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
         Return rc
@@ -246,6 +253,8 @@ Public Class clsGwBanc
 
 		Catch ex As Exception
             MessageBox.Show("ERROR ClsGwBanc.Desar (BanCodi = '" & BanCodi & "')" & fCR(1) & ClsComptabilitat.Camí & fCR(2) & ex.Message)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
         Return rc
@@ -293,6 +302,8 @@ Public Class clsGwBanc
 
         Catch ex As Exception
             MsgBox("ERROR ClsGwBanc.Eliminar (BanCodi = '" & BanCodi & "')" & fCR(1) & ClsComptabilitat.Camí & fCR(2) & ex.Message)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
         Return rc
