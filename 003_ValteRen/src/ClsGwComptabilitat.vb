@@ -109,13 +109,14 @@ Partial Public Class clsGwComptabilitat
         ' The return value points to the same array that is filled below. If a later step fails,
         ' any number already stored is still returned, and the line stays 0.
         AssentamentÚltim = Resultat
+        Dim Conn As OleDbConnection = Nothing
         Try
             Dim F As DataRow
             Dim SQL As String
             Dim DA As OleDbDataAdapter
             Dim DT As DataTable
             ' busquem últim número
-            Dim Conn = New OleDbConnection(Me.CadenaConnexióReadOnly) : Conn.Open()
+            Conn = New OleDbConnection(Me.CadenaConnexióReadOnly) : Conn.Open()
             ' Joining AscDiari with '' turns a Null journal into an empty string. A Nothing
             ' journal is sent as "", so it matches entries that have no journal. The descending
             ' order puts the highest number in the first row.
@@ -153,6 +154,8 @@ Partial Public Class clsGwComptabilitat
         Catch ex As Exception
             ' The message includes the company path, to show which database failed.
             MessageBox.Show("ERROR buscant l'últim número d'assentament del diari " & xDiari & fCR(1) & Me.Camí & fCR(2) & ex.Message)
+        Finally
+            If Conn IsNot Nothing Then Conn.Dispose()
         End Try
     End Function
 
