@@ -44,7 +44,7 @@ Public Class clsGwDivisa
             ' without it because they write.
             vCadenaConnexió = "Provider=Microsoft.Jet.OLEDB.4.0;Mode=Read;Data Source=" & pbGwDadCamí & ";Jet OLEDB:Database Password=;"
 
-            Dim Conn As New OleDbConnection(vCadenaConnexió)
+            Using Conn As New OleDbConnection(vCadenaConnexió)
             Conn.Open()
 
             Dim Dr As DataRow
@@ -83,6 +83,7 @@ Public Class clsGwDivisa
 
             Conn.Close()
             Conn.Dispose()
+            End Using
 
             Exit Sub
 
@@ -121,7 +122,7 @@ Public Class clsGwDivisa
 
             vCadenaConnexió = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pbGwDadCamí & ";Jet OLEDB:Database Password=;"
 
-            Dim Conn As New OleDbConnection(vCadenaConnexió)
+            Using Conn As New OleDbConnection(vCadenaConnexió)
 
             Conn.Open()
 
@@ -139,6 +140,7 @@ Public Class clsGwDivisa
 
             Conn.Close()
             Conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("ERROR ClsGwDivisa.Crear (DivCodi = '" & DivCodi & "')" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
@@ -162,7 +164,7 @@ Public Class clsGwDivisa
 
             vCadenaConnexió = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pbGwDadCamí & ";Jet OLEDB:Database Password=;"
 
-            Dim Conn As New OleDbConnection(vCadenaConnexió)
+            Using Conn As New OleDbConnection(vCadenaConnexió)
 
             Conn.Open()
 
@@ -184,6 +186,7 @@ Public Class clsGwDivisa
 
             Conn.Close()
             Conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("ERROR ClsGwDivisa.Eliminar (DivCodi = '" & xCodi & "')" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
@@ -207,7 +210,7 @@ Public Class clsGwDivisa
         Dim RowsAffected As Long
         Try
             vCadenaConnexió = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pbGwDadCamí & ";Jet OLEDB:Database Password=;"
-            Dim Conn As New OleDbConnection(vCadenaConnexió)
+            Using Conn As New OleDbConnection(vCadenaConnexió)
             Conn.Open()
 
             vSQL = "UPDATE Divises SET " &
@@ -232,6 +235,7 @@ Public Class clsGwDivisa
 
             Conn.Close()
             Conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("ERROR ClsGwDivisa.Desar (DivCodi = '" & DivCodi & "')" & fCR(1) & fCR(2) & ex.Message)
