@@ -81,7 +81,7 @@ Public Class clsGWDonació
         Try
 
             ' A read-only connection is enough because this only reads the maximum.
-            Dim mConn As New OleDbConnection(ClsComptabilitat.CadenaConnexióReadOnly)
+            Using mConn As New OleDbConnection(ClsComptabilitat.CadenaConnexióReadOnly)
             mConn.Open()
 
             vSQL = "SELECT Max(D182Número) AS xNúmero FROM Donacions182"
@@ -99,6 +99,7 @@ Public Class clsGWDonació
             End If
 
             mConn.Close()
+            End Using
 
         Catch ex As Exception
             MsgBox("clsGWDonació.BuscarNouD182Número de " & fCR(1) & ClsComptabilitat.NomArxiu & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
@@ -193,6 +194,10 @@ Public Class clsGWDonació
 
         Catch ex As Exception
             MsgBox("clsGWDonació.Carregar" & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If IsNothing(xConn) Then
+                mConn.Close()
+                mConn.Dispose()
+            End If
             Exit Sub
         End Try
 
@@ -248,6 +253,7 @@ Public Class clsGWDonació
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwDonació.Carregar " & fCR(1) & fCR(2) & ex.Message)
+            If mConexió IsNot Nothing Then mConexió.Close()
         End Try
 
 
@@ -360,6 +366,7 @@ Public Class clsGWDonació
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwDonació.Desar " & fCR(1) & fCR(2) & ex.Message)
+            If IsNothing(xConn) AndAlso mConn IsNot Nothing Then mConn.Close()
         End Try
 
         Return xResult
@@ -379,10 +386,10 @@ Public Class clsGWDonació
         Dim Rows1Affected As Long = 0
         Dim Rows2Affected As Long = 0
         Dim eCmm As OleDbCommand
+        Dim mConn As OleDbConnection = Nothing
         Try
 
             If xD182Id <> 0 Then
-                Dim mConn As OleDbConnection
 
                 If IsNothing(xConn) Then
                     mConn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
@@ -412,7 +419,7 @@ Public Class clsGWDonació
 
             If Rows1Affected <> 0 Then
                 xResult = True
-                If Rows2Affected = 0 Then
+                If Rows2Affected = 0 And xD182AsdIdDet > 0 Then
                     MsgBox(Trad(111, "ATENCIÓ !!", False) &
                                fCR(1) &
                                Trad("No s'ha pogut desmarcar l'assentament afectat Id={ES}No se ha podido desmarcar el asiento afectado Id=", "", False) & xD182AsdIdDet & fCR(1), MsgBoxStyle.Exclamation)
@@ -424,6 +431,7 @@ Public Class clsGWDonació
             End If
 
         Catch ex As Exception
+            If IsNothing(xConn) AndAlso mConn IsNot Nothing Then mConn.Close()
             MsgBox(Trad(111, "ATENCIÓ !!", False) &
                            fCR(1) &
                            Trad("No s'ha pogut eliminar correctament el registre de Donació Id={ES}No ha se ha podido eliminar correctamente el registro de Donación Id=", "", False) & xD182Id & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
