@@ -70,6 +70,7 @@ Public Class frmCCTriaEfecteACobrar
 	''' </summary>
 	Private Sub zCarregarDGV()
 		Dim strSql, strWhere As String
+		Dim oConn As OleDbConnection = Nothing
 
 		Try
 			Dim dc(0) As DataColumn
@@ -93,7 +94,7 @@ Public Class frmCCTriaEfecteACobrar
 			End If
 
 			strWhere &= " And FacClient = ?"
-			Dim oConn As New OleDbConnection(LaActual.CadenaConnexióReadOnly)
+			oConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
 			oConn.Open()
 
 			' INNER JOIN, LEFT JOIN o RIGHT JOIN, mira's sense d'arriba a baix:
@@ -258,6 +259,7 @@ Public Class frmCCTriaEfecteACobrar
 
 			oConn.Close() : oConn.Dispose()
 		Catch ex As Exception
+			If oConn IsNot Nothing Then oConn.Dispose()
 			' Errors are reported in a message box and not rethrown.
 			MsgBox(Me.Name & ".zCarregarDGV" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
 		End Try
