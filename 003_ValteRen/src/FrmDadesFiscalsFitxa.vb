@@ -47,7 +47,7 @@ Public Class frmDadesFiscalsFitxa
 
             'Estableix la mida del formulari -----------------------------------------------------------
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)    'modfuncions
             Me.Height = FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)   'Modfuncions
             Me.Text = Trad(Me.Tag, "", True)
@@ -407,7 +407,7 @@ Public Class frmDadesFiscalsFitxa
             Exit Sub
         End If
         '== Carrega les dades a la taula temporal
-        Dim Conn As New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
+        Using Conn As New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
         Conn.Open()
         '== Instruccio SQL per generar la primera taula
         Dim SQLSt As String = "SELECT ComCodi, ComDescripció" &
@@ -430,6 +430,7 @@ Public Class frmDadesFiscalsFitxa
         With Me.dgvComptes.Columns("ComDescripció")
             .AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         End With
+        End Using
 
     End Sub
 
