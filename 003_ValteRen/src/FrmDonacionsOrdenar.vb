@@ -35,7 +35,7 @@ Public Class frmDonacionsOrdenar
 
         Try
             Me.Top = FormSettingTop(Me.Name, 150, 100, (pbYmax * 0.75))
-            Me.Left = FormSettingLeft(Me.Name, 150, 100, (pbYmax * 0.75))
+            Me.Left = FormSettingLeft(Me.Name, 150, 100, (pbXmax * 0.75))
             Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)
             Me.Text = Trad(Me.Tag, Me.Text, True)
@@ -125,7 +125,7 @@ Public Class frmDonacionsOrdenar
                 For Each mFila In MiTaula.Rows
                     ' A single row dated on or before the lock date cancels the whole run before
                     ' anything is written. The check is skipped when no lock date is set.
-                    If LaActual.DataBloqueig <> pbDataBuida And mFila("AscData") <= LaActual.DataBloqueig Then
+                    If LaActual.DataBloqueig <> pbDataBuida AndAlso Not IsDBNull(mFila("AscData")) AndAlso mFila("AscData") <= LaActual.DataBloqueig Then
                         MissatgeError = Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
                         Call MsgBox(MissatgeError, MsgBoxStyle.Exclamation)
                         MiTaula.Dispose()
@@ -205,12 +205,12 @@ Public Class frmDonacionsOrdenar
                     StatusStrip1.Refresh()
                 Next
 
-                MiConnexió1.Close()
-                MiConnexió1.Dispose()
-
                 Me.Cursor = Cursors.Default
                 MsgBox(Trad(23.002, "Ordenació finalitzada", False), MsgBoxStyle.OkOnly)
             End If
+
+            MiConnexió1.Close()
+            MiConnexió1.Dispose()
 
             MiTaula.Dispose()
             MiAdaptador.Dispose()
@@ -220,6 +220,9 @@ Public Class frmDonacionsOrdenar
             Me.Close()
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            If MiConnexió1 IsNot Nothing Then MiConnexió1.Dispose()
+            If MiConnexió IsNot Nothing Then MiConnexió.Dispose()
             Call MsgBox(Me.Name & "_btnAcceptar" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
