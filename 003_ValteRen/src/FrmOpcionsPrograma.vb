@@ -40,7 +40,7 @@ Public Class frmOpcionsPrograma
         ' and closing is cancelled, so the user sees the correction; "abc" becomes 0, "2.5"
         ' becomes 2.
         If Not IsNumeric(txtDies.Text) OrElse txtDies.Text <> IDies Then Me.txtDies.Text = IDies : e.Cancel = True : txtDies.Focus() : Exit Sub
-        If IDies <> GetSetting(Application.ProductName, "settings", "ConsultarActualitzacionsDies", "") Then
+        If IDies <> GetSetting(Application.ProductName, "settings", "ConsultarActualitzacionsDies", "15") Then
             If IDies = 0 Then
                 ' The second button, No, is the default, so pressing Enter keeps the periodic
                 ' check and keeps the dialog open.
@@ -75,12 +75,19 @@ Public Class frmOpcionsPrograma
 
             If StrLlista <> "" Then
                 StrMissatge = Trad(1085.002, "Tanqueu primer totes les finestres obertes:", False)
-                MsgBox(StrMissatge & fCR(2) & StrLlista, vbDefaultButton2 Or vbYesNo)
-                For Each fForm In Application.OpenForms
-                    If fForm.WindowState = FormWindowState.Minimized Then fForm.WindowState = FormWindowState.Normal
-                    fForm.Focus()
-                    fForm.Close()
-                Next
+                If MsgBox(StrMissatge & fCR(2) & StrLlista, vbDefaultButton2 Or vbYesNo) = vbYes Then
+                    Dim aForms(Application.OpenForms.Count - 1) As Form
+                    CType(Application.OpenForms, System.Collections.ICollection).CopyTo(aForms, 0)
+                    For Each fForm In aForms
+                        If fForm.Name <> "frmValteRenLogoInicial" And fForm.Name <> "frmValteRenMenúGeneral" _
+                            And fForm.Name <> "frmStarter" _
+                            And fForm.Name <> Me.Name Then
+                            If fForm.WindowState = FormWindowState.Minimized Then fForm.WindowState = FormWindowState.Normal
+                            fForm.Focus()
+                            fForm.Close()
+                        End If
+                    Next
+                End If
                 Exit Sub
             End If
 
