@@ -58,6 +58,7 @@ Public Class clsEntradaBox
             End If
 
         End With
+        ef.Dispose()
     End Sub
 #End Region
 End Class
