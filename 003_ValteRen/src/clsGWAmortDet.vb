@@ -65,6 +65,8 @@ Public Class clsGWAmortDet
             mConn.Close()
         Catch ex As Exception
             MsgBox("ERROR clsGwAmortDet.CrearNouRegistre" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Close()
         End Try
 
     End Function
@@ -93,13 +95,15 @@ Public Class clsGWAmortDet
 
                 'Ajustem import desamortitzat
                 Dim str = "UPDATE AmortCap SET ACTotalAmortitzat = ACTotalAmortitzat - " & aSqlPunt(ADImport) & " Where ACId = " & ADACId
-                Dim cmd As OleDbCommand = New OleDbCommand(str, mConn)
+                Dim tr As OleDbTransaction = mConn.BeginTransaction()
+                Dim cmd As OleDbCommand = New OleDbCommand(str, mConn, tr)
                 Dim ilin As Long = cmd.ExecuteNonQuery
 
                 'Eliminem el registre
                 str = "Delete From AmortDet Where ADId = " & ADId
-                cmd = New OleDbCommand(str, mConn)
+                cmd = New OleDbCommand(str, mConn, tr)
                 ilin = cmd.ExecuteNonQuery
+                tr.Commit()
                 Eliminar = True
             End If
             mConn.Close()
@@ -107,6 +111,8 @@ Public Class clsGWAmortDet
 
         Catch ex As Exception
             MsgBox("ERROR clsGwAmortDet.Eliminar " & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
     End Function
 
@@ -118,9 +124,9 @@ Public Class clsGWAmortDet
 
         Buidar()
         ClsComptabilitat = xClsComptabilitat
+        Dim myConn As OleDb.OleDbConnection = Nothing
         Try
             If xId = 0 Then Exit Sub
-            Dim myConn As OleDb.OleDbConnection
             myConn = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
             myConn.Open()
             Dim daAmortDet As OleDb.OleDbDataAdapter
@@ -150,11 +156,14 @@ Public Class clsGWAmortDet
             daAmortDet.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwAmortDet.Carregar " & fCR(2) & ex.Message)
+        Finally
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
     End Sub
 
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat) As Boolean
         Desar = False
+        Dim myConn As OleDb.OleDbConnection = Nothing
         Try
             Dim cmd As OleDbCommand
             Dim strSql As String
@@ -186,7 +195,7 @@ Public Class clsGWAmortDet
                 " ADAsdIdDet  = " & aSqlPunt(ADAsdIdDet) & "," &
                 " ADPercentAnual  = " & aSqlPunt(ADPercentAnual) &
                 " WHERE ADId = " & aSqlPunt(ADId)
-            Dim myConn As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            myConn = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
             myConn.Open()
             cmd = New System.Data.OleDb.OleDbCommand(strSql, myConn)
             ilin = cmd.ExecuteNonQuery
@@ -202,6 +211,8 @@ Public Class clsGWAmortDet
             myConn.Dispose()
         Catch ex As Exception
             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut desar el registre actual{ES}No ha se ha podido guardar el registro actual", "", False) & ".  ADId = " & ADId & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
+        Finally
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
     End Function
 

@@ -30,6 +30,12 @@ Namespace Global.System.Data.OleDb
             mConn = connection
         End Sub
 
+        Public Sub New(cmdText As String, connection As OleDbConnection, transaction As OleDbTransaction)
+            mText = cmdText
+            mConn = connection
+            mTrans = transaction
+        End Sub
+
         Public Overrides Property CommandText As String
             Get
                 Return mText

@@ -1,4 +1,4 @@
-' Stand-in for System.Data.OleDb over SQLite (Mono.Data.Sqlite): the connection.
+' Stand-in for System.Data.OleDb over SQLite (Mono.Data.Sqlite): the connection and its transaction.
 ' Jet/Access files (.mdb, .GW) are SQLite files here. Connection strings keep their Jet form:
 ' Data Source=<file>; Mode=Read (opens read-only); Jet OLEDB:Database Password=<pw>.
 '
@@ -118,7 +118,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
-            Return mInner.BeginTransaction(isolationLevel)
+            Return New OleDbTransaction(Me, mInner.BeginTransaction(isolationLevel))
         End Function
 
         Public Shadows Function CreateCommand() As OleDbCommand
@@ -224,6 +224,40 @@ Namespace Global.System.Data.OleDb
             End Try
             Return c
         End Function
+    End Class
+
+    ' SQLite's transaction on the connection's file; one left open is rolled back when the
+    ' connection closes, as Jet does.
+    Public Class OleDbTransaction
+        Inherits DbTransaction
+
+        Private ReadOnly mConn As OleDbConnection
+        Private ReadOnly mInner As DbTransaction
+
+        Friend Sub New(connection As OleDbConnection, inner As DbTransaction)
+            mConn = connection
+            mInner = inner
+        End Sub
+
+        Protected Overrides ReadOnly Property DbConnection As DbConnection
+            Get
+                Return mConn
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsolationLevel As IsolationLevel
+            Get
+                Return mInner.IsolationLevel
+            End Get
+        End Property
+
+        Public Overrides Sub Commit()
+            mInner.Commit()
+        End Sub
+
+        Public Overrides Sub Rollback()
+            mInner.Rollback()
+        End Sub
     End Class
 
 End Namespace
