@@ -25,10 +25,11 @@ Public Class clsGWCCAgent
         Buidar()
         ' An empty code leaves both fields empty and never opens a connection.
         If xId = "" Then Return
+        Dim ConexioBD As OleDb.OleDbConnection = Nothing
         Try
             ' Loading uses the read-only connection string. Crear, Desar and Eliminar use
             ' CadenaConnexió.
-            Dim ConexioBD As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+            ConexioBD = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
             ConexioBD.Open()
             Dim Sql As String = "SELECT * FROM ccAgents " _
                               & "WHERE AgCodi = ?"
@@ -54,9 +55,10 @@ Public Class clsGWCCAgent
             ConexioBD.Close()
             ConexioBD.Dispose()
         Catch ex As Exception
+            If ConexioBD IsNot Nothing Then ConexioBD.Dispose()
             MessageBox.Show("ERROR ClsGwAgent.Carregar " & _
                "(AgCodi = '" & xId & "')" & _
-               fCR(1) & ClsComptabilitat.Camí & _
+               fCR(1) & xClsComptabilitat.Camí & _
                fCR(2) & ex.Message)
             Return
         End Try
@@ -70,6 +72,7 @@ Public Class clsGWCCAgent
         ' Stays False when an exception is caught, so callers get False both for a failed
         ' insert and for an error.
         Dim Resultat As Boolean = False
+        Dim ConexioBD As OleDb.OleDbConnection = Nothing
         Try
 
             Dim Sql As String
@@ -81,7 +84,7 @@ Public Class clsGWCCAgent
                      & "VALUES (" & aSqlString(AgCodi, False) & ", " _
                              & aSqlString(AgNom, False) & ")"
 
-            Dim ConexioBD As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            ConexioBD = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
             ConexioBD.Open()
 
             Dim Adaptador As New OleDb.OleDbDataAdapter
@@ -108,6 +111,7 @@ Public Class clsGWCCAgent
             ConexioBD.Dispose()
 
         Catch ex As Exception
+            If ConexioBD IsNot Nothing Then ConexioBD.Dispose()
             MsgBox("clsGWCCAgent.Crear" & fCR(1) &
                    Trad("Error intentant crear l'agent: {ES}Error intentando crear el agente: ", "", False) & AgCodi &
                     fCR(1) & ex.Message)
@@ -122,6 +126,7 @@ Public Class clsGWCCAgent
     ''' </summary>
     Public Function Desar(ByVal xClsComptabilitat As clsGwComptabilitat) As Boolean
         Dim Resultat As Boolean = False
+        Dim ConexioBD As OleDb.OleDbConnection = Nothing
         Try
             Dim Sql As String
             Dim ExecutatCorrectament As Long
@@ -133,7 +138,7 @@ Public Class clsGWCCAgent
                 & "AgNom  = " & aSqlString(AgNom, False) _
                 & " Where AgCodi = " & aSqlString(AgCodi, False)
 
-            Dim ConexioBD As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            ConexioBD = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
             ConexioBD.Open()
 
             Dim Adaptador As New OleDb.OleDbDataAdapter
@@ -155,10 +160,12 @@ Public Class clsGWCCAgent
                 Resultat = False
             End If
 
+            Adaptador.Dispose()
             ConexioBD.Close()
             ConexioBD.Dispose()
 
         Catch ex As Exception
+            If ConexioBD IsNot Nothing Then ConexioBD.Dispose()
             MsgBox("ERROR ClsGwCCAgent.Desar " &
                    "(AgCodi = '" & AgCodi & "')" &
                    fCR(1) &
@@ -235,6 +242,7 @@ Public Class clsGWCCAgent
             .lblAvís.Text = Trad("Entreu un nou codi (màxim 9 caracters) per al nou agent{ES}Entre un nuevo código (máximo 9 caracteres) para el nuevo agente", "", True)
             xfrmEntraCodi.ShowDialog()
         End With
+        xfrmEntraCodi.Dispose()
         ' ShowDialog is modal, so pbTriat is read only after the form has closed.
         EntraCodiNou = pbTriat
 
