@@ -19,7 +19,7 @@ Partial Public Class clsGwComptabilitat
         Dim _Dates() As DateTime = New DateTime() {#12:00:00 AM#, #12:00:00 AM#}
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "SELECT Min(VenCobVenciment) AS xMin, Max(VenCobVenciment) as xMax FROM VencimCobr"
@@ -38,6 +38,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show("ERROR buscant el primer i últim venciment de la Taula 'VencimCobr' de " & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
@@ -56,7 +57,7 @@ Partial Public Class clsGwComptabilitat
         VencimCobrSituacions = _situació
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "Select Trim(UCase(VenCobSituació & '')) as xSituació From VencimCobr Group By Trim(UCase(VenCobSituació & ''))"
@@ -78,6 +79,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             ' The text is Spanish only when Idioma is exactly "ES". Any other value gives Catalan.
             MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'VencimCobr' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -96,7 +98,7 @@ Partial Public Class clsGwComptabilitat
         VencimPagaBancs = _bancs
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "Select VenPagBanc from VencimPaga Group By VenPagBanc"
@@ -117,6 +119,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'VencimPaga' de " & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
@@ -129,7 +132,7 @@ Partial Public Class clsGwComptabilitat
         Dim _Ids() As Long = New Long() {0, 0}
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "SELECT Min(VenPagId) AS xMin, Max(VenPagId) as xMax FROM VencimPaga"
@@ -146,6 +149,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show("ERROR buscant el primer i últim venciment de la Taula 'VencimPaga' de " & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
@@ -158,7 +162,7 @@ Partial Public Class clsGwComptabilitat
         Dim _Dates() As DateTime = New DateTime() {#12:00:00 AM#, #12:00:00 AM#}
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "SELECT Min(VenPagVenciment) AS xMin, Max(VenPagVenciment) as xMax FROM VencimPaga"
@@ -175,6 +179,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show("ERROR buscant el primer i últim venciment de la Taula 'VencimPaga' de " & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
@@ -190,7 +195,7 @@ Partial Public Class clsGwComptabilitat
         VencimPagaSituacions = _situació
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "Select Trim(UCase(VenPagSituació & '')) as xSituació From VencimPaga Group By Trim(UCase(VenPagSituació & ''))"
@@ -210,6 +215,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'VencimPaga' de " & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
@@ -226,7 +232,7 @@ Partial Public Class clsGwComptabilitat
         XecsSituacions = _situació
         Try
             'Obrir connexió
-            Dim _Cnn As New OleDbConnection(CadenaConnexió)
+            Using _Cnn As New OleDbConnection(CadenaConnexió)
             _Cnn.Open()
             'Definir l*'ordre
             Dim sSql$ = "Select Trim(UCase(XecSituació & '')) as xSituació From ccXecs Group By Trim(UCase(XecSituació & ''))"
@@ -246,6 +252,7 @@ Partial Public Class clsGwComptabilitat
             _Cmd.Dispose()
             _Cnn.Close()
             _Cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show("XecsSituacions" & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
