@@ -26,8 +26,8 @@ Public Class clsGWRetenIRPF
     '''</summary>
     Public Sub BuscarNouRetNúmero(Optional ByVal xConn As OleDb.OleDbConnection = Nothing)
 
+        Dim Conn As System.Data.OleDb.OleDbConnection = Nothing
         Try
-            Dim Conn As System.Data.OleDb.OleDbConnection
             Dim CmdMyc As OleDb.OleDbCommand
             Dim esc As Object
 
@@ -47,11 +47,11 @@ Public Class clsGWRetenIRPF
             ' number is 1. If the highest stored number is 41, the result is 42.
             RetNúmero = NullToZero(CmdMyc.ExecuteScalar()) + 1
 
-            ' This closes the connection even when the caller passed it in, unlike Carregar and
-            ' Desar.
-            Conn.Close()
+            ' Only a connection opened here is closed. A caller's connection stays open.
+            If IsNothing(xConn) Then Conn.Close()
         Catch ex As Exception
             ' If anything fails, RetNúmero keeps the value it had before the call.
+            If IsNothing(xConn) AndAlso Conn IsNot Nothing Then Conn.Close()
             MsgBox("clsGWRetenIRPF.BuscarNouRetNúmero de " & fCR(1) & ClsComptabilitat.NomArxiu & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -139,6 +139,7 @@ Public Class clsGWRetenIRPF
             End If
 
         Catch ex As Exception
+            If IsNothing(xConn) Then Conn.Close() : Conn.Dispose()
             MsgBox("clsGWRetenIRPF.Carregar" & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -199,6 +200,7 @@ Public Class clsGWRetenIRPF
             mConexió.Close()
 
         Catch ex As Exception
+            If mConexió IsNot Nothing Then mConexió.Close()
             Windows.Forms.MessageBox.Show("ERROR clsGwRetenIRPF.CrearNouRegistre " & fCR(1) & fCR(2) & ex.Message)
         End Try
 
@@ -223,7 +225,7 @@ Public Class clsGWRetenIRPF
     ''' is written and the function returns False.
     ''' </summary>
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat, Optional ByVal xConn As OleDb.OleDbConnection = Nothing) As Boolean
-        Dim Conn As OleDb.OleDbConnection
+        Dim Conn As OleDb.OleDbConnection = Nothing
         Desar = False
         Try
             ClsComptabilitat = xClsComptabilitat
@@ -288,14 +290,15 @@ Public Class clsGWRetenIRPF
 
             End If
         Catch ex As Exception
+            If IsNothing(xConn) AndAlso Conn IsNot Nothing Then Conn.Close() : Conn.Dispose()
             Windows.Forms.MessageBox.Show("ERROR clsGwRetenIRPF.Desar " & fCR(1) & fCR(2) & ex.Message)
         End Try
     End Function
 
     Public Function Eliminar(xClsComptabilitat As clsGwComptabilitat, xRetId As Long, xRetAsdIdDet As Long, Optional ByVal xConn As OleDb.OleDbConnection = Nothing) As Boolean
         Eliminar = False
+        Dim Conn As OleDb.OleDbConnection = Nothing
         Try
-            Dim Conn As OleDb.OleDbConnection
             Dim Comanda As String
             Dim Cmd As System.Data.OleDb.OleDbCommand
             Dim nf As Long = 0
@@ -327,16 +330,17 @@ Public Class clsGWRetenIRPF
 
             If nf <> 0 Then
                 Eliminar = True
-                ' nf2 also stays 0 when xRetAsdIdDet is not positive, so this warning appears for
-                ' records with no linked line too. True is still returned because the delete
+                ' nf2 also stays 0 when xRetAsdIdDet is not positive, so the warning is limited to
+                ' records with a linked line. True is still returned because the delete
                 ' succeeded.
-                If nf2 = 0 Then MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut desmarcar l'assentament afectat Id={ES}No se ha podido desmarcar el asiento afectado Id=") & xRetAsdIdDet & fCR(1), MsgBoxStyle.Exclamation)
+                If nf2 = 0 And xRetAsdIdDet > 0 Then MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut desmarcar l'assentament afectat Id={ES}No se ha podido desmarcar el asiento afectado Id=") & xRetAsdIdDet & fCR(1), MsgBoxStyle.Exclamation)
             Else
                 ' This branch also covers xRetId = 0, where nothing was attempted.
                 MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut eliminar el registre de Retenció Id={ES}No ha se ha podido eliminar el registro de Retención Id=") & xRetId & fCR(1), MsgBoxStyle.Exclamation)
             End If
 
         Catch ex As Exception
+            If IsNothing(xConn) AndAlso Conn IsNot Nothing Then Conn.Close() : Conn.Dispose()
             MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut eliminar correctament el registre de Retenció Id={ES}No ha se ha podido eliminar correctamente el registro de Retención Id=") & xRetId & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Function
