@@ -127,6 +127,7 @@ Public Class clsGWTransferBancCap
             Desar(xClsComptabilitat)
 
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Close()
             MsgBox("ERROR clsGwTransferBancCap.AfegirEfectes" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         AfegirEfectes = xContador
@@ -299,7 +300,7 @@ Public Class clsGWTransferBancCap
                     ", TrBnCapObservacions = " & aSqlString(TrBnCapObservacions) &
                     " WHERE TrBnCapId = " & aSqlPunt(TrBnCapId)
 
-            Dim cnGem = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            Using cnGem = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
             cnGem.Open()
             cmd = New OleDb.OleDbCommand(sqlStr, cnGem)
             retval = cmd.ExecuteNonQuery
@@ -313,6 +314,7 @@ Public Class clsGWTransferBancCap
 
             cnGem.Close()
             cnGem.Dispose()
+            End Using
         Catch ex As Exception
             MsgBox("ERROR clsGWTransferBancCap.Desar" & fCR(2) & Trad("No s'ha pogut desar la transferència{ES}No ha se ha podido guardar la transferencia") & ".  TrBnCapId = " & TrBnCapId & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
         End Try
@@ -380,6 +382,7 @@ Public Class clsGWTransferBancCap
             End If
 
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Close()
             MsgBox("ERROR clsGwTransferBancCap.EliminarEfecte " & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Function
