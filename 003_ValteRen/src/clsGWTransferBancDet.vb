@@ -44,7 +44,7 @@ Public Class clsGWTransferBancDet
 
             ' Loading uses the read-only connection string, while Desar writes through
             ' CadenaConnexió.
-            Dim conn As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+            Using conn As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
             conn.Open()
 
             Dim Str As String = "SELECT * FROM TransferBancDet Where TrBnDetId = " & xId
@@ -75,7 +75,7 @@ Public Class clsGWTransferBancDet
             ' Buidar.
             ClsVencimPaga.Carregar(xClsComptabilitat, TrBnDetVenPagId)
             conn.Close()
-            conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGWTransferBancDet.Carregar " & fCR(2) & ex.Message)
@@ -103,9 +103,13 @@ Public Class clsGWTransferBancDet
 
             Dim comm As New OleDb.OleDbCommand(Str, Conn)
 
-            Dim xFiles As Long = comm.ExecuteNonQuery()
-            Conn.Close()
-            Conn.Dispose()
+            Dim xFiles As Long
+            Try
+                xFiles = comm.ExecuteNonQuery()
+            Finally
+                Conn.Close()
+                Conn.Dispose()
+            End Try
 
             ' Only an update that hit exactly one row counts as saved and refreshes the header.
             ' With zero rows, as for an unknown xId, it warns and returns False, leaving the
