@@ -26,8 +26,8 @@ Public Class AmortitzacionsTests
     End Sub
 
     ' Amortitzacions > Nou: an installation of 12,000 at 10% a year, depreciated from 1 January; the
-    ' depreciation proposed on 31 December counts the 365 days since then out of the 366 of 2024
-    ' (1,196.72), and Comptabilitzar posts it to the expense and the accumulated depreciation accounts.
+    ' depreciation proposed on 31 December counts the 366 days of 2024, 1 January included (1,200),
+    ' and Comptabilitzar posts it to the expense and the accumulated depreciation accounts.
     <Fact>
     Public Sub AmortitzacioDeLAnyComptabilitzada()
         Dim xFi = LaActual.DataFi
@@ -61,8 +61,8 @@ Public Class AmortitzacionsTests
 
         Assert.Equal({"Nombre d'amortitzacions seleccionades: 1" & vbCrLf & vbCrLf & "Voleu fer-ne la comptabilització?", "Procés finalitzat"}, MsgBoxes.Vistos)
         Assert.Equal("Instal·lació elèctrica 213000001 12000 120 10", ConsultaActual("Select ACDescripcioBe & ' ' & ACCompteImmob & ' ' & ACValorAdquisicio & ' ' & ACMesos & ' ' & ACPercentAnual From AmortCap"))
-        Assert.Equal(1196.72, CDbl(ConsultaActual("Select ADImport From AmortDet")))
-        Assert.Equal("681000001 D 1196,72|281300001 H 1196,72", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
+        Assert.Equal(1200.0, CDbl(ConsultaActual("Select ADImport From AmortDet")))
+        Assert.Equal("681000001 D 1200|281300001 H 1200", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
             "Select AsdCompte & ' ' & AsdDH & ' ' & AsdImport From AssentDet Where AsdLínia = ?", n))))
     End Sub
 

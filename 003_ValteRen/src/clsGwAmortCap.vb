@@ -121,6 +121,8 @@ Public Class clsGwAmortCap
 
         Catch ex As Exception
             MsgBox("ERROR clsGwAmortCap.CrearNouRegistre" & fCR(2) & ex.Message, vbExclamation)
+        Finally
+            If Not IsNothing(mConn) Then mConn.Dispose()
         End Try
         Return xRetorn
     End Function
@@ -164,6 +166,7 @@ Public Class clsGwAmortCap
         ' Clearing first means an id of 0, or an id with no row, leaves every field empty.
         Me.Buidar()
         Me.ClsComptabilitat = xClsComptabilitat
+        Dim mConn2 As OleData.OleDbConnection = Nothing
         Try
             If xId <> 0 Then
 
@@ -171,7 +174,6 @@ Public Class clsGwAmortCap
                 Dim mSql As String
                 Dim mDA As OleData.OleDbDataAdapter
                 Dim mTb As DataTable
-                Dim mConn2 As OleData.OleDbConnection
                 If IsNothing(xConn) Then
                     mConn2 = New OleData.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
                     mConn2.Open()
@@ -233,11 +235,14 @@ Public Class clsGwAmortCap
             End If
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwAmortCap.Carregar " & fCR(2) & ex.Message)
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(mConn2) Then mConn2.Dispose()
         End Try
     End Sub
 
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat) As Boolean
         Dim xRetorn As Boolean = False
+        Dim xConn As OleData.OleDbConnection = Nothing
         Try
             Dim mSql As String
             mSql = "UPDATE AmortCap Set" &
@@ -267,7 +272,7 @@ Public Class clsGwAmortCap
                    ", ACFinalitzada = " & aSqlBoolean(Me.ACFinalitzada) &
                    " WHERE ACId = " & aSqlPunt(Me.ACId)
 
-            Dim xConn As New OleData.OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            xConn = New OleData.OleDbConnection(xClsComptabilitat.CadenaConnexió)
             xConn.Open()
 
             Dim xCmd As New OleData.OleDbCommand(mSql, xConn)
@@ -284,6 +289,8 @@ Public Class clsGwAmortCap
             xConn.Dispose()
         Catch ex As Exception
             MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut desar el registre actual{ES}No ha se ha podido guardar el registro actual") & ".  AcId = " & Me.ACId & fCR(2) & ex.Message, vbOKOnly)
+        Finally
+            If Not IsNothing(xConn) Then xConn.Dispose()
         End Try
 
         Return xRetorn
@@ -307,6 +314,8 @@ Public Class clsGwAmortCap
             xUltimaAmort.Carregar(xClsComptabilitat, xTb.Rows(0).Item("AdId"))
         End If
 
+        xConn.Close()
+        xConn.Dispose()
         Return xUltimaAmort
     End Function
 
@@ -327,6 +336,8 @@ Public Class clsGwAmortCap
             xRetorn = True
         End If
 
+        xConn.Close()
+        xConn.Dispose()
         Return xRetorn
 
     End Function
@@ -359,9 +370,9 @@ Public Class clsGwAmortCap
 
             Dim xDif As Integer
             If xPrimeraAmort Then
-                ' The first entry counts days from ACIniciAmortitzacio; later ones count from the
-                ' derivation date, which the previous entry already covers.
-                xDif = DateDiff(DateInterval.Day, Me.ACIniciAmortitzacio, xDataAmort)
+                ' The first entry counts ACIniciAmortitzacio itself; later ones count from the day
+                ' after the derivation date, which the previous entry already covers.
+                xDif = DateDiff(DateInterval.Day, Me.ACIniciAmortitzacio, xDataAmort) + 1
             Else
                 xDif = DateDiff(DateInterval.Day, xDataDeriva, xDataAmort)
             End If
@@ -465,6 +476,7 @@ Public Class clsGwAmortCap
 
             ' The running total is rounded to cents, so repeated entries do not build up
             ' fractions.
+            Dim xTotalAnterior As Double = Me.ACTotalAmortitzat
             Me.ACTotalAmortitzat += Math.Round(xImportAmortitzar, 2)
 
             Dim xNovaAmortitzacio As New clsGWAmortDet
@@ -492,13 +504,15 @@ Public Class clsGwAmortCap
                     ' The header is saved only after the entry is saved, so the stored
                     ' ACTotalAmortitzat changes only along with a stored entry.
                     If .Desar(xClsComptabilitat) Then
-                        Me.Desar(xClsComptabilitat)
+                        xRetorn = Me.Desar(xClsComptabilitat)
+                    Else
+                        Me.ACTotalAmortitzat = xTotalAnterior
                     End If
+                Else
+                    Me.ACTotalAmortitzat = xTotalAnterior
                 End If
             End With
-            ' True only means no exception was raised; a failed CrearNouRegistre or Desar still
-            ' reaches here.
-            xRetorn = True
+            ' True only when both the entry and the header were saved.
         Catch ex As Exception
             MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("Error al crear l'amortització{ES}Error al crear la amortización") & ".  AcId = " & Me.ACId & fCR(2) & ex.Message, vbOKOnly)
         End Try
@@ -546,25 +560,27 @@ Public Class clsGwAmortCap
 
         Dim xConn As New OleData.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
         xConn.Open()
+        Try
+            Dim xTb As New DataTable
+            Dim xDA As New OleData.OleDbDataAdapter
+            Dim xSql As String
 
-        Dim xTb As New DataTable
-        Dim xDA As New OleData.OleDbDataAdapter
-        Dim xSql As String
+            ' The date literal is written month/day/year between # signs, so xAny must convert to an
+            ' integer year.
+            xSql = "SELECT ADACId, Sum([ADImport]) as pImport FROM AmortDet Where (ADACId = " & xId & ")  and (ADData <= #" & "12/31/" & CInt(xAny) & "#) Group by ADACId "
+            xDA = New OleData.OleDbDataAdapter(xSql, xConn)
+            xTb = New DataTable
+            xDA.Fill(xTb)
 
-        ' The date literal is written month/day/year between # signs, so xAny must convert to an
-        ' integer year.
-        xSql = "SELECT ADACId, Sum([ADImport]) as pImport FROM AmortDet Where (ADACId = " & xId & ")  and (ADData <= #" & "12/31/" & CInt(xAny) & "#) Group by ADACId "
-        xDA = New OleData.OleDbDataAdapter(xSql, xConn)
-        xTb = New DataTable
-        xDA.Fill(xTb)
-
-        If xTb.Rows.Count > 0 Then
-            For Each xRow As DataRow In xTb.Rows()
-                xRetorn = xRow.Item("pImport").ToString
-            Next
-        End If
-
-        xConn.Close()
+            If xTb.Rows.Count > 0 Then
+                For Each xRow As DataRow In xTb.Rows()
+                    xRetorn = xRow.Item("pImport").ToString
+                Next
+            End If
+        Finally
+            xConn.Close()
+            xConn.Dispose()
+        End Try
         Return xRetorn
     End Function
 
