@@ -42,7 +42,7 @@ Public Class clsGwAssentCap
     Public Sub BuscarNouAscNúmero(xDiari As String, Optional xOmplirData As Boolean = False, Optional ByVal xConn As OleDbConnection = Nothing)
         Dim rCmd As OleDbCommand
         Dim rSQL As String
-        Dim Conn As OleDbConnection
+        Dim Conn As OleDbConnection = Nothing
         Dim rNúm As Long
         rNúm = 0
         Try
@@ -76,6 +76,10 @@ Public Class clsGwAssentCap
             End If
         Catch ex As Exception
             MsgBox(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & "  " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If IsNothing(xConn) AndAlso Conn IsNot Nothing Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
         End Try
     End Sub
     Public Sub Carregar(xClsComptabilitat As clsGwComptabilitat, xId As Long, Optional ByVal xConn As OleDbConnection = Nothing)
@@ -133,7 +137,7 @@ Public Class clsGwAssentCap
         Catch ex As Exception
             MsgBox(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & "  " & System.Reflection.MethodBase.GetCurrentMethod().Name & "   pas:" & rPas & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
             ' A non-zero State means the connection is not closed.
-            If Conn.State Then
+            If IsNothing(xConn) AndAlso Conn.State Then
                 Conn.Close()
                 Conn.Dispose()
             End If
@@ -187,7 +191,7 @@ Public Class clsGwAssentCap
             End If
         Catch ex As Exception
             MsgBox(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & "  " & System.Reflection.MethodBase.GetCurrentMethod().Name & "   pas:" & rPas & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
-            If Conn.State Then
+            If IsNothing(xConn) AndAlso Conn.State Then
                 Conn.Close()
                 Conn.Dispose()
             End If
@@ -196,7 +200,7 @@ Public Class clsGwAssentCap
 
     Public Function CrearNouAssentCap() As Boolean
         Dim resultat As Boolean = False
-        Dim Conn As OleDbConnection
+        Dim Conn As OleDbConnection = Nothing
         Dim rPas As String = "0"
         Dim rCmd As OleDbDataAdapter
         Dim rSQL As String
@@ -277,6 +281,10 @@ Public Class clsGwAssentCap
                   & fCR(1) & " Diari : '" & AscDiari & "'" _
                   & fCR(1) & " Número : " & AscNúmero & "'" _
                   & fCR(1) & " Data : " & AscData & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
+            If Conn IsNot Nothing Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
         End Try
 
         Return resultat
@@ -288,6 +296,7 @@ Public Class clsGwAssentCap
     ''' </summary>
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat) As Boolean
         Dim resultat As Boolean = False
+        Dim Conn As OleDbConnection = Nothing
         Try
             Dim rCmd As OleDbCommand
             Dim rSQL As String
@@ -298,7 +307,7 @@ Public Class clsGwAssentCap
                     ", AscDescripció = " & aSqlString(AscDescripció, False) &
                     ", AscDiari = " & aSqlString(AscDiari, False) &
                     " WHERE AscIdCap = " & aSqlPunt(AscIdCap)
-            Dim Conn As New OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            Conn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
             Conn.Open()
             rCmd = New OleDbCommand(rSQL, Conn)
             xNF = rCmd.ExecuteNonQuery()
@@ -314,6 +323,10 @@ Public Class clsGwAssentCap
             MsgBox(Trad(111, "ATENCIÓ !!", False) _
                   & fCR(1) & "ERROR  clsGwAssentCap_Desar." _
                   & fCR(1) & Trad("No s'ha pogut desar l'assentament{ES}No se ha podido guardar el asiento", "", False) & ".  AscIdcap = " & AscIdCap & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
+            If Conn IsNot Nothing Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
         End Try
         Return resultat
     End Function
@@ -343,6 +356,10 @@ Public Class clsGwAssentCap
             End If
         Catch ex As Exception
             MsgBox(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & "  " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If IsNothing(xConn) Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
         End Try
         Return resultat
     End Function
