@@ -100,6 +100,8 @@ Public Class clsGwAssentDet
         ' just reports success.
         If AsdTipus = "0" Then 'assentament d'execució d'obra
             AcumularAssentament = True
+            cn.Close()
+            cn.Dispose()
         Else
             ComptesMostra = False
             AcumularAssentament = True
@@ -125,6 +127,8 @@ Public Class clsGwAssentDet
                 cm2.Parameters.AddWithValue("@ParId", CLng(PrePParId))
                 aPPar = cm2.ExecuteScalar
             End If
+            cn.Close()
+            cn.Dispose()
             ' Compte21 is the cost centre code followed by the account code. With centre "A1" and
             ' account "6000" it is "A16000".
             Compte21 = Compte2 & Compte
@@ -208,7 +212,7 @@ Public Class clsGwAssentDet
 
                         x = Left(Compte, clsAssentCap.ClsComptabilitat.Nivells(Nivell - 1))
                         RowComptes = TaulaComptes.Rows.Find(x)
-                        If x = Compte Then
+                        If x = Compte AndAlso RowComptes IsNot Nothing Then
                             Column1 = RowComptes("ComDescripció") & ""
                         End If
                         ' A missing level stops the walk and the call returns False. The levels
@@ -339,6 +343,9 @@ Public Class clsGwAssentDet
             Catch ex As Exception
                 MessageBox.Show(Trad("ERROR acumulant l'assentament al pla de comptes:{ES}ERROR acumulando el asiento en el plan de cuentas:") & Compte & fCR(1) & clsAssentCap.ClsComptabilitat.NomArxiu & fCR(2) & ex.Message)
                 AcumularAssentament = False
+                If daComptes IsNot Nothing Then daComptes.Dispose()
+                cn.Close()
+                cn.Dispose()
                 Exit Function
             End Try
 
@@ -568,6 +575,10 @@ Public Class clsGwAssentDet
                     Catch ex As Exception
                         MessageBox.Show(Trad("ERROR acumulant l'assentament als centres de cost:{ES}ERROR acumulando el asiento en los centros de coste:") & Compte21 & fCR(1) & clsAssentCap.ClsComptabilitat.NomArxiu & fCR(2) & ex.Message)
                         AcumularAssentament = False
+                        If daCentres IsNot Nothing Then daCentres.Dispose()
+                        If daComptes IsNot Nothing Then daComptes.Dispose()
+                        cn.Close()
+                        cn.Dispose()
                         Exit Function
                     End Try
 
@@ -634,6 +645,10 @@ Public Class clsGwAssentDet
                     Catch ex As Exception
                         MessageBox.Show(Trad("ERROR acumulant l'assentament als centres de cost:{ES}ERROR acumulando el asiento en los centros de coste:") & aCosto & fCR(1) & clsAssentCap.ClsComptabilitat.NomArxiu & fCR(2) & ex.Message)
                         AcumularAssentament = False
+                        If daPressupost IsNot Nothing Then daPressupost.Dispose()
+                        If daComptes IsNot Nothing Then daComptes.Dispose()
+                        cn.Close()
+                        cn.Dispose()
                         Exit Function
                     End Try
                 End If
@@ -700,6 +715,10 @@ Public Class clsGwAssentDet
                     Catch ex As Exception
                         MessageBox.Show(Trad("ERROR acumulant l'assentament als centres de cost:{ES}ERROR acumulando el asiento en los centros de coste:") & Partida & fCR(1) & clsAssentCap.ClsComptabilitat.NomArxiu & fCR(2) & ex.Message)
                         AcumularAssentament = False
+                        If daPartides IsNot Nothing Then daPartides.Dispose()
+                        If daComptes IsNot Nothing Then daComptes.Dispose()
+                        cn.Close()
+                        cn.Dispose()
                         Exit Function
                     End Try
                 End If
@@ -811,12 +830,12 @@ Public Class clsGwAssentDet
 
                 End If
 
-                dt.Dispose()
-                adp.Dispose()
-                If IsNothing(xConn) Then
-                    cn.Close()
-                    cn.Dispose()
-                End If
+            End If
+            dt.Dispose()
+            adp.Dispose()
+            If IsNothing(xConn) Then
+                cn.Close()
+                cn.Dispose()
             End If
 
         Catch ex As Exception
