@@ -58,6 +58,7 @@ Public Class clsGwAssentPredCap
             mConn.Close()
         Catch ex As Exception
             MsgBox("ERROR clsGwAssentPredCap.CrearNouRegistre" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If mConn IsNot Nothing Then mConn.Close()
         End Try
 
     End Function
@@ -79,9 +80,9 @@ Public Class clsGwAssentPredCap
     ''' </summary>
     Public Sub Carregar(xClsComptabilitat As clsGwComptabilitat, xId As Long)
         Buidar()
+        Dim myConn As OleDbConnection = Nothing
         Try
             If xId = 0 Then Exit Sub
-            Dim myConn As OleDbConnection
             ' Uses the read-only connection string, since this method only reads.
             myConn = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
             myConn.Open()
@@ -114,6 +115,7 @@ Public Class clsGwAssentPredCap
             myConn.Dispose()
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwAssentPredCap.Carregar " & fCR(2) & ex.Message)
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
     End Sub
 
@@ -124,6 +126,7 @@ Public Class clsGwAssentPredCap
     ''' </summary>
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat) As Boolean
         Desar = False
+        Dim myConn As OleDbConnection = Nothing
         Try
             Dim cmd As OleDbCommand
             Dim strSql As String
@@ -137,7 +140,7 @@ Public Class clsGwAssentPredCap
                 " PreAscParàmQuant4 = " & aSqlString(PreAscParàmQuant4, False) & _
                 " WHERE PreAscIdCap = " & aSqlPunt(PreAscIdCap)
 
-            Dim myConn As New OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            myConn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
             myConn.Open()
             cmd = New System.Data.OleDb.OleDbCommand(strSql, myConn)
             ilin = cmd.ExecuteNonQuery
@@ -150,6 +153,7 @@ Public Class clsGwAssentPredCap
             myConn.Dispose()
         Catch ex As Exception
             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut desar l'assentament predefinit{ES}No se ha podido guardar el asiento predefinido", "", False) & ".  PreAscIdcap = " & PreAscIdCap & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
 
     End Function
@@ -176,6 +180,7 @@ Public Class clsGwAssentPredCap
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwAssentPredCap.Eliminar " & fCR(2) & ex.Message)
+            If mConn IsNot Nothing Then mConn.Close()
         End Try
 
     End Function
