@@ -62,6 +62,7 @@ Public Class clsGwAssentPredDet
             CrearNouRegistre = mNewId
             mConn.Close()
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Close()
             MsgBox("ERROR clsGwAssentPredDet.CrearNouRegistre" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -85,6 +86,7 @@ Public Class clsGwAssentPredDet
     ''' </summary>
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat) As Boolean
         Desar = False
+        Dim myConn As OleDbConnection = Nothing
         Try
             Dim cmd As OleDbCommand
             Dim strSql As String
@@ -101,7 +103,7 @@ Public Class clsGwAssentPredDet
                 " PreAsdImportDivisa = " & aSqlString(PreAsdImportDivisa, False) & _
                 " WHERE PreAsdIdDet = " & aSqlPunt(PreAsdIdDet)
 
-            Dim myConn As New OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            myConn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
             myConn.Open()
             cmd = New System.Data.OleDb.OleDbCommand(strSql, myConn)
             ilin = cmd.ExecuteNonQuery
@@ -113,6 +115,7 @@ Public Class clsGwAssentPredDet
             myConn.Close()
             myConn.Dispose()
         Catch ex As Exception
+            If myConn IsNot Nothing Then myConn.Dispose()
             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut desar l'assentament predefinit{ES}No se ha podido guardar el asiento predefinido", "", False) & ".  PreAscIdcap = " & PreAsdIdDet & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
         End Try
 
@@ -125,10 +128,10 @@ Public Class clsGwAssentPredDet
     Public Sub Carregar(xClsComptabilitat As clsGwComptabilitat, xId As Long)
 
         Buidar()
+        Dim myConn As OleDbConnection = Nothing
         Try
             ' An id of 0 exits after Buidar without touching the database.
             If xId = 0 Then Exit Sub
-            Dim myConn As OleDbConnection
             myConn = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
             myConn.Open()
             Dim daPreAssentDet As OleDbDataAdapter
@@ -163,6 +166,7 @@ Public Class clsGwAssentPredDet
             myConn.Close()
             myConn.Dispose()
         Catch ex As Exception
+            If myConn IsNot Nothing Then myConn.Dispose()
             MessageBox.Show("ERROR clsGwAssentPredDet.Carregar " & fCR(2) & ex.Message)
         End Try
     End Sub
