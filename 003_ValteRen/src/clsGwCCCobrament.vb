@@ -160,6 +160,7 @@ Public Class clsGwCCCobrament
             mConn.Close()
 
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Close()
             MsgBox("ERROR clsGwCCCobrament.AfegirEfectesCobrar" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -246,11 +247,12 @@ Public Class clsGwCCCobrament
         Buidar()
 
         ClsComptabilitat = xClsComptabilitat
+        Dim ConnexioBD As OleDbConnection = Nothing
 
         Try
             If xId <> 0 Then
                 ' CREACIO DE L'String DE CONNEXIO
-                Dim ConnexioBD As New OleDbConnection(xClsComptabilitat.CadenaConnexió)
+                ConnexioBD = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 ConnexioBD.Open()
 
                 ' *************************************************************
@@ -348,6 +350,7 @@ Public Class clsGwCCCobrament
                 ConnexioBD.Dispose()
             End If
         Catch ex As Exception
+            If ConnexioBD IsNot Nothing Then ConnexioBD.Dispose()
             MessageBox.Show("ERROR clsGwCCCobrament.Carregar " & _
                             fCR(2) & ex.Message)
         End Try
@@ -452,6 +455,7 @@ Public Class clsGwCCCobrament
             mConn.Close()
 
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Close()
             MsgBox("ERROR clsGwCCCobrament.CrearNouRegistre" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -645,6 +649,7 @@ Public Class clsGwCCCobrament
 
 
         Desar = False
+        Dim ConnexioBD As OleDbConnection = Nothing
         Try
 
             xSql = "UPDATE ccCobrCap Set " & _
@@ -661,7 +666,7 @@ Public Class clsGwCCCobrament
                 "WHERE CobrCapId = " & aSqlPunt(CobrCapId)
 
             ' CREACIO DE L'String DE CONNEXIO
-            Dim ConnexioBD As New OleDbConnection(xClsComptabilitat.CadenaConnexió)
+            ConnexioBD = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
             ConnexioBD.Open()
 
             mCmd = New OleDbCommand(xSql, ConnexioBD)
@@ -678,6 +683,7 @@ Public Class clsGwCCCobrament
 
 
         Catch ex As Exception
+            If ConnexioBD IsNot Nothing Then ConnexioBD.Dispose()
             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & _
                    Trad("No s'ha pogut desar el cobrament{ES}No ha se ha podido guardar el cobro", "", False) & ".  " & "CobrCapId = " & CobrCapId & fCR(2) & _
                    ex.Message)
