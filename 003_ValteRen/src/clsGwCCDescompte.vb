@@ -76,6 +76,8 @@ Public Class clsGwCCDescompte
 
         Catch ex As Exception
             MsgBox("ERROR clsGwCCDescompte.AfegirEfectes" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
     End Function
     '------------------------------------------------------------------------------------------------------------------------------------
@@ -85,6 +87,7 @@ Public Class clsGwCCDescompte
         Buidar()
         ' Kept so that CarregarEfectesColecció can later reuse the same connection strings.
         ClsComptabilitat = xClsComptabilitat
+        Dim conn As OleDb.OleDbConnection = Nothing
 
         Try
             If xId <> 0 Then
@@ -92,7 +95,6 @@ Public Class clsGwCCDescompte
                 Dim comm As OleDbDataAdapter
                 Dim dt As DataTable
                 Dim dr As DataRow
-                Dim conn As OleDb.OleDbConnection
 
                 conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
                 conn.Open()
@@ -159,6 +161,8 @@ Public Class clsGwCCDescompte
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwCCDescompte.Carregar " & fCR(2) & ex.Message)
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Sub
     '------------------------------------------------------------------------------------------------------------------------------------
@@ -290,13 +294,13 @@ Public Class clsGwCCDescompte
                         .CarSituació = dr.Item("CarSituació") & ""
                         .CarDataSituació = NullToDataBuida(dr.Item("CarDataSituació"))
                         .CarObservacions = dr.Item("CarObservacions") & ""
-                        .CarImpagat = dr.Item("CarImpagat")
+                        .CarImpagat = Not IsDBNull(dr.Item("CarImpagat")) AndAlso CBool(dr.Item("CarImpagat"))
                         .CarCCBanc = dr.Item("CarCCBanc") & ""
                         .CarImportDivisa = NullToZero(dr.Item("CarImportDivisa"))
                         .CarAgrupatId = NullToZero(dr.Item("CarAgrupatId"))
                         .CarReclamPagNumero = NullToZero(dr.Item("CarReclamPagNumero"))
                         .CarReclamPagData = NullToDataBuida(dr.Item("CarReclamPagData"))
-                        .CarReclamPagSel = dr.Item("CarReclamPagSel")
+                        .CarReclamPagSel = Not IsDBNull(dr.Item("CarReclamPagSel")) AndAlso CBool(dr.Item("CarReclamPagSel"))
                         .CarOrigenTipus = dr.Item("CarOrigenTipus") & ""
                         .CarObservacions2 = dr.Item("CarObservacions2") & ""
                         .CarIbanPrefix = dr.Item("CarIbanPrefix") & ""
