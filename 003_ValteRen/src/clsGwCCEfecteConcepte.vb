@@ -44,7 +44,7 @@ Public Class clsGwCCEfecteConcepte
                 "Values(" & _
                 aSqlPunt(CarConcEfecte) & ", " & _
                 aSqlPunt(CarConcLínia) & ", " & _
-                Left(aSqlString(CarConcDescripció, False), 40) & ")"
+                aSqlString(Left(CarConcDescripció, 40), False) & ")"
             adaptador.InsertCommand = New OleDbCommand(sqlstr, mConexió)
 
             Taula = New DataTable
@@ -63,9 +63,10 @@ Public Class clsGwCCEfecteConcepte
             CrearNouRegistre = mNewId
             Me.CarConcId = mNewId
 
-            mConexió.Close()
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwCCEfecteConcepte.CrearNouRegistre " & fCR(1) & fCR(2) & ex.Message)
+        Finally
+            If mConexió IsNot Nothing Then mConexió.Close()
         End Try
     End Function
 
