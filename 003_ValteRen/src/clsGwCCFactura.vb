@@ -185,6 +185,7 @@ Public Class clsGwCCFactura
                 cnAccess.Dispose()
 
             Catch ex As Exception
+                If cnAccess IsNot Nothing Then cnAccess.Dispose()
                 MsgBox("clsGwCCFactura.Carregar" & fCR(1) & Trad("ERROR llegint la taula 'ccFactures' de {ES}ERROR leyendo la tabla 'ccFactures' de", "", True) & fCR(1) & ClsComptabilitat.NomArxiu & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
                 ' The caller gets no failure flag. Whatever fields and totals were set before the
                 ' error stay as they are.
@@ -276,6 +277,7 @@ Public Class clsGwCCFactura
             cnAccess.Dispose()
 
         Catch ex As Exception
+            If cnAccess IsNot Nothing Then cnAccess.Dispose()
             MsgBox("clsGwCCFactura.Carregar" & fCR(1) & Trad("ERROR llegint la taula 'ccFactures' de {ES}ERROR leyendo la tabla 'ccFactures' de", "", True) & fCR(1) & ClsComptabilitat.NomArxiu & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -460,7 +462,9 @@ Public Class clsGwCCFactura
             End If
             daLocal.Dispose()
             cnAccessLocal.Close()
+            cnAccessLocal.Dispose()
         Catch ex As Exception
+            If cnAccessLocal IsNot Nothing Then cnAccessLocal.Dispose()
             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut desar la factura{ES}No ha se ha podido guardar la factura", "", False) & ".  FacId = " & FacId & fCR(2) & ex.Message)
         End Try
         Return resultat
@@ -495,6 +499,7 @@ Public Class clsGwCCFactura
                 cnAccessCcFactura.Dispose()
             End If
         Catch ex As Exception
+            If cnAccessCcFactura IsNot Nothing Then cnAccessCcFactura.Dispose()
             MsgBox("clsGwCCFactura.Eliminar" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         Return resultat
