@@ -97,6 +97,8 @@ Public Class clsGWCCRemesa
             mConn.Close()
         Catch ex As Exception
             MsgBox("ERROR clsGwCCRemesa.AfegirEfectes" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
     End Function
@@ -107,6 +109,7 @@ Public Class clsGWCCRemesa
 
         Me.Buidar()
         Me.ClsComptabilitat = xClsComptabilitat
+        Dim mConnRO As OleDbConnection = Nothing
         Try
             ' Nothing for a Long is 0, so an id of 0 skips loading and leaves the values set by
             ' Buidar.
@@ -116,7 +119,6 @@ Public Class clsGWCCRemesa
                 Dim mDataAdapter As OleDbDataAdapter
                 Dim mDataSet As DataTable
 
-                Dim mConnRO As OleDbConnection
                 mConnRO = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
                 mConnRO.Open()
 
@@ -200,6 +202,8 @@ Public Class clsGWCCRemesa
             End If
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwCCRemesa.Carregar " & fCR(2) & ex.Message)
+        Finally
+            If mConnRO IsNot Nothing Then mConnRO.Dispose()
         End Try
     End Sub
 
@@ -294,6 +298,8 @@ Public Class clsGWCCRemesa
 
         Catch ex As Exception
             MsgBox("ERROR clsGwCCRemesa.CrearNouRegistre" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
     End Function
@@ -371,13 +377,13 @@ Public Class clsGWCCRemesa
                         .CarSituació = dcTaula.Item("CarSituació") & ""
                         .CarDataSituació = NullToDataBuida(dcTaula.Item("CarDataSituació"))
                         .CarObservacions = dcTaula.Item("CarObservacions") & ""
-                        .CarImpagat = dcTaula.Item("CarImpagat")
+                        .CarImpagat = If(IsDBNull(dcTaula.Item("CarImpagat")), False, dcTaula.Item("CarImpagat"))
                         .CarCCBanc = dcTaula.Item("CarCCBanc") & ""
                         .CarImportDivisa = NullToZero(dcTaula.Item("CarImportDivisa"))
                         .CarAgrupatId = NullToZero(dcTaula.Item("CarAgrupatId"))
                         .CarReclamPagNumero = NullToZero(dcTaula.Item("CarReclamPagNumero"))
                         .CarReclamPagData = NullToDataBuida(dcTaula.Item("CarReclamPagData"))
-                        .CarReclamPagSel = dcTaula.Item("CarReclamPagSel")
+                        .CarReclamPagSel = If(IsDBNull(dcTaula.Item("CarReclamPagSel")), False, dcTaula.Item("CarReclamPagSel"))
                         .CarOrigenTipus = dcTaula.Item("CarOrigenTipus") & ""
                         .CarObservacions2 = dcTaula.Item("CarObservacions2") & ""
                         .CarIbanPrefix = dcTaula.Item("CarIbanPrefix") & ""
