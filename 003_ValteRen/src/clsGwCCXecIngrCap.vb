@@ -53,6 +53,7 @@ Public Class clsGwCCXecIngrCap
 			Next
 			mConn.Close()
 		Catch ex As Exception
+			If mConn IsNot Nothing Then mConn.Close()
 			MsgBox("ERROR clsGwCCXecIngrCap.AfegirXecs" & fCR(2) & ex.Message, vbExclamation)
 		End Try
 		Return xCount
@@ -79,7 +80,7 @@ Public Class clsGwCCXecIngrCap
 		ClsComptabilitat = xClsComptabilitat
 		Try
 			If xId <> Nothing Then
-				Dim xConn As New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+				Using xConn As New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
 				xConn.Open()
 				' The left joins still return the header when its bank or account is missing.
 				Dim xCmd As String = "SELECT ccIngrCap.*, ccBancs.BanNom, Comptes.ComDescripció FROM (ccIngrCap LEFT JOIN ccBancs ON ccIngrCap.IngrCapBanc = ccBancs.BanCodi) LEFT JOIN Comptes ON ccBancs.BanCompte = Comptes.ComCodi Where IngrCapId = " & xId
@@ -107,6 +108,7 @@ Public Class clsGwCCXecIngrCap
 				ClsCaixa.Carregar(xClsComptabilitat, IngrCapCaixa, Nothing)
 				xConn.Close()
 				xConn.Dispose()
+				End Using
 			End If
 		Catch ex As Exception
 			MessageBox.Show("ERROR clsGwCCXecIngCap.Carregar " & fCR(2) & ex.Message)
@@ -140,6 +142,7 @@ Public Class clsGwCCXecIngrCap
 			xNewId = mNewId
 			mConn.Close()
 		Catch ex As Exception
+			If mConn IsNot Nothing Then mConn.Close()
 			MsgBox("ERROR clsGwCCXecIngrCap.CrearNouRegistre" & fCR(2) & ex.Message, vbExclamation)
 		End Try
 		Return xNewId
@@ -174,6 +177,7 @@ Public Class clsGwCCXecIngrCap
 			" IngrCapImport = " & aSqlPunt(IngrCapImport) & 
 			" WHERE IngrCapId = " & aSqlPunt(IngrCapId)
 			xConn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
+			Using xConn
 			xConn.Open()
 			Dim xCmd As New System.Data.OleDb.OleDbCommand(xSql, xConn)
 			Dim xRet As Long = xCmd.ExecuteNonQuery()
@@ -184,6 +188,7 @@ Public Class clsGwCCXecIngrCap
 			End If
 			xConn.Close()
 			xConn.Dispose()
+			End Using
 		Catch ex As Exception
 			MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut desar l'ingrés{ES}No ha se ha podido guardar el ingreso") & ".  IngrCapId = " & IngrCapId & fCR(2) & ex.Message , vbOKOnly)
 		End Try
@@ -208,6 +213,7 @@ Public Class clsGwCCXecIngrCap
 			mConn.Close()
 			mConn.Dispose()
 		Catch ex As Exception
+			If mConn IsNot Nothing Then mConn.Close()
 			MsgBox("ERROR clsGwCCXecIngrCap.Eliminar " & fCR(2) & ex.Message, vbExclamation)
 		End Try
 		Return xOK
@@ -231,6 +237,7 @@ Public Class clsGwCCXecIngrCap
 				mConn.Dispose()
 			End If
 		Catch ex As Exception
+			If mConn IsNot Nothing Then mConn.Close()
 			MsgBox("ERROR clsGwCCIngrCap.EliminarXec " & fCR(2) & ex.Message, vbExclamation)
 		End Try
 		Return xOK
@@ -242,7 +249,7 @@ Public Class clsGwCCXecIngrCap
 	''' </summary>
 	Public Function xXecsSuma(xClsComptabilitat As clsGwComptabilitat, xId As Long) As Double
 		Dim xTotal As Double = Nothing
-		Dim xConn As New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+		Using xConn As New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
 		xConn.Open()
 		' Because of the inner join, links to cheques missing from ccXecs are not summed.
 		Dim xCmd As String = "SELECT ccXecs.*, ccIngrDet.* FROM ccIngrDet INNER JOIN ccXecs ON ccIngrDet.IngrDetXec = ccXecs.XecId WHERE ccIngrDet.IngrDetIngrés = " & xId
@@ -260,6 +267,7 @@ Public Class clsGwCCXecIngrCap
 		xAdp.Dispose()
 		xConn.Close()
 		xConn.Dispose()
+		End Using
 		Return xTotal
 	End Function 
 End Class
