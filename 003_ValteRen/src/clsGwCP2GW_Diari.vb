@@ -87,10 +87,11 @@ Public Class clsGwCP2GW_Diari
       DiaTiquetsÚltim = Trim(Mid(xLíniaTxt, 682, 40) & "")
 
     Catch ex As Exception
-      ' The error is only shown, not rethrown. Fields before the failing one hold the new line and
-      ' the rest keep their earlier values, so the caller cannot tell a failed line from a good
-      ' one.
+      ' The error is shown and then rethrown. Fields before the failing one hold the new line and
+      ' the rest keep their earlier values, so the caller must not use this record after a failed
+      ' line.
       MsgBox("clsGwCP2GW_Diari.CarregarDeTxt" & fCR(1) & xLíniaTxt & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+      Throw
     End Try
   End Sub
 
