@@ -232,7 +232,7 @@ Partial Public Class clsGwComptabilitat
                 ' returns False instead of building a shifted date. The choice in the message box
                 ' is not read.
                 If MesInici < 1 Or MesInici > 12 Then
-                    MsgBox(Trad("La clau 'DadMesInicial' (1 - 12) de la taula 'DadesGenerals' d'aquesta comptabilitat és incorrecta:{ES}La clave 'DadMesInicial' (1 - 12) de la tabla 'DadesGenerals' de esta contabilidad, es incorrecta: ", "", False) & MesInici, MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question)
+                    MsgBox(Trad("La clau 'DadMesInicial' (1 - 12) de la taula 'DadesGenerals' d'aquesta comptabilitat és incorrecta:{ES}La clave 'DadMesInicial' (1 - 12) de la tabla 'DadesGenerals' de esta contabilidad, es incorrecta: ", "", False) & MesInici, MsgBoxStyle.OkCancel + MsgBoxStyle.Critical)
                     con.Close()
                     Carregar = False
                     Exit Function
@@ -477,6 +477,8 @@ Partial Public Class clsGwComptabilitat
             ' vtaulaActual names the table being read when the error happened. It is empty during
             ' the open attempts.
             If vtaulaActual <> "" Then vMissatge = vMissatge + (IIf(pbIdiomaActual = "ES", "ERROR leyendo la tabla '", "ERROR llegint la taula '") & vtaulaActual & "' de " & fCR(1) & xCamí & fCR(2))
+            con.Close()
+            con.Dispose()
             MessageBox.Show(vMissatge & ex.Message)
         End Try
 
