@@ -16,7 +16,7 @@ Partial Public Class clsGwComptabilitat
         Dim Conta As Integer = 0
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim Cmd As New OleDbCommand("Update AssentDet Set AsdCentreCost = '' Where AsdCentreCost <> '' ", Connexió)
@@ -24,6 +24,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("clsGwComptabilitat  " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, vbExclamation)
@@ -42,7 +43,7 @@ Partial Public Class clsGwComptabilitat
         Dim Conta As Integer = 0
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim Cmd As New OleDbCommand("Update PreAssentDet Set PreAsdCentreCost = '' Where PreAsdCentreCost <> '' ", Connexió)
@@ -50,6 +51,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("clsGwComptabilitat  " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, vbExclamation)
@@ -71,12 +73,12 @@ Partial Public Class clsGwComptabilitat
 
         Try
             If OpcióCarCli = True Then
-                Dim Connexió As New OleDbConnection(CadenaConnexió)
+                Using Connexió As New OleDbConnection(CadenaConnexió)
                 Connexió.Open()
 
                 Dim strSQL As String = "SELECT Min(CarVenciment) As xMin, Max(CarVenciment) As xMax FROM ccCartera"
 
-                Dim adp As New OleDbDataAdapter(strSQL, Connexió)
+                Using adp As New OleDbDataAdapter(strSQL, Connexió)
                 Dim dt As New DataTable
                 adp.Fill(dt)
 
@@ -95,9 +97,11 @@ Partial Public Class clsGwComptabilitat
 
                 dt.Dispose()
                 adp.Dispose()
+                End Using
 
                 Connexió.Close()
                 Connexió.Dispose()
+                End Using
             End If
 
         Catch ex As Exception
@@ -117,7 +121,7 @@ Partial Public Class clsGwComptabilitat
         Dim Situacions() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             ' The description column follows pbIdiomaActual. Anything other than "CA" falls back
@@ -150,6 +154,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccSituacions' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -166,7 +171,7 @@ Partial Public Class clsGwComptabilitat
         Dim ForPags() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             strSQL = "Select ForPagCodi, " & IIf(pbIdiomaActual = "CA", "ForPagDescripcióCA", "ForPagDescripcióES") & " As xDescripció From ccFormaPaga Order by ForPagCodi"
@@ -192,6 +197,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccFomaPaga' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -209,7 +215,7 @@ Partial Public Class clsGwComptabilitat
         Dim Agents() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim strSQL As String = "SELECT ccFactures.FacAgent, First(ccAgents.AgNom) AS xAgNom FROM ccFactures LEFT JOIN ccAgents ON ccFactures.FacAgent = ccAgents.AgCodi GROUP BY ccFactures.FacAgent"
@@ -236,6 +242,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Function ccFacturesAgents - " & IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccFactures' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -252,7 +259,7 @@ Partial Public Class clsGwComptabilitat
         Dim Comptes() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim strSQL As String = "SELECT ccDescCap.DescCapDescompte, First(Comptes.ComDescripció) AS xComDescripció " &
@@ -281,6 +288,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Function ccFacturesComptesDescompteBanc - " & IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccDescCap' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -299,7 +307,7 @@ Partial Public Class clsGwComptabilitat
 
         Try
             If OpcióCarCli = True Then
-                Dim Connexió As New OleDbConnection(CadenaConnexió)
+                Using Connexió As New OleDbConnection(CadenaConnexió)
                 Connexió.Open()
 
                 Dim strSQL As String = "SELECT Min(FacData) AS xMin, Max(FacData) as xMax FROM ccFactures"
@@ -324,6 +332,7 @@ Partial Public Class clsGwComptabilitat
 
                 Connexió.Close()
                 Connexió.Dispose()
+                End Using
             End If
 
         Catch ex As Exception
@@ -342,7 +351,7 @@ Partial Public Class clsGwComptabilitat
         Dim Gerents() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim strSQL As String = "SELECT FacGerent FROM ccFactures GROUP BY FacGerent"
@@ -369,6 +378,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Function ccFacturesGerents - " & IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccFactures' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -384,7 +394,7 @@ Partial Public Class clsGwComptabilitat
         Dim Grups() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim strSQL As String = "SELECT FacGrup FROM ccFactures GROUP BY FacGrup"
@@ -410,6 +420,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Function ccFacturesGrups - " & IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccFactures' de " & fCR(1) & Camí & fCR(2) & ex.Message)
@@ -425,7 +436,7 @@ Partial Public Class clsGwComptabilitat
         Dim Sèries() As String = Nothing
 
         Try
-            Dim Connexió As New OleDbConnection(CadenaConnexió)
+            Using Connexió As New OleDbConnection(CadenaConnexió)
             Connexió.Open()
 
             Dim strSQL As String = "SELECT FacSerie FROM ccFactures GROUP BY FacSerie"
@@ -451,6 +462,7 @@ Partial Public Class clsGwComptabilitat
 
             Connexió.Close()
             Connexió.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Function ccFacturesSèries - " & IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'ccFactures' de " & fCR(1) & Camí & fCR(2) & ex.Message)
