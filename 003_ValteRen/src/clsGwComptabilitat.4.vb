@@ -124,6 +124,7 @@ Partial Public Class clsGwComptabilitat
                 pbTriatBoolean = True
             End If
         Catch ex As Exception
+            Compactar = False
             MsgBox("clsGwComptabilitat  " + MethodBase.GetCurrentMethod().Name + fCR(2) + ex.Message, MsgBoxStyle.Exclamation)
             Me.Carregar(lCamíActual, False, False, True, "")
         End Try
@@ -373,6 +374,7 @@ Partial Public Class clsGwComptabilitat
                         LaActual.Compactar(PasswordMDB, PasswordMDB, False)
 
                         MsgBox(Trad(201, "Procés finalitzat", False))
+                        ActualitzarVersioGWmod = True
                     Else
                         MsgBox(Trad(4420, "No s'ha pogut obrir la nova comptabilitat:", False) & vbNewLine & lCamíNovaBD)
                     End If
