@@ -12,6 +12,7 @@ Partial Public Class clsGwComptabilitat
     Public Function ComprovarAcumulats(xPeriode) As Boolean
 
         Dim xMessage As String = ""
+        Dim ConComptes As OleDbConnection = Nothing
         ' Stays False if an exception is caught, so any failure reports the ledger as
         ' inconsistent.
         ComprovarAcumulats = False
@@ -19,7 +20,6 @@ Partial Public Class clsGwComptabilitat
         Try
 
             Dim Sql, xSQL As String
-            Dim ConComptes As OleDbConnection
             Dim RSComptes As OleDbDataAdapter
             Dim TbComptes As DataTable
             Dim RwC As DataRow
@@ -348,6 +348,11 @@ Partial Public Class clsGwComptabilitat
             ConComptes.Dispose()
 
         Catch ex As Exception
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            If ConComptes IsNot Nothing Then
+                ConComptes.Close()
+                ConComptes.Dispose()
+            End If
             ' xMessage names the last phase reached, which shows where the failure happened.
             MsgBox(Trad(3200.001, "Verificar valors del pla de comptes") & "   fase " & xMessage & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
