@@ -18,7 +18,7 @@ Partial Public Class clsGwComptabilitat
     Public Function ComprovarAcumulatsCostos(ByVal xPeriode) As Boolean
 
         Dim xSQL As String = ""
-        Dim xConnection As OleDbConnection
+        Dim xConnection As OleDbConnection = Nothing
         Dim xDataAdapter As OleDbDataAdapter
         Dim xDataTable As DataTable
         Dim xRow As DataRow
@@ -457,6 +457,10 @@ Partial Public Class clsGwComptabilitat
 
             ' The phase letter shows which step raised the exception.
             MsgBox(Trad(3200.001, "Verificar valors del pla de comptes", False) & "   fase " & xFase & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If xConnection IsNot Nothing Then
+                xConnection.Close()
+                xConnection.Dispose()
+            End If
 
         End Try
 
