@@ -7,12 +7,13 @@ Partial Public Class clsGwComptabilitat
         Dim Buida() As String = {"", ""}
         ' Assigning the array early makes an exception return {"", ""} instead of Nothing.
         CentreMinMax = Buida
+        Dim lConn As OleDbConnection = Nothing
         Try
             Dim lDr As DataRow
             Dim lStr As String
             Dim lDa As OleDbDataAdapter
             Dim lDt As DataTable
-            Dim lConn As New OleDbConnection(CadenaConnexió)
+            lConn = New OleDbConnection(CadenaConnexió)
             lConn.Open()
             ' Only operative cost centres count here. Grouping centres are excluded because their
             ' codes have a different length.
@@ -34,6 +35,10 @@ Partial Public Class clsGwComptabilitat
             Return Buida
         Catch ex As Exception
             MsgBox("clsGwComptabilitat  " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If Not IsNothing(lConn) Then
+                lConn.Close()
+                lConn.Dispose()
+            End If
         End Try
     End Function
 
@@ -159,10 +164,10 @@ Partial Public Class clsGwComptabilitat
     End Function
 
     Public Sub ExcepcionalsCarregar(Optional xConn As OleDbConnection = Nothing)
+        Dim lConn As New OleDbConnection
         Try
             Dim lStr As String
             lStr = "Select * from Excepcionals Order by ExcTipus, ExcCompte"
-            Dim lConn As New OleDbConnection
             ' A connection passed in is reused and not closed here. Otherwise a read-only one is
             ' opened and closed.
             If IsNothing(xConn) Then
@@ -201,6 +206,10 @@ Partial Public Class clsGwComptabilitat
             End If
         Catch ex As Exception
             MsgBox("ClsGwComptabilitat.ExcepcionalsCarregar" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If IsNothing(xConn) Then
+                lConn.Close()
+                lConn.Dispose()
+            End If
         End Try
     End Sub
 
@@ -216,7 +225,7 @@ Partial Public Class clsGwComptabilitat
 
         Dim lStr As String
         Dim lDa As New OleDbDataAdapter()
-        Dim lConn As OleDbConnection
+        Dim lConn As OleDbConnection = Nothing
 
         Dim lNumRegistres As Long
         Dim lValor As String = ""    'Valor posat a Access 97 per a evitar que falli quan es tracta d'un valor lògic. Com que a Access el valor de True és -1 ..... 
@@ -286,6 +295,10 @@ Partial Public Class clsGwComptabilitat
             Dim lTitol As String
             lTitol = ex.Message
             MsgBox(lTitol, MsgBoxStyle.OkOnly)
+            If IsNothing(xConn) AndAlso Not IsNothing(lConn) Then
+                lConn.Close()
+                lConn.Dispose()
+            End If
         End Try
     End Function
 
@@ -350,6 +363,7 @@ Partial Public Class clsGwComptabilitat
             lCmd = New OleDbCommand(lStr, lConn)
             lRecAfectats = -1
             lRecAfectats = lCmd.ExecuteNonQuery()
+            CopiarTaula = True
             If IsNothing(xConn) Then
                 lConn.Close()
                 lConn.Dispose()
@@ -418,7 +432,7 @@ Partial Public Class clsGwComptabilitat
             ' returned.
             If xDiaId = "" Then
                 DiariDescripció = "  -  Principal"
-            Else
+            ElseIf Not IsNothing(lDiaris) Then
                 For Each lDia In lDiaris
                     ' Compares trimmed ids, so padding from Diaris() does not prevent a match.
                     If Trim(Left(lDia, 2)) = Trim(xDiaId) Then Return lDia
@@ -432,8 +446,9 @@ Partial Public Class clsGwComptabilitat
     Public Function Diaris() As String()
         Dim lDiaris() As String = Nothing
         Dim I As Integer = 0
+        Dim lConn As OleDbConnection = Nothing
         Try
-            Dim lConn As New OleDbConnection(CadenaConnexióReadOnly)
+            lConn = New OleDbConnection(CadenaConnexióReadOnly)
             lConn.Open()
             Dim lStr As String = "SELECT * FROM Diaris ORDER BY DiaId"
             Dim lDa As New OleDbDataAdapter(lStr, lConn)
@@ -458,6 +473,10 @@ Partial Public Class clsGwComptabilitat
             lConn.Dispose()
         Catch ex As Exception
             MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " 'Diaris' de " & fCR(1) & Camí & fCR(2) & ex.Message)
+            If Not IsNothing(lConn) Then
+                lConn.Close()
+                lConn.Dispose()
+            End If
         End Try
     End Function
 
