@@ -7,10 +7,10 @@ Partial Public Class clsGwComptabilitat
   ''' reading fails. The LEFT JOIN keeps NIFs with no fiscal data, and their name part is empty.
   ''' </summary>
   Function DonacionsNifs() As String()
+    Dim Conn As OleDbConnection = Nothing
     Try
       Dim strNifs As String() = Nothing
       Dim i As Integer = 0
-      Dim Conn As OleDbConnection
 
       Conn = New OleDbConnection(CadenaConnexió)
       Conn.Open()
@@ -34,6 +34,7 @@ Partial Public Class clsGwComptabilitat
       Conn.Dispose()
 
     Catch ex As Exception
+      If Conn IsNot Nothing Then Conn.Dispose()
       MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " " &
                       "'Donacions182' de " & fCR(1) & Camí & fCR(2) & ex.Message)
     End Try
@@ -96,6 +97,8 @@ Partial Public Class clsGwComptabilitat
     ' Des d'un codi abreujat de compte no solament es prenen les lletres del codi
     ' sinó que s'amplia el codi fins a la llargària de l'últim subcompte existent
     Dim Codi = UCase(Trim(xCodi))
+    xCodi = Trim(xCodi)
+    Dim Conn As OleDbConnection = Nothing
     Try
       Dim pp As Integer
       Dim Zetes As Integer
@@ -120,7 +123,7 @@ Partial Public Class clsGwComptabilitat
       Cursor.Current = Cursors.WaitCursor
       Comptes = ""
       strSQL = "SELECT Max(ComCodi) AS xÚltim From Comptes WHERE ComCodi Like ?"
-      Dim Conn As New OleDbConnection(CadenaConnexióReadOnly)
+      Conn = New OleDbConnection(CadenaConnexióReadOnly)
       Conn.Open()
       Dim Cmd As New OleDbCommand(strSQL, Conn)
       ' OLE DB binds ? parameters by position, so the name is not used. The text before the
@@ -159,6 +162,8 @@ Partial Public Class clsGwComptabilitat
       Conn.Dispose()
       Cursor.Current = Cursors.Default
     Catch ex As Exception
+      Cursor.Current = Cursors.Default
+      If Conn IsNot Nothing Then Conn.Dispose()
       MsgBox("Funció  " & MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
     End Try
   End Function
@@ -206,7 +211,7 @@ Partial Public Class clsGwComptabilitat
         Dim r As DataRow
         For Each r In dtb.Rows
           If xNomesCodis Then
-            strComptes(i) = CStr(r("AsdCompte"))
+            strComptes(i) = CStr(r("AsdCompte") & "")
           Else
             strComptes(i) = CStr(r("AsdCompte") & " · " & r("xComDescripció"))
           End If
@@ -224,10 +229,10 @@ Partial Public Class clsGwComptabilitat
     End Try
   End Function
   Function IvaRepNifs() As String()
+    Dim Conn As OleDbConnection = Nothing
     Try
       Dim strNifs As String() = Nothing
       Dim i As Integer = 0
-      Dim Conn As OleDbConnection
 
       Conn = New OleDbConnection(CadenaConnexió)
       Conn.Open()
@@ -250,6 +255,7 @@ Partial Public Class clsGwComptabilitat
       Conn.Dispose()
 
     Catch ex As Exception
+      If Conn IsNot Nothing Then Conn.Dispose()
       MessageBox.Show(IIf(Idioma = "ES", "ERROR leyendo la tabla", "ERROR llegint la taula") & " " &
                       "'IvaRep' de " & fCR(1) & Camí & fCR(2) & ex.Message)
     End Try
