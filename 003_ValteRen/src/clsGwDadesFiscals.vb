@@ -256,8 +256,8 @@ Public Class clsGwDadesFiscals
             DadFisObservacions = Left(DadFisObservacions, 200)
             DadFisClave = Left(DadFisClave, 1)
             DadFisTipusId = Left(DadFisTipusId, 2)
-            Sql = "INSERT INTO DadesFiscals (DadFisNif, DadFisTipusId, DadFisNom, DadFisCarrer, DadFisPoblació, DadFisCodiPostal, DadFisPaís, DadFisObservacions) " & "VALUES (" &
-                  aSqlString(DadFisNif, False) & ", " & aSqlString(DadFisTipusId, False) & ", " & aSqlString(DadFisNom, False) & ", " & aSqlString(DadFisCarrer, False) & ", " & aSqlString(DadFisPoblació, False) & ", " & aSqlString(DadFisCodiPostal, False) & ", " & aSqlString(DadFisPaís, False) & ", " & aSqlString(DadFisObservacions, False) & ")"
+            Sql = "INSERT INTO DadesFiscals (DadFisNif, DadFisTipusId, DadFisNom, DadFisCarrer, DadFisPoblació, DadFisCodiPostal, DadFisPaís, DadFisObservacions, DadFisClave) " & "VALUES (" &
+                  aSqlString(DadFisNif, False) & ", " & aSqlString(DadFisTipusId, False) & ", " & aSqlString(DadFisNom, False) & ", " & aSqlString(DadFisCarrer, False) & ", " & aSqlString(DadFisPoblació, False) & ", " & aSqlString(DadFisCodiPostal, False) & ", " & aSqlString(DadFisPaís, False) & ", " & aSqlString(DadFisObservacions, False) & ", " & aSqlString(DadFisClave, False) & ")"
             Dim MyCommandDO As New OleDbCommand(Sql, Conn)
             Dim nRegistres As Long = MyCommandDO.ExecuteNonQuery()
             If nRegistres = 1 Then
@@ -265,6 +265,7 @@ Public Class clsGwDadesFiscals
             Else
                 MsgBox("ATENCIÓ! " & fCR(1) & Trad("No s'ha pogut crear la fitxa de Dades Fiscals{ES}No se ha podido crear la ficha de Datos Fiscales") & fCR(1) & DadFisNif & fCR(1) & DadFisNom & fCR(1) & DadFisPoblació, vbExclamation)
             End If
+FinalCrear:
             If IsNothing(xConn) Then
                 Conn.Close()
                 Conn.Dispose()
@@ -273,7 +274,6 @@ Public Class clsGwDadesFiscals
             ' Errors are shown, not rethrown; the function then returns False.
             MessageBox.Show("ERROR  clsGwDadesFiscals.Crear" & fCR(1) & "del NIF " & DadFisNif & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message)
         End Try
-FinalCrear:
     End Function
 
     ''' <summary>
@@ -285,7 +285,7 @@ FinalCrear:
         Try
             Dim Conn As OleDbConnection
             If IsNothing(xConn) Then
-                Conn = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                Conn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 Conn.Open()
             Else
                 Conn = xConn
@@ -316,7 +316,7 @@ FinalCrear:
         Try
             Dim Conn As OleDbConnection
             If IsNothing(xConn) Then
-                Conn = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                Conn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 Conn.Open()
             Else
                 Conn = xConn
@@ -327,16 +327,14 @@ FinalCrear:
             Sql = "UPDATE DadesFiscals Set " &
             "DadFisNif = " & aSqlString(Left(DadFisNif & "", 20), False) &
             ", DadFisTipusId = " & aSqlString(Left(DadFisTipusId & "", 2), False) &
-            ", DadFisNom = " & aSqlString(Left(DadFisNom & "", 40), False) &
+            ", DadFisNom = " & aSqlString(Left(DadFisNom & "", 120), False) &
             ", DadFisCarrer = " & aSqlString(Left(DadFisCarrer & "", 50), False) &
             ", DadFisPoblació = " & aSqlString(Left(DadFisPoblació & "", 50), False) &
             ", DadFisCodiPostal = " & aSqlString(Left(DadFisCodiPostal & "", 10), False) &
             ", DadFisPaís = " & aSqlString(Left(DadFisPaís & "", 3), False) &
             ", DadFisClave = " & aSqlString(Left(DadFisClave & "", 1), False) &
             ", DadFisObservacions = " & aSqlString(Left(DadFisObservacions & "", 200), False) &
-            " WHERE DadFisNif = " & aSqlString(Left(DadFisNif & "", 15), False)
-            Conn = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            Conn.Open()
+            " WHERE DadFisNif = " & aSqlString(Left(DadFisNif & "", 20), False)
             xCommand = New OleDbCommand(Sql, Conn)
             nRegistres = xCommand.ExecuteNonQuery()
             If nRegistres = 1 Then
