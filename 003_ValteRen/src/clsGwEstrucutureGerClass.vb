@@ -16,6 +16,8 @@ Public Class clsGwEstruBalCap
 
     Public Sub Carregar(xClsComptabilitat As clsGwComptabilitat, xId As Integer, xCostos As Boolean)
 
+        Dim oConnection As OleDb.OleDbConnection = Nothing
+
         Try
             Dim oTable As DataTable
             Dim oDataAdapter As OleDb.OleDbDataAdapter
@@ -28,7 +30,7 @@ Public Class clsGwEstruBalCap
 
             If xId = 0 Then Exit Sub
 
-            Dim oConnection As New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+            oConnection = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
             oConnection.Open()
 
             If xCostos Then
@@ -64,6 +66,7 @@ Public Class clsGwEstruBalCap
 
         Catch ex As Exception
             MessageBox.Show("Error clsGwEstruBalCap.Carregar (EstrCapId =  " & xId & " " & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message)
+            If oConnection IsNot Nothing Then oConnection.Dispose()
         End Try
 
     End Sub
@@ -452,6 +455,7 @@ Public Class clsGwEstruBalDet
 
             ' When xConn is passed, the caller keeps ownership: it is neither opened nor closed
             ' here.
+            mConn = Nothing
             If IsNothing(xConn) Then
                 mConn = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 mConn.Open()
@@ -505,6 +509,7 @@ Public Class clsGwEstruBalDet
         Catch ex As Exception
             MsgBox("ERROR clsGwEstruBalDet.CrearNouRegistre " &
                    fCR(2) & ex.Message, vbExclamation)
+            If IsNothing(xConn) AndAlso mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
         Return lngRetorn
