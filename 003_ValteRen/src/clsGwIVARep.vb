@@ -145,9 +145,9 @@ Public Class clsGwIvaRep
         Me.Buidar()
         If xId <> "" Then
             Me.clsComptabilitat = xClsComptabilitat
+            Dim vConnexió As New OleDb.OleDbConnection
             Try
 
-                Dim vConnexió As New OleDb.OleDbConnection
                 ' A connection passed in is borrowed and left open. Only one opened here is
                 ' closed.
                 If IsNothing(xConn) Then
@@ -225,6 +225,7 @@ Public Class clsGwIvaRep
                 End If
             Catch ex As Exception
                 MsgBox("clsGWIvaRep.Carregar" & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+                If IsNothing(xConn) Then vConnexió.Close()
             End Try
         End If
     End Sub
@@ -263,6 +264,7 @@ Public Class clsGwIvaRep
             mConexió.Close()
         Catch ex As Exception
             MsgBox("ERROR clsGwIvaRep.CrearNouRegistre " & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If mConexió IsNot Nothing Then mConexió.Close()
         End Try
 
         CrearNouRegistre = mNouId
@@ -288,13 +290,13 @@ Public Class clsGwIvaRep
     Public Function Desar(ByVal xClsComptabilitat As clsGwComptabilitat, Optional ByVal xConn As OleDb.OleDbConnection = Nothing) As Boolean
         'Retorna True si s'ha actualitzat
         Dim xDesat As Boolean = False
+        Dim mConnexió As New OleDb.OleDbConnection
         Try
             Me.clsComptabilitat = xClsComptabilitat
 
             If Me.IvRId <> 0 Then
                 'Penjar el nou IvRegistre al fitxer
 
-                Dim mConnexió As New OleDb.OleDbConnection
                 If IsNothing(xConn) Then
                     mConnexió = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                     mConnexió.Open()
@@ -385,7 +387,7 @@ Public Class clsGwIvaRep
                             " ) VALUES (" &
                                 IvRId & ", " &
                                 IvRAsdIdDet & ", 'M', #" &
-                                Now & "#, 'R', " &
+                                Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#, 'R', " &
                                 aSqlString(mNomOld, False) & ", " &
                                 aSqlString(mNifOld, False) & ", " &
                                 aSqlString(mSerieFacturaOld, False) & ", " &
@@ -423,6 +425,7 @@ Public Class clsGwIvaRep
             End If
         Catch ex As Exception
             MsgBox("ERROR clsGwIvaRep.Desar " & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If IsNothing(xConn) Then mConnexió.Close()
         End Try
         Desar = xDesat
     End Function
@@ -434,13 +437,14 @@ Public Class clsGwIvaRep
     Public Function Eliminar(ByVal xClsComptabilitat As clsGwComptabilitat, ByVal xIvRId As Long, ByVal xIvRAsdIdDet As Long, Optional ByVal xConn As OleDb.OleDbConnection = Nothing) As Boolean
         'Retorna True si el registre s'ha eliminat
         Dim xEliminat As Boolean = False
+        Dim mConnexió As OleDb.OleDbConnection = Nothing
+        Dim myReader As OleDb.OleDbDataReader = Nothing
         Try
             Dim mSQLSt As String
             Dim mExecNQ As Long = 0
             Dim mExecNQ2 As Long = 0
             Dim mRegistresGuardats As Long
             Dim mCmd As OleDb.OleDbCommand
-            Dim mConnexió As OleDb.OleDbConnection
 
             'Memòria d'operacions-------------------------------------------
             'Recuperem les dades per el registre actual (anterior)
@@ -464,7 +468,7 @@ Public Class clsGwIvaRep
                 mSQLSt = "SELECT IvRNom, IvRNif, IvRSerieFactura, IvRDocument, IvRBase, IvRPercent, IvRBloquejat " &
                 " FROM Ivarep where IvrId = " & xIvRId
                 mCmd = New OleDb.OleDbCommand(mSQLSt, mConnexió)
-                Dim myReader = mCmd.ExecuteReader()
+                myReader = mCmd.ExecuteReader()
                 ' The filter is on the key, so at most one row is read. NULL in any of these
                 ' columns throws and aborts the delete.
                 If myReader.HasRows Then
@@ -500,7 +504,7 @@ Public Class clsGwIvaRep
                 "LogNomCliProvOld,LogNifOld,LogSerieFacturaOld,LogDocumentOld,LogBaseOld,LogPercentOld,LogBloquejatOld) VALUES (" &
                     xIvRId & ", " &
                     xIvRAsdIdDet & ", 'E', #" &
-                    Now & "#, 'R', " &
+                    Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#, 'R', " &
                     aSqlString(mNomOld, False) & ", " &
                     aSqlString(mNifOld, False) & ", " &
                     aSqlString(mSerieFacturaOld, False) & ", " &
@@ -520,7 +524,7 @@ Public Class clsGwIvaRep
                 ' The result is True as soon as the register row is gone, even if logging or
                 ' unmarking then fails.
                 xEliminat = True
-                If mExecNQ2 = 0 Then MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut desmarcar l'assentament afectat Id={ES}No se ha podido desmarcar el asiento afectado Id=", "", False) & xIvRAsdIdDet & fCR(1), MsgBoxStyle.Exclamation)
+                If mExecNQ2 = 0 And xIvRAsdIdDet > 0 Then MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut desmarcar l'assentament afectat Id={ES}No se ha podido desmarcar el asiento afectado Id=", "", False) & xIvRAsdIdDet & fCR(1), MsgBoxStyle.Exclamation)
             Else
                 MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut eliminar el registre d'Iva Id={ES}No ha se ha podido eliminar el registro de Iva Id=", "", False) & xIvRId & fCR(1), MsgBoxStyle.Exclamation)
             End If
@@ -530,6 +534,8 @@ Public Class clsGwIvaRep
             End If
         Catch ex As Exception
             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("No s'ha pogut eliminar correctament el registre d'Iva Id={ES}No ha se ha podido eliminar correctamente el registro de Iva Id=", "", False) & xIvRId & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If myReader IsNot Nothing Then myReader.Close()
+            If IsNothing(xConn) AndAlso mConnexió IsNot Nothing Then mConnexió.Close()
         End Try
         Eliminar = xEliminat
     End Function
