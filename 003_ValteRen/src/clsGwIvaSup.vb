@@ -228,6 +228,8 @@ Public Class clsGwIvaSup
 
         Catch ex As Exception
             MessageBox.Show("clsGwIvaSup.Carregar" & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message)
+        Finally
+            If IsNothing(xConn) Then mConn.Dispose()
         End Try
 
     End Sub
@@ -264,6 +266,8 @@ Public Class clsGwIvaSup
             mConexió.Close()
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwIvaSup.Carregar " & fCR(1) & "" & fCR(2) & ex.Message)
+        Finally
+            If Not IsNothing(mConexió) Then mConexió.Dispose()
         End Try
         CrearNouRegistre = mNewRegistreId
 
@@ -290,13 +294,13 @@ Public Class clsGwIvaSup
     ''' </summary>
     Public Function Desar(xClsComptabilitat As clsGwComptabilitat, Optional xConn As OleDb.OleDbConnection = Nothing) As Boolean
         Dim mDesat = False
+        Dim mConn As OleDb.OleDbConnection = Nothing
         ' Posar dades en camps de taula
         Try
             clsComptabilitat = xClsComptabilitat
 
             If IvSId <> 0 Then      ' UPDATE
 
-                Dim mConn As OleDb.OleDbConnection
                 If IsNothing(xConn) Then
                     mConn = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                     mConn.Open()
@@ -386,7 +390,7 @@ Public Class clsGwIvaSup
                         ' 'E', and both use 'S'. No invoice-series field exists on this record, so
                         ' both series columns are logged as ''.
                         Dim mSQLl As String = "INSERT INTO LogIVA (LogIvId,LogAsdIdDet,LogTipusEntrada,LogData,LogRepSup,LogNomCliProvOld,LogNifOld,LogSerieFacturaOld,LogDocumentOld,LogBaseOld,LogPercentOld,LogBloquejatOld,LogNomCliProvNew,LogNifNew,LogSerieFacturaNew,LogDocumentNew,LogBaseNew,LogPercentNew,LogBloquejatNew  ) " &
-                            "VALUES (" & IvSId & ", " & IvSAsdIdDet & ", 'M', #" & Now & "#, 'S', " &
+                            "VALUES (" & IvSId & ", " & IvSAsdIdDet & ", 'M', #" & Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#, 'S', " &
                                    aSqlString(mNomOld) & ", " &
                                    aSqlString(mNIfOld) & ", '', " &
                                    aSqlString(mDocumentOld) & ", " &
@@ -426,6 +430,8 @@ Public Class clsGwIvaSup
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwIvaSup.Desar " & fCR(1) & "" & fCR(2) & ex.Message)
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(mConn) Then mConn.Dispose()
         End Try
         Desar = mDesat
 
@@ -438,12 +444,12 @@ Public Class clsGwIvaSup
     Function Eliminar(xClsComptabilitat As clsGwComptabilitat,
                       xIvSId As Long, xIvSAsdIdDet As Long, Optional xConn As OleDb.OleDbConnection = Nothing) As Boolean
         Dim mEliminat = False
+        Dim mConn As OleDb.OleDbConnection = Nothing
         Try
             Dim mSQL As String
             Dim mComanda As OleDb.OleDbCommand
             Dim mNumReg As Long = 0
             Dim mNumReg2 As Long = 0
-            Dim mConn As OleDb.OleDbConnection
             Dim mNomOld As String = ""
             Dim mNIfOld As String = ""
             Dim mDocumentOld As String = ""
@@ -469,11 +475,11 @@ Public Class clsGwIvaSup
                 Dim mLector As OleDb.OleDbDataReader = mComanda.ExecuteReader
                 If mLector.HasRows Then
                     Do While mLector.Read()
-                        mNomOld = mLector.Item(0)
-                        mNIfOld = mLector.Item(1)
-                        mDocumentOld = mLector.Item(2)
-                        mBaseOld = mLector.Item(3)
-                        mPercentOld = mLector.Item(4)
+                        mNomOld = mLector.Item(0) & ""
+                        mNIfOld = mLector.Item(1) & ""
+                        mDocumentOld = mLector.Item(2) & ""
+                        mBaseOld = NullToZero(mLector.Item(3))
+                        mPercentOld = NullToZero(mLector.Item(4))
                         mBloquejatOld = mLector.Item(5)
                     Loop
 
@@ -497,7 +503,7 @@ Public Class clsGwIvaSup
             ' A log row is written only when the DELETE removed something.
             If mNumReg Then
                 mSQL = "INSERT INTO LogIVA (LogIvId,LogAsdIdDet,LogTipusEntrada,LogData,LogRepSup,LogNomCliProvOld,LogNifOld,LogSerieFacturaOld,LogDocumentOld,LogBaseOld,LogPercentOld,LogBloquejatOld) " &
-                        "VALUES (" & xIvSId & ", " & xIvSAsdIdDet & ", 'E', #" & Now & "#, 'S', " &
+                        "VALUES (" & xIvSId & ", " & xIvSAsdIdDet & ", 'E', #" & Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#, 'S', " &
                                aSqlString(mNomOld) & ", " &
                                aSqlString(mNIfOld) & ", '', " &
                                aSqlString(mDocumentOld) & ", " &
@@ -530,6 +536,8 @@ Public Class clsGwIvaSup
 
         Catch ex As Exception
             MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut eliminar correctament el registre d'Iva Id={ES}No ha se ha podido eliminar correctamente el registro de Iva Id=", "") & xIvSId & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(mConn) Then mConn.Dispose()
         End Try
 
         Eliminar = mEliminat
@@ -561,7 +569,7 @@ Public Class clsGwIvaSup
                 mConn = xConn
             End If
 
-            DadesFiscals.Carregar(LaActual, IvSNif, mConn)
+            DadesFiscals.Carregar(xClsComptabilitat, IvSNif, mConn)
 
             ' Both dates fall back to the date in the entry header of the linked entry line.
             If IvSDataExpedicióFactura = pbDataBuida Then
@@ -587,7 +595,7 @@ Public Class clsGwIvaSup
             End If
 
             ' The remaining defaults apply only when the SII option is on.
-            If LaActual.OpcióSII Then
+            If xClsComptabilitat.OpcióSII Then
                 If IvSTipusFactura = "" Then
                     If DadesFiscals.DAN_IvSTipusFactura = "" Then
                         ' F1 is only the default when there is no operation key. With a key, the
@@ -653,7 +661,7 @@ Public Class clsGwIvaSup
 
             ' The result of Desar is not checked. The function returns True once these steps ran
             ' without an exception, even if nothing was saved.
-            If mDesarCanvis Then Desar(LaActual, mConn)
+            If mDesarCanvis Then Desar(xClsComptabilitat, mConn)
 
             mResultatCorrecte = True
 
