@@ -98,6 +98,12 @@ Public Class clsGwIvaTipusHabitual
             MsgBox("clsGWIvaTipusHabitual.Cercar_i_Carregar" & fCR(1) &
                    xClsComptabilitat.Camí & fCR(2) & ex.Message, vbExclamation)
 
+        Finally
+            If IsNothing(xConn) Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
+
         End Try
 
     End Sub
@@ -155,6 +161,9 @@ Public Class clsGwIvaTipusHabitual
         Catch ex As Exception
             MsgBox("ERROR clsGwIvaTipusHabitual.CrearNouRegistre " & fCR(2) & ex.Message, vbExclamation)
 
+        Finally
+            If Not IsNothing(mConexió) Then mConexió.Close()
+
         End Try
 
     End Function
@@ -182,6 +191,7 @@ Public Class clsGwIvaTipusHabitual
         'Desa els valors de la classe sobre la BBDD segons ID
 
         Desar = False
+        Dim Conn As OleDb.OleDbConnection = New OleDb.OleDbConnection
 
         Try
 
@@ -191,7 +201,6 @@ Public Class clsGwIvaTipusHabitual
             Dim Consulta As String
             Dim Adaptador As OleDb.OleDbDataAdapter
             Dim ComandBuilder As OleDb.OleDbCommandBuilder
-            Dim Conn As OleDb.OleDbConnection = New OleDb.OleDbConnection
 
             ' TpIId = 0 means the object was never loaded or created. Nothing is written, and the
             ' function returns False.
@@ -252,6 +261,12 @@ Public Class clsGwIvaTipusHabitual
         Catch ex As Exception
             MsgBox("ERROR clsGwIvaTipusHabitual.Desar " & fCR(2) & ex.Message, vbExclamation)
 
+        Finally
+            If IsNothing(xConn) Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
+
         End Try
 
     End Function
@@ -311,6 +326,12 @@ Public Class clsGwIvaTipusHabitual
                    Trad("No s'ha pogut eliminar correctament el tipus d'Iva Id={ES}No ha se ha podido eliminar correctamente el tipo de Iva Id=", "", False) &
                    xId & fCR(2) & ex.Message,
                    vbExclamation)
+
+        Finally
+            If IsNothing(xConn) AndAlso Not IsNothing(Conn) Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
 
         End Try
 
