@@ -39,7 +39,7 @@ Public Class clsGwPartides
 		Dim xAdapter As OleDb.OleDbDataAdapter
         Dim xTaula As DataTable
         Dim sm As String
-        Dim xConn2 As OleDb.OleDbConnection
+        Dim xConn2 As OleDb.OleDbConnection = Nothing
 
 		' Clearing the fields first leaves them blank when no row is found or the query fails.
 		Buidar()
@@ -89,6 +89,9 @@ Public Class clsGwPartides
             End If
 
         Catch exc As Exception
+            If IsNothing(xConn) AndAlso Not IsNothing(xConn2) Then
+                xConn2.Dispose()
+            End If
 			sm = "ERROR  clsGwPartides.Carregar" & fCR(1) &
 				sNomTaula & " del Codi " & xId & fCR(1) & xClsComptabilitat.Camí & fCR(2) &
 			exc.Message
@@ -108,7 +111,7 @@ Public Class clsGwPartides
         Try
 
             If IsNothing(xConn) Then
-                xConn2 = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                xConn2 = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 xConn2.Open()
             Else
                 xConn2 = xConn
@@ -121,8 +124,6 @@ Public Class clsGwPartides
                                             "ParDesc = " & aSqlString(Left(ParDesc & "", 255), False) &
                                         " WHERE ParCodi = " & aSqlString(Left(ParCodi & "", 20), False)
 
-            xConn2 = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            xConn2.Open()
             oCmd = New OleDb.OleDbCommand(Sql, xConn2)
             xRecCompt = oCmd.ExecuteNonQuery()
 
@@ -175,7 +176,7 @@ Public Class clsGwPartides
         Try
 
             If IsNothing(xConn) Then
-                xConn2 = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                xConn2 = New OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 xConn2.Open()
             Else
                 xConn2 = xConn
@@ -206,7 +207,7 @@ Public Class clsGwPartides
     Public Function Crear(Optional ByVal xClsComptabilitat As clsGwComptabilitat = Nothing, Optional ByVal xCodi As String = Nothing, Optional xConn As OleDb.OleDbConnection = Nothing, Optional xDesc As Boolean = False, Optional xConnVella As OleDb.OleDbConnection = Nothing) As Long
 
         Dim Sql As String
-        Dim xConn2 As OleDb.OleDbConnection
+        Dim xConn2 As OleDb.OleDbConnection = Nothing
         Dim xRecCompt As Long
         Dim sMsgError As String = ""
         Dim oCmd As OleDb.OleDbCommand
@@ -281,6 +282,9 @@ Public Class clsGwPartides
 			End If
 
 		Catch exc As Exception
+			If IsNothing(xConn) AndAlso Not IsNothing(xConn2) Then
+				xConn2.Dispose()
+			End If
 			MsgBox("ERROR clsGwPartides.Crear " & fCR(2) & exc.Message, MsgBoxStyle.Exclamation)
 		End Try
 		Crear = Crear
