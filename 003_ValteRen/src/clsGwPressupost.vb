@@ -88,6 +88,7 @@ Public Class clsGwPressupost
                 myConnection.Dispose()
             End If
         Catch ex As Exception
+            If IsNothing(xConn) Then myConnection.Dispose()
             MsgBox("clsGWPressupost.Carregar" & fCR(1) & xClsComptabilitat.Camí & fCR(2) & ex.Message, 48)
             Exit Sub
         End Try
@@ -125,6 +126,7 @@ Public Class clsGwPressupost
                                        " WHERE PreId = " & aSqlPunt(Left$(PreId & "", 20))
             ' The UPDATE runs on this connection from CadenaConnexió, whichever connection was
             ' chosen above, so it is outside any transaction open on xConn.
+            If IsNothing(xConn) Then myConnection.Dispose()
             myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
             myConnection.Open()
 
@@ -146,10 +148,8 @@ Public Class clsGwPressupost
             myTable.Dispose()
             myDataAdapter.Dispose()
 
-            If IsNothing(xConn) Then
-                myConnection.Close()
-                myConnection.Dispose()
-            End If
+            myConnection.Close()
+            myConnection.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("ERROR  clsGwPressupost.Desar" & fCR(1) &
@@ -174,14 +174,14 @@ Public Class clsGwPressupost
 
             Dim myConnection As OleDbConnection
             If IsNothing(xConn) Then
-                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 myConnection.Open()
             Else
                 myConnection = xConn
             End If
 
             If xCodi <> "" Then
-                Dim myCommand = New OleDbCommand("Delete From Pressupost Where PreId = " & aSqlString(xCodi), myConnection)
+                Dim myCommand = New OleDbCommand("Delete From Pressupost Where PreId = " & CLng(xCodi), myConnection)
                 Dim myRowsAffected As Long = myCommand.ExecuteNonQuery()
                 Resultat = True
             End If
@@ -288,12 +288,12 @@ Public Class clsGwPressupost
 
             Dim myCommand As New System.Data.OleDb.OleDbCommand(mySQL, myConnection)
             ' OleDb matches ? placeholders by position and ignores the parameter names, so these
-            ' four must stay in the column order of the INSERT. A Nothing argument is sent as an
-            ' empty string.
+            ' four must stay in the column order of the INSERT. A Nothing text argument is sent as
+            ' an empty string, and a missing date as a null.
             myCommand.Parameters.AddWithValue("@PreCodi", xCodi & "")
             myCommand.Parameters.AddWithValue("@PreDesc", xDesc & "")
-            myCommand.Parameters.AddWithValue("@PreDataInici", xDataInici & "")
-            myCommand.Parameters.AddWithValue("@PreDataFi", xDataFi & "")
+            myCommand.Parameters.AddWithValue("@PreDataInici", If(String.IsNullOrEmpty(xDataInici), CObj(DBNull.Value), xDataInici))
+            myCommand.Parameters.AddWithValue("@PreDataFi", If(String.IsNullOrEmpty(xDataFi), CObj(DBNull.Value), xDataFi))
             Dim myRowsAffected As Integer
 
             myRowsAffected = myCommand.ExecuteNonQuery()
