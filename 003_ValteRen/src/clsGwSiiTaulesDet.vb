@@ -13,7 +13,7 @@ Public Class clsGwSiiTaulesDet
     End Sub
 
     Public Sub Carregar(xTaulaId As String, xValor As String, Optional xIdioma As String = "")
-        Dim cnGem As OleDb.OleDbConnection
+        Dim cnGem As OleDb.OleDbConnection = Nothing
         Dim rsGem As System.Data.DataRow
         Dim sqlStr As String
         Dim daGem As OleDb.OleDbDataAdapter
@@ -65,6 +65,7 @@ Public Class clsGwSiiTaulesDet
                 cnGem.Dispose()
             Catch ex As Exception
                 ' error en la creació
+                If cnGem IsNot Nothing Then cnGem.Dispose()
                 MessageBox.Show("ERROR Llegint la Taula 'SiiTDTaulesDet' de " & fCR(1) & GwMissatges.Camí & fCR(2) & ex.Message)
                 Exit Sub
             End Try
