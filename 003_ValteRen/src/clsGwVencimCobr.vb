@@ -53,7 +53,7 @@ Public Class clsGwVencimCobr
         Buidar()
 
         Try
-            Dim conn As New OleDb.OleDbConnection(xComptabilitat.CadenaConnexióReadOnly)
+            Using conn As New OleDb.OleDbConnection(xComptabilitat.CadenaConnexióReadOnly)
             conn.Open()
 
             ' OleDb binds parameters by position and ignores their names, so the three values must
@@ -100,6 +100,7 @@ Public Class clsGwVencimCobr
             dad.Dispose()
             conn.Close()
             conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("clsGwVencimCobr.BuscarPerCompteControlImportSit" & fCR(2) & xCompte & "   " & xControl & "    " & Format(xImport, "0.00") & "    " & xSituació & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
@@ -115,7 +116,7 @@ Public Class clsGwVencimCobr
             ClsComptabilitat = xClsComptabilitat
             If xId = 0 Then Exit Sub
 
-            Dim conn As New OleDb.OleDbConnection(ClsComptabilitat.CadenaConnexió)
+            Using conn As New OleDb.OleDbConnection(ClsComptabilitat.CadenaConnexió)
             conn.Open()
 
             Dim Str As String = "Select * From VencimCobr Where VenCobId = " & xId
@@ -148,6 +149,7 @@ Public Class clsGwVencimCobr
             dad.Dispose()
             conn.Close()
             conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwVencimCobr.Carregar " & fCR(2) & ex.Message)
@@ -192,6 +194,8 @@ Public Class clsGwVencimCobr
 
         Catch ex As Exception
             MsgBox("ERROR clsGwVencimCobr.CrearNouRegistre " & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
     End Function
@@ -221,7 +225,7 @@ Public Class clsGwVencimCobr
             ClsComptabilitat = xClsComptabilitat
             If VenCobId = 0 Then Exit Function
 
-            Dim conn As New OleDb.OleDbConnection(ClsComptabilitat.CadenaConnexió)
+            Using conn As New OleDb.OleDbConnection(ClsComptabilitat.CadenaConnexió)
             conn.Open()
 
             Dim Str As String = "Select * From VencimCobr Where VenCobId = " & VenCobId
@@ -264,6 +268,7 @@ Public Class clsGwVencimCobr
             dad.Dispose()
             conn.Close()
             conn.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwVencimCobr.Desar " & fCR(1) & fCR(2) & ex.Message)
@@ -293,12 +298,14 @@ Public Class clsGwVencimCobr
 
                 Dim Str As String = "Delete From VencimCobr Where VenCobId = " & xVenCobId
                 Dim comm As New OleDb.OleDbCommand(Str, conn)
-                xFiles = comm.ExecuteNonQuery()
-
-                If IsNothing(xConn) Then
-                    conn.Close()
-                    conn.Dispose()
-                End If
+                Try
+                    xFiles = comm.ExecuteNonQuery()
+                Finally
+                    If IsNothing(xConn) Then
+                        conn.Close()
+                        conn.Dispose()
+                    End If
+                End Try
             End If
 
             ' An id of 0 runs no query and is reported like a missing row.
