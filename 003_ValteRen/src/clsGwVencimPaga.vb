@@ -79,6 +79,7 @@ Public Class clsGwVencimPaga
                         ' Appending "" turns a database null into an empty string.
                         VenPagProveidor = .Item("VenPagProveidor") & ""
                         VenPagBanc = .Item("VenPagBanc") & ""
+                        VenPagFormaPaga = .Item("VenPagFormaPaga") & ""
                         VenPagImport = .Item("VenPagImport")
                         VenPagDivisa = .Item("VenPagDivisa") & ""
                         VenPagImportDivisa = .Item("VenPagImportDivisa")
@@ -105,7 +106,7 @@ Public Class clsGwVencimPaga
             ClsComptabilitat = xClsComptabilitat
             ' An Id of 0 skips the query and leaves the record empty.
             If xId <> 0 Then
-                Dim mConn As New OleDb.OleDbConnection(ClsComptabilitat.CadenaConnexióReadOnly)
+                Using mConn As New OleDb.OleDbConnection(ClsComptabilitat.CadenaConnexióReadOnly)
                 Dim mRow As DataRow
                 Dim mSQL As String
                 '
@@ -142,6 +143,7 @@ Public Class clsGwVencimPaga
                 mDataTable.Dispose()
                 mDataAdapter1.Dispose()
                 mConn.Close() : mConn.Dispose()
+                End Using
             End If
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwVencimPaga.Carregar " & fCR(2) & fCR(1) & ex.Message)
@@ -225,7 +227,7 @@ Public Class clsGwVencimPaga
                 Dim mPrimaryKeyColumn(0) As DataColumn
                 Dim mSql As String
                 '
-                Dim mConn As New OleDbConnection(ClsComptabilitat.CadenaConnexió)
+                Using mConn As New OleDbConnection(ClsComptabilitat.CadenaConnexió)
                 mConn.Open()
                 mSql = "Select * From VencimPaga Where VenPagId = " & VenPagId
                 Dim mDataAdapter As New OleDbDataAdapter(mSql, mConn)
@@ -270,6 +272,7 @@ Public Class clsGwVencimPaga
                     mConn.Close() : mConn.Dispose()
                     '
                 End If
+                End Using
             End If
         Catch ex As Exception
             MessageBox.Show("ERROR clsGwVencimPaga.Desar " & fCR(1) & fCR(2) & ex.Message)
@@ -297,8 +300,11 @@ Public Class clsGwVencimPaga
                 '
                 mSQL = "Delete From VencimPaga Where VenPagId = " & xVenPagId
                 mCommand = New OleDbCommand(mSQL, mConn)
-                mAffectedRows = mCommand.ExecuteNonQuery()
-                If IsNothing(xConn) Then : mConn.Close() : mConn.Dispose() : End If
+                Try
+                    mAffectedRows = mCommand.ExecuteNonQuery()
+                Finally
+                    If IsNothing(xConn) Then : mConn.Close() : mConn.Dispose() : End If
+                End Try
             End If
             '
             If mAffectedRows = 0 Then
