@@ -16,7 +16,7 @@ Public Class clsGwWork
     Public Camí As String 'camí base de dades temporal
 
     ''' <summary>
-    ''' ObrirConnexió replaces this object on every call.
+    ''' ObrirConnexió replaces this object on every call unless it is already open.
     ''' </summary>
     Public Connexió As OleDb.OleDbConnection
 
@@ -151,6 +151,7 @@ Public Class clsGwWork
                             & fCR(1) & "model: " & Origen _
                             & fCR(1) & "destinació: " & Camí _
                             & fCR(1) & ex.Message)
+            Camí = ""
 
         End Try
 
@@ -471,9 +472,10 @@ Public Class clsGwWork
             BalOficialIncidènciaAdapter = New OleDb.OleDbDataAdapter(Sql, Connexió)
 
             ' Fill goes into the table already held, and that table has no primary key, so rows
-            ' are appended rather than merged. Rows still present from an earlier load show up
-            ' twice. BalOficialIncidènciaTable must exist, which BalOficialIncidència_BuidariObrir
-            ' provides.
+            ' would be appended rather than merged. The table is cleared first so rows are not
+            ' loaded twice. BalOficialIncidènciaTable must exist, which
+            ' BalOficialIncidència_BuidariObrir provides.
+            BalOficialIncidènciaTable.Clear()
             BalOficialIncidènciaAdapter.Fill(BalOficialIncidènciaTable)
 
             BalOficialIncidència_Refrescar = True
@@ -2015,9 +2017,10 @@ Public Class clsGwWork
 
         Try
 
-            ' Every call closes and disposes the current connection and opens a new one. Adapters
-            ' and commands built before the latest call still hold the old connection object.
+            ' An open connection is kept, so adapters and commands built earlier still hold a
+            ' usable object. Otherwise the current one is closed if needed and a new one opened.
             If IsNothing(Connexió) = False Then
+                If Connexió.State = ConnectionState.Open Then Return True
                 ' 0 is ConnectionState.Closed.
                 If Connexió.State <> 0 Then
                     Connexió.Close()
