@@ -34,6 +34,7 @@ Public Class clsRes347
                 LaTemporal.TancarConnexió()
             End If
         Catch ex As Exception
+            LaTemporal.TancarConnexió()
             MsgBox("clsRes347.BuidarLaTaula" & fCR(1) & LaTemporal.Camí & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         Return xOk
@@ -76,13 +77,16 @@ Public Class clsRes347
                                          aSqlBoolean(Me.R347_Selector) & ", " & aSqlString(Me.R347_Província, False) & ", " & aSqlString(Me.R347_País, False) & ", " & aSqlString(Me.R347_PaísNom, False) & ", " &
                                          aSqlString(Me.R347_Carrer, False) & ", " & aSqlString(Me.R347_Població, False) & ", " & aSqlString(Me.R347_CodiPostal, False) & " )"
             LaTemporal.ObrirConnexió()
-            Dim OleDbCmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(xSQL, LaTemporal.Connexió)
-            Dim valorRetornat As Integer = OleDbCmd.ExecuteNonQuery()
+            Dim valorRetornat As Integer
+            Using OleDbCmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(xSQL, LaTemporal.Connexió)
+                valorRetornat = OleDbCmd.ExecuteNonQuery()
+            End Using
             LaTemporal.TancarConnexió()
 
             ' True when at least one row was inserted.
             xOk = (valorRetornat > 0)
         Catch ex As Exception
+            LaTemporal.TancarConnexió()
             MsgBox("clsRes347.Crear " & fCR(1) & Me.R347_AB & "  /  " & Me.R347_NIF & "  /  " & Me.R347_Descripció & modFuncions.fCR(1) & LaTemporal.Camí & modFuncions.fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         Return xOk
@@ -91,6 +95,7 @@ Public Class clsRes347
     Public Function Carregar(xAB As String, xNIF As String, Optional xDescripció As String = "") As Boolean
         ' ---------------------------------------------------------------------------------------------------
         Dim xOk As Boolean = False
+        Dim xOleDbDataAdapter As OleDb.OleDbDataAdapter = Nothing
         Try
             ' Fields are cleared first, so when no row matches they stay empty and zero instead of
             ' keeping the previous record.
@@ -105,7 +110,7 @@ Public Class clsRes347
                 xSQL = xSQL & " And R347_Descripció = " & aSqlString(xDescripció, False)
             End If
             LaTemporal.ObrirConnexió()
-            Dim xOleDbDataAdapter As New OleDb.OleDbDataAdapter(xSQL, LaTemporal.Connexió)
+            xOleDbDataAdapter = New OleDb.OleDbDataAdapter(xSQL, LaTemporal.Connexió)
             Dim TaulaDades As New DataTable
             xOleDbDataAdapter.Fill(TaulaDades)
 
@@ -130,6 +135,7 @@ Public Class clsRes347
                     Me.R347_Població = .Item("R347_Població") & ""
                     Me.R347_CodiPostal = .Item("R347_CodiPostal") & ""
                 End With
+                xOk = True
             End If
 
             TaulaDades.Dispose()
@@ -137,6 +143,8 @@ Public Class clsRes347
             LaTemporal.TancarConnexió()
 
         Catch ex As Exception
+            If (xOleDbDataAdapter IsNot Nothing) Then xOleDbDataAdapter.Dispose()
+            LaTemporal.TancarConnexió()
             MsgBox("clsRes347.Carregar " & fCR(1) & xAB & "  /  " & xNIF & "  /  " & xDescripció & fCR(1) & LaTemporal.Camí & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         Return xOk
@@ -175,6 +183,7 @@ Public Class clsRes347
             LaTemporal.TancarConnexió()
 
         Catch ex As Exception
+            LaTemporal.TancarConnexió()
             MsgBox("clsRes347.Desar " & fCR(1) & Me.R347_AB & "  /  " & Me.R347_NIF & "  /  " & Me.R347_Descripció & modFuncions.fCR(1) & LaTemporal.Camí & modFuncions.fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
