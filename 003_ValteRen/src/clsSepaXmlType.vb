@@ -192,7 +192,7 @@ Public Class clsSepa34Xml_CdtTrfTxInf
             End If
 
             Respt = Respt & "        <Cdtr>" & vbCrLf
-            Respt = Respt & "          <Nm>" & Me.Cdtr_Nm & "</Nm>" & vbCrLf
+            Respt = Respt & "          <Nm>" & System.Security.SecurityElement.Escape(Me.Cdtr_Nm) & "</Nm>" & vbCrLf
             Respt = Respt & "          <PstlAdr>" & vbCrLf
             Respt = Respt & "            <Ctry>" & Me.Cdtr_PstlAdr_Ctry & "</Ctry>" & vbCrLf
             Respt = Respt & "          </PstlAdr>" & vbCrLf
@@ -206,7 +206,7 @@ Public Class clsSepa34Xml_CdtTrfTxInf
             Respt = Respt & "          </Id>" & vbCrLf
             Respt = Respt & "        </CdtrAcct>" & vbCrLf
             Respt = Respt & "        <RmtInf>" & vbCrLf
-            Respt = Respt & "          <Ustrd>" & Me.RmtInf_Ustrd & "</Ustrd>" & vbCrLf
+            Respt = Respt & "          <Ustrd>" & System.Security.SecurityElement.Escape(Me.RmtInf_Ustrd) & "</Ustrd>" & vbCrLf
             Respt = Respt & "        </RmtInf>" & vbCrLf
             Respt = Respt & "      </CdtTrfTxInf>"
             Strc = Respt
@@ -372,7 +372,7 @@ Public Class clsSEPA3414_01
             Dim IdentificadorDelOrdenante_NIF As String = Trim(Me.IdentificadorDelOrdenante_NIF)
             ' Len of Nothing is 0, so a missing NIF is rejected here too. The message is shown and
             ' the record stays empty.
-            If Len(Me.IdentificadorDelOrdenante_NIF) <> 9 Then
+            If Len(IdentificadorDelOrdenante_NIF) <> 9 Then
                 MsgBox(Trad("El NIF de l'ordenant és incorrecte.{ES}El NIF del ordenante es incorrecto.", "", False), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -397,7 +397,7 @@ Public Class clsSEPA3414_01
             ' The text is padded with spaces and cut to exactly 34 characters.
             Dim CuentaDelOrdenante As String = Left(Me.CuentaDelOrdenante & Space(34), 34)
             Dim ModalidadDeAdeudo As String = "1"
-            Dim NombreDelOrdenante As String = Me.NombreDelOrdenante.PadRight(70)
+            Dim NombreDelOrdenante As String = Left(Me.NombreDelOrdenante & Space(70), 70)
             Dim Reservado1 As String = Space(50)
             Dim Reservado2 As String = Space(50)
             Dim Reservado3 As String = Space(40)
@@ -434,7 +434,7 @@ Public Class clsSEPA3414_02
             Dim CódigoDeSoporte As String = "SCT"
             Dim CódigoDeEntidad As String = "34145"
             Dim IdentificadorDelOrdenante_NIF As String = Trim(Me.IdentificadorDelOrdenante_NIF)
-            If Len(Me.IdentificadorDelOrdenante_NIF) <> 9 Then
+            If Len(IdentificadorDelOrdenante_NIF) <> 9 Then
                 MsgBox(Trad("El NIF de l'ordenant és incorrecte.{ES}El NIF del ordenante es incorrecto.", "", False), MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
