@@ -44,6 +44,8 @@ Partial Public Class frmAdjudicacions
                 If .ShowDialog() = DialogResult.OK Then
                     sfilexls = .FileName
                 Else
+                    exLibre.Close(False)
+                    exApp.Quit()
                     Exit Sub
                 End If
             End With
@@ -126,8 +128,9 @@ Partial Public Class frmAdjudicacions
                     Dim cadenaconexion As OleDbConnection = New OleDbConnection(modValteRen.LaActual.CadenaConnexió)
                     cadenaconexion.Open()
                     Dim consulta As String = "SELECT AsdImport FROM AssentDet ad LEFT JOIN Pressupost pr ON ad.PreId_presupuesto = pr.PreId WHERE ad.PreId = '" & mPressupostsArray(spointer2) & "'"
+                    cadenaconexion.Dispose()
 
-                    lblProcésEnCurs.Text = CStr(exCella - 12) & " / " & CStr(yTable.Rows.Count)
+                    lblProcésEnCurs.Text = CStr(exCella - 14) & " / " & CStr(yTable.Rows.Count)
                     lblProcésEnCurs.Refresh()
 
                     ' Text format makes Excel keep the budget code and centre exactly as written,
@@ -199,7 +202,7 @@ Partial Public Class frmAdjudicacions
                     .Range(exSheet.Cells(exFila, 4).address).NumberFormat = "@"
                     .Range(exSheet.Cells(exFila, 5).address).NumberFormat = "@"
                     lblProcésEnCurs.BackColor = Color.DeepSkyBlue
-                    lblProcésEnCurs.Text = CStr(exFila - 12) & " / " & CStr(xTable.Rows.Count) & Space(20) & Trim(dRegistre!AsdIdDet) & Space(5) & dRegistre!AscData
+                    lblProcésEnCurs.Text = CStr(exFila - 11) & " / " & CStr(xTable.Rows.Count) & Space(20) & Trim(dRegistre!AsdIdDet) & Space(5) & dRegistre!AscData
                     lblProcésEnCurs.Refresh()
                     .Cells(exFila, 2).value = dRegistre!AsdCompte
                     .Cells(exFila, 3).value = dRegistre!AsdCentreCost
