@@ -145,7 +145,7 @@ Partial Public Class frmAdjudicacions
         Try
             ' A negative row index means the header was double-clicked, so no detail opens.
             If e.RowIndex >= 0 Then
-                Dim mostrarDetall As New frmDetallAssent
+                Using mostrarDetall As New frmDetallAssent
 
                 If Me.dgv1.CurrentRow IsNot Nothing Then
                     If dgv1.CurrentRow.Cells("AscNúmero") IsNot Nothing AndAlso dgv1.CurrentRow.Cells("AsdCompte") IsNot Nothing Then
@@ -171,6 +171,7 @@ Partial Public Class frmAdjudicacions
                         End If
                     End If
                 End If
+                End Using
 
             End If
         Catch ex As Exception
