@@ -758,11 +758,17 @@ ON ((consulta_pagos.ControlPago = ad.AsdControl))
 
 
                 For Each index As Integer In checkedIndices
-                    ' The visible list shows ParCodi and the hidden list holds ParId, matched by
-                    ' position. This only works while both lists hold the same items in the same
-                    ' order, with the empty entry at index 0. If the order diverges, a checked
-                    ' code filters on another partida's id.
-                    chkListBoxPartidesInvisible.SetItemChecked(index, True)
+                    ' The visible list shows ParCodi and the hidden list holds ParId. The empty
+                    ' entry at index 0 maps to index 0; any other code is looked up by value.
+                    If index = 0 Then
+                        chkListBoxPartidesInvisible.SetItemChecked(0, True)
+                    Else
+                        Dim xCodi As String = CStr(chkListBoxPartides.Items(index))
+                        For Each xFila In pbTableBg.AsEnumerable().Where(Function(x) x.Field(Of String)("ParCodi") = xCodi AndAlso Not IsDBNull(x("ParId")))
+                            Dim xPos As Integer = chkListBoxPartidesInvisible.Items.IndexOf(CStr(xFila("ParId")))
+                            If xPos >= 0 Then chkListBoxPartidesInvisible.SetItemChecked(xPos, True)
+                        Next
+                    End If
                 Next
 
                 xCont = 0
@@ -835,7 +841,7 @@ ON ((consulta_pagos.ControlPago = ad.AsdControl))
 
 
                 For Each index As Integer In checkedIndices
-                    ' Same positional mapping as for partides: a checked PreCodi at index i
+                    ' Positional mapping: a checked PreCodi at index i
                     ' selects the PreId at index i of the hidden list. Both lists must keep the
                     ' same order.
                     chkListBoxPressupostInvisible.SetItemChecked(index, True)
@@ -934,7 +940,7 @@ ON ((consulta_pagos.ControlPago = ad.AsdControl))
                 ' Uses the same account prefixes and joins as mSelect, so that mFiltre's aliases
                 ' resolve here too. The allocated total adds AsdImport as stored for the lines
                 ' whose PreId is neither 0 nor Null.
-                Dim msql1 = "Select SUM(Expr1.SumaDeAsdImport) As xImportTotal, SUM(IIf(PreId <> 0 And PreId Is Not Null, AsdImport, 0)) As xImportTotalImputat From (((AssentDet ad LEFT JOIN AssentCap As ac On ad.AsdIdCap = ac.AscIdCap) " &
+                Dim msql1 = "Select SUM(IIF(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) As xImportTotal, SUM(IIf(PreId <> 0 And PreId Is Not Null, AsdImport, 0)) As xImportTotalImputat From (((AssentDet ad LEFT JOIN AssentCap As ac On ad.AsdIdCap = ac.AscIdCap) " &
            "           LEFT JOIN
                                     (
                                         SELECT
@@ -1227,6 +1233,9 @@ ON ((consulta_pagos.ControlPago = ad.AsdControl))
             ' the grid ends up here.
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, CType(vbOKOnly + vbExclamation, MsgBoxStyle))
             lblProcésEnCurs.Visible = False
+            Me.Cursor = Cursors.Default
+        Finally
+            If pbConexió IsNot Nothing Then pbConexió.Close()
         End Try
 
     End Sub
