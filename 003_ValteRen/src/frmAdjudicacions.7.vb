@@ -17,6 +17,7 @@ Partial Public Class frmAdjudicacions
 
 
     Private Sub btnAssignaValors_Click(sender As System.Object, e As System.EventArgs) Handles btnAssignaValors.Click
+        Dim Con3 As OleDbConnection = Nothing
         Try
 
             'Comprovacions
@@ -57,7 +58,7 @@ Partial Public Class frmAdjudicacions
                 '********************************************************************************************
 
                 '*****************************Conectem amb la BBDD*************************************
-                Dim Con3 As New OleDbConnection(LaActual.CadenaConnexió)
+                Con3 = New OleDbConnection(LaActual.CadenaConnexió)
                 ' One connection serves every query and statement for all selected rows.
                 Con3.Open()
                 '*****************************Conectem amb la BBDD*************************************
@@ -502,12 +503,12 @@ Partial Public Class frmAdjudicacions
                                                 DetallId = ""
                                             End If
 
-                                            ' The margin is the sum of all unbudgeted lines in
-                                            ' that centre, not only the amount of DetallId.
+                                            ' The margin is the amount of DetallId, the only
+                                            ' line that is reduced.
                                             Consulta = "SELECT SUM(ad.AsdImport) FROM ((AssentDet ad LEFT JOIN AssentCap ac ON ad.AsdIdCap = ac.AscIdCap) LEFT JOIN Pressupost pr ON pr.PreId = ad.PreId) WHERE ac.AscNúmero = " & row.Cells("AscNúmero").Value & " AND ad.AsdCompte = " & aSqlString(row.Cells("AsdCompte").Value, False) &
                                             " AND ac.AscDiari = " & aSqlString(row.Cells("AscDiari").Value, False) &
                                             " AND (pr.PreId = 0 OR pr.PreId IS NULL)" &
-                                            " AND ad.AsdCentreCost = " & aSqlString(CentreSensePressupost, False)
+                                            " AND ad.AsdCentreCost = " & aSqlString(CentreSensePressupost, False) & " AND ad.AsdIdDet = " & DetallId
                                             Comanda = New OleDbCommand(Consulta, Con3)
                                             If Not IsDBNull(Comanda.ExecuteScalar) Then
                                                 ImportLiniaDetall = Comanda.ExecuteScalar
@@ -602,7 +603,7 @@ Partial Public Class frmAdjudicacions
                                                         ' auxiliary, type and verified flag from the source
                                                         ' line. Only the line number, centre, amount,
                                                         ' partida and budget come from this step.
-                                                        PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(PrevoIdCentre, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & AsientoImporteDivisa & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & strPartida & ", " & strPresupost & ")"
+                                                        PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(PrevoIdCentre, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & aSqlPunt(AsientoImporteDivisa) & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & strPartida & ", " & strPresupost & ")"
                                                         ' Reduces DetallId, the unbudgeted line chosen
                                                         ' above, to the remainder.
                                                         Consulta = "Update AssentDet ad Left join AssentCap ac on ad.AsdIdCap = ac.AscIdCap set AsdImport = " & aSqlPunt(ImportLiniaDetall) & " Where ad.AsdIdDet = " & DetallId
@@ -665,7 +666,7 @@ Partial Public Class frmAdjudicacions
 
                                                         ' CentreControl keeps the source line's centre on
                                                         ' the new share.
-                                                        PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(CentreControl, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & AsientoImporteDivisa & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & strPartida & ", " & strPresupost & ")"
+                                                        PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(CentreControl, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & aSqlPunt(AsientoImporteDivisa) & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & strPartida & ", " & strPresupost & ")"
 
                                                         Consulta = "UPDATE AssentDet ad LEFT JOIN AssentCap ac ON ad.AsdIdCap = ac.AscIdCap SET AsdImport = " & aSqlPunt(ImportLiniaDetall) & " WHERE ad.AsdIdDet = " & DetallId
                                                         OmplirLinies = True
@@ -736,7 +737,7 @@ Partial Public Class frmAdjudicacions
                                                 ' equal to "", so that case takes the refusal path.
                                                 If PrevoIdCentre <> "" Then
 
-                                                    PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(PrevoIdCentre, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & AsientoImporteDivisa & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & strPartida & ", " & strPresupost & ")"
+                                                    PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(PrevoIdCentre, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & aSqlPunt(AsientoImporteDivisa) & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & strPartida & ", " & strPresupost & ")"
 
                                                     Consulta = "Update AssentDet ad Left join AssentCap ac on ad.AsdIdCap = ac.AscIdCap set AsdImport = " & aSqlPunt(ImportLiniaDetall) & " Where ad.AsdIdDet = " & DetallId
 
@@ -783,7 +784,7 @@ Partial Public Class frmAdjudicacions
 
                                                         ' AsientoPartida keeps the source line's partida on
                                                         ' the new share.
-                                                        PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(CentreControl, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & AsientoImporteDivisa & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & AsientoPartida & ", " & strPresupost & ")"
+                                                        PrevoIns = "INSERT INTO AssentDet (AsdIdCap, AsdLínia, AsdCompte, AsdCentreCost, AsdDH, AsdDescripció, AsdControl, AsdImport, AsdIdDivisa, AsdImportDivisa, AsdAuxiliar, AsdTipus, AsdVerificat, PrePParId, PreId) VALUES(" & AsientoIdCap & ", " & AsientoRenglon & ", " & aSqlString(AsientoCompteDet, False) & ", " & aSqlString(CentreControl, False) & ", " & aSqlString(AsientoDH, False) & ", " & aSqlString(AsientoConcepto, False) & ", " & aSqlString(AsientoComptecontrol, False) & ", " & aSqlPunt(ImportDeduible) & ", " & aSqlString(AsientoMoneda, False) & ", " & aSqlPunt(AsientoImporteDivisa) & ", " & AsientoAuxiliar & ", " & aSqlString(AsientoTipo, False) & ", " & AsientoVerificado & ", " & AsientoPartida & ", " & strPresupost & ")"
 
                                                         Consulta = "Update AssentDet ad Left join AssentCap ac on ad.AsdIdCap = ac.AscIdCap set AsdImport = " & aSqlPunt(ImportLiniaDetall) & " Where ad.AsdIdDet = " & DetallId
                                                         OmplirLinies = True
@@ -988,7 +989,7 @@ Partial Public Class frmAdjudicacions
                                                 OR (ad.AsdCompte ='5240000')
                                                  )"
 
-                                        ElseIf Not IsDBNull(fila2("PreCodi")) AndAlso IsDBNull(fila2("AsdCentreCost")) AndAlso fila2("AsdCentreCost").ToString = "" AndAlso (IsDBNull(fila2("ad.PrePParId")) AndAlso CInt(fila2("ad.PrePParId")) = 0) Then
+                                        ElseIf Not IsDBNull(fila2("PreCodi")) AndAlso (IsDBNull(fila2("AsdCentreCost")) OrElse fila2("AsdCentreCost").ToString = "") AndAlso CInt(fila2("ad.PrePParId")) = 0 Then
 
                                             Consulta = "SELECT COUNT(*) FROM ((AssentDet ad LEFT JOIN AssentCap ac ON ad.AsdIdCap = ac.AscIdCap) LEFT JOIN Pressupost pr ON pr.PreId = ad.PreId) " &
                                      " WHERE ac.AscNúmero = " & row.Cells("AscNúmero").Value & " AND ad.AsdCompte = " & aSqlString(row.Cells("AsdCompte").Value, False) &
@@ -1106,7 +1107,7 @@ Partial Public Class frmAdjudicacions
                                             " AND ac.AscNúmero = " & row.Cells("AscNúmero").Value & " AND ad.AsdCompte = " & aSqlString(row.Cells("AsdCompte").Value, False) &
                                             " AND ad.PrePParId = " & fila2("ad.PrePParId") &
                                             " AND ad.AsdCentreCost = " & aSqlString(fila2("AsdCentreCost"), False) &
-                                            " AND ad.AsdIdDet <> " & liniaprincipal
+                                            " AND ad.AsdIdDet <> " & liniaprincipal & " AND ac.AscDiari = ?"
                                         ElseIf fila2("ad.PrePParId") = 0 Then
                                             ' When no survivor was found, no DELETE is built for
                                             ' this group.
@@ -1115,10 +1116,11 @@ Partial Public Class frmAdjudicacions
                                                 " AND ac.AscNúmero = " & row.Cells("AscNúmero").Value & " AND ad.AsdCompte = " & aSqlString(row.Cells("AsdCompte").Value, False) &
                                                 " AND (ad.PrePParId IS NULL OR ad.PrePParId = 0)" &
                                                 " AND ad.AsdCentreCost = " & aSqlString(fila2("AsdCentreCost"), False) &
-                                                " AND ad.AsdIdDet <> " & liniaprincipal
+                                                " AND ad.AsdIdDet <> " & liniaprincipal & " AND ac.AscDiari = ?"
                                             End If
                                         End If
                                         Comanda = New OleDbCommand(Consulta, Con3)
+                                        If Consulta.StartsWith("DELETE") Then Comanda.Parameters.AddWithValue("@AscDiari", LaActual.DiariActiuId)
                                         resultat = Comanda.ExecuteNonQuery()
                                         ' The survivor receives the whole group amount. This runs
                                         ' after the DELETE, which excluded liniaprincipal, so the
@@ -1183,6 +1185,7 @@ nomult:
 
                                 If strPartidaLiniaDetall <> "" Then
                                     Consulta = "Select ParCodi from Partides Where ParId = " & strPartidaLiniaDetall
+                                    Comanda = New OleDbCommand(Consulta, Con3)
                                     PartidaLinia = Comanda.ExecuteScalar
                                 End If
 
@@ -1334,12 +1337,11 @@ nomult:
 
                                 Dim MyPres2isNothing As Boolean = False
 
-                                Consulta = "SELECT PreBaixa FROM Pressupost WHERE PreId = " & strPresupost & " OR PreId = " & strPresupostLiniaDetall
+                                Consulta = "SELECT COUNT(*) FROM Pressupost WHERE (PreId = " & strPresupost & " OR PreId = " & strPresupostLiniaDetall & ") AND PreBaixa <> 0"
                                 Comanda = New OleDbCommand(Consulta, Con3)
-                                ' ExecuteScalar reads the first row only, so one PreBaixa value
-                                ' decides for both ids. When no row matches, the result is False
-                                ' and the line passes.
-                                MyPres2isNothing = Comanda.ExecuteScalar
+                                ' Counts the withdrawn budgets among both ids, so either one
+                                ' blocks the line. When none is withdrawn, the line passes.
+                                MyPres2isNothing = CInt(Comanda.ExecuteScalar) > 0
 
                                 If strPresupost = "0" Then
                                     strPresupost = ""
@@ -1568,12 +1570,12 @@ nomult:
 
                                         If strPartidaLiniaDetall <> "" And strPartidaLiniaDetall <> "0" Then
                                             PrevoIdPartida = PartidaLinia
-                                            Consulta = "Select ParCodi from PressupostPartides pp left join Partides pa on pa.ParId = pp.PrePParId where ParCodi Like " & aSqlString(PrevoIdPartida, False) & " And PrePPreId = " & strPresupostLiniaDetall
+                                            Consulta = "Select ParCodi from PressupostPartides pp left join Partides pa on pa.ParId = pp.PrePParId where ParCodi Like " & aSqlString(PrevoIdPartida, False) & " And PrePPreId = " & strPresupost
                                             Comanda = New OleDbCommand(Consulta, Con3)
                                             PrevoIdPartida = Comanda.ExecuteScalar
                                         End If
 
-                                        If CDbl(PartidaLinia) = 0 Or strPartidaLiniaDetall = "" Then
+                                        If PrevoIdPartida <> "" Or strPartidaLiniaDetall = "" Or strPartidaLiniaDetall = "0" Then
                                             ' Writes centre and budget together; the partida
                                             ' already on the line is kept.
                                             Consulta = "Update AssentDet ad Left join AssentCap ac on ad.AsdIdCap = ac.AscIdCap set AsdCentreCost = " & aSqlString(Me.txtAssignaCentre.Text, False) & ", PreId = " & strPresupost & " Where ad.AsdIdDet = " & IdDetall
@@ -1595,7 +1597,7 @@ nomult:
 
                                         ' Budget box only: the line's centre, if any, must belong
                                         ' to the typed budget, and only PreId is written.
-                                        If PartidaLinia <> "" And CDbl(PartidaLinia) <> 0 Then
+                                        If PartidaLinia <> "" And strPartidaLiniaDetall <> "0" Then
 
                                             PrevoIdPartida = PartidaLinia
                                             Consulta = "Select ParCodi from PressupostPartides pp left join Partides pa On pa.ParId = pp.PrePParId where ParCodi Like " & aSqlString(PrevoIdPartida, False) & " And PrePPreId = " & strPresupostLiniaDetall
@@ -1708,7 +1710,8 @@ nomult:
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         Finally
-
+            If Con3 IsNot Nothing Then Con3.Dispose()
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
