@@ -10,6 +10,7 @@ Partial Public Class frmAdjudicacions
     ''' single line without a centre, and renumbers the entry.
     ''' </summary>
     Private Sub btnEsborraValors_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEsborraValors.Click
+        Dim oCnx As OleDb.OleDbConnection = Nothing
         Try
             If xComprovacioFinalAssigna() = False Then Exit Sub
             If dgv1.Rows.Count = 0 Then Exit Sub
@@ -38,7 +39,7 @@ Partial Public Class frmAdjudicacions
             Me.Cursor = Cursors.WaitCursor
             ' One connection serves every selected row and no transaction wraps the statements. An
             ' exception midway leaves the earlier changes applied, and the catch only reports it.
-            Dim oCnx As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            oCnx = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             oCnx.Open()
             Dim mssq As String
             Dim objcntn As New clsGwAssentCap
@@ -367,6 +368,8 @@ Partial Public Class frmAdjudicacions
                             jj = 0
                             i += 1
                         End While
+                        drTotal.Close()
+                        Dim nGrups As Integer = i
                         ' i is reset so the loop below reads dTotDet in the same order the centres
                         ' were stored. i must advance exactly once per pass to stay in step with
                         ' cCentreCostDetAssentament.
@@ -378,6 +381,7 @@ Partial Public Class frmAdjudicacions
                         ' Each pass merges the remaining lines of one cost centre into a single
                         ' survivor line.
                         For Each CCentreC As String In cCentreCostDetAssentament
+                            If i >= nGrups Then Exit For
                             ' This centre's total is read before the delete below, so it still
                             ' includes the lines about to be removed. Reading it after the delete
                             ' would leave the survivor with only its own amount.
@@ -491,8 +495,7 @@ Partial Public Class frmAdjudicacions
                 Else
                     bExecutar = False
                     ' The total covers every active or unassigned line of this entry, account and
-                    ' journal on the listed account prefixes. It ignores the filter boxes, so the
-                    ' survivor can receive more than the filtered lines add up to.
+                    ' journal on the listed account prefixes, narrowed by any filters given.
                     mSelect =
                         "SELECT SUM(ad.AsdImport) FROM (((((AssentDet ad LEFT JOIN AssentCap ac ON ac.AscIdCap = ad.AsdIdCap) LEFT JOIN Centres ce ON ce.CenCodi = ad.AsdCentreCost) LEFT JOIN Pressupost pr ON pr.PreId = ad.PreId) LEFT JOIN Comptes co ON co.ComCodi = ad.AsdCompte) LEFT JOIN Partides pa ON pa.ParId = ad.PrePParId) WHERE ac.AscNúmero = " &
                         nasdNumero & " And ad.AsdCompte = '" & sComptePartidaComp & "' AND ac.AscDiari = '" &
@@ -505,6 +508,9 @@ Partial Public Class frmAdjudicacions
                                         Or ((Left(ad.AsdCompte, 2))='23')
                                         OR (ad.AsdCompte ='5240000')
                                     ) "
+                    If txtAssignaCentre.Text <> "" Then mSelect += " AND ad.AsdCentreCost =  " & aSqlString(txtAssignaCentre.Text, False) & " "
+                    If txtAssignaPressupost.Text <> "" Then mSelect += " AND pr.PreCodi =  " & aSqlString(txtAssignaPressupost.Text, False) & " "
+                    If txtAssignaPartida.Text <> "" Then mSelect += " AND pa.ParCodi =  " & aSqlString(txtAssignaPartida.Text, False) & " "
                     oCmd = New OleDb.OleDbCommand(mSelect, oCnx)
                     Dim nTOT As Object
                     Dim nTotSumaDets As Double
@@ -586,7 +592,7 @@ Partial Public Class frmAdjudicacions
                                 txtAssignaPressupost.Text & vbNewLine & " ¿Desea Continuar?", "", False)
                         If MsgBox(sMissatge, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                             ' This path blanks the centre and nulls both budget links on the
-                            ' survivor only, and its amount is left as it was.
+                            ' survivor only.
                             sSelect =
                                 "UPDATE ((AssentDet ad LEFT JOIN AssentCap ac ON ad.AsdIdCap = ac.AscIdCap) LEFT JOIN Pressupost pr ON ad.PreId = pr.PreId) set ad.AsdCentreCost = '', ad.PreId = null, ad.PrePParid = null  WHERE AscNúmero = " &
                                 nasdNumero & " AND AsdCompte = '" & sComptePartidaComp & "' AND ac.AscDiari = '" &
@@ -739,6 +745,9 @@ Partial Public Class frmAdjudicacions
 
                         oCmd = New OleDb.OleDbCommand(sSelect, oCnx)
                         nComptador = oCmd.ExecuteNonQuery()
+                        sSelect = "UPDATE AssentDet SET AsdImport = " & aSqlPunt(nTotSumaDets) & " WHERE AsdIdDet = " & nIdLiniaDetall
+                        oCmd = New OleDb.OleDbCommand(sSelect, oCnx)
+                        oCmd.ExecuteNonQuery()
 
                         ' The header id is read after the delete, when the survivor is still the
                         ' line that meets this test.
@@ -768,6 +777,9 @@ Partial Public Class frmAdjudicacions
             ' executed stay in place.
             MsgBox(Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message,
                    MsgBoxStyle.Exclamation)
+        Finally
+            If oCnx IsNot Nothing Then oCnx.Dispose()
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
