@@ -265,6 +265,7 @@ Partial Public Class frmAdjudicacions
         Dim totalpressupost As Double
 
         Dim i As Integer = 0
+        Try
         For Each row As DataGridViewRow In dgv1.SelectedRows
             Dim rowIndex = row.Index
             pnumero = dgv1.Rows(rowIndex).Cells("AscNúmero").Value
@@ -336,6 +337,10 @@ Partial Public Class frmAdjudicacions
 
             i += 1
         Next
+        Finally
+            pbConexió.Close()
+            pbConexió.Dispose()
+        End Try
 
         Dim frm As New frmPercentPressupostsDistrib
         With frm
@@ -582,6 +587,7 @@ Partial Public Class frmAdjudicacions
         Dim fSelPartides As New frmSeleccionaPartides
         fSelPartides.mPreId = mPreId
         fSelPartides.ShowDialog()
+        fSelPartides.Dispose()
         TriaCodiPressupost = pbTriat
         If TriaCodiPressupost Is Nothing Then TriaCodiPressupost = ""
 
@@ -608,6 +614,8 @@ Partial Public Class frmAdjudicacions
             cmd3.Parameters.AddWithValue("?", txtAssignaPressupost.Text)
             mPreId = cmd3.ExecuteScalar()
         End If
+        pbConexió.Close()
+        pbConexió.Dispose()
         ' When the budget box is empty, mPreId keeps whatever value it held before, so the centre
         ' list can still be narrowed by an earlier budget.
         If mPreId <> "" Then fCentre.mPreId = mPreId
@@ -628,6 +636,7 @@ Partial Public Class frmAdjudicacions
         If mParId <> "" Then fSelPressupost.mParId = mParId
         If mCenCodi <> "" Then fSelPressupost.mCenCodi = mCenCodi
         fSelPressupost.ShowDialog()
+        fSelPressupost.Dispose()
         TriaPressupostFiltrat = pbTriat
         If TriaPressupostFiltrat Is Nothing Then TriaPressupostFiltrat = ""
 
