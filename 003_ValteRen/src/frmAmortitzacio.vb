@@ -465,7 +465,7 @@ Public Class frmAmortitzacio
         End Try
     End Sub
 
-    Private Sub txtACCentreCost_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtACCentreCost_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtACCentreCost.LostFocus
         zMostrarNomCentreCost(Trim(txtACCentreCost.Text))
     End Sub
 
