@@ -30,6 +30,7 @@ Public Class frmAmortitzacioCtb
 
     Private Sub frmAmortitzacioCtb_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         FormSettingsDesar(Name, Left, Top, Width, Height)
+        If mConn IsNot Nothing Then mConn.Dispose()
     End Sub
 
     Private Sub frmAmortitzacioCtb_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -41,7 +42,7 @@ Public Class frmAmortitzacioCtb
             optAgrupNo.Checked = True
 
             Me.Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Name, 600, 600, pbYmax)
 
@@ -83,6 +84,7 @@ Public Class frmAmortitzacioCtb
     ''' </summary>
     Private Sub zCarregarDGV(Optional xAcId As Long = 0, Optional xAdId As Long = 0)
 
+        If mConn IsNot Nothing Then mConn.Dispose()
         mConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
         mConn.Open()
 
@@ -481,7 +483,7 @@ Public Class frmAmortitzacioCtb
                         With mClsGwAssentDetADespeses
                             'Mirem si es un compte i centre de cost diferent grabem i obrim un de nou
 
-                            If .AsdCompte <> mClsGWAmortCap.ACCompteDespesa Or .AsdCentreCost <> mClsGWAmortCap.ACCentreCost Then
+                            If .AsdCompte <> mClsGWAmortCap.ACCompteDespesa Or .AsdCentreCost <> IIf(LaActual.OpcióCostos And mClsGWAmortCap.ACCentreCost = "", LaActual.CentreCostPredeterminat, mClsGWAmortCap.ACCentreCost) Then
 
                                 ' This writes the finished group's debit, numbered when it is
                                 ' written. With two rows on account X and then one on Y, the lines
