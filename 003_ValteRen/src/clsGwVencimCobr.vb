@@ -77,13 +77,12 @@ Public Class clsGwVencimCobr
                 Dim DR As DataRow = dt.Rows(0)
                 If DR Is Nothing = False Then
                     With DR
-                        ' Unlike Carregar, this search does not read VenCobFormaPaga, which stays
-                        ' empty from Buidar.
                         VenCobId = .Item("VenCobId")
                         VenCobData = NullToDataBuida(.Item("VenCobData"))
                         VenCobVenciment = NullToDataBuida(.Item("VenCobVenciment"))
                         VenCobClient = .Item("VenCobClient") & ""
                         VenCobBanc = .Item("VenCobBanc") & ""
+                        VenCobFormaPaga = .Item("VenCobFormaPaga") & ""
                         VenCobImport = .Item("VenCobImport")
                         VenCobDivisa = .Item("VenCobDivisa") & ""
                         VenCobImportDivisa = .Item("VenCobImportDivisa")
