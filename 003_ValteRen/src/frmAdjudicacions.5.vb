@@ -841,10 +841,17 @@ ON ((consulta_pagos.ControlPago = ad.AsdControl))
 
 
                 For Each index As Integer In checkedIndices
-                    ' Positional mapping: a checked PreCodi at index i
-                    ' selects the PreId at index i of the hidden list. Both lists must keep the
-                    ' same order.
-                    chkListBoxPressupostInvisible.SetItemChecked(index, True)
+                    ' The visible list shows PreCodi and the hidden list holds PreId, matched as
+                    ' for partides: index 0 to index 0, any other code by value.
+                    If index = 0 Then
+                        chkListBoxPressupostInvisible.SetItemChecked(0, True)
+                    Else
+                        Dim xCodi As String = CStr(chkListBoxPressupost.Items(index))
+                        For Each xFila In pbTableBg.AsEnumerable().Where(Function(x) x.Field(Of String)("PreCodi") = xCodi AndAlso Not IsDBNull(x("PreId")))
+                            Dim xPos As Integer = chkListBoxPressupostInvisible.Items.IndexOf(CStr(xFila("PreId")))
+                            If xPos >= 0 Then chkListBoxPressupostInvisible.SetItemChecked(xPos, True)
+                        Next
+                    End If
                 Next
 
                 xCont = 0
