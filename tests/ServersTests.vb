@@ -156,6 +156,28 @@ Public Class ServersTests
         Assert.Equal("EmpUsr0", zSql("SELECT ActResultat FROM actualitzacions WHERE ActEmpCodi=@p0 and ActObservacions LIKE 'IDENT.INCORRECTA%'", xEmpresa))
     End Sub
 
+    ' Connectar offers each program's newest available version with that version's own zip, also
+    ' when an older version's zip sorts after it.
+    <Fact>
+    Public Sub ConnectarOfereixElZipDeLaVersióMésNova()
+        IniciarPrograma()
+        MsgBoxes.Vigilar()
+        Dim xZips = {zNou(), zNou()}.OrderBy(Function(z) z).ToArray()
+        zSql("INSERT INTO versions (VerPrograma, VerVersio, VerZip, VerDisponible) VALUES ('GemWin', '99.98.00', @p1, 1), ('GemWin', '99.99.00', @p0, 1)", xZips(0), xZips(1))
+        Dim xFila = ""
+        QuanSObri(Of frmGWnetUpdComprova)(Sub(f) f.Close())
+        Dim xForm As New frmGWnetUpdMain
+        zMostrar(xForm, Sub()
+                            xForm.txtLicEmpCodi.Text = xZips(0)
+                            GetType(frmGWnetUpdMain).GetField("mWinIdent", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(xForm, WindowsIdentity.GetCurrent())
+                            xForm.btnConectar.PerformClick()
+                            Dim xGemWin = xForm.dgv1.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("VerPrograma").Value = "GemWin")
+                            xFila = xGemWin.Cells("VerVersio").Value & "|" & xGemWin.Cells("VerZip").Value
+                        End Sub)
+        Oblidar()
+        Assert.Equal("99.99.00|" & xZips(0), xFila)
+    End Sub
+
     ' The update behind Connectar: the zip is downloaded with the updater's credentials, its file
     ' replaces the program's, the old one stays in Download\BackUp, the report of a module the
     ' company lacks is dropped, and the result is logged on the server.
