@@ -142,7 +142,7 @@ Public Class VencimentsTests
     ' Efectes a Pagar > Transferències (SEPA34-14): a new transfer from the company's bank takes a
     ' supplier's effect (picked in frmVencimPaga) with the IBAN of the supplier's fiscal data, and
     ' is exported in the chosen format to the file the program proposes; returns that file.
-    Private Shared Function zTransferència(xXml As Boolean) As String
+    Private Shared Function zTransferència(xXml As Boolean, Optional xProveïdor As String = "Proveïdor Prova SL") As String
         EscrDadGen("DadesGenerals", "DadClau", "DadValor", "DadNif", "B99999999", LaActual, False)
         EscrDadGen("DadesGenerals", "DadClau", "DadValor", "DadNomFiscal", "Fusteria Prova SL", LaActual, False)
         Assert.True(LaActual.Carregar(LaActual.Camí))
@@ -150,7 +150,7 @@ Public Class VencimentsTests
         Dim xBanc As New clsGwBanc With {.BanCodi = "BP", .BanNom = "Banc Prova", .BanCompte = "572000001", .BanCCEntitat = "2100",
             .BanCCOficina = "0418", .BanCCControl = "45", .BanCCCompte = "0200051332", .BanIbanPrefix = "ES91", .BanSufix = "000", .BanBIC = "CAIXESBBXXX"}
         Assert.True(xBanc.Crear(LaActual))
-        Dim xDF As New clsGwDadesFiscals With {.DadFisNif = "B12345678", .DadFisNom = "Proveïdor Prova SL", .DadFisPaís = "ES"}
+        Dim xDF As New clsGwDadesFiscals With {.DadFisNif = "B12345678", .DadFisNom = xProveïdor, .DadFisPaís = "ES"}
         Assert.True(xDF.Crear(LaActual))
         xDF.DAN_iban = "ES7620770024003102575766"
         xDF.DAN_bic = "CVALESVVXXX"
@@ -238,6 +238,14 @@ Public Class VencimentsTests
         Assert.Contains("IBAN=ES7620770024003102575766", xValors)
         Assert.Contains("CtrlSum=1234.56", xValors)
         Assert.Contains("NbOfTxs=1", xValors)
+    End Sub
+
+    ' A supplier whose name holds an ampersand still gets a well-formed document, with the name as
+    ' typed.
+    <Fact>
+    Public Sub TransferènciaSepa34XmlAmbAmpersand()
+        Dim xXml = Xml.Linq.XDocument.Load(zTransferència(True, "Ferros & Fills SL"))
+        Assert.Contains("Ferros & Fills SL", xXml.Descendants().Where(Function(e) e.Name.LocalName = "Nm").Select(Function(e) e.Value))
     End Sub
 
 End Class
