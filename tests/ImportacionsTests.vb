@@ -268,4 +268,32 @@ Public Class ImportacionsTests
         Assert.Equal(#4/12/2024#, CDate(ConsultaActual("Select VenCobVenciment From VencimCobr Where VenCobClient = ?", "430000001")))
     End Sub
 
+    ' Fixed-format txt with two entries, each with its withholding (I) line: both make their
+    ' retention record, numbered 1 and 2.
+    <Fact>
+    Public Sub TxtAmbDuesRetencionsIRPF()
+        zComptabilitat(Sub(f) f.chkIRPF.Checked = True)
+        CrearCompte("623000001", "Honoraris")
+        CrearCompte("475100001", "Retencions")
+        CrearCompte("410000001", "Advocat")
+        Dim xLínia = Function(xNúm As String, xCompte As String, xDH As String, xImport As String)
+                         Return zLínia(1, xNúm, 6, " ", 8, "12/03/2024", 19, xCompte, 39, xDH, 41, "Honoraris", 77, "H-" & xNúm.Trim(), 93, xImport)
+                     End Function
+        Dim xAssentament = Function(xNúm As String) {xLínia(xNúm, "623000001", "D", "000000100000"),
+                                                        xLínia(xNúm, "475100001", "H", "000000015000"),
+                                                        zLínia(1, xNúm, 6, "I", 8, "Advocat Prova", 39, "12345678Z", 49, "000000100000", 62, "08", 65, "G"),
+                                                        xLínia(xNúm, "410000001", "H", "000000085000")}
+        Dim xCamí = zFitxer("Traspas.txt", {zLínia(1, "GEMWIN", 19, "V03.01")}.Concat(xAssentament("   1")).Concat(xAssentament("   2")).ToArray())
+        SaveSetting("ValteRen", "Settings", "FileTxt", xCamí)
+
+        QuanSObri(Of frmImportarTxt)(Sub(f)
+                                         f.btnAcceptar0.PerformClick()
+                                         f.btnAcceptar2.PerformClick()
+                                     End Sub)
+        Clicar(mMenú.mnuUtilsActualImportarArxiuTxt)
+
+        Assert.DoesNotContain(MsgBoxes.Vistos, Function(m) m.Contains("BuscarNouRetNúmero"))
+        Assert.Equal(2L, CLng(ConsultaActual("Select Count(*) From RetenIRPF Where RetNúmero In (1, 2)")))
+    End Sub
+
 End Class
