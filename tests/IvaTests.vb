@@ -179,4 +179,16 @@ Public Class IvaTests
         Assert.Equal(#2/5/2024#, CDate(ConsultaActual("Select IvSDataRegistreComptable From IvaSup")))
     End Sub
 
+    ' Registre d'IVA > IVA Suportat > Eliminar of a record with no name, NIF or document yet, as a
+    ' new record stays when its first save stops: the record goes.
+    <Fact>
+    Public Sub IvaSuportatEsborraUnRegistreSenseNom()
+        Call New clsGwIvaSup().CrearNouRegistre(LaActual)
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                            Sub(f) f.mnuEditarEliminar1.PerformClick())
+
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaSup")))
+    End Sub
+
 End Class
