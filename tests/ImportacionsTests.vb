@@ -296,4 +296,71 @@ Public Class ImportacionsTests
         Assert.Equal(2L, CLng(ConsultaActual("Select Count(*) From RetenIRPF Where RetNúmero In (1, 2)")))
     End Sub
 
+    ' Fixed-format txt with an invoice to the client portfolio: a concept line of the full 40
+    ' columns is kept whole as the bill's concept.
+    <Fact>
+    Public Sub TxtAmbConcepteDeLEfecte()
+        zComptabilitat()
+        LaActual.DesarClau("DadOpCarCli", "True")
+        Assert.True(LaActual.Carregar(LaActual.Camí))
+        CrearCompte("430000001", "Client u")
+        CrearCompte("700000001", "Vendes")
+        Dim xLínia = Function(xCompte As String, xDH As String, xTipusCor As String)
+                         Return zLínia(1, "   1", 6, " ", 8, "12/03/2024", 19, xCompte, 39, xDH, 41, "Factura 7", 77, "7", 93, "000000012100", 123, xTipusCor)
+                     End Function
+        Dim xCamí = zFitxer("Traspas.txt", zLínia(1, "GEMWIN", 19, "V03.01"), xLínia("430000001", "D", "C"),
+                            zLínia(1, "   1", 6, "C", 8, "A", 19, "7", 35, "12/03/2024", 46, "430000001", 76, "000000012100", 106, "12/04/2024", 117, "000000012100"),
+                            zLínia(1, "   1", 6, "K", 8, "Portes i finestres de la casa del carrer"),
+                            xLínia("700000001", "H", ""))
+        SaveSetting("ValteRen", "Settings", "FileTxt", xCamí)
+
+        QuanSObri(Of frmImportarTxt)(Sub(f)
+                                         f.btnAcceptar0.PerformClick()
+                                         f.btnAcceptar2.PerformClick()
+                                     End Sub)
+        Clicar(mMenú.mnuUtilsActualImportarArxiuTxt)
+
+        Assert.Equal("Portes i finestres de la casa del carrer", ConsultaActual("Select CarConcDescripció From ccCarteraConceptes Where CarConcEfecte = (Select CarId From ccCartera)"))
+    End Sub
+
+    ' Fixed-format txt paying a supplier linked to bills to pay: the debit on the supplier marks
+    ' its pending bill of the same control and amount as paid, and the bill keeps its payment method.
+    <Fact>
+    Public Sub TxtAmbPagamentDUnEfecteAPagar()
+        zComptabilitat(Sub(f) f.chkVenPro.Checked = True)
+        CrearCompte("400000001", "Proveïdor u")
+        CrearCompte("572000001", "Banc")
+        QuanSObri(Of frmAssignacioComptesEspecials)(Sub(f)
+                                                        f.dgvTipus.CurrentCell = f.dgvTipus(1, 7)
+                                                        QuanSObri(Of frmComptesTria)(Sub(t)
+                                                                                         t.TreeView1.SelectedNode = t.TreeView1.Nodes.Find("400000001", True).Single()
+                                                                                         t.btnAcceptar.PerformClick()
+                                                                                     End Sub)
+                                                        f.btnNou.PerformClick()
+                                                    End Sub)
+        Clicar(mMenú.mnuUtilsActualAssignacioComptesEspecials)
+        Dim xEfecte As New clsGwVencimPaga
+        xEfecte.Buidar()
+        xEfecte.VenPagId = xEfecte.CrearNouRegistre(LaActual)
+        xEfecte.VenPagProveidor = "400000001"
+        xEfecte.VenPagControl = "F-9"
+        xEfecte.VenPagImport = 250
+        xEfecte.VenPagFormaPaga = "TR"
+        Assert.True(xEfecte.Desar(LaActual))
+        Dim xLínia = Function(xCompte As String, xDH As String)
+                         Return zLínia(1, "   1", 6, " ", 8, "12/03/2024", 19, xCompte, 39, xDH, 41, "Pagament F-9", 77, "F-9", 93, "000000025000")
+                     End Function
+        Dim xCamí = zFitxer("Traspas.txt", zLínia(1, "GEMWIN", 19, "V03.01"), xLínia("400000001", "D"), xLínia("572000001", "H"))
+        SaveSetting("ValteRen", "Settings", "FileTxt", xCamí)
+
+        QuanSObri(Of frmImportarTxt)(Sub(f)
+                                         f.btnAcceptar0.PerformClick()
+                                         f.btnAcceptar2.PerformClick()
+                                     End Sub)
+        Clicar(mMenú.mnuUtilsActualImportarArxiuTxt)
+
+        Assert.Equal("PG", ConsultaActual("Select VenPagSituació From VencimPaga Where VenPagId = ?", xEfecte.VenPagId))
+        Assert.Equal("TR", ConsultaActual("Select VenPagFormaPaga From VencimPaga Where VenPagId = ?", xEfecte.VenPagId))
+    End Sub
+
 End Class
