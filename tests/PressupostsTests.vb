@@ -302,6 +302,87 @@ Public Class PressupostsTests
         End Using
     End Sub
 
+    ' Lines 3 and 4 of the expense entry: xImport more on 629000001 for centre xCentre, with the
+    ' budget and item given, and its counterpart on 572000001.
+    Private Shared Sub zLíniaDespesa(xImport As Double, xCentre As String, Optional xPreId As Long = 0, Optional xParId As Long = 0)
+        Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
+        xCap.AscIdCap = CLng(ConsultaActual("Select AsdIdCap From AssentDet Where AsdCompte = ?", "629000001"))
+        For Each xL In {({"629000001", "D", xCentre, xPreId, xParId}), ({"572000001", "H", "", 0L, 0L})}
+            Dim xDet As New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = If(xL(1) = "D", 3, 4),
+                .AsdCompte = xL(0), .AsdDH = xL(1), .AsdImport = xImport, .AsdCentreCost = xL(2), .AsdDescripció = "Material taller",
+                .PreId = xL(3), .PrePParId = xL(4)}
+            Assert.True(xDet.CrearNouAssentDet())
+        Next
+    End Sub
+
+    ' Adjudicacions > Assignar 20 % of an expense posted on two lines of centre A1 (250 and 100):
+    ' the share of 70 is taken from one of them, and the account keeps its 350.
+    <Fact>
+    Public Sub AdjudicacióDUnPercentatgeConservaLImport()
+        zPressupostAmbDespesa()
+        zLíniaDespesa(100, "A1")
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        QuanSObri(Of frmAdjudicacions)(Sub(f)
+                                           f.chkCarregarTots.Checked = True
+                                           f.mnuRefrescar.PerformClick()
+                                           f.dgv1.Rows(0).Selected = True
+                                           f.txtAssignaCentre.Text = "A1"
+                                           f.txtAssignaPressupost.Text = "OBRA1"
+                                           f.txtAssignaPartida.Text = "P1"
+                                           f.txtAssignaPercentatgePressupost.Text = "20"
+                                           f.btnAssignaValors.PerformClick()
+                                       End Sub)
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Equal({"Segur que voleu actualitzar les 1 línies seleccionades ?"}, MsgBoxes.Vistos)
+        Assert.Equal(70.0, CDbl(ConsultaActual("Select AsdImport From AssentDet Where AsdCompte = ? And PreId <> 0", "629000001")))
+        Assert.Equal(350.0, CDbl(ConsultaActual("Select Sum(AsdImport) From AssentDet Where AsdCompte = ?", "629000001")))
+    End Sub
+
+    ' Adjudicacions > Esborrar, keeping the centres, on an entry whose line without a centre has the
+    ' budget: each line loses it and keeps its amount (100 and 250).
+    <Fact>
+    Public Sub EsborrarConservantElsCentresConservaElsImports()
+        Dim xPreId = zPressupostAmbDespesa()
+        zLíniaDespesa(100, "", xPreId, CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")))
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        QuanSObri(Of frmAdjudicacions)(Sub(f)
+                                           f.chkCarregarTots.Checked = True
+                                           f.mnuRefrescar.PerformClick()
+                                           f.dgv1.Rows(0).Selected = True
+                                           f.btnEsborraValors.PerformClick()
+                                       End Sub)
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Equal({"Segur que voleu actualitzar les 1 línies seleccionades ?", "Voleu conservar el centre de cost ?"}, MsgBoxes.Vistos)
+        Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From AssentDet Where PreId <> 0")))
+        Assert.Equal(100.0, CDbl(ConsultaActual("Select AsdImport From AssentDet Where AsdCompte = ? And AsdCentreCost = ''", "629000001")))
+    End Sub
+
+    ' Adjudicacions > Esborrar for centre A1 without keeping it: the A1 lines (250, and 100 with the
+    ' budget) become one line of 350 without a centre.
+    <Fact>
+    Public Sub EsborrarSenseConservarElCentreAjuntaLesLínies()
+        Dim xPreId = zPressupostAmbDespesa()
+        zLíniaDespesa(100, "A1", xPreId, CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")))
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        MsgBoxes.Respostes.Enqueue(DialogResult.No)
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        QuanSObri(Of frmAdjudicacions)(Sub(f)
+                                           f.chkCarregarTots.Checked = True
+                                           f.mnuRefrescar.PerformClick()
+                                           f.dgv1.Rows(0).Selected = True
+                                           f.txtAssignaCentre.Text = "A1"
+                                           f.btnEsborraValors.PerformClick()
+                                       End Sub)
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Equal({"Segur que voleu actualitzar les 1 línies seleccionades ?", "Voleu conservar el centre de cost ?", "Atenció s'està filtrant per el C.C A1" & vbNewLine & " Voleu Continuar?"}, MsgBoxes.Vistos)
+        Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From AssentDet Where AsdCompte = ?", "629000001")))
+        Assert.Equal(350.0, CDbl(ConsultaActual("Select AsdImport From AssentDet Where AsdCompte = ? And AsdCentreCost = ''", "629000001")))
+    End Sub
+
     ' An unknown centre to assign is refused before any line is touched.
     <Fact>
     Public Sub AdjudicacióAUnCentreQueNoExisteixEsRefusa()
