@@ -521,7 +521,7 @@ Public Class clsGwIvaSup
 
                 ' mNumReg2 stays 0 whenever the UPDATE on AssentDet did not run or matched
                 ' nothing.
-                If mNumReg2 = 0 Then
+                If mNumReg2 = 0 And xIvSAsdIdDet > 0 Then
                     MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("No s'ha pogut desmarcar l'assentament afectat Id={ES}No se ha podido desmarcar el asiento afectado Id=", "") & xIvSAsdIdDet & fCR(1), MsgBoxStyle.Exclamation)
                 End If
 
