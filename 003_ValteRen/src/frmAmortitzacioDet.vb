@@ -127,6 +127,7 @@ Public Class frmAmortitzacioDet
 
         ' This is the header's latest entry by date. With >=, a new entry dated the same day is
         ' rejected. Edits skip this check.
+        Try
         mClsGWAmortDet = mClsAmortCap.UltimaAmortitzacio(LaActual, mAcId, "ADData")
 
         With mClsAmortDet
@@ -156,6 +157,9 @@ Public Class frmAmortitzacioDet
                 MsgBox(Trad(8.013, "Data incorrecta", False))
             End If
         End With
+        Catch ex As Exception
+            MsgBox(Name & " btnDesar_i_Sortir_Click" & fCR(2) & ex.Message, vbExclamation)
+        End Try
     End Sub
     Private Sub btnCalendariACData_Click(sender As Object, e As EventArgs) Handles btnCalendariAdData.Click
         Dim mData As Date = Nothing
@@ -186,7 +190,10 @@ Public Class frmAmortitzacioDet
     End Sub
 
     Private Sub txtADPercentAnual_LostFocus(sender As Object, e As EventArgs) Handles txtADPercentAnual.LostFocus
-        txtADPercentAnual.Text = Format(CDbl(PuntToComa(txtADPercentAnual.Text, True)), "#,0.00")
+        Try
+            txtADPercentAnual.Text = Format(CDbl(PuntToComa(txtADPercentAnual.Text, True)), "#,0.00")
+        Catch ex As Exception
+        End Try
     End Sub
 
 End Class
