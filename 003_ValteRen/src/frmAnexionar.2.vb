@@ -8,7 +8,7 @@ Partial Public Class frmAnexionar
         Try
             'AQUEST CODI HA DE SER A TOTS ELS FORMULARIS
             Me.Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Name, 600, 600, pbYmax)
             'GRUP OBLIGATORI INICI
