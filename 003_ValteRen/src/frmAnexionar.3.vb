@@ -14,14 +14,14 @@ Partial Public Class frmAnexionar
         Dim r As Integer
         Dim NDiaris As Integer = 0
         Dim NAssents As Long, NLínies As Long
-        Dim actual1 As OleDbConnection, anexa3 As OleDbConnection
+        Dim actual1 As OleDbConnection = Nothing, anexa3 As OleDbConnection = Nothing
         Dim cB As OleDbCommand
-        Dim drB As OleDbDataReader
+        Dim drB As OleDbDataReader = Nothing
         Dim adB As OleDbDataAdapter
         Dim dtB As DataTable
         Dim adDet As OleDbDataAdapter
         Dim dtDet As DataTable
-        Dim drB2 As OleDbDataReader
+        Dim drB2 As OleDbDataReader = Nothing
         Dim SSQL As String
         Dim TMsg As String
         Dim TNif As String
@@ -218,8 +218,8 @@ Partial Public Class frmAnexionar
                                     ' Without the currency option, the currency is empty and its
                                     ' amount is 0.
                                     If LaActual.OpcióDivisa Then
-                                        DivisaB = drA("AsdIdDivisa")
-                                        ImportDivisaB = drA("AsdImportDivisa")
+                                        DivisaB = drA("AsdIdDivisa") & ""
+                                        If Not IsDBNull(drA("AsdImportDivisa")) Then ImportDivisaB = drA("AsdImportDivisa")
                                     End If
                                     '******Insertar registre d'Assentament
                                     '***************Insertar registre
@@ -239,7 +239,7 @@ Partial Public Class frmAnexionar
                                         aSqlString(XestióB, False) & ")"
                                     cB = New OleDbCommand(SSQL, actual1)
                                     r = cB.ExecuteNonQuery()
-                                    If r <> 1 Then TMsg = TMsg & " *" & drA("AscNúmero")
+                                    If r <> 1 Then TMsg = TMsg & " *" & drNClaus("AscNúmero")
                                     NLínies = NLínies + 1
                                     'Marquem l'assentament A0
                                     SSQL = "Select Top 1 AsdIdDet from AssentDet order by AsdIdDet Desc"
@@ -257,6 +257,7 @@ Partial Public Class frmAnexionar
                             adDet.Dispose()
                         Next
                         If TMsg <> "" Then MsgBox(Trad(111, "ATENCIÓ !!") & fCR(1) & Trad("Error creant assentaments {ES}Error creando asientos ", "") & TMsg, MsgBoxStyle.Exclamation)
+                        TMsg = ""
                     End If
                     dtB.Dispose()
                     adB.Dispose()
@@ -278,6 +279,10 @@ Partial Public Class frmAnexionar
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             mProcedir = False
             Me.Cursor = Cursors.Default
+            If drB2 IsNot Nothing Then drB2.Close()
+            If drB IsNot Nothing Then drB.Close()
+            If actual1 IsNot Nothing Then actual1.Dispose()
+            If anexa3 IsNot Nothing Then anexa3.Dispose()
         End Try
     End Sub
 
@@ -288,8 +293,8 @@ Partial Public Class frmAnexionar
         Dim adB1 As OleDbDataAdapter
         Dim dtB1 As DataTable
         Dim Resultat As Long
-        Dim actual As OleDbConnection
-        Dim anexa3 As OleDbConnection
+        Dim actual As OleDbConnection = Nothing
+        Dim anexa3 As OleDbConnection = Nothing
         Dim cB1 As OleDbCommand
         Dim TMsg As String = ""
         Dim CenDesc As String = ""
@@ -348,6 +353,8 @@ Partial Public Class frmAnexionar
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
+            If actual IsNot Nothing Then actual.Dispose()
+            If anexa3 IsNot Nothing Then anexa3.Dispose()
         End Try
     End Sub
 End Class
