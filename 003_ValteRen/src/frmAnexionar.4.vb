@@ -85,8 +85,10 @@ Partial Public Class frmAnexionar
             StatusStrip1.Refresh()
             mResumFinal = mResumFinal & (Trad(5600.003, "Comptes") & ": " & mComptador) & vbCrLf
         Catch ex As Exception
-            ' On any exception the resources opened above are left to the runtime, and no summary
+            ' On any exception the connections opened above are closed, and no summary
             ' line is added for this category.
+            If mOleConn IsNot Nothing Then mOleConn.Close() : mOleConn.Dispose()
+            If mOleConnAl IsNot Nothing Then mOleConnAl.Close() : mOleConnAl.Dispose()
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             ' Later steps can read this flag to see that the copy did not complete.
@@ -153,7 +155,7 @@ Partial Public Class frmAnexionar
                             mOleCmd = New OleDbCommand(mCadSQL, mOleConn)
                             mReturn = mOleCmd.ExecuteNonQuery
                             If mReturn <> 1 Then
-                                mErroresGraves = mErroresGraves & " *" & mDrFill("ComCodi")
+                                mErroresGraves = mErroresGraves & " *" & mDrFill("DadFisNif")
                             Else
                                 '20170131 Capcalera
                                 mCadSQL = "Select * From DadesAuxNif where DAN_Nif=" & aSqlString(mDrFill("DadFisNif"), False)
@@ -198,6 +200,12 @@ Partial Public Class frmAnexionar
             StatusStrip1.Refresh()
             mResumFinal = mResumFinal & (Trad(5600.011, "Dades Fiscals") & ": " & mComptador) & vbCrLf
         Catch ex As Exception
+            If mDsAnx IsNot Nothing Then mDsAnx.Dispose()
+            If mDaAnx IsNot Nothing Then mDaAnx.Dispose()
+            If mDsFill IsNot Nothing Then mDsFill.Dispose()
+            If mDaFill IsNot Nothing Then mDaFill.Dispose()
+            If mOleConn IsNot Nothing Then mOleConn.Close() : mOleConn.Dispose()
+            If mOleConnAl IsNot Nothing Then mOleConnAl.Close() : mOleConnAl.Dispose()
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
@@ -268,6 +276,8 @@ Partial Public Class frmAnexionar
             StatusStrip1.Refresh()
             mResumFinal = mResumFinal & (Trad(5600.009, "Diaris") & ": " & mComptador) & vbCrLf
         Catch ex As Exception
+            If mOleConn IsNot Nothing Then mOleConn.Close() : mOleConn.Dispose()
+            If mOleConnAl IsNot Nothing Then mOleConnAl.Close() : mOleConnAl.Dispose()
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
