@@ -16,10 +16,10 @@ Partial Public Class frmAnexionar
         Dim wSQL As String
         Dim ComandIvaSup As OleDbCommand
         Dim TaulaPont300 As DataTable
-        Dim AdaptadorPont300 As OleDbDataAdapter
+        Dim AdaptadorPont300 As OleDbDataAdapter = Nothing
         Dim RecordsModificats As Long
-        Dim OleDbConnection300 As OleDbConnection
-        Dim OleDbConnectionAnexa As OleDbConnection
+        Dim OleDbConnection300 As OleDbConnection = Nothing
+        Dim OleDbConnectionAnexa As OleDbConnection = Nothing
         Dim LiniReplicades As Long = 0
         ToolStripProcesEnCurs.Text = Trad(5600.005, "Iva Suportat", False) & "..."
         StatusStrip1.Refresh()
@@ -103,7 +103,7 @@ Partial Public Class frmAnexionar
                             aSqlBoolean(IvSAnt("IvSBloquejat")) & ", " &
                             aSqlString(IvSAnt("IvSClaveOper") & "", False) & ", " &
                             aSqlDate(NullToDataBuida(IvSAnt("IvSDataOper")), True) & ", " &
-                            IvSAnt("IvSTiquetsN") & ", " &
+                            If(IsDBNull(IvSAnt("IvSTiquetsN")), "Null", IvSAnt("IvSTiquetsN")) & ", " &
                             aSqlString(IvSAnt("IvSTiquetsA") & "", False) & ", " &
                             aSqlString(IvSAnt("IvSTiquetsZ") & "", False) & ", " &
                             aSqlBoolean(IvSAnt("IvSBensInver")) & ", " &
@@ -157,6 +157,9 @@ Partial Public Class frmAnexionar
             ' nothing to mResumFinal.
             mResumFinal = mResumFinal & Trad(5600.005, "Iva Suportat", False) & ": " & LiniReplicades & vbCrLf
         Catch ex As Exception
+            If AdaptadorPont300 IsNot Nothing Then AdaptadorPont300.Dispose()
+            If OleDbConnection300 IsNot Nothing Then OleDbConnection300.Dispose()
+            If OleDbConnectionAnexa IsNot Nothing Then OleDbConnectionAnexa.Dispose()
             ' On failure the cursor is reset and mProcedir is cleared. The error text shows the
             ' form and method name.
             MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
@@ -174,10 +177,10 @@ Partial Public Class frmAnexionar
         Dim wSQL As String
         Dim ComandVenCob As OleDbCommand
         Dim TaulaPont300 As DataTable
-        Dim AdaptadorPont300 As OleDbDataAdapter
+        Dim AdaptadorPont300 As OleDbDataAdapter = Nothing
         Dim RecordsModificats As Long
-        Dim OleDbConnection300 As OleDbConnection
-        Dim OleDbConnectionAnexa As OleDbConnection
+        Dim OleDbConnection300 As OleDbConnection = Nothing
+        Dim OleDbConnectionAnexa As OleDbConnection = Nothing
         Dim LiniReplicades As Long = 0
         ToolStripProcesEnCurs.Text = Trad(5600.006, "Efectes a Cobrar", False) & "..."
         StatusStrip1.Refresh()
@@ -268,6 +271,9 @@ Partial Public Class frmAnexionar
             ' The summary line is added only when the whole copy finishes without an exception.
             mResumFinal = mResumFinal & Trad(5600.006, "Efectes a Cobrar", False) & ": " & LiniReplicades & vbCrLf
         Catch ex As Exception
+            If AdaptadorPont300 IsNot Nothing Then AdaptadorPont300.Dispose()
+            If OleDbConnection300 IsNot Nothing Then OleDbConnection300.Dispose()
+            If OleDbConnectionAnexa IsNot Nothing Then OleDbConnectionAnexa.Dispose()
             MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
