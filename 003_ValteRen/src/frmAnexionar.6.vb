@@ -86,6 +86,8 @@ Partial Public Class frmAnexionar
             ' Adds one "label: count" line per copied type to the final summary.
             mResumFinal = mResumFinal & Trad(5600.007, "Efectes a Pagar") & ": " & NumRegistres & vbCrLf
         Catch ex As Exception
+            If ConnexioUpdate IsNot Nothing Then ConnexioUpdate.Dispose()
+            If ConnexioSelect IsNot Nothing Then ConnexioSelect.Dispose()
             MsgBox(Me.Name & " " & Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
@@ -172,6 +174,8 @@ Partial Public Class frmAnexionar
             mResumFinal = mResumFinal & Trad(5600.008, "Retencions IRPF") & ": " & NumRegistres & vbCrLf
 
         Catch ex As Exception
+            If ConnexioUpdate IsNot Nothing Then ConnexioUpdate.Dispose()
+            If ConnexioSelect IsNot Nothing Then ConnexioSelect.Dispose()
             MsgBox(Me.Name & " " & Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
@@ -229,15 +233,15 @@ Partial Public Class frmAnexionar
                     Else
                         IdDetSel = 0
                     End If
-                    ' D182RevocacióAny is concatenated as it stands, with no formatting helper,
-                    ' unlike the other fields.
+                    ' D182RevocacióAny is concatenated directly, with no formatting helper,
+                    ' unlike the other fields; a null is written as Null.
                     Sql = "INSERT INTO Donacions182 (D182AsdIdDet, D182Número, D182Nom, D182Nif, D182NifRepresLegal, D182Província, D182Clave, D182PercentDeducció, D182EnEspècie, D182ComunitatAutònoma, D182PercentDeduccióComAut, D182NaturalesaDelDeclarat, D182Revocació, D182RevocacióAny, D182BéTipus, D182BéIdentificació, D182Observacions) VALUES (" &
                         IdDetSel & ", " & NumRetenc & ", " & aSqlString(RowDon182.Item("D182Nom") & "", False) & ", " & aSqlString(RowDon182.Item("D182Nif") & "", False) & ", " & aSqlString(RowDon182.Item("D182NifRepresLegal") & "", False) & ", " &
                         aSqlString(RowDon182.Item("D182Província") & "", False) & ", " & aSqlString(RowDon182.Item("D182Clave") & "", False) & ", " &
                         aSqlPunt(RowDon182.Item("D182PercentDeducció")) & ", " & aSqlBoolean(RowDon182.Item("D182EnEspècie")) & ", " &
                         aSqlString(RowDon182.Item("D182ComunitatAutònoma") & "", False) & ", " & aSqlPunt(RowDon182.Item("D182PercentDeduccióComAut")) & ", " &
                         aSqlString(RowDon182.Item("D182NaturalesaDelDeclarat") & "", False) & ", " & aSqlBoolean(RowDon182.Item("D182Revocació")) & ", " &
-                        RowDon182.Item("D182RevocacióAny") & ", " & aSqlString(RowDon182.Item("D182BéTipus") & "", False) & ", " & aSqlString(RowDon182.Item("D182BéIdentificació") & "", False) & ", " & aSqlString(RowDon182.Item("D182Observacions") & "", False) & ")"
+                        If(IsDBNull(RowDon182.Item("D182RevocacióAny")), "Null", RowDon182.Item("D182RevocacióAny")) & ", " & aSqlString(RowDon182.Item("D182BéTipus") & "", False) & ", " & aSqlString(RowDon182.Item("D182BéIdentificació") & "", False) & ", " & aSqlString(RowDon182.Item("D182Observacions") & "", False) & ")"
                     MySelectComand = New OleDb.OleDbCommand(Sql, ConnexioUpdate)
                     NumReg = MySelectComand.ExecuteNonQuery
                     If NumReg <> 1 Then
@@ -261,6 +265,8 @@ Partial Public Class frmAnexionar
             mResumFinal = mResumFinal & Trad(5600.012, "Donacions (mod.182)") & ": " & NumRegistres & vbCrLf
 
         Catch ex As Exception
+            If ConnexioUpdate IsNot Nothing Then ConnexioUpdate.Dispose()
+            If ConnexioSelect IsNot Nothing Then ConnexioSelect.Dispose()
             MsgBox(Me.Name & " " & Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
@@ -327,6 +333,8 @@ Partial Public Class frmAnexionar
             mResumFinal = mResumFinal & chkNotes.Text & ": " & NumRegistres & vbCrLf
 
         Catch ex As Exception
+            If ConnexioUpdate IsNot Nothing Then ConnexioUpdate.Dispose()
+            If ConnexioSelect IsNot Nothing Then ConnexioSelect.Dispose()
             MsgBox(Me.Name & " " & Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
             Me.Cursor = Cursors.Default
             mProcedir = False
