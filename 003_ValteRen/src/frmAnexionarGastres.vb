@@ -12,12 +12,12 @@ Partial Public Class frmAnexionar
         ' The loop runs on the UI thread without yielding, so Refresh is needed to repaint the
         ' label before each step.
         StatusStrip1.Refresh()
+        Dim ConnexióLocal As OleDb.OleDbConnection = Nothing
+        Dim ConnexióAnexaLocal As OleDb.OleDbConnection = Nothing
         Try
             Dim IvRAsdIdDetLocal As Long
             Dim DrLocal As DataRow
             Dim SqlLocal As String
-            Dim ConnexióLocal As OleDb.OleDbConnection
-            Dim ConnexióAnexaLocal As OleDb.OleDbConnection
             Dim AdtLocal As OleDb.OleDbDataAdapter
             Dim DtLocal As DataTable
             Dim CmdLocal As OleDb.OleDbCommand
@@ -58,7 +58,7 @@ Partial Public Class frmAnexionar
 
                     ' The new row's IvRAsdIdDet receives the AsdAuxiliar of the linked detail line
                     ' in the attached database, not the detail id itself.
-                    If DrLocal("IvRAsdIdDet") <> 0 Then
+                    If Not IsDBNull(DrLocal("IvRAsdIdDet")) AndAlso DrLocal("IvRAsdIdDet") <> 0 Then
                         SqlLocal = "Select AsdAuxiliar From AssentDet Where AsdAuxiliar > 0 and AsdIdDet=?"
                         CmdLocal = New OleDb.OleDbCommand(SqlLocal, ConnexióAnexaLocal)
                         CmdLocal.Parameters.AddWithValue("@AsdIdDet", DrLocal("IvRAsdIdDet"))
@@ -85,7 +85,7 @@ Partial Public Class frmAnexionar
                                ", " & aSqlBoolean(DrLocal("IvRBloquejat")) &
                                ", " & aSqlString(DrLocal("IvRClaveOper") & "", False) &
                                ", " & aSqlDate(NullToDataBuida(DrLocal("IvRDataOper")), True) &
-                               ", " & DrLocal("IvRTiquetsN") &
+                               ", " & IIf(IsDBNull(DrLocal("IvRTiquetsN")), "Null", DrLocal("IvRTiquetsN")) &
                                ", " & aSqlString(DrLocal("IvRTiquetsA") & "", False) &
                                ", " & aSqlString(DrLocal("IvRTiquetsZ") & "", False) &
                                ", " & aSqlBoolean(DrLocal("IvRRecEquiv")) &
@@ -143,6 +143,8 @@ Partial Public Class frmAnexionar
 
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+            If ConnexióLocal IsNot Nothing Then ConnexióLocal.Dispose()
+            If ConnexióAnexaLocal IsNot Nothing Then ConnexióAnexaLocal.Dispose()
             Me.Cursor = Cursors.Default
             mProcedir = False
         End Try
