@@ -84,7 +84,7 @@ Partial Public Class frmAssentamentEdit
         Dim mSQL As String
         Dim mCmd As OleDbCommand
 
-        Dim mCnn As New OleDbConnection(LaActual.CadenaConnexió)
+        Using mCnn As New OleDbConnection(LaActual.CadenaConnexió)
         mCnn.Open()
         '* Recuperació del centre de cost
         If .AsdCentreCost <> "" Then
@@ -131,6 +131,7 @@ Partial Public Class frmAssentamentEdit
         End If
         lblParDesc.Text = mDescr
         txtPartida.Text = mPar
+        End Using
         If .AsdnNota = "" Then
           lblAsdnNota.Visible = False
           btnNota0.Visible = True
@@ -352,7 +353,7 @@ Partial Public Class frmAssentamentEdit
         Dim vImpDiv3 As Double
         Dim vLíniaN As Double
         ' Amounts are rounded to 2 decimals when LaActual.Euros is set, otherwise to whole units.
-        vImpDiv1 = IIf(Len(Trim(txtAsdImport.Text)) = 0, 0, Math.Round(CDbl(txtAsdImport.Text), IIf(LaActual.Euros, 2, 0)))
+        vImpDiv1 = If(Len(Trim(txtAsdImport.Text)) = 0, 0, Math.Round(CDbl(txtAsdImport.Text), IIf(LaActual.Euros, 2, 0)))
         If Len(Trim(txtAsdImportDivisa.Text)) = 0 Then
           vImpDiv2 = 0
         Else
