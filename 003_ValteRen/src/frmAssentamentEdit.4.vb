@@ -286,7 +286,7 @@ Partial Public Class frmAssentamentEdit
     End Sub
 
     Private Sub txtAsdImport_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAsdImport.GotFocus
-        txtImportEuros.SelectAll()
+        txtAsdImport.SelectAll()
         lblFletxaEsquerra.Visible = True
         lblCtrl.Visible = True
         lblCtrlReturnImp.Visible = True
@@ -385,17 +385,24 @@ Partial Public Class frmAssentamentEdit
         Dim SQL As String
         Dim EWSC As New OleDbCommand
         Dim ConnexióBBDD As New OleDbConnection(LaActual.CadenaConnexió)
-        ConnexióBBDD.Open()
-        SQL = "SELECT pr.Precodi FROM Pressupost pr WHERE pr.PreId = ?"
-        EWSC = New OleDbCommand(SQL, ConnexióBBDD)
-        EWSC.Parameters.AddWithValue("@PreId", mClsLíniaAnterior.PreId)
-        ' This is the same lookup as Ctrl+Enter in txtPressupost_KeyDown, run when the recall
-        ' label is clicked.
-        Dim CodiPressupost As String = CType(EWSC.ExecuteScalar, String)
-        txtPressupost.Text = CodiPressupost
-        txtPressupost.Focus()
-        ConnexióBBDD.Close()
-        ConnexióBBDD.Dispose()
+        Try
+            ConnexióBBDD.Open()
+            SQL = "SELECT pr.Precodi FROM Pressupost pr WHERE pr.PreId = ?"
+            EWSC = New OleDbCommand(SQL, ConnexióBBDD)
+            EWSC.Parameters.AddWithValue("@PreId", mClsLíniaAnterior.PreId)
+            ' This is the same lookup as Ctrl+Enter in txtPressupost_KeyDown, run when the recall
+            ' label is clicked.
+            Dim ObjecteVariant As Object = EWSC.ExecuteScalar
+            Dim CodiPressupost As String = Nothing
+            If Not IsDBNull(ObjecteVariant) Then CodiPressupost = CType(ObjecteVariant, String)
+            txtPressupost.Text = CodiPressupost
+            txtPressupost.Focus()
+        Catch ex As Exception
+            MsgBox(Me.Name & " - " & GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            ConnexióBBDD.Close()
+            ConnexióBBDD.Dispose()
+        End Try
     End Sub
 
     Private Sub lblCtrlReturnPar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblCtrlReturnPar.Click
@@ -447,7 +454,7 @@ Partial Public Class frmAssentamentEdit
             mCentre = Trim(UCase(txtAsdCentreCost.Text))
             ' An empty centre is accepted and only clears the name. The mF1Actiu test keeps this
             ' from validating while a picker is open.
-            If Len(mCentre) > 0 And Not mF1Actiu And Me.ActiveControl.Name <> "btnTriaCentre" Then
+            If Len(mCentre) > 0 And Not mF1Actiu And Me.ActiveControl.Name <> "btnTriaCentreCost" Then
                 If zComprovarCentre(txtAsdCentreCost.Text, False, True, "") Then
                     Dim ClsCentre As New clsGwCentreCost
                     ClsCentre.Carregar(LaActual, mCentre, Nothing)
