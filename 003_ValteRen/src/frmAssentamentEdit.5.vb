@@ -178,6 +178,7 @@ Partial Public Class frmAssentamentEdit
                 Me.txtAsdImportDivisa.Text = Format(CDbl(PuntToComa(Me.txtAsdImportDivisa.Text, False)), "#,0.00")
 
             End If
+            zCalculaImports()
         Catch ex As Exception
 
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
