@@ -19,7 +19,7 @@ Partial Public Class frmAssentamentEdit
             Select Case xQue
                 Case "B", "M" 'Si edito 
 
-                    Dim cnx9 As New OleDbConnection(LaActual.CadenaConnexió)
+                    Using cnx9 As New OleDbConnection(LaActual.CadenaConnexió)
                     cnx9.Open()
 
                     Dim cmd As OleDbCommand
@@ -155,6 +155,7 @@ Partial Public Class frmAssentamentEdit
                                 x.Dispose()
                             End If
                     End Select
+                    End Using
 
                 Case "A" 'Alta
                     '### En funció del tipus de compte que estem 
@@ -469,6 +470,8 @@ Partial Public Class frmAssentamentEdit
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            cnx.Dispose()
         End Try
     End Sub
 
@@ -499,6 +502,8 @@ Partial Public Class frmAssentamentEdit
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            cnx.Dispose()
         End Try
     End Sub
 
