@@ -138,7 +138,7 @@ Partial Public Class frmAssentamentEdit
 		Dim CodiPre As String
 		cnAPI.Open()
 		
-		If txtPressupost.Text <> "" Then
+		If txtPartida.Text <> "" Then
 			mSqlQuery = ("Select ParId from Partides where ParCodi Like ?")
 			oCmd = New OleDbCommand(mSqlQuery, cnAPI)
 			oCmd.Parameters.AddWithValue("@ParCodi", txtPartida.Text)
@@ -155,6 +155,8 @@ Partial Public Class frmAssentamentEdit
 		Else
 			mCenCodi = ""
 		End If
+		cnAPI.Close()
+		cnAPI.Dispose()
 		
 		'Per rellevola del registre seleccionat, per cada registre.
 		CodiPre = TriaPressupostFiltrat(txtPressupost.Text)
@@ -204,6 +206,8 @@ Partial Public Class frmAssentamentEdit
 			mPreId = ""
 		End If
 		
+		cnAPI.Close()
+		cnAPI.Dispose()
 		' An empty return leaves txtPartida unchanged.
 		CodiParRet = TriaCodiPressupost(txtPartida.Text)
 		If CodiParRet <> "" Then
@@ -266,6 +270,8 @@ Partial Public Class frmAssentamentEdit
 		If xBaixa = True Then
 			MsgBox(Trad("El pressupost està donat de baixa.{ES}El presupuesto está dado de baja."), MsgBoxStyle.Exclamation)
 			xComprovacioFinalAssigna = False
+			cnAPI.Close()
+			cnAPI.Dispose()
 			Exit Function
 		End If
 		
@@ -279,6 +285,8 @@ Partial Public Class frmAssentamentEdit
 			mParId = ""
 			mClsAssentDet.PrePParId = ""
 		End If
+		cnAPI.Close()
+		cnAPI.Dispose()
 		If txtPartida.Text <> "" Then
 			cnAPI = New OleDbConnection(LaActual.CadenaConnexió)
 			cnAPI.Open()
@@ -297,8 +305,8 @@ Partial Public Class frmAssentamentEdit
 			End If
 		End If
 		
-		'Si escrius tots dos camps.
-		If txtPressupost.Text <> "" And txtPartida.Text <> "" Then
+		'Si escrius el pressupost.
+		If txtPressupost.Text <> "" Then
 			cnAPI = New OleDbConnection(LaActual.CadenaConnexió)
 			cnAPI.Open()
 			mSqlQuery = "Select PreCodi FROM Pressupost Where PreCodi = ?"
@@ -308,6 +316,8 @@ Partial Public Class frmAssentamentEdit
 			If PreCodi = "" Then
 				MsgBox(Trad("El Pressupost no esxisteix.{ES}El Presupuesto no existe."), MsgBoxStyle.Exclamation)
 				xComprovacioFinalAssigna = False
+				cnAPI.Close()
+				cnAPI.Dispose()
 				Exit Function
 			End If
 			' The item must be linked to this budget through PressupostPartides, not just exist in
@@ -316,9 +326,11 @@ Partial Public Class frmAssentamentEdit
 			oCmd = New OleDbCommand(mSqlQuery, cnAPI)
 			oCmd.Parameters.AddWithValue("@ParCodi", txtPartida.Text)
 			verifica = oCmd.ExecuteScalar
-			If verifica = "" Then
+			If verifica = "" And txtPartida.Text <> "" Then
 				MsgBox(Trad("La Partida no existeix en el Pressupost.{ES}La Partida no existe en el Presupuesto."), MsgBoxStyle.Exclamation)
 				xComprovacioFinalAssigna = False
+				cnAPI.Close()
+				cnAPI.Dispose()
 				Exit Function
 			End If
 			cnAPI.Close()
@@ -335,6 +347,8 @@ Partial Public Class frmAssentamentEdit
 			If CenCodi = "" Then
 				MsgBox(Trad("El Centre no esxisteix.{ES}El centro no existe."), MsgBoxStyle.Exclamation)
 				xComprovacioFinalAssigna = False
+				cnAPI.Close()
+				cnAPI.Dispose()
 				Exit Function
 			End If
 			mSqlQuery = "Select PreCenCodi from PressupostCentres pc where pc.PreCenCodi Like ? And PreCenPreId = " & mPreId
@@ -344,6 +358,8 @@ Partial Public Class frmAssentamentEdit
 			If CenCodi = "" Then
 				MsgBox(Trad("El Centre no existeix en el Pressupost.{ES}El Centro no existe en el Presupuesto."), MsgBoxStyle.Exclamation)
 				xComprovacioFinalAssigna = False
+				cnAPI.Close()
+				cnAPI.Dispose()
 				Exit Function
 			End If
 			cnAPI.Close()
@@ -357,8 +373,10 @@ Partial Public Class frmAssentamentEdit
 			oCmd.Parameters.AddWithValue("@CenCodi", txtAsdCentreCost.Text)
 			CenCodi = oCmd.ExecuteScalar
 			If CenCodi = "" Then
-				MsgBox("El Centre no esxisteix.{ES}El Centro no existe.", MsgBoxStyle.OkOnly)
+				MsgBox(Trad("El Centre no esxisteix.{ES}El Centro no existe."), MsgBoxStyle.OkOnly)
 				xComprovacioFinalAssigna = False
+				cnAPI.Close()
+				cnAPI.Dispose()
 				Exit Function
 			End If
 			mSqlQuery = "Select PreCenCodi from PressupostCentres pc where pc.PreCenCodi Like ? And PreCenPreId = " & mPreId
@@ -368,6 +386,8 @@ Partial Public Class frmAssentamentEdit
 			If CenCodi = "" Then
 				MsgBox(Trad("El Centre no existeix en el Pressupost.{ES}El Centro no existe en el Presupuesto."), MsgBoxStyle.Exclamation)
 				xComprovacioFinalAssigna = False
+				cnAPI.Close()
+				cnAPI.Dispose()
 				Exit Function
 			End If
 			cnAPI.Close()
@@ -410,6 +430,8 @@ Partial Public Class frmAssentamentEdit
 		ElseIf Not IsNothing(mParId) And IsNothing(mPreId) Then 
 			MsgBox(Trad("No es permet una partida sense cap pressupost assignat{ES}No se permite una partida sin ningún presupuesto asignado"), MsgBoxStyle.Exclamation)
 			xComprovacioFinalAssigna = False
+			cnAPI.Close()
+			cnAPI.Dispose()
 			Exit Function
 			'Esborra el Pressupot i Centre
 		ElseIf IsNothing(mParId) And IsNothing(mPreId) Then 
@@ -446,9 +468,9 @@ Partial Public Class frmAssentamentEdit
 			PreDesc = oCmd.ExecuteScalar
 		Else
 			PreDesc = ""
-			cnAPI.Close()
-			cnAPI.Dispose()
 		End If
+		cnAPI.Close()
+		cnAPI.Dispose()
 		
 		ExtreureDescPressupost = PreDesc
 		
@@ -472,9 +494,9 @@ Partial Public Class frmAssentamentEdit
 			ParDesc = oCmd.ExecuteScalar
 		Else
 			ParDesc = ""
-			cnAPI.Close()
-			cnAPI.Dispose()
 		End If
+		cnAPI.Close()
+		cnAPI.Dispose()
 		
 		ExtreureDescPartida = ParDesc
 		
