@@ -85,7 +85,8 @@ Public Class frmAssentamentEditNota
                     xPas = Mid(xPas, Latitut)
                 End If
 
-                Latitut = InStr(xPas, vbCrLf)
+                Latitut = InStr(xPas, vbLf)
+                If Latitut > 1 AndAlso Mid(xPas, Latitut - 1, 1) = vbCr Then Latitut = Latitut - 1
                 If Latitut = 0 Then
                     xPas = ""
                 Else
