@@ -121,7 +121,7 @@ Partial Public Class frmAssentamentFitxa
         Try
 
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbfrmMenúGeneral.Width)
             Me.Height = FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbfrmMenúGeneral.Height)
 
