@@ -96,6 +96,7 @@ Partial Public Class frmAssentamentFitxa
             mGridTable.Dispose()
 
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Dispose()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message,
                   MsgBoxStyle.Exclamation)
         End Try
@@ -244,6 +245,7 @@ Partial Public Class frmAssentamentFitxa
             End If
 
         Catch ex As Exception
+            If mConn IsNot Nothing Then mConn.Dispose()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message,
                   MsgBoxStyle.Exclamation)
         End Try
