@@ -284,19 +284,18 @@ Partial Public Class frmAssentamentFitxa
                     clsAssentDet.clsAssentCap.ClsComptabilitat = mClsAssentCap.ClsComptabilitat
                     clsAssentDet.Carregar(mLíniaIdDet, Nothing)
 
-                    ' Auxiliaries and account totals are removed using the line loaded just above,
-                    ' before the line itself is deleted.
+                    ' Auxiliaries are removed before the line itself is deleted (the VAT ones
+                    ' unmark the line); account totals only once the line is deleted.
                     zEsborrarAuxiliars(mLíniaIdDet, sTipus)
-
-                    If clsAssentDet.AsdCompte <> "" Then
-                        clsAssentDet.AcumularAssentament(-1)
-                    End If
-
 
                     ' On success no line stays selected. Otherwise the id is kept so the reload
                     ' can land on it again.
                     If mClsAssentCap.EliminarAsdLinia(mLíniaIdDet, dblLínia, True, Nothing) Then
                         mAsdIdDet = 0
+
+                        If clsAssentDet.AsdCompte <> "" Then
+                            clsAssentDet.AcumularAssentament(-1)
+                        End If
 
                     Else
                         mAsdIdDet = mLíniaIdDet
@@ -332,12 +331,15 @@ Partial Public Class frmAssentamentFitxa
             Dim sql As String
             Dim nr As Integer
             Dim iLínia As Integer
+            Try
             iLínia = dgv1.CurrentRow.Cells("AsdLínia").Value
             sql = "UPDATE AssentDet SET AsdLínia = AsdLínia+1 WHERE AsdIdCap= " & mClsAssentCap.AscIdCap _
                 & " AND AsdLínia >=" & iLínia
             cmdUpdate = New OleDbCommand(sql, cnostre)
             nr = cmdUpdate.ExecuteNonQuery()
+            Finally
             cnostre.Close()
+            End Try
 
             Dim clsAssentDet As New clsGwAssentDet
             With clsAssentDet
