@@ -115,6 +115,7 @@ Partial Public Class frmAssentamentFitxa
                                     End If
 
                                 Next
+                                If zHiHaAuxiliarsBloquejats Then Exit For
                             End If
                         End If
                     End If
@@ -279,7 +280,7 @@ Partial Public Class frmAssentamentFitxa
     ''' </summary>
     Private Sub MoureLiniaAssentament(ByVal xOrigen As Integer, ByVal xDesti As Integer, ByVal xIdLiniaOrigen As Integer)
         Try
-            Dim lConnexió As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            Using lConnexió As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             lConnexió.Open()
             Dim lMyCommand As String
             Dim lOleDbCommand As OleDb.OleDbCommand
@@ -303,7 +304,7 @@ Partial Public Class frmAssentamentFitxa
             lOleDbCommand = New OleDb.OleDbCommand(lMyCommand, lConnexió)
             lNumRegistres = lOleDbCommand.ExecuteNonQuery()
 
-            lConnexió.Close()
+            End Using
             ' The grid is reloaded after both updates so it shows the new numbering.
             zCarregarDGV(xDesti)
         Catch ex As Exception
