@@ -171,6 +171,7 @@ Public Class frmAssentamentsCCDistrib
       Dim xParCodi As String
 
       Dim xClsCentreCost As New clsGwCentreCost
+      Dim xFiles As New List(Of Object())
 
       'Hem de fer coincidir el total a assignar amb l'import total en %
 
@@ -198,9 +199,13 @@ Public Class frmAssentamentsCCDistrib
             Exit Sub
           End If
 
-          pbCCDistribCentres.Add(New Object() {xCenCodi, xPreCodi, xParCodi, mImportFila})
+          xFiles.Add(New Object() {xCenCodi, xPreCodi, xParCodi, mImportFila})
         End If
       Next pRow1
+
+      For Each xFila As Object() In xFiles
+        pbCCDistribCentres.Add(xFila)
+      Next
 
       Me.Close()
     Catch ex As Exception
@@ -367,7 +372,7 @@ Public Class frmAssentamentsCCDistrib
       End If
 
       'Treballam la columna de pressupost
-      If dgv1.CurrentRow.Cells("PreDesc").Value <> "" And IsDBNull(dgv1.CurrentRow.Cells("PreDesc").Value) = False Then
+      If dgv1.Columns(e.ColumnIndex).Name = "PreCodi" Then
         dgv1.CurrentRow.Cells("PreDesc").Value = xExtreureDescPressupost()
       End If
 
@@ -433,6 +438,8 @@ Public Class frmAssentamentsCCDistrib
     Dim dtparId2 As New OleDb.OleDbCommand(consulta2, xConnexio1)
     dtparId2.Parameters.AddWithValue("?", xCodiPresupost)
     Dim xDescripPres As String = dtparId2.ExecuteScalar()
+    xConnexio1.Close()
+    xConnexio1.Dispose()
 
 
     ' The description is looked up even when nothing was picked; the row only changes when a code
@@ -470,6 +477,8 @@ Public Class frmAssentamentsCCDistrib
     Dim dtparId2 As New OleDb.OleDbCommand(consulta2, xConnexio)
     dtparId2.Parameters.AddWithValue("?", xCodiPartida)
     Dim xDescripPart As String = dtparId2.ExecuteScalar()
+    xConnexio.Close()
+    xConnexio.Dispose()
 
     If xCodiPartida <> "" Then
 
@@ -572,6 +581,7 @@ Public Class frmAssentamentsCCDistrib
     Dim xConnexio1 As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
     xConnexio1.Open()
     xComprovacioFinalAssignaUpdate = False
+    Try
 
 
     'Validem totes les files
@@ -612,6 +622,7 @@ Public Class frmAssentamentsCCDistrib
 
         If pRow1.Cells("PreCodi").Value = "" Or IsDBNull(pRow1.Cells("PreCodi").Value) Then
           Dim x As String
+          xConnexio1.Dispose()
           xConnexio1 = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
           xConnexio1.Open()
 
@@ -636,7 +647,7 @@ Public Class frmAssentamentsCCDistrib
           If xPreCodi <> "" Then
             Dim consulta5 As String = "Select PreId from Pressupost where PreCodi Like ?"
             Dim consultaParId5 As New OleDb.OleDbCommand(consulta5, xConnexio1)
-            consultaParId5.Parameters.AddWithValue("?", pRow1.Cells("ParCodi").Value & "")
+            consultaParId5.Parameters.AddWithValue("?", pRow1.Cells("PreCodi").Value & "")
             mPreId = consultaParId5.ExecuteScalar()
           Else
             MsgBox("El Pressupost" & pRow1.Cells("PreCodi").Value & "no existeix.")
@@ -775,6 +786,11 @@ Public Class frmAssentamentsCCDistrib
 
     xComprovacioFinalAssignaUpdate = True
 
+    Finally
+      xConnexio1.Close()
+      xConnexio1.Dispose()
+    End Try
+
   End Function
 
   'Traure la descripció d'un pressupost
@@ -796,10 +812,10 @@ Public Class frmAssentamentsCCDistrib
     Else
       xExtreureDescPressupost = ""
 
-      xConnexio1.Close()
-      xConnexio1.Dispose()
-
     End If
+
+    xConnexio1.Close()
+    xConnexio1.Dispose()
 
   End Function
 
@@ -821,10 +837,10 @@ Public Class frmAssentamentsCCDistrib
     Else
       xExtreureDescPartida = ""
 
-      xConnexio1.Close()
-      xConnexio1.Dispose()
-
     End If
+
+    xConnexio1.Close()
+    xConnexio1.Dispose()
 
   End Function
 
