@@ -59,7 +59,7 @@ Public Class frmAssentamentsCercar
             ' Restores the saved position and size. Width and height are capped at pbfrmlogo's
             ' size.
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = Math.Min(FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax), pbfrmlogo.Width)
             Me.Height = Math.Min(FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax), pbfrmlogo.Height)
 
@@ -186,7 +186,7 @@ Public Class frmAssentamentsCercar
                     CerBs = True
                 End If
                 If optDivisa.Checked Then
-                    CerCri = "AsdDivisa = ?"
+                    CerCri = "AsdIdDivisa = ?"
                     CerValor = Trim(txtDivisa.Text)
                     CerBs = True
                 End If
@@ -218,7 +218,8 @@ Public Class frmAssentamentsCercar
             End If
 
             ' Fill leaves an already open connection open, so mConn stays open after the search
-            ' until FormClosing closes it.
+            ' until the next search or FormClosing closes it.
+            mConn.Dispose()
             mConn = New OleDbConnection(LaActual.CadenaConnexió)
             mConn.Open()
 
@@ -612,8 +613,9 @@ Public Class frmAssentamentsCercar
                         .lblLínia.Text = dgv1.CurrentRow.Cells("AsdLínia").Value & ""
                         .lblNúmero.Text = dgv1.CurrentRow.Cells("xNúmero").Value & ""
                         .lblCompte.Text = dgv1.CurrentRow.Cells("AsdCompte").Value & ""
-                        .lblNomCompte.Text = dgv1.CurrentRow.Cells("xDescripció").Value & ""
+                        .lblNomCompte.Text = dgv1.CurrentRow.Cells("ComDescripció").Value & ""
                         .ShowDialog()
+                        .Dispose()
                     End With
                     'Capturar les notes de la global (en l'escenari "1", amb retorn a la global)
                     'Carreguem assentaments detall
@@ -623,12 +625,15 @@ Public Class frmAssentamentsCercar
                     ' last search is left untouched. This one is closed after saving.
                     mConn = New OleDbConnection(LaActual.CadenaConnexió)
                     mConn.Open()
-                    With x
-                        .Carregar(dgv1.CurrentRow.Cells("AsdIdDet").Value, mConn)
-                        .AsdnNota = pbTriatNota
-                        .Desar(mConn)
-                    End With
-                    mConn.Close()
+                    Try
+                        With x
+                            .Carregar(dgv1.CurrentRow.Cells("AsdIdDet").Value, mConn)
+                            .AsdnNota = pbTriatNota
+                            .Desar(mConn)
+                        End With
+                    Finally
+                        mConn.Close()
+                    End Try
                     ' Reruns the search from the current option and text boxes. The refreshed grid
                     ' follows whatever is selected now, not necessarily the query that produced
                     ' the clicked row.
