@@ -35,7 +35,7 @@ Public Class frmAssentamentsPredef
         Try
             ' Stored position and size are read back within the given limits.
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
 
@@ -222,7 +222,7 @@ Public Class frmAssentamentsPredef
 
         If mNouId <> 0 Then
             Try
-                Dim mConn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+                Using mConn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                 mConn.Open()
                 Dim xSQL As String = "UPDATE PreAssentDet SET" &
                     " PreAsdCompte = ?" &
@@ -248,6 +248,7 @@ Public Class frmAssentamentsPredef
                 xCmd.Parameters.AddWithValue("@PreAsdIdDet", mNouId)
                 Dim xResult As Integer = xCmd.ExecuteNonQuery()
                 mConn.Close()
+                End Using
                 ' Reloads so the copied values appear, keeping the current line selected by its
                 ' id.
                 mnuRefrescar_Click(sender, e)
@@ -411,7 +412,7 @@ Public Class frmAssentamentsPredef
     Private Sub tsbtnEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnEliminar.Click
         If IsNothing(dgvDet.CurrentRow) Then Exit Sub
         Try
-            Dim mConn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            Using mConn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             mConn.Open()
             Dim xSQL As String = "DELETE FROM PreAssentDet WHERE PreAsdIdDet = ?"
             Dim xCmd As New OleDb.OleDbCommand(xSQL, mConn)
@@ -420,6 +421,7 @@ Public Class frmAssentamentsPredef
             xCmd.Parameters.AddWithValue("@PreAsdIdDet", dgvDet.CurrentRow.Cells("PreAsdIdDet").Value)
             Dim xResult As Integer = xCmd.ExecuteNonQuery()
             mConn.Close()
+            End Using
             mnuRefrescar_Click(sender, e)
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, vbExclamation)
