@@ -76,6 +76,7 @@ Public Class frmAssentamentsPredefImport
             Dim strSQL As String = "Select * From PreAssentCap Order by PreAscDescripció"
             ' Browsing uses the read-only connection string; the import opens the source with
             ' CadenaConnexió instead.
+            If mConn IsNot Nothing Then mConn.Dispose()
             mConn = New OleDbConnection(clsComptabilitatOrigen.CadenaConnexióReadOnly)
             mConn.Open()
             Dim myAdapter As New OleDbDataAdapter(strSQL, mConn)
@@ -235,8 +236,8 @@ Public Class frmAssentamentsPredefImport
             End With
             dgvDet.Visible = True
 
-            ' If an exception skips this, the connection stays open until Me_FormClosing closes
-            ' it.
+            ' If an exception skips this, the connection stays open until the next load or
+            ' Me_FormClosing closes it.
             mConn.Close()
             mConn.Dispose()
 
@@ -282,7 +283,7 @@ Public Class frmAssentamentsPredefImport
         Try
             'redimensionar
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -354,6 +355,7 @@ Public Class frmAssentamentsPredefImport
                     ' A separate connection is opened and closed for each selected template.
                     MyConn = New OleDbConnection(clsComptabilitatOrigen.CadenaConnexió)
                     MyConn.Open()
+                    Try
                     Dim DataAdapterFilles As New OleDbDataAdapter
                     Dim nFila As Integer = 0
                     Dim objCommand As New OleDbCommand
@@ -382,8 +384,10 @@ Public Class frmAssentamentsPredefImport
                             .Desar(LaActual)
                         End With
                     Next
+                    Finally
                     MyConn.Close()
                     MyConn.Dispose()
+                    End Try
 
                 Next
 
@@ -397,6 +401,7 @@ Public Class frmAssentamentsPredefImport
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(Me.Name + " " + System.Reflection.MethodInfo.GetCurrentMethod.Name + fCR() + ex.Message, vbExclamation)
         End Try
 
