@@ -26,7 +26,7 @@ Public Class frmAssentamentsPredefParametres
 
             ' Propietats Form
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             ' MinimumSize and MaximumSize are both 450x350, so whatever size is stored, the form
             ' still ends up 450x350.
             Me.Width = FormSettingWidth(Me.Name, 1000, 700, pbXmax)
@@ -54,14 +54,18 @@ Public Class frmAssentamentsPredefParametres
 
     Private Sub btnAcceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAcceptar.Click
         Try
+            ' CDbl reads the text with the current culture; all conversions run before anything is
+            ' added, so if one throws the collection is untouched and the form remains open.
+            Dim n1 As Double = CDbl(txtN1.Text)
+            Dim n2 As Double = CDbl(txtN2.Text)
+            Dim n3 As Double = CDbl(txtN3.Text)
+            Dim n4 As Double = CDbl(txtN4.Text)
             pbTriatColection.Add(Trim(txtA1.Text))
             pbTriatColection.Add(Trim(txtA2.Text))
-            ' CDbl reads the text with the current culture; if one conversion throws, the values
-            ' already added stay in the collection and the form remains open.
-            pbTriatColection.Add(CDbl(txtN1.Text))
-            pbTriatColection.Add(CDbl(txtN2.Text))
-            pbTriatColection.Add(CDbl(txtN3.Text))
-            pbTriatColection.Add(CDbl(txtN4.Text))
+            pbTriatColection.Add(n1)
+            pbTriatColection.Add(n2)
+            pbTriatColection.Add(n3)
+            pbTriatColection.Add(n4)
 
             Me.Close()
         Catch ex As Exception
