@@ -42,7 +42,7 @@ Public Class frmAssentamentsPredefTria
 
             ' Restores the geometry saved in FormClosing under the same form name.
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
 
@@ -381,6 +381,7 @@ Public Class frmAssentamentsPredefTria
     Private Sub dgv1_KeyDown(sender As Object, e As KeyEventArgs) Handles dgv1.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
+                If IsNothing(dgv1.CurrentRow) Then Exit Sub
                 If mTria Then
                     pbTriat = dgv1.CurrentRow.Cells("PreAscIdCap").Value
                     pbValidacióPredefContínua = chkValidacióIndividual.Checked = False
