@@ -61,7 +61,7 @@ Public Class frmAssignacioComptesEspecials
             'obtenir posició inicial de l´arxiu de disseny
 
             Me.Top = modFuncions.FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = modFuncions.FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = modFuncions.FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
 
             ' Width and height come from the saved settings and are never set below MinimumSize.
             Me.Width = modFuncions.FormSettingWidth(Me.Name, Me.Width, MinimumSize.Width, pbXmax)
@@ -251,13 +251,18 @@ Public Class frmAssignacioComptesEspecials
         Select Case MsgBox(xTipus & "   " & xComCodi & fCR(2) & Trad(108, "Voleu esborrar aquest registre ?", False), vbYesNo)
             Case vbYes
                 Dim connect As New OleDbConnection(LaActual.CadenaConnexió)
-                connect.Open()
-                ' xId comes from CLng, so only a number is joined into the statement.
-                xSQL1 = "DELETE FROM Excepcionals WHERE ExcId = " & xId
-                Dim Cm1 As New OleDbCommand(xSQL1, connect)
-                xRetorn = Cm1.ExecuteNonQuery
-                connect.Close()
-                connect.Dispose()
+                Try
+                    connect.Open()
+                    ' xId comes from CLng, so only a number is joined into the statement.
+                    xSQL1 = "DELETE FROM Excepcionals WHERE ExcId = " & xId
+                    Dim Cm1 As New OleDbCommand(xSQL1, connect)
+                    xRetorn = Cm1.ExecuteNonQuery
+                Catch ex As Exception
+                    MsgBox(Me.Name & " btn_Eliminar" & fCR(1) & ex.Message, vbExclamation)
+                Finally
+                    connect.Close()
+                    connect.Dispose()
+                End Try
 
                 If xRetorn = 1 Then
                     ' No code is passed, so the reload does not move the selection to any
