@@ -187,7 +187,7 @@ Public Class frmBalEstru
             'Canvis de configuració de la finestra (size, location, etc)
             'Cada formulari del programa es configura amb les seves coordenades respectives
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             'Amplada i alçada del formulari del programa
             Width = FormSettingWidth(Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
@@ -237,6 +237,7 @@ Public Class frmBalEstru
 
             ' The listing uses the read-only connection string. Renumbering opens the writable
             ' one.
+            If mConn.State <> ConnectionState.Closed Then mConn.Close()
             mConn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConn.Open()
             If mCostos Then
