@@ -43,7 +43,7 @@ Public Class frmBalEstruEdit
         mPrimeraActivació = True
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -141,6 +141,7 @@ Public Class frmBalEstruEdit
                 End If
             End With
         Catch ex As Exception
+            If mConn.State <> ConnectionState.Closed Then mConn.Close()
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -259,6 +260,7 @@ Public Class frmBalEstruEdit
             xMscDades = New OleDbDataAdapter(xOle, mConn)
             objMDTable.Clear()
             xMscDades.Fill(objMDTable)
+            mConn.Close()
             ' Reads the structure as shown in the grid, not from the database. Type, account and
             ' description cells are converted to String, so a null in any of them ends the report
             ' in the Catch.
@@ -470,6 +472,7 @@ Public Class frmBalEstruEdit
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             btnIncidència.Enabled = True
+            If mConn.State <> ConnectionState.Closed Then mConn.Close()
             ' The message includes the last step label, which names the step that failed.
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & lblProcésEnCurs.Text & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
