@@ -174,7 +174,7 @@ Public Class frmBalEstruEditLin
     End Sub
 
     Private Sub TxtCompte_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCompte.GotFocus
-        If txtCompte.Enabled = False Then
+        If txtCompte.ReadOnly = True Then
             'Saltarets camps inactius enfocats pel mode tab.
             Windows.Forms.SendKeys.Send("{TAB}")
         End If
