@@ -47,7 +47,7 @@ Public Class frmBalEstruExec
         Try
             'Dimensions del formulari i ubicació-------------------------------------
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -632,6 +632,8 @@ Public Class frmBalEstruExec
 
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If Not IsNothing(mConnB) AndAlso mConnB.State <> ConnectionState.Closed Then mConnB.Close()
+            If Not IsNothing(LaTemporal.Connexió) Then LaTemporal.TancarConnexió()
         End Try
     End Sub
 
