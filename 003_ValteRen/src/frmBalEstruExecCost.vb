@@ -40,6 +40,10 @@ Public Class frmBalEstruExecCost
         End If
     End Sub
 
+    Private Sub frmBalEstruExecCost_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If mConnexió IsNot Nothing Then mConnexió.Dispose()
+    End Sub
+
     Private Sub frmBalEstruExecCost_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         '
         ' Intenta obrir les bases de dades del Balanç estructurat de capçaleres
@@ -274,7 +278,7 @@ Public Class frmBalEstruExecCost
                                             '
                                             ' Dona per esgotat el comodí
                                             '
-                                            If Strings.Left(fila3("CenCodi"), wPos - 1) > wCompte3 Then Exit For
+                                            If Strings.Left(fila3("CenCodi"), wPos + LaActual.LongitudCentreCostOperatiu - 1) > wCentre & wCompte3 Then Exit For
                                         End If
                                     Next
                                 Else
@@ -507,6 +511,8 @@ Public Class frmBalEstruExecCost
             '
         Catch ex As Exception
             MsgBox(Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            Cursor = Cursors.Default
         End Try
     End Sub
 
