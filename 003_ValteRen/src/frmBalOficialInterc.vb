@@ -14,8 +14,8 @@ Public Class frmBalOficialImportació
 
     Dim mPrimeraVegada As Boolean
     ''' <summary>
-    ''' 0 = read the source and detect incompatible accounts; 1 = delete and recreate. It never goes
-    ''' back to 0, so each form instance imports at most once.
+    ''' 0 = read the source and detect incompatible accounts; 1 = delete and recreate. It goes back
+    ''' to 0 only when preparing phase 1 fails, so each form instance imports at most once.
     ''' </summary>
     Dim mFase As Byte
     Dim mSql As String
@@ -34,7 +34,7 @@ Public Class frmBalOficialImportació
             mFase = 0
 
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 800, 800, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
 
@@ -200,11 +200,13 @@ Public Class frmBalOficialImportació
                     'hem d'esborrar prèviament la taula de la base de dades
                     If Not LaTemporal.BalOficial_Buidar_io_Obrir(True) Then
                         Me.Cursor = Cursors.Default
+                        zTornarFase0()
                         Exit Sub
                     End If
 
 
                     zAnalitzarIncompatibles()
+                    If mFase <> 1 Then Exit Sub
 
                     ' When incompatible accounts exist, they are shown and the user must click
                     ' Accept again to continue. Otherwise phase 1 runs at once, because mFase is
@@ -393,7 +395,11 @@ Public Class frmBalOficialImportació
         Try
 
             'inicialitzar la DataConcurrency
-            If Not LaTemporal.BalOficialNoCompat_Buidar_io_Obrir(True) Then Me.Close()
+            If Not LaTemporal.BalOficialNoCompat_Buidar_io_Obrir(True) Then
+                zTornarFase0()
+                Me.Close()
+                Exit Sub
+            End If
 
             'localitzar els comptes incompatibles
             For Each xRow As DataRow In mOrigTable.Rows
@@ -426,8 +432,18 @@ Public Class frmBalOficialImportació
 
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            zTornarFase0()
         End Try
 
+    End Sub
+
+    Private Sub zTornarFase0()
+        mFase = 0
+        mOrigTable.Clear()
+        If mOrigConn.State = ConnectionState.Open Then mOrigConn.Close()
+        grpOrigen.Enabled = True
+        grpModel.Enabled = True
+        comboPGC.Enabled = True
     End Sub
     
 End Class
