@@ -26,7 +26,7 @@ Public Class frmBancsTria
         Try
 
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)                                    ' restaurar posició de l'última execució GemWin
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)                                  ' restaurar posició de l'última execució GemWin
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)                                  ' restaurar posició de l'última execució GemWin
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)         ' restaurar amplada de l'última execució GemWin
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)     ' restaurar altura de l'última execució GemWin
 
