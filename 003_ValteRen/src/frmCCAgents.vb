@@ -16,7 +16,7 @@ Public Class frmCCAgents
 
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             ' Minimum 350 × 400 matches the form's MinimumSize.
             Me.Width = FormSettingWidth(Me.Name, 350, 350, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 400, 400, pbYmax)
@@ -39,11 +39,13 @@ Public Class frmCCAgents
     End Sub
 
     Public Sub zOmplirGrid(Optional ByVal xAgCodi As String = "")
+        Dim Conn As OleDb.OleDbConnection = Nothing
+        Dim Adp As OleDb.OleDbDataAdapter = Nothing
         Try
-            Dim Conn As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            Conn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             Conn.Open()
             Dim SQLdm As String = "SELECT AgCodi, AgNom From ccAgents Order by AgCodi"
-            Dim Adp As New OleDb.OleDbDataAdapter(SQLdm, Conn)
+            Adp = New OleDb.OleDbDataAdapter(SQLdm, Conn)
             Dim Dset As New DataTable
             Adp.Fill(Dset)
 
@@ -93,6 +95,9 @@ Public Class frmCCAgents
             Dset.Dispose()
         Catch ex As Exception
             MsgBox(Me.Name & " " & Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If Conn IsNot Nothing Then Conn.Dispose()
+            If Adp IsNot Nothing Then Adp.Dispose()
         End Try
     End Sub
 
