@@ -76,7 +76,7 @@ Public Class frmCCBaixaCobramentDescomptats
 
             ' A new read-only connection is opened on every reload and closed at the end. The grid
             ' then works on a disconnected DataTable. If an error occurs before the close, the
-            ' connection is left open for FormClosing to close.
+            ' connection is closed in the Finally block.
             mConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConn.Open()
 
@@ -278,6 +278,11 @@ Public Class frmCCBaixaCobramentDescomptats
 
         Catch ex As Exception
             MsgBox(Me.Name & "_zCarregaDGV" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing AndAlso mConn.State = ConnectionState.Open Then
+                mConn.Close()
+                mConn.Dispose()
+            End If
         End Try
     End Sub
 
@@ -380,7 +385,7 @@ Public Class frmCCBaixaCobramentDescomptats
                     estat = MsgBox(missatge, vbCritical + vbOKCancel + vbQuestion)
                 Else
                     'comprova compte cobrament
-                    If f.Cells("DescCapDescompte").Value <> "" Then
+                    If Not IsDBNull(f.Cells("DescCapDescompte").Value) AndAlso f.Cells("DescCapDescompte").Value <> "" Then
                         comprovar = zComprovarCompte(f.Cells("DescCapDescompte").Value, False, True, "", "", True)
                     Else
                         comprovar = False
