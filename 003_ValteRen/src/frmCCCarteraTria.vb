@@ -446,7 +446,7 @@ Public Class frmCCCarteraTria
             ' still shows its Items(0) entry. Otherwise only the leading code of the item is
             ' passed.
             PasParamCR(frmLB.mCryRpt, "pSituació", IIf(comboSituació.Text = comboSituació.Items(0), "#TOTS#", Microsoft.VisualBasic.Left(comboSituació.Text, 1)))
-            PasParamCR(frmLB.mCryRpt, "pFormaPaga", IIf(comboForPag.Text = comboForPag.Items(0), "#TOTS#", Microsoft.VisualBasic.Left(comboForPag.Text, 1)))
+            PasParamCR(frmLB.mCryRpt, "pFormaPaga", IIf(comboForPag.Text = comboForPag.Items(0), "#TOTS#", Trim(Microsoft.VisualBasic.Left(comboForPag.Text, 2))))
             PasParamCR(frmLB.mCryRpt, "pClient", IIf(txtClient.Text = "", "#TOTS#", Trim(txtClient.Text)))
             PasParamCR(frmLB.mCryRpt, "pGrup", IIf(comboGrup.Text = comboGrup.Items(0), "#TOTS#", Trim(Microsoft.VisualBasic.Left(comboGrup.Text, 9))))
             PasParamCR(frmLB.mCryRpt, "pGerent", IIf(comboGerent.Text = comboGerent.Items(0), "#TOTS#", Trim(Microsoft.VisualBasic.Left(comboGerent.Text, 9))))
@@ -488,8 +488,8 @@ Public Class frmCCCarteraTria
         If pbfrmMenúGeneral.mnuLlistatsCCLlistatEfectesClient.Checked Then
             frmCCLlistatEfectesClient.Focus()
         Else
-            frmCCLlistatEfectesClient.ShowDialog()
             pbfrmMenúGeneral.mnuLlistatsCCLlistatEfectesClient.Checked = True
+            frmCCLlistatEfectesClient.ShowDialog()
         End If
     End Sub
 
@@ -777,6 +777,7 @@ Public Class frmCCCarteraTria
             Sql &= " Where " & strFiltre & " Order by " & strOrdre
             ' This connection stays open for the total query below. FormClosing closes the one
             ' held at that time.
+            If Not IsNothing(mConn) Then mConn.Dispose()
             mConn = New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
             mConn.Open()
             ''- ajudaré al DataGridview amb aquest Adaptor i un DataTable:
@@ -1426,6 +1427,7 @@ Public Class frmCCCarteraTria
                 If strClient = "" Then
                     strClient = myEfecte.Cells("FacClient").Value
                     strDescripció = myEfecte.Cells("ComDescripció").Value
+                    strCodiDivisa = myEfecte.Cells("FacDivisa").Value & ""
                 End If
                 ' All effects must share the first row's client. The message shows both accounts
                 ' side by side.
