@@ -253,8 +253,8 @@ Partial Public Class frmCCCobrament
             ' columns, and its panel and buttons are hidden so it cannot be used.
             If LaActual.OpcióVencimPaga Then
                 With dgv2
-                    ' This count must match the 13 blocks that follow, indexes 0 to 12.
-                    .ColumnCount = 13
+                    ' This count must match the 12 blocks that follow, indexes 0 to 11.
+                    .ColumnCount = 12
                     .EnableHeadersVisualStyles = False
                     .RowTemplate.Height = 18
                     .RowHeadersWidth = 22
