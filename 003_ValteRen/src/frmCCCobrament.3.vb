@@ -28,6 +28,8 @@ Partial Public Class frmCCCobrament
         Dim lEfecte As clsGwCCEfecte
         Dim lAssentamentDet As clsGwAssentDet
         Dim lLínia As Integer
+        Dim lOmèsImport As Decimal = 0
+        Dim lOmèsImportDivisa As Decimal = 0
 
         Try
             '- actualitzem les dades en pantalla en el clsCobrament
@@ -122,7 +124,7 @@ Partial Public Class frmCCCobrament
                 ' the whole posting.
                 lCompte.Carregar(LaActual, CStr(dgvRow.Cells("VenPagProveidor").Value), Nothing)
                 If lCompte.ComÉsOperatiu = False Then
-                    pl1 = Trad("El compte de proveïdor no és operatiu: {ES}La cuenta de proveedor no es operativa: " & dgvRow.Cells("VenPagProveidor").Value, "", False) : MsgBox(pl1, MsgBoxStyle.Exclamation) : Exit Sub
+                    pl1 = Trad("El compte de proveïdor no és operatiu: {ES}La cuenta de proveedor no es operativa: ", "", False) & dgvRow.Cells("VenPagProveidor").Value : MsgBox(pl1, MsgBoxStyle.Exclamation) : Exit Sub
                 End If
             Next
             '- diari - nota: caldrà desar-la sempre per controlar descoberts
@@ -136,7 +138,7 @@ Partial Public Class frmCCCobrament
                 Dim lClsXec As New clsGwCCXec
                 With lClsXec
                     ' A receipt with no linked cheque (0) gets a new cheque record. lIdXec keeps
-                    ' the new id so it can be stored on the receipt at the end.
+                    ' the new id, which is stored on the receipt as soon as it is created.
                     If mClsCobrament.CobrCapXec = 0 Then
                         lIdXec = .CrearNouRegistre(LaActual)
                         ' A zero id means no record was created, so the cheque fields are not
@@ -153,6 +155,9 @@ Partial Public Class frmCCCobrament
                             .XecObservacions = txtXecObservacions.Text
                             .XecSituació = ""
                             .Desar(LaActual)
+                            mClsCobrament.CobrCapXec = lIdXec
+                            txtXecId.Text = CStr(lIdXec)
+                            mClsCobrament.Desar(LaActual)
                         End If
                     Else
                         ' An existing cheque is loaded by the id shown in txtXecId. If it loads
@@ -247,6 +252,9 @@ Partial Public Class frmCCCobrament
                 If lAssentamentDet.CrearNouAssentDet(Nothing) = False Then
                     If MsgBox(Trad(3.001, pbVoleuCancelar, False), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         mCancelar = True : Exit For
+                    Else
+                        lOmèsImport += lEfecte.CarImport
+                        lOmèsImportDivisa += lEfecte.CarImportDivisa
                     End If
                 Else
                     If lAssentamentDet.AcumularAssentament(1) = False Then
@@ -291,6 +299,9 @@ Partial Public Class frmCCCobrament
                         If lAssentamentDet.CrearNouAssentDet(Nothing) = False Then
                             If MsgBox(Trad(3.001, pbVoleuCancelar, False), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 mCancelar = True : Exit For
+                            Else
+                                lOmèsImport -= lEfectePag.VenPagImport
+                                lOmèsImportDivisa -= lEfectePag.VenPagImportDivisa
                             End If
                         Else
                             If lAssentamentDet.AcumularAssentament(1) = False Then
@@ -327,10 +338,10 @@ Partial Public Class frmCCCobrament
                     .AsdDH = "D"
                     .AsdDescripció = txtAsdDescripcióCaixa.Text
                     ' The cash line carries the header amount, which is the net of items minus
-                    ' payables.
-                    .AsdImport = mClsCobrament.CobrCapImport
+                    ' payables, adjusted by any lines that were skipped.
+                    .AsdImport = mClsCobrament.CobrCapImport - lOmèsImport
                     .AsdIdDivisa = mClsCobrament.CobrCapDivisa
-                    .AsdImportDivisa = mClsCobrament.CobrCapImportDivisa
+                    .AsdImportDivisa = mClsCobrament.CobrCapImportDivisa - lOmèsImportDivisa
                     ' The cash line has an empty type, while client and supplier lines use "C".
                     .AsdTipus = ""
                     .clsAssentCap = lClsAssentCap
@@ -366,6 +377,7 @@ Partial Public Class frmCCCobrament
             '- i refresquem
             zCarregarCobrament()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(Me.Name & "btnComptabilitzar_Click" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
