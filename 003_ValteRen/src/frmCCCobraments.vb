@@ -44,7 +44,7 @@ Public Class frmCCCobraments
 
             ''   Recuperar mida i posició del formulari
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
 
@@ -148,6 +148,7 @@ Public Class frmCCCobraments
 
         ' Opening and filling happen outside the Try, so a connection or query failure goes up to
         ' the caller's handler rather than the message below.
+        If Not IsNothing(mConn) Then mConn.Close() : mConn.Dispose()
         mConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
         mConn.Open()
         da = New OleDbDataAdapter(sSQL, mConn)
