@@ -42,7 +42,7 @@ Public Class frmCCDescomptes
 
             'INICIALITZACIÓ DEL FORM
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -124,6 +124,7 @@ Public Class frmCCDescomptes
 
         ' Every reload opens a new read-only connection and stores it in mConn. FormClosing closes
         ' whichever one it holds at that moment.
+        If mConn IsNot Nothing Then mConn.Dispose()
         mConn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
         mConn.Open()
         Dim DataAdapterDGV As New OleDb.OleDbDataAdapter(mSqlStr, mConn)
