@@ -12,15 +12,20 @@ Public Class frmCCEfecte
         ' Position and size are stored even if the close is later cancelled.
         FormSettingsDesar(Name, Left, Top, Width, Height)
 
-        zActualitzarClsEfecte()
+        Dim xCòpiaBona As Boolean = True
+        Try
+            zActualitzarClsEfecte()
+        Catch
+            xCòpiaBona = False
+        End Try
 
         ' The controls are copied into mClsEfecte first, so the pending-changes check compares
         ' what is on screen, not what was loaded.
-        If mClsEfecte.HiHaCanvisPendents(LaActual) Then
+        If Not xCòpiaBona OrElse mClsEfecte.HiHaCanvisPendents(LaActual) Then
             Select Case AvísCanvisPendents(pbCanvisPendents)
                 Case MsgBoxResult.Yes
                     ' If the save fails, closing is cancelled so the edits stay on screen.
-                    If Not mClsEfecte.Desar(LaActual) Then
+                    If Not xCòpiaBona OrElse Not mClsEfecte.Desar(LaActual) Then
                         e.Cancel = True
                     End If
                 Case MsgBoxResult.No
@@ -47,9 +52,9 @@ Public Class frmCCEfecte
         Dim x As Object
 
         Try
-            ' Top and Left are both bounded by pbYmax.
+            ' Top is bounded by pbYmax and Left by pbXmax.
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, 1000, 800, pbXmax)
             Height = FormSettingHeight(Name, 600, 400, pbYmax)
 
@@ -114,7 +119,7 @@ Public Class frmCCEfecte
                 txtCarReclamPagNumero.Text = .CarReclamPagNumero
 
                 comboSituació.Text = zSituacióText(.CarSituació)
-                dtpCarDataSituació.Value = IIf(.CarDataSituació = pbDataBuida, "", .CarDataSituació)
+                dtpCarDataSituació.Value = IIf(.CarDataSituació = pbDataBuida, Today, .CarDataSituació)
                 comboForPag.Text = zFormaPagaText(.CarFormaPaga)
                 txtCarObservacions.Text = .CarObservacions
                 txtCarObservacions2.Text = .CarObservacions2
@@ -277,7 +282,7 @@ Public Class frmCCEfecte
     End Function
 
     Private Sub zMostrarIbanCalculat()
-        If Trim(txtCarCCBanc.Text) <> "" Then
+        If Len(txtCarCCBanc.Text) = 20 AndAlso BancBo(txtCarCCBanc.Text) Then
             ' The computed prefix always uses country "ES".
             lblIbanCalculat.Text = dcIBAN("ES", txtCarCCBanc.Text)
         Else
@@ -329,6 +334,7 @@ Public Class frmCCEfecte
 
         Catch ex As Exception
             MsgBox("frmCCEfecte_zActualitzarClsEfecte" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+            Throw
         End Try
     End Sub
 
