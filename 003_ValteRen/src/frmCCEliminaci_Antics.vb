@@ -34,7 +34,7 @@ Public Class frmCCEliminacióAntics
 
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -121,6 +121,7 @@ Public Class frmCCEliminacióAntics
             lblCob.Refresh()
 
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Me.Name & "_zEliminarCobraments" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -144,6 +145,7 @@ Public Class frmCCEliminacióAntics
             lblRem.Refresh()
 
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Me.Name & "_zEliminarRemeses" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -214,6 +216,7 @@ Public Class frmCCEliminacióAntics
             mConn.Close()
             lblProgrés.Visible = False
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Me.Name & "_zEliminarDescomptes" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -238,6 +241,7 @@ Public Class frmCCEliminacióAntics
             lblIng.Refresh()
 
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Me.Name & "_zEliminarIngressos" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -280,6 +284,7 @@ Public Class frmCCEliminacióAntics
             mConn.Close()
             lblProgrés.Visible = False
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Me.Name & "_zEliminarXecs" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -312,7 +317,7 @@ Public Class frmCCEliminacióAntics
                    " WHERE FacData < " & aSqlDate(mDataEliminació, True) & "  " & _
                     " And ( " & _
                      " (CarSituació <> 'C' And CarSituació <> 'Z' And CarSituació <> '@') " & _
-                      " Or ((CarSituació  = 'C' Or CarSituació  = 'Z'  Or  CarSituació <> '@') And CarDataSituació >= " & aSqlDate(mDataEliminació, True) & "))"
+                      " Or ((CarSituació  = 'C' Or CarSituació  = 'Z'  Or  CarSituació = '@') And CarDataSituació >= " & aSqlDate(mDataEliminació, True) & "))"
 
             da1 = New OleDbDataAdapter(mSql, mConn)
             dt1 = New DataTable
@@ -338,12 +343,13 @@ Public Class frmCCEliminacióAntics
             da.Dispose()
 
             dt1.Dispose()
-            dt1.Dispose()
+            da1.Dispose()
 
             mConn.Close()
             lblProgrés.Visible = False
 
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Me.Name & "_zEliminarCartera" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
