@@ -193,9 +193,9 @@ Public Class frmCCExportarEfectesCartera
 
     Private Sub btnGenerarExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenerarExcel.Click
         Dim mSQL As String
-        Dim mAdapter As OleDbDataAdapter
+        Dim mAdapter As OleDbDataAdapter = Nothing
         Dim mTable As DataTable
-        Dim mConnection As OleDbConnection
+        Dim mConnection As OleDbConnection = Nothing
         ' Starting with " Where True" lets every filter below append " And ..." without checking
         ' whether it is the first condition.
         Dim mWhere As String = " Where True"
@@ -254,6 +254,8 @@ Public Class frmCCExportarEfectesCartera
             mTable.Dispose()
         Catch ex As Exception
             MsgBox(Name & " btnGenerarExcel" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            If mAdapter IsNot Nothing Then mAdapter.Dispose()
+            If mConnection IsNot Nothing Then mConnection.Dispose()
         End Try
     End Sub
 
@@ -277,7 +279,7 @@ Public Class frmCCExportarEfectesCartera
                     ' ------------------------
                     .FileName = pbComLinArgOpció3
                 Else
-                    .FileName = "GW-" & Trad("EfectesCartera{ES}EfectosCartera", "", False) & Trim(Format(mData, "yyyyMMdd_hhmmss")) & ".xls"
+                    .FileName = "GW-" & Trad("EfectesCartera{ES}EfectosCartera", "", False) & Trim(Format(mData, "yyyyMMdd_HHmmss")) & ".xls"
                 End If
                 .DefaultExt = ".xls"
                 .Filter = "Excel Files(*.xls)|*.xls|All files (*.*)|*.*"
@@ -287,6 +289,8 @@ Public Class frmCCExportarEfectesCartera
                 If .ShowDialog = vbOK Then
                     mExcelPath = .FileName
                 Else
+                    xlBook.Close(False)
+                    xlApp.Quit()
                     Exit Sub
                 End If
             End With
