@@ -35,7 +35,7 @@ Public Class frmCCFacturaFitxa
 
     ' Compares the invoice total with the instalment sum shown under the grid. A mismatch only
     ' asks for confirmation; it never blocks the close on its own.
-    If Val(txtFacImportTotal.Text) <> Val(lblTotal.Text) Then
+    If CDbl(PuntToComa(txtFacImportTotal.Text, False)) <> CDbl(PuntToComa(lblTotal.Text, False)) Then
       Dim xMessage As String
       xMessage = "El total de la factura no coincideix amb la suma de seus efectes." & fCR(1) & "Segur que voleu donar per vàlida la factura ?"
       xMessage &= "{ES}El total de la factura no coincide con la suma de sus efectos." & fCR(1) & "Seguro que desea dar por válida la factura ?"
@@ -72,7 +72,7 @@ Public Class frmCCFacturaFitxa
 
       'pOSICIÓ I DIMENSIONS DEL FORMULARI
       Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-      Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+      Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
       Width = FormSettingWidth(Name, 1000, 800, pbXmax)
       Height = FormSettingHeight(Name, 600, 400, pbYmax)
 
