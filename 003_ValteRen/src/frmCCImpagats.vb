@@ -390,9 +390,8 @@ Public Class frmCCImpagats
                 .AsdCompte = txtCaixa.Text
                 .AsdCentreCost = ""
                 .AsdDH = "H"
-                ' Cut to 35 characters, the same limit as txtDescripcio.MaxLength. Both journal
-                ' lines use the client name, while the preview's second row shows the cash account
-                ' name.
+                ' Cut to 35 characters, the same limit as txtDescripcio.MaxLength. Each journal
+                ' line uses the counterpart account name, the same way the preview rows show it.
                 .AsdDescripció = Strings.Left(Trim(txtDescripcio.Text) & " " & lblClientNom.Text, 35)
                 .AsdControl = sCtrl
                 .AsdImport = clsEfecte.CarImport
@@ -410,13 +409,13 @@ Public Class frmCCImpagats
                 .AsdCompte = txtClient.Text
                 .AsdCentreCost = ""
                 .AsdDH = "H"
-                .AsdDescripció = Strings.Left(Trim(txtDescripcio.Text) & " " & lblClientNom.Text, 35)
+                .AsdDescripció = Strings.Left(Trim(txtDescripcio.Text) & " " & lblCaixaNom.Text, 35)
                 .AsdControl = sCtrl
                 ' Both lines are posted as "H". The client line carries the negated amount, the
                 ' same way the second preview row shows it with a leading "-".
                 .AsdImport = -clsEfecte.CarImport
                 .AsdIdDivisa = clsEfecte.ClsFactura.FacDivisa
-                .AsdImportDivisa = clsEfecte.CarImportDivisa
+                .AsdImportDivisa = -clsEfecte.CarImportDivisa
                 .AsdTipus = "C"
                 If .CrearNouAssentDet(Nothing) Then .AcumularAssentament(1)
             End With
