@@ -136,7 +136,7 @@ Public Class frmCCLlistatEfectesClient
         Me.Cursor = Cursors.WaitCursor
         Dim xFrm As New frmCrViewer
 
-        Dim miConnexió As New OleDbConnection(LaActual.CadenaConnexió)
+        Using miConnexió As New OleDbConnection(LaActual.CadenaConnexió)
         miConnexió.Open()
         ' Before the report is loaded, this copies bank and cheque details onto every ccCartera
         ' row the joins reach; it is not limited to the chosen customer, agent or dates. The bank
@@ -152,6 +152,7 @@ Public Class frmCCLlistatEfectesClient
         miAdaptador.UpdateCommand = miComando
         Dim x As Long = miAdaptador.UpdateCommand.ExecuteNonQuery()
         miConnexió.Close()
+        End Using
 
         Me.Cursor = Cursors.WaitCursor
         Dim logoninfos As New TableLogOnInfos
