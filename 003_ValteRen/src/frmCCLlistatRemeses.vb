@@ -100,6 +100,8 @@ Public Class frmCCLlistatRemeses
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            fCrView.mCryRpt.Dispose()
+            fCrView.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         End Try
 
