@@ -118,7 +118,7 @@ Public Class frmCCPrevisióGeneralCobraments
     Private Sub btnLlistar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLlistar.Click
         Dim frmQ As frmCrViewer
         Dim qStr As String
-        Dim cn As OleDbConnection
+        Dim cn As OleDbConnection = Nothing
         Dim daF As OleDbDataAdapter
         Dim cmd As OleDbCommand
         Dim mLong As Long
@@ -220,6 +220,7 @@ Public Class frmCCPrevisióGeneralCobraments
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             Me.Cursor = System.Windows.Forms.Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
