@@ -39,6 +39,7 @@ Public Class frmCCQuadreCartera
     End Sub
 
     Private Sub btnLlistar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLlistar.Click
+        Dim mConnCartera As OleDb.OleDbConnection = Nothing
         Try
             Me.lblProcésEnCurs.Visible = True
 
@@ -65,7 +66,7 @@ Public Class frmCCQuadreCartera
              & ", [ComDeure13]-[ComHaver13] AS xSaldo" _
              & " FROM (ccFactures RIGHT JOIN ccCartera ON ccFactures.FacId = ccCartera.CarFactura) LEFT JOIN Comptes ON ccFactures.FacClient = Comptes.ComCodi" _
              & " WHERE ccCartera.CarSituació & '' = '' Or ccCartera.CarSituació & '' = 'G'"
-            Dim mConnCartera As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            mConnCartera = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             mConnCartera.Open()
             Dim mCmdCartera As OleDb.OleDbDataAdapter
             Dim mTaulaCartera As DataTable
@@ -132,7 +133,7 @@ Public Class frmCCQuadreCartera
                         ' FacDescompte, not against the customer's account.
                         .Item("ccCS_Compte") = mFila("FacDescompte") & ""
                         .Item("ccCS_Descripció") = mFila("ComDescripció") & ""
-                        .Item("ccCS_Saldo") = Math.Round(mFila("xSaldo"), 2)
+                        .Item("ccCS_Saldo") = If(IsDBNull(mFila("xSaldo")), 0, Math.Round(mFila("xSaldo"), 2))
                         .Item("ccCS_Nif") = mFila("ComNif") & ""
                         .Item("ccCS_Serie") = mFila("FacSerie") & ""
                         .Item("ccCS_Número") = mFila("FacNúmero")
@@ -263,6 +264,8 @@ Public Class frmCCQuadreCartera
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConnCartera IsNot Nothing Then mConnCartera.Dispose()
         End Try
     End Sub
 
