@@ -63,7 +63,7 @@ Public Class frmCCRemeses
             mPrimeraActivació = True
             ' --------------
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
             ' -------------- Traduccions
@@ -146,6 +146,7 @@ Public Class frmCCRemeses
     Private Sub zCarregarDGV(Optional ByVal xRemCapId As Long = 0)
 
         Dim consulta As String = "SELECT ccRemCap.*, ccBancs.BanNom, Comptes.ComDescripció FROM (ccRemCap LEFT JOIN ccBancs ON ccRemCap.RemCapBanc = ccBancs.BanCodi) LEFT JOIN Comptes ON ccRemCap.RemCapCaixa = Comptes.ComCodi Order by RemCapId"
+        If Not IsNothing(mConn) Then mConn.Dispose()
         mConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
         mConn.Open()
         Dim dataAdapter As New OleDbDataAdapter(consulta, mConn)
@@ -426,7 +427,7 @@ Public Class frmCCRemeses
                 ' The dialog gets the id through its mRemCapId member; 0 is passed when the row's
                 ' id was null.
                 .mRemCapId = mRemCapId
-                .ShowDialog()
+                .ShowDialog() : .Dispose()
             End With
             ' --------------
             zCarregarDGV()
