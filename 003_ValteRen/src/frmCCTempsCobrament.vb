@@ -137,8 +137,9 @@ Public Class frmCCTempsCobrament
             Exit Sub
         End If
 
+        Dim mfrmCR As frmCrViewer = Nothing
         Try
-            Dim mfrmCR As New frmCrViewer
+            mfrmCR = New frmCrViewer
             Me.Cursor = Cursors.WaitCursor
 
             Dim myTableLogonInfos As New TableLogOnInfos
@@ -189,6 +190,10 @@ Public Class frmCCTempsCobrament
         Catch ex As Exception
             ' The cursor is restored here too, so a failed load does not leave it busy.
             Me.Cursor = Cursors.Default
+            If mfrmCR IsNot Nothing Then
+                mfrmCR.mCryRpt.Close()
+                mfrmCR.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
