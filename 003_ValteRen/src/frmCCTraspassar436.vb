@@ -195,6 +195,7 @@ Public Class frmCCTraspassar436
                         End If
                     End If
                 Next
+                If mProcessAbortat Then Exit For
 
 
                 'Compte 436
@@ -262,16 +263,18 @@ Public Class frmCCTraspassar436
             Next iE
             Cursor = Cursors.Default
 
-            ' After an abort the form stays open.
+            ' After an abort the form stays open, but Accept can no longer be pressed.
             If mProcessAbortat Then
                 MsgBox(Trad(3.002, "Procés cancelat", False), MsgBoxStyle.Exclamation)
                 lblProcésEnCurs.Text = "--"
+                btnAcceptar.Enabled = False
             Else
                 MsgBox(Trad(201, "Procés finalitzat", False))
                 Me.Close()
             End If
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox(Me.Name & ".btnAcceptar_Click" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
