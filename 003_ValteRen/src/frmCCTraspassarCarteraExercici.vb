@@ -271,8 +271,8 @@ Public Class frmCCTraspassarCarteraExercici
     End Function
 
     ''' <summary>
-    ''' Rewrites the field in every row of the table, since the UPDATE has no WHERE. A zero stays 0
-    ''' and any other value becomes -1. It opens its own connection to the new database. Errors are
+    ''' Rewrites the field in every row of the table, since the UPDATE has no WHERE. A zero or Null
+    ''' becomes 0 and any other value becomes -1. It opens its own connection to the new database. Errors are
     ''' only shown, and 0 is returned, so the transfer carries on.
     ''' </summary>
     Public Function zDesmarcarAscIdCap(xTaula, xCamp) As Integer
@@ -290,16 +290,18 @@ Public Class frmCCTraspassarCarteraExercici
             Dim Sql As OleDbCommand             ' Per a executar la sentència sql
 
             ' Sentència sobre la taula i el camp indicats
-            SqlStr = "UPDATE [" & xTaula & "] Set [" & xCamp & "] = IIF([" & xCamp & "]=0 Or [" & xCamp & "]=Null, 0, -1)"
+            SqlStr = "UPDATE [" & xTaula & "] Set [" & xCamp & "] = IIF([" & xCamp & "]=0 Or [" & xCamp & "] Is Null, 0, -1)"
             db = New OleDbConnection(LaNova.CadenaConnexió)
-            db.Open()
+            Try
+                db.Open()
 
-            Sql = New OleDbCommand(SqlStr, db)
+                Sql = New OleDbCommand(SqlStr, db)
 
-            ' Retorno el nombre de registres
-            iTotal = Sql.ExecuteNonQuery
-
-            db.Close() : db.Dispose()
+                ' Retorno el nombre de registres
+                iTotal = Sql.ExecuteNonQuery
+            Finally
+                db.Close() : db.Dispose()
+            End Try
         Catch ex As Exception
             ' Advertiment per pantalla del error ocasionat
             MsgBox(Me.Name & "zDesmarcarAscIdCap   " & xTaula & " / " & xCamp & fCR(2) & ex.Message, MsgBoxStyle.OkOnly)
