@@ -40,10 +40,10 @@ Public Class frmCCTriaEfecteAPagar
         'Carreguem la DropDownComboBox de Proveïdor
         CadenaSQL = "SELECT First(ComDescripció) AS xComDescripció, VenPagProveidor, Count(VenPagId) AS xQuants" & _
         " FROM VencimPaga INNER JOIN Comptes ON VencimPaga.VenPagProveidor = Comptes.ComCodi" & _
-        " Where VencimPaga.VenPagSituació <> 'PG'" & _
+        " Where UCase(VencimPaga.VenPagSituació & '') <> 'PG'" & _
         " GROUP BY VencimPaga.VenPagProveidor" & _
         " ORDER BY First(Comptes.ComDescripció)"
-        Dim oConn As OleDb.OleDbConnection = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+        Using oConn As OleDb.OleDbConnection = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
         oConn.Open()
         odaNet = New OleDb.OleDbDataAdapter(CadenaSQL, oConn)
         odtPartidaNova = New DataTable
@@ -67,6 +67,7 @@ Public Class frmCCTriaEfecteAPagar
             oConn.Close()
             oConn.Dispose()
         End If
+        End Using
 
     End Sub
 
@@ -98,7 +99,7 @@ Public Class frmCCTriaEfecteAPagar
             " And UCase(VenPagSituació & '') <> 'PG'" & _
             " Order by VenPagVenciment"
 
-            Dim oConn As OleDb.OleDbConnection = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            Using oConn As OleDb.OleDbConnection = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             oConn.Open()
             odaNet = New OleDb.OleDbDataAdapter(CadenaSQL, oConn)
             ' OLE DB parameters are positional. The "?" name is ignored, and the order of
@@ -106,6 +107,7 @@ Public Class frmCCTriaEfecteAPagar
             odaNet.SelectCommand.Parameters.AddWithValue("?", Proveïdor)
             odtEfectes = New DataTable
             odaNet.Fill(odtEfectes)
+            End Using
 
             Dim Columna As Byte
 
