@@ -291,6 +291,8 @@ Public Class frmCCTriaEfecteImpagat
             cn.Dispose()
         Catch ex As Exception
             MsgBox(Me.Name & ".zCarregarDGV" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
 
