@@ -70,6 +70,7 @@ Public Class frmCCXec
     End Sub
 
     Private Sub btnSortir_Click(sender As Object, e As EventArgs) Handles btnSortir.Click
+        Try
         With mClsXec
             .XecId = txtXecId.Text
             .XecClient = txtXecClient.Text
@@ -84,6 +85,9 @@ Public Class frmCCXec
             ' The window stays open with the entered values when saving fails.
             If .Desar(LaActual) Then Me.Close()
         End With
+        Catch ex As Exception
+            MsgBox(Me.Name & " btnSortir_Click" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     Private Sub txtXecImport_LostFocus(sender As Object, e As EventArgs) Handles txtXecImport.LostFocus
