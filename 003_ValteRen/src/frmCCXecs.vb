@@ -62,7 +62,7 @@ Public Class frmCCXecs
 	End Sub
 
 	Private Sub zCarregaDGV(Optional xId As Long = 0)
-		Dim xCnn As OleDb.OleDbConnection
+		Dim xCnn As OleDb.OleDbConnection = Nothing
 		Dim xDad As OleDb.OleDbDataAdapter
 		Dim xTda As New DataTable
 		Dim xSQL As String = ""
@@ -196,6 +196,7 @@ Public Class frmCCXecs
 
 
 		Catch ex As Exception
+			If xCnn IsNot Nothing Then xCnn.Dispose()
 			MsgBox(Me.Name & "_zCarregaDGV" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
 		End Try
 	End Sub
