@@ -40,7 +40,7 @@ Public Class frmCCXecsIngressos
             mPrimeraActivació = True
 
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -107,6 +107,7 @@ Public Class frmCCXecsIngressos
         SQL = "SELECT ccIngrCap.IngrCapId, First(ccIngrCap.IngrCapData) AS xIngrCapData, First(ccIngrCap.IngrCapBanc) AS xIngrCapBanc, First(ccIngrCap.IngrCapImport) AS xIngrCapImport, Count(ccIngrDet.IngrDetId) AS xQuantsXecs, Sum(ccXecs.XecImport) AS xSumaImportXecs, First(ccBancs.BanNom) AS xBanNom, First(ccIngrCap.IngrCapAscIdCap) AS xAscIdCap " _
             & "FROM (ccIngrCap LEFT JOIN ccBancs ON ccIngrCap.IngrCapBanc = ccBancs.BanCodi) LEFT JOIN (ccIngrDet LEFT JOIN ccXecs ON ccIngrDet.IngrDetXec = ccXecs.XecId) ON ccIngrCap.IngrCapId = ccIngrDet.IngrDetIngrés " _
             & "GROUP BY ccIngrCap.IngrCapId"
+        If Not IsNothing(mConn) Then mConn.Dispose()
         mConn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
         mConn.Open()
         Dim da As New OleDb.OleDbDataAdapter(SQL, mConn)
