@@ -161,8 +161,8 @@ Public Class frmCCXecsIngressosFitxa
             Dim resposta As String = Trad("Voleu eliminar aquest xec ?{ES}Desea eliminar este cheque ?") & fCR(1) & CStr(mIngrDetXec) & "   " & Format(dgv1.CurrentRow.Cells("XecImport").Value, "#,0.00 €")
             If MsgBox(resposta, MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 mClsIngrés.EliminarXec(LaActual, mIngrDetXec)
-                zDesarIngrés()
                 zCarregarXecs()
+                zDesarIngrés()
                 End If
         Catch ex As Exception
             MsgBox(Me.Name & "btnEliminarXec_Click" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
@@ -522,6 +522,7 @@ Public Class frmCCXecsIngressosFitxa
         ' Saving first means the checks below and the posting use what is on screen, not what was
         ' loaded.
         zComptabilitzar = False
+        mCancelar = False
 
         Try
             '------------------------------------------------
@@ -580,7 +581,7 @@ Public Class frmCCXecsIngressosFitxa
                 xXec.Carregar(LaActual, xRow.Cells("IngrDetXec").Value)
                 xCompte.Carregar(LaActual, xXec.XecCaixa, Nothing)
                 If xCompte.ComÉsOperatiu = False Then
-                    xMissatge1 = Trad("El compte del xec no és operatiu: {ES}La cuenta de caja del cheque no es operativa: " & xRow.Cells("IngrDetXec").Value)
+                    xMissatge1 = Trad("El compte del xec no és operatiu: {ES}La cuenta de caja del cheque no es operativa: ") & xRow.Cells("IngrDetXec").Value
                     MsgBox(xMissatge1, MsgBoxStyle.Exclamation)
                     Exit Function
                     End If
