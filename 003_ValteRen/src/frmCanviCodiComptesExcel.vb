@@ -78,6 +78,12 @@ Public Class frmCanviCodiComptesExcel
     End Sub
     Private Sub btnLlegir_Click(sender As Object, e As EventArgs) Handles btnLlegir.Click
 
+        Dim oCnn As OleDb.OleDbConnection = Nothing
+        Dim oDAP As OleDb.OleDbDataAdapter = Nothing
+        Dim oTabla As DataTable = Nothing
+        Dim xlsAp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim xlsLlibre As Microsoft.Office.Interop.Excel.Workbook = Nothing
+
         Try
             Cursor = Cursors.WaitCursor
             If comboFulls.Items.Count = 0 Then Cursor = Cursors.Default : Exit Sub
@@ -91,12 +97,12 @@ Public Class frmCanviCodiComptesExcel
 
             Dim oDataColCodi(0) As DataColumn
             Dim oDataColCodiNou(0) As DataColumn
-            Dim oCnn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            oCnn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
 
             oCnn.Open()
             Dim oCmd As String = "SELECT ComCodi, ComDescripció, ComNif FROM Comptes"
-            Dim oDAP As New OleDb.OleDbDataAdapter(oCmd, oCnn)
-            Dim oTabla As New DataTable()
+            oDAP = New OleDb.OleDbDataAdapter(oCmd, oCnn)
+            oTabla = New DataTable()
 
             oDAP.Fill(oTabla)
 
@@ -115,8 +121,8 @@ Public Class frmCanviCodiComptesExcel
             Dim mda As Double = 0
 
             '1- creem un objecte per obrir l'excel
-            Dim xlsAp As New Microsoft.Office.Interop.Excel.Application
-            Dim xlsLlibre As Microsoft.Office.Interop.Excel.Workbook = xlsAp.Workbooks.Open(txtArxiutxtCamí.Text)
+            xlsAp = New Microsoft.Office.Interop.Excel.Application
+            xlsLlibre = xlsAp.Workbooks.Open(txtArxiutxtCamí.Text)
             Dim fullET As Microsoft.Office.Interop.Excel.Worksheet = xlsLlibre.Worksheets(vNumFull)
 
             Dim oCel As Object
@@ -175,6 +181,7 @@ Public Class frmCanviCodiComptesExcel
 
             xlsLlibre.Close()  ' tanca el link a nostre llibre 
             xlsAp.Quit()
+            xlsAp = Nothing
 
             ' "@" starts the comparison so the first row is never marked as a repeat, unless its
             ' own code is "@".
@@ -226,6 +233,13 @@ Public Class frmCanviCodiComptesExcel
 
         Catch ex As Exception
             Cursor = Cursors.Default
+            If oTabla IsNot Nothing Then oTabla.Dispose()
+            If oDAP IsNot Nothing Then oDAP.Dispose()
+            If oCnn IsNot Nothing Then oCnn.Close()
+            If xlsAp IsNot Nothing Then
+                If xlsLlibre IsNot Nothing Then xlsLlibre.Close(False)
+                xlsAp.Quit()
+            End If
             MsgBox(ex.Message)
         End Try
 
@@ -405,11 +419,13 @@ Public Class frmCanviCodiComptesExcel
     End Sub
     Private Sub zOmplirComboFulls()
 
+        Dim xlsAp As Microsoft.Office.Interop.Excel.Application = Nothing
+
         Try
             comboFulls.Items.Clear()
             If txtArxiutxtCamí.Text <> "" Then
 
-                Dim xlsAp As New Microsoft.Office.Interop.Excel.Application
+                xlsAp = New Microsoft.Office.Interop.Excel.Application
                 Dim xlsLlibre As Microsoft.Office.Interop.Excel.Workbook = xlsAp.Workbooks.Open(txtArxiutxtCamí.Text)
 
                 If xlsLlibre.Worksheets.Count > 0 Then
@@ -431,6 +447,9 @@ Public Class frmCanviCodiComptesExcel
             End If
 
         Catch ex As Exception
+            If xlsAp IsNot Nothing Then
+                xlsAp.Quit()
+            End If
             MsgBox(ex.Message, vbExclamation)
         End Try
 
