@@ -24,7 +24,12 @@ Public Class frmCarregaXML
 
             ' Cargar el archivo XML
             Dim xmlDoc As XmlDocument = New XmlDocument()
-            xmlDoc.Load(rutaArchivo)
+            Try
+                xmlDoc.Load(rutaArchivo)
+            Catch ex As XmlException
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
 
             ' Crear el DataTable y definir las columnas
             Dim dataTable As DataTable = New DataTable()
@@ -144,6 +149,7 @@ Public Class frmCarregaXML
         ' Cargar el archivo XML
         Dim rutaArchivo As String = txtRutaFacturaE.Text
 
+        mValidationErrors.Clear()
         Dim settings As New XmlReaderSettings()
         settings.ValidationType = ValidationType.Schema
         ' Only elements in this target namespace are checked against this schema.
