@@ -15,7 +15,7 @@ Public Class frmCentre
   Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     Try
       Me.Top = FormSettingTop(Me.Name, 10, 0, (pbYmax * 0.9))
-      Me.Left = FormSettingLeft(Me.Name, 10, 0, (pbYmax * 0.9))
+      Me.Left = FormSettingLeft(Me.Name, 10, 0, (pbXmax * 0.9))
       Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
       Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -46,6 +46,7 @@ Public Class frmCentre
   End Sub
 
   Private Sub Me_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Dim con As OleDb.OleDbConnection = Nothing
     Try
       ' The flag is cleared before loading, so a failed load is not retried on a later Shown.
       If Not mPrimeraActivació Then Exit Sub
@@ -62,7 +63,6 @@ Public Class frmCentre
 
       ' Llistar subcomptes existents
       Dim llinSql As String
-      Dim con As OleDb.OleDbConnection
       Dim dad As OleDb.OleDbDataAdapter
       Dim dat As DataTable
       Dim xCol As DataGridViewColumn
@@ -116,6 +116,7 @@ Public Class frmCentre
       con.Close()
 
     Catch ex As Exception
+      If con IsNot Nothing Then con.Close()
       MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
     End Try
   End Sub
