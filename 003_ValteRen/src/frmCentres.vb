@@ -36,7 +36,7 @@ Public Class frmCentres
 
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 
@@ -725,6 +725,8 @@ Public Class frmCentres
             connexió.Close()
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, vb.MsgBoxStyle.Exclamation)
+        Finally
+            If connexió IsNot Nothing Then connexió.Close()
         End Try
     End Sub
 
@@ -884,6 +886,8 @@ Public Class frmCentres
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name &
                    fCR(2) & ex.Message,
                    vb.MsgBoxStyle.Exclamation)
+        Finally
+            pbConexió.Close()
         End Try
     End Sub
 
