@@ -140,6 +140,8 @@ Public Class frmCentresLlistat
         Catch ex As Exception
             MsgBox(ex.Message)
             Me.Cursor = Cursors.Default
+            lfrmCrViewer.mCryRpt.Dispose()
+            lfrmCrViewer.Dispose()
         End Try
 
     End Sub
