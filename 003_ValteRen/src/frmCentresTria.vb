@@ -34,7 +34,7 @@ Public Class frmCentresTria
 
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 10, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 10, Me.MinimumSize.Height, pbYmax)
             ' Reset here so a reused instance does not keep an earlier acceptance.
@@ -122,6 +122,7 @@ Public Class frmCentresTria
     End Sub
 
     Private Sub zOmpleTreeView()
+        Dim CnDB As OleDb.OleDbConnection = Nothing
         Try
             ' The tree is rebuilt from scratch on every fill, so Filtrar can reapply a changed
             ' filter.
@@ -133,7 +134,6 @@ Public Class frmCentresTria
             Dim mId As Integer = -1
             Dim mAmpladaAnterior As Byte
 
-            Dim CnDB As OleDb.OleDbConnection
             Dim SQL As String
             Dim DaDb As OleDb.OleDbDataAdapter
             Dim TaDb As DataTable
@@ -559,6 +559,7 @@ Public Class frmCentresTria
             CnDB.Close()
 
         Catch ex As Exception
+            If CnDB IsNot Nothing Then CnDB.Close()
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
