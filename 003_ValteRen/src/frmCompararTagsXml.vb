@@ -37,6 +37,9 @@ Public Class frmCompararTagsXml
     Private Sub CompareXmlElements(ByVal elem1 As XmlElement, ByVal elem2 As XmlElement)
         ' Los nodos que no son elementos (texto, comentarios) no se comparan
         If elem1 Is Nothing OrElse elem2 Is Nothing Then
+            If elem1 IsNot Nothing OrElse elem2 IsNot Nothing Then
+                differences.Add("Tipo de nodo diferente: " & If(elem1 IsNot Nothing, elem1.Name, elem2.Name))
+            End If
             Return
         End If
 
