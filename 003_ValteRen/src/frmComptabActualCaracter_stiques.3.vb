@@ -132,9 +132,9 @@ Partial Public Class frmComptabActualCaracterístiques
 
             Me.lblIvaRepComptes.Text = ""
             If LaActual.IVARepComptes.Count = 0 Then
-                ' With no accounts, the notice is appended to the caption label's current text and
-                ' the accounts label is left empty.
-                Me.LblIVARep.Text += disponible
+                ' With no accounts, the notice goes into the accounts label and the caption label
+                ' keeps its text.
+                Me.lblIvaRepComptes.Text = disponible
             Else
                 For Each aux As String In LaActual.IVARepComptes
                     ' The first account gets no separator, giving a list like "4770, 4771".
@@ -143,7 +143,7 @@ Partial Public Class frmComptabActualCaracterístiques
             End If
             Me.lblIvaSupComptes.Text = ""
             If LaActual.IVASupComptes.Count = 0 Then
-                Me.LblIVASup.Text += disponible
+                Me.lblIvaSupComptes.Text = disponible
             Else
                 For Each aux As String In LaActual.IVASupComptes
                     Me.lblIvaSupComptes.Text += IIf(Me.lblIvaSupComptes.Text = "", "", ", ") & aux
@@ -151,8 +151,8 @@ Partial Public Class frmComptabActualCaracterístiques
             End If
             Me.lblIRPFComptes.Text = ""
             If LaActual.IRPFProComptes.Count = 0 Then
-                ' Here the caption text is replaced, not appended to.
-                Me.lblIRPF.Text = disponible
+                ' Here too the notice goes into the accounts label, not the caption.
+                Me.lblIRPFComptes.Text = disponible
             Else
                 For Each aux As String In LaActual.IRPFProComptes
                     Me.lblIRPFComptes.Text += IIf(Me.lblIRPFComptes.Text = "", "", ", ") & aux
