@@ -98,6 +98,8 @@ Partial Public Class frmComptabActualCaracterístiques
               s = s & Trad(6112.143, "(Menú general/Utilitats/Comptabilitat Actual/ Reacumular els Assentaments)", False)
               MsgBox(s, MsgBoxStyle.Information)
             End With
+          Else
+            chkCostos.Checked = False
           End If
         Else
           chkCostos.Checked = False
@@ -124,11 +126,11 @@ Partial Public Class frmComptabActualCaracterístiques
             txtCentreCostPredeterminat.Text = ""
             .CentreCostPredeterminat = ""
             .LongitudCentreCostOperatiu = 0
-            For Each Rc As Byte In .NivellsCostosCentres
-              Rc = 0
+            For Rc As Integer = 0 To UBound(.NivellsCostosCentres)
+              .NivellsCostosCentres(Rc) = 0
             Next
-            For Each Rc As Byte In .NivellsCostosComptes
-              Rc = 0
+            For Rc As Integer = 0 To UBound(.NivellsCostosComptes)
+              .NivellsCostosComptes(Rc) = 0
             Next
             .DesarClau("DadNivellsCostos", "", Nothing)
             .DesarClau("DadCentreCost", "", Nothing)
