@@ -19,7 +19,7 @@ Public Class frmComptabilitatCrearBuida
 
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
 
