@@ -20,7 +20,7 @@ Public Class frmComptabilitatCrearPlena
     Private Sub FrmComptabilitatCrearPlena_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
 
             Me.Width = FormSettingWidth(Me.Name, 1000, 700, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
@@ -300,7 +300,7 @@ Public Class frmComptabilitatCrearPlena
             Dim pFitxerNom As String = IO.Path.Combine(Trim(txtNovaCarpeta.Text), Trim(txtNouFitxer.Text))
 
             If IO.File.Exists(pFitxerNom) Then
-                If pFitxerNom = LaActual.Camí Then
+                If String.Equals(pFitxerNom, LaActual.Camí, StringComparison.OrdinalIgnoreCase) Then
                     MsgBox(Trad(6120.001, "Atenció, aquesta és la comptabilitat que teniu oberta actualment.", False) & fCR(2) & Trad(6120.002, "No es pot sobreescriure", False))
                     txtNouFitxer.Focus()
                     Exit Sub
@@ -549,6 +549,8 @@ Public Class frmComptabilitatCrearPlena
                 pcnxRO = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
                 pcnxRO.Open()
 
+                Dim cnxNova As OleDb.OleDbConnection = Nothing
+
                 Dim oleDbDataTable As DataTable
 
                 Try
@@ -566,6 +568,7 @@ Public Class frmComptabilitatCrearPlena
 
                         Dim cnx As OleDb.OleDbConnection
                         cnx = New OleDb.OleDbConnection(LaNova.CadenaConnexió)
+                        cnxNova = cnx
                         cnx.Open()
 
                         For Each dataRow In oleDbDataTable.Rows
@@ -597,6 +600,9 @@ Public Class frmComptabilitatCrearPlena
                     oleDbDataAdapter.Dispose()
                 Catch ex As Exception
                     MsgBox(Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & " Copiar Comptes" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+                    If cnxNova IsNot Nothing Then cnxNova.Dispose()
+                    pcnxRO.Close()
+                    pcnxRO.Dispose()
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -609,6 +615,7 @@ Public Class frmComptabilitatCrearPlena
                 Try
                     Dim cnx As OleDb.OleDbConnection
                     cnx = New OleDb.OleDbConnection(LaNova.CadenaConnexió)
+                    cnxNova = cnx
                     cnx.Open()
 
                     Dim mstrSql As String
@@ -691,6 +698,11 @@ Public Class frmComptabilitatCrearPlena
                             If NumRegistres = 1 Then
                             Else
                                 MsgBox(Trad("Error creant la capçalera de l'assentament {ES}Error al crear la cabecera de el asiento ", "", False) & anyDeb + 1, MsgBoxStyle.OkOnly)
+                                cnx.Close()
+                                cnx.Dispose()
+                                pcnxRO.Close()
+                                pcnxRO.Dispose()
+                                Cursor = Cursors.Default
                                 Exit Sub
                             End If
 
@@ -762,6 +774,7 @@ Public Class frmComptabilitatCrearPlena
 
                                 If pMessErr <> "" Then
                                     MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Error creant el/s detall/s del/s assentaments/s {ES}Error creando el/los detalles de el/los asiento/s ", "", False) & pMessErr, MsgBoxStyle.Exclamation)
+                                    pMessErr = ""
                                 End If
 
 
@@ -835,6 +848,9 @@ Public Class frmComptabilitatCrearPlena
                     oleDbDataTable.Dispose()
                 Catch ex As Exception
                     MsgBox(Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & " Assentaments" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+                    If cnxNova IsNot Nothing Then cnxNova.Dispose()
+                    pcnxRO.Close()
+                    pcnxRO.Dispose()
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -846,6 +862,8 @@ Public Class frmComptabilitatCrearPlena
             End If
 
             'carregar la comptabilitat
+
+            Dim pPasswordOrigen = LaActual.PasswordMDB
 
             LaActual.Buidar()
 
@@ -880,7 +898,7 @@ Public Class frmComptabilitatCrearPlena
             ToolStripProcesEnCurs.Text = Trad("FINAL. Tancar la comptabilitat d'origen{ES}FINAL. Cerrar la contabilidad orígen", "", False)
             StatusStrip1.Refresh()
 
-            If LaActual.PasswordMDB <> "" Then MsgBox(Trad("La base de dades actual està protegida amb contrasenya, recordeu posar-ne una en la nova en cas de ser necessari{ES}La base de datos actual está protegida con contraseña, recordad de poner una en la nueva en el caso de ser necesario ", "", False))
+            If pPasswordOrigen <> "" Then MsgBox(Trad("La base de dades actual està protegida amb contrasenya, recordeu posar-ne una en la nova en cas de ser necessari{ES}La base de datos actual está protegida con contraseña, recordad de poner una en la nueva en el caso de ser necesario ", "", False))
 
             Me.Close()
 
