@@ -61,7 +61,7 @@ Partial Public Class frmComptes
             mPrimeraActivació = True
 
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             ' Width and height are capped at the size of pbfrmlogo, so a saved size never makes
             ' this window larger than that form.
             Width = Math.Min(FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax), pbfrmlogo.Width)
