@@ -23,6 +23,7 @@ Partial Public Class frmComptes
             mComAdapt = New OleDbDataAdapter(mSelect, mConn)
             mComTable = New DataTable
             mComAdapt.Fill(mComTable)
+            mConn.Close()
             Dim query(0) As DataColumn
             query(0) = mComTable.Columns("ComCodi")
             ' The key on ComCodi lets Rows.Find fetch an ancestor by code when a search result
@@ -62,7 +63,8 @@ Partial Public Class frmComptes
                     ' A code longer than the last accepted one must extend it and sit exactly one
                     ' level deeper. With level lengths 2, 4 and 7, "4301001" after "4300" fails
                     ' the prefix test because its parent "4301" is absent, so it is reported and
-                    ' skipped. Shorter or equal codes start a new branch and are not checked here.
+                    ' skipped. Shorter or equal codes start a new branch; only their top-level
+                    ' parent is checked below.
                     If mis > Len(idxm) And idxm <> "" Then
                         If Strings.Left(codi, Len(idxm)) <> idxm Or LaActual.QuinNivellÉs(codi) <> LaActual.QuinNivellÉs(idxm) + 1 Then
                             MsgBox(Replace(t2, "#", codi & "   " & tmpS), MsgBoxStyle.Exclamation)
@@ -71,6 +73,10 @@ Partial Public Class frmComptes
                             ' well.
                             Continue For
                         End If
+                    End If
+                    If mis > LaActual.Nivells(0) AndAlso (control(0) = -1 OrElse TreeView1.Nodes(control(0)).Name <> Strings.Left(codi, LaActual.Nivells(0))) Then
+                        MsgBox(Replace(t2, "#", codi & "   " & tmpS), MsgBoxStyle.Exclamation)
+                        Continue For
                     End If
                     idxm = codi
                     node = New System.Windows.Forms.TreeNode
@@ -144,7 +150,7 @@ Partial Public Class frmComptes
                 ' mode, and currOcodis(i) holds its description. When a result's prefix at level i
                 ' differs from it, that ancestor isn't in the tree yet and a gray node for it is
                 ' added.
-                Dim currOmplert() As Integer
+                Dim currOmplert() As String
                 ReDim currOmplert(nivellant)
                 Dim currOcodis() As String
                 ReDim currOcodis(nivellant)
@@ -165,7 +171,7 @@ Partial Public Class frmComptes
                     mSelect = "Select ComCodi, ComDescripció, ComNif, ComDeure13, ComHaver13 From Comptes  Where ComNif like ? Order by ComCodi "
                     patro = "%" & txtBusca.Text & "%"
                 End If
-                ' mConn is still the read-only connection opened above.
+                ' mConn is still the read-only connection; the adapter opens and closes it.
                 Dim mjCom = New OleDbDataAdapter(mSelect, mConn)
                 If patro IsNot Nothing Then mjCom.SelectCommand.Parameters.AddWithValue("@Busca", patro)
                 Dim oTableComptes As New DataTable
@@ -201,7 +207,7 @@ Partial Public Class frmComptes
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
                                 ' Ancestors come from mComTable, which holds every account,
                                 ' because the search query returns only the matches.
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -228,7 +234,7 @@ Partial Public Class frmComptes
                             ' Ancestor levels are checked from the top down, so a new gray parent
                             ' exists and control points at it before its gray child is added.
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -243,7 +249,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes.Add(node_l1)
                             End If
                             If currOmplert(1) <> Strings.Left(codi, LaActual.Nivells(1)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(1)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(1)))
                                 currOmplert(1) = row("ComCodi") & ""
                                 currOcodis(1) = row("ComDescripció") & ""
                                 control(1) += 1
@@ -266,7 +272,7 @@ Partial Public Class frmComptes
                             currOcodis(2) = tmpS
                         ElseIf mis = LaActual.Nivells(3) Then
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -281,7 +287,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes.Add(node_l1)
                             End If
                             If currOmplert(1) <> Strings.Left(codi, LaActual.Nivells(1)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(1)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(1)))
                                 currOmplert(1) = row("ComCodi") & ""
                                 currOcodis(1) = row("ComDescripció") & ""
                                 control(1) += 1
@@ -296,7 +302,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes(control(0)).Nodes.Add(node_l1)
                             End If
                             If currOmplert(2) <> Strings.Left(codi, LaActual.Nivells(2)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(2)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(2)))
                                 currOmplert(2) = row("ComCodi") & ""
                                 currOcodis(2) = row("ComDescripció") & ""
                                 control(2) += 1
@@ -319,7 +325,7 @@ Partial Public Class frmComptes
                             currOcodis(3) = tmpS
                         ElseIf mis = LaActual.Nivells(4) Then
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -334,7 +340,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes.Add(node_l1)
                             End If
                             If currOmplert(1) <> Strings.Left(codi, LaActual.Nivells(1)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(1)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(1)))
                                 currOmplert(1) = row("ComCodi") & ""
                                 currOcodis(1) = row("ComDescripció") & ""
                                 control(1) += 1
@@ -349,7 +355,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes(control(0)).Nodes.Add(node_l1)
                             End If
                             If currOmplert(2) <> Strings.Left(codi, LaActual.Nivells(2)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(2)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(2)))
                                 currOmplert(2) = row("ComCodi") & ""
                                 currOcodis(2) = row("ComDescripció") & ""
                                 control(2) += 1
@@ -364,7 +370,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes(control(0)).Nodes(control(1)).Nodes.Add(node_l1)
                             End If
                             If currOmplert(3) <> Strings.Left(codi, LaActual.Nivells(3)) Then
-                                row = mComTable.Rows.Find(Strings.Left(codi, LaActual.Nivells(3)))
+                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(3)))
                                 currOmplert(3) = row("ComCodi") & ""
                                 currOcodis(3) = row("ComDescripció") & ""
                                 control(3) += 1
@@ -403,5 +409,18 @@ Partial Public Class frmComptes
             MsgBox(Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Returns the account row for codiPare, or a detached row holding only that code when the
+    ''' account is not in mComTable.
+    ''' </summary>
+    Private Function zFilaAvantpassat(ByVal codiPare As String) As System.Data.DataRow
+        Dim fila As System.Data.DataRow = mComTable.Rows.Find(codiPare)
+        If fila Is Nothing Then
+            fila = mComTable.NewRow()
+            fila("ComCodi") = codiPare
+        End If
+        Return fila
+    End Function
 
 End Class
