@@ -33,6 +33,7 @@ Partial Public Class frmComptes
             Dim myForm As frmComptesAfegirNivell2
             myForm = New frmComptesAfegirNivell2
             myForm.ShowDialog()
+            myForm.Dispose()
             ' This form closes before the reaccumulation dialog opens. Otherwise the window is
             ' refreshed.
             If pbIniciarProcés = "ReacumularAssentaments" Then
@@ -126,6 +127,7 @@ Partial Public Class frmComptes
     Private Sub mnuLlistatDelPlaDeComptes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLlistatDelPlaDeComptes.Click
         With New frmComptesLlistat
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
