@@ -67,7 +67,7 @@ Public Class frmComptesAfegirNivell2
         Dim TblPGC As DataTable
         Dim FilaPGC As DataRow
 
-        Dim DbConneccio As OleDb.OleDbConnection
+        Dim DbConneccio As OleDb.OleDbConnection = Nothing
         Dim OleDbDta As OleDb.OleDbDataAdapter
 
         Dim TblConsulta As New DataTable
@@ -241,6 +241,8 @@ Public Class frmComptesAfegirNivell2
 
             Me.Close()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            If DbConneccio IsNot Nothing Then DbConneccio.Close()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, vbOKOnly + vbExclamation)
         End Try
 
