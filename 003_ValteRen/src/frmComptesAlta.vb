@@ -7,6 +7,7 @@ Public Class frmComptesAlta
     Private mPrimeraActivació As Boolean
 
     Private Sub Me_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Not mPrimeraActivació Then Exit Sub
         mPrimeraActivació = False
         If txtComCodi.Enabled Then
             txtComCodi.Focus()
@@ -85,7 +86,7 @@ Public Class frmComptesAlta
 
     Private Sub zTriaComptePGC()
         Dim w As String
-        w = TriaComptePGC(txtComCodi.Text, LaActual.PGC)
+        w = TriaComptePGC(txtComCodi.Text, mPGC)
         If w <> "" Then
             txtComCodi.Text = w
             txtComDescripció.Text = Microsoft.VisualBasic.Left(pbTriatComptePGCDescripció, txtComDescripció.MaxLength)
