@@ -210,6 +210,7 @@ Public Class frmComptesAnuals
         Dim xOK As Boolean
         Dim xMare As String = ""       'Codi del compte mare de tots els que tenen mateixa Situació
         Dim xMareAnterior As String = ""
+        Dim mConnRO As OleDb.OleDbConnection = Nothing
 
         Me.Cursor = Cursors.WaitCursor 'Esperar...sisplau
         btnIncidència.Enabled = False
@@ -265,13 +266,14 @@ Public Class frmComptesAnuals
             If Not xOK Then 'No ha estat possible inicialitzar-la 
                 Me.Cursor = Cursors.Default  'Cursor al seu estat normal
                 btnIncidència.Enabled = True
+                Exit Sub
             End If
 
             '#####################################################################
             '--    Obrir connexió BBDD treball -> PGC                           --
             '#####################################################################
-            mConn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
-            mConn.Open()
+            mConnRO = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            mConnRO.Open()
 
             '#######################################################################
             '--    Obrir Pla de Comptes ordenat PER REVÉS   (mDa/mTab)              --
@@ -281,7 +283,7 @@ Public Class frmComptesAnuals
             ' The descending order lets the loop below spot parent accounts from the previous row
             ' alone.
             xSql = "Select * from Comptes Order by ComCodi DESC"
-            mDA = New OleDb.OleDbDataAdapter(xSql, mConn)
+            mDA = New OleDb.OleDbDataAdapter(xSql, mConnRO)
             mTab = New DataTable
             mDA.Fill(mTab)
 
@@ -316,7 +318,7 @@ Public Class frmComptesAnuals
             '--    Tornar a carregar el Pla de Comptes ordenat   (mDA/mTab)        --
             '#######################################################################
             xSql = "Select * from Comptes Order by ComCodi"
-            mDA = New OleDb.OleDbDataAdapter(xSql, mConn)
+            mDA = New OleDb.OleDbDataAdapter(xSql, mConnRO)
             mTab.Clear()
             mDA.Fill(mTab)       'Carrega dades de la consulta a la taula table
 
@@ -329,7 +331,7 @@ Public Class frmComptesAnuals
             xSql = "Select * from BOComptes Where BOComPGC = '" & Replace(comboPGC.Text, "'", "''") & "' And Left(BOComBO,1) = " &
                                         IIf(optNormal.Checked, "'N'", "'A'")
 
-            bDA = New OleDb.OleDbDataAdapter(xSql, mConn)
+            bDA = New OleDb.OleDbDataAdapter(xSql, mConnRO)
             bTab = New DataTable
             bDA.Fill(bTab)
 
@@ -475,6 +477,7 @@ Public Class frmComptesAnuals
             LaTemporal.TancarConnexió()
             mTab.Dispose()
             mDA.Dispose()
+            mConnRO.Close()
 
             '#######################################################################
             '--    Imprimir taula temporal BalançIncidencia                          --
@@ -520,6 +523,7 @@ Public Class frmComptesAnuals
         Catch ex As Exception
             Me.Cursor = Cursors.Default  'Cursor al seu estat normal
             btnIncidència.Enabled = True
+            If Not IsNothing(mConnRO) Then mConnRO.Close()
 
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(1) & lblProcésEnCurs.Text & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -1070,6 +1074,7 @@ Public Class frmComptesAnuals
             ' The comparison company is opened read-only, and only when the previous year is
             ' wanted. FormClosing closes it if it is still open.
             If wOpcIncloureAnterior Then
+                If mConnB.State <> ConnectionState.Closed Then mConnB.Close()
                 mConnB = New OleDb.OleDbConnection(LaComparada.CadenaConnexióReadOnly)
                 mConnB.Open()
             End If
