@@ -9,6 +9,8 @@ Public Class frmComptesCanviCodi
     Private mConn As New OleDb.OleDbConnection
     Private mProcésEnCurs As String = ""
     Private mRecompteAfectats As String = ""
+    Private mTransacció As OleDb.OleDbTransaction
+    Private mCanviCorrecte As Boolean
 
 
     Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -227,9 +229,11 @@ Public Class frmComptesCanviCodi
                 Cursor = Cursors.Default
                 btnAcceptar.Enabled = True
 
-                MsgBox(mRecompteAfectats & fCR(2) & Trad(201, "Procés finalitzat"))
+                If mCanviCorrecte Then
+                    MsgBox(mRecompteAfectats & fCR(2) & Trad(201, "Procés finalitzat"))
 
-                Me.Close()
+                    Me.Close()
+                End If
             End If
 
         Catch ex As Exception
@@ -247,8 +251,11 @@ Public Class frmComptesCanviCodi
 
         Try
 
+            mCanviCorrecte = False
+            mTransacció = Nothing
             mConn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             mConn.Open()
+            mTransacció = mConn.BeginTransaction()
 
             'Taules comunes
             zCanviarCodiCompte("Comptes", "ComCodi", xCodiVell, xCodiNou)
@@ -288,11 +295,15 @@ Public Class frmComptesCanviCodi
                 zCanviarCodiCompte("ccXecs", "XecCaixa", xCodiVell, xCodiNou)
             End If
 
+            mTransacció.Commit()
+            mCanviCorrecte = True
+
             mConn.Close()
             mConn.Dispose()
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, vbExclamation)
+            If mTransacció IsNot Nothing AndAlso Not mCanviCorrecte Then mTransacció.Rollback()
         End Try
 
     End Sub
@@ -338,6 +349,7 @@ Public Class frmComptesCanviCodi
             mProcésEnCurs = xTaula & "  /  " & xCamp
 
             xComand = New OleDb.OleDbCommand(xSQL, mConn)
+            xComand.Transaction = mTransacció
             ' OleDb binds "?" by position: the first value goes to SET and the second to WHERE, so
             ' these two lines must stay in this order.
             xComand.Parameters.AddWithValue("?", xCodiNou)
@@ -354,6 +366,7 @@ Public Class frmComptesCanviCodi
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & MethodBase.GetCurrentMethod.Name & fCR(2) & mProcésEnCurs & fCR(2) & ex.Message, vbExclamation)
+            Throw
         End Try
 
     End Sub
