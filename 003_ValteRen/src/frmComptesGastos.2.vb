@@ -14,7 +14,7 @@ Partial Public Class frmComptesGastos
             ' Position and size come from per-form stored values looked up by the form's Name.
             ' Renaming the form loses the saved layout.
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Size.Height, MinimumSize.Height, pbYmax)
 
@@ -484,6 +484,7 @@ Partial Public Class frmComptesGastos
         zAmagarFms(mAnteriorPanel)
         Dim cn As New OleDbConnection(LaActual.CadenaConnexió)
         cn.Open()
+        cn.Dispose()
     End Sub
 
 #End Region
