@@ -52,6 +52,8 @@ Partial Public Class frmComptesGastos
         Dim dtComptesGastos As DataTable
         Dim daComptesGastos As OleDbDataAdapter
 
+        conn.Close()
+
         Dim mNumLinies As Integer = 0
 
         Dim mComptesGastosCount As Integer
@@ -526,6 +528,8 @@ Partial Public Class frmComptesGastos
 
         Dim dtComptesgastos As DataTable
         Dim daComptesgastos As OleDbDataAdapter
+
+        conn.Close()
 
         Dim mNumLinies As Integer = 0
 
