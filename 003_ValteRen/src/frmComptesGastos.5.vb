@@ -324,12 +324,14 @@ Partial Public Class frmComptesGastos
     Private Sub zOmplirFms()
         ' Account codes come from the connection the current context provides. The form uses only
         ' the ComCodi column of Comptes.
-        Dim connexioAccess As New OleDbConnection(LaActual.CadenaConnexió)
-        connexioAccess.Open()
-        Dim sqlQueryCodiCompte As String = "SELECT ComCodi FROM Comptes"
-        Dim dataAdapterCodiCompte As New OleDbDataAdapter(sqlQueryCodiCompte, connexioAccess)
         Dim dataTableCodiCompte As New DataTable()
-        dataAdapterCodiCompte.Fill(dataTableCodiCompte)
+        Using connexioAccess As New OleDbConnection(LaActual.CadenaConnexió)
+            connexioAccess.Open()
+            Dim sqlQueryCodiCompte As String = "SELECT ComCodi FROM Comptes"
+            Using dataAdapterCodiCompte As New OleDbDataAdapter(sqlQueryCodiCompte, connexioAccess)
+                dataAdapterCodiCompte.Fill(dataTableCodiCompte)
+            End Using
+        End Using
         ' Field(Of String) turns a database NULL into Nothing, and IsNullOrEmpty then drops both
         ' NULL and empty codes, so blank accounts never reach the lists. ComCodi has to come back
         ' as text, or Field(Of String) throws InvalidCastException. Distinct removes repeated
