@@ -31,7 +31,7 @@ Public Class frmComptesImportacióAnexa
         Try
             mPrimeraActivació = True
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
             If pbIdiomaActual <> "CA" Then
@@ -193,6 +193,7 @@ CompSuperiors:
                 Sql = "Select ComCodi, ComDescripció from Comptes Order by ComCodi"
                 ' Importing opens the read-write connection string. The grid is filled through the
                 ' read-only one.
+                mConnB.Dispose()
                 mConnB = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                 mConnB.Open()
                 mComptesBAdapt = New OleDb.OleDbDataAdapter(Sql, mConnB)
@@ -309,7 +310,12 @@ CompSuperiors:
             DGV1.Visible = False
             Me.Cursor = Cursors.WaitCursor
 
-            If LaTemporal.CreaDbTemporal = False Then Exit Sub
+            If LaTemporal.CreaDbTemporal = False Then
+                DGV1.Visible = True
+                Me.Cursor = Cursors.Default
+                mRefrescant = False
+                Exit Sub
+            End If
             LaTemporal.ImportacióComptes_BuidariObrir()
             ' Both fills key temp rows by account code, so an account present in both files
             ' becomes one row carrying both the A and B columns.
@@ -343,6 +349,7 @@ CompSuperiors:
         Dim rLT As clsGwWork
         Try
             Sql = "Select ComCodi, ComDescripció from Comptes Order by ComCodi"
+            mConnB.Dispose()
             mConnB = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConnB.Open()
             mComptesBAdapt = New OleDb.OleDbDataAdapter(Sql, mConnB)
@@ -379,9 +386,11 @@ CompSuperiors:
             ' If the source file cannot be loaded, no A columns are filled and the grid shows only
             ' the current chart.
             If LaAnexa.Carregar(txtAnexa.Text, True, False, True, "") Then
+                mConnA.Dispose()
                 mConnA = New OleDb.OleDbConnection(LaAnexa.CadenaConnexióReadOnly)
                 mConnA.Open()
                 mComptesAAdapt = New OleDb.OleDbDataAdapter(Sql, mConnA)
+                mComptesATable.Clear()
                 mComptesAAdapt.Fill(mComptesATable)
                 rLT = LaTemporal
                 mNoImportables = False
@@ -505,7 +514,9 @@ CompSuperiors:
                 ' looked up among the temp rows of exactly that length.
                 ComCodiPare = Strings.Left(rw("IC_Codi"), mNivComPare)
                 Dim w As DataRow = Dts.Rows.Find(ComCodiPare)
+                If w Is Nothing Then GoTo NextRw
                 If CBool(w("IC_Selec")) Then GoTo NextRw
+                If w("IC_CodiA") & "" = "" Then GoTo NextRw
                 Avis = Trad(111, "ATENCIÓ!!") & fCR(2) & Trad(3050.418, "La importació del compte") & "  " & rw("IC_Codi") & "  " & Trad(3050.419, "requereix la importació també del compte superior") & "  " & ComCodiPare & fCR(2) & Trad(3050.421, "Voleu incorporar-lo a la importació ?")
                 If MsgBox(Avis, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Sql = "Update ImportacióComptes Set IC_Selec = True Where IC_Codi = ?"
