@@ -64,7 +64,7 @@ Public Class frmComptesImportarDePGC
 
             Me.Top = modFuncions.FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
 
-            Me.Left = modFuncions.FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = modFuncions.FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
 
             Me.Width = modFuncions.FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax)
 
@@ -257,6 +257,9 @@ Public Class frmComptesImportarDePGC
                         Case "OK"
                             Exit Do
                         Case "Cancelar"
+                            LaTemporal.TancarConnexió()
+                            Cursor = Cursors.Default
+                            btnImportar.Enabled = True
                             Exit Sub
                         Case "Repetir"
                     End Select
@@ -272,6 +275,7 @@ Public Class frmComptesImportarDePGC
                 mCmdsql = "Select ComCodi, ComDescripció from Comptes Order by ComCodi"
                 ' This connection uses CadenaConnexió rather than the read-only string used for
                 ' listing, because accounts are written through it.
+                If mConnB.State <> ConnectionState.Closed Then mConnB.Close()
                 mConnB = New OleDbConnection(LaActual.CadenaConnexió)
                 mConnB.Open()
 
@@ -330,6 +334,7 @@ Public Class frmComptesImportarDePGC
             btnImportar.Enabled = True
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             btnImportar.Enabled = True
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
 
@@ -388,7 +393,12 @@ Public Class frmComptesImportarDePGC
             DGV1.Visible = False
             Cursor = Cursors.WaitCursor
 
-            If Not LaTemporal.CreaDbTemporal() Then Exit Sub
+            If Not LaTemporal.CreaDbTemporal() Then
+                DGV1.Visible = True
+                Cursor = Cursors.Default
+                mRefrescant = False
+                Exit Sub
+            End If
 
             'Es buiden la taula i el grid, els que s'han de reomplir
             LaTemporal.ImportacióComptes_BuidariObrir()
@@ -434,6 +444,7 @@ Public Class frmComptesImportarDePGC
         Try
             'S'obre una connexió amb la comptabilitat actual
             mOrdreSql = "Select ComCodi, ComDescripció from Comptes Order by ComCodi"
+            If mConnB.State <> ConnectionState.Closed Then mConnB.Close()
             mConnB = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConnB.Open()
 
