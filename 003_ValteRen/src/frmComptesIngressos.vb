@@ -13,7 +13,7 @@ Public Class frmComptesIngressos
     Private Sub Me_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax)
             '
@@ -115,8 +115,8 @@ Public Class frmComptesIngressos
             Else
                 ' És el panell ja obert
                 Me.Width = Me.Width - 130
-                ' Closing this panel takes back 130 in width and 140 in height.
-                Me.Height = Me.Height - 140  'Quanta size delete to the command menu
+                ' Closing this panel takes back 130 in width and 150 in height.
+                Me.Height = Me.Height - Me.mLlargadaBase  'Quanta size delete to the command menu
                 Me.pnlCompteAltresIngressosActivitatPròpia.Visible = False 'Ensure that dont display the detail panel
                 Me.mAmpliat = False
                 Exit Sub
@@ -147,8 +147,8 @@ Public Class frmComptesIngressos
             Else
                 ' És el panell ja obert
                 Me.Width = Me.Width - 130
-                ' Example: opened from compact, height grew by 177 and this takes back 167.
-                Me.Height = Me.Height - (140 + mLlargadaAnterior) 'Quanta size delete to the command menu
+                ' Example: opened from compact, height grew by 177 and this takes back 177.
+                Me.Height = Me.Height - (Me.mLlargadaBase + mLlargadaAnterior) 'Quanta size delete to the command menu
                 Me.pnlCompteSubvencionsITrasnferènciesRebudes.Visible = False   'Ensure that dont display the detail panel
                 Me.mAmpliat = False
                 Exit Sub
@@ -193,11 +193,9 @@ Public Class frmComptesIngressos
         Dim current As Integer = 0
 
         For i As Integer = 0 To Me.chkListBoxComptesAltresIngressosActivitatPròpia.Items.Count - 1
-            ' The saved codes and the list are walked together, so a code is checked only if it
-            ' comes in the same order as the sorted list. One saved code missing from the list
-            ' stops every later code from matching. Example: with list 4000, 4100, 4200 and
-            ' setting "4100, 4000", only 4100 ends up checked.
-            If current < valorComptes.Length AndAlso Me.chkListBoxComptesAltresIngressosActivitatPròpia.Items(i).ToString() = valorComptes(current) Then
+            ' An item is checked if its code appears anywhere in the saved codes. Example: with
+            ' list 4000, 4100, 4200 and setting "4100, 4000", both 4000 and 4100 end up checked.
+            If Array.IndexOf(valorComptes, Me.chkListBoxComptesAltresIngressosActivitatPròpia.Items(i).ToString()) >= 0 Then
                 Me.chkListBoxComptesAltresIngressosActivitatPròpia.SetItemChecked(i, True)
                 current += 1
             Else
@@ -221,7 +219,7 @@ Public Class frmComptesIngressos
         current = 0
 
         For i As Integer = 0 To Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.Items.Count - 1
-            If current < valorComptes.Length AndAlso Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.Items(i).ToString() = valorComptes(current) Then
+            If Array.IndexOf(valorComptes, Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.Items(i).ToString()) >= 0 Then
                 Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.SetItemChecked(i, True)
                 current += 1
             Else
@@ -357,7 +355,11 @@ Public Class frmComptesIngressos
         SQL = "SELECT ComCodi FROM Comptes"
         Da = New OleDb.OleDbDataAdapter(SQL, Conn)
         Dt = New DataTable()
-        Da.Fill(Dt)
+        Try
+            Da.Fill(Dt)
+        Finally
+            Conn.Dispose()
+        End Try
         '
         Dim pka(0) As DataColumn
         pka(0) = Dt.Columns("ComCodi")
@@ -367,7 +369,7 @@ Public Class frmComptesIngressos
         '
         Dim dataAccounts As EnumerableRowCollection(Of DataRow) = Dt.AsEnumerable()
         Dim accountsI As List(Of String) = dataAccounts.Select(Function(x) x.Field(Of String)("ComCodi")).Distinct.ToList()
-        ' carregarSettingsFMS relies on this sorted order to match saved codes in sequence.
+        ' The lists show the codes in sorted order.
         accountsI.Sort()
 
         For Each account As String In accountsI
