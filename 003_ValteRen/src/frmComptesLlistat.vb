@@ -16,7 +16,7 @@ Public Class frmComptesLlistat
             Dim i As Integer
             'Col.locar el formulari a la posicio on estava posicionat amb l'últim ús
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 300, 300, 300)
             Me.Height = FormSettingHeight(Me.Name, 400, 400, 400)
 
@@ -121,6 +121,8 @@ Public Class frmComptesLlistat
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            frmC.mCryRpt.Close()
+            frmC.Dispose()
             Me.Cursor = Cursors.Default
         End Try
 
