@@ -14,7 +14,7 @@ Public Class frmComptesPGCTria
     Private Sub frmComptesPGCTria_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 10, 400, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 10, 550, pbYmax)
             ' Reset on each load so an earlier accept cannot carry over.
@@ -206,7 +206,7 @@ Public Class frmComptesPGCTria
                     Node1 = New TreeNode
                     Node1.ForeColor = Color.Black
                     Node1.Name = myRow2.Item("ComCodi")
-                    Node1.Tag = myRow2.Item("ComDescripció")
+                    Node1.Tag = myRow2.Item("ComDescripció") & ""
                     Node1.Text = myRow2.Item("ComCodi") & "    " & myRow2.Item("ComDescripció")
                     If Level = 1 Then
                         Contador(0) += 1
@@ -215,7 +215,7 @@ Public Class frmComptesPGCTria
                         Next
                         TreeView1.Nodes.Add(Node1)
                         CodiSup(0) = myRow2.Item("ComCodi")
-                        TextSup(0) = myRow2.Item("ComDescripció")
+                        TextSup(0) = myRow2.Item("ComDescripció") & ""
                     ElseIf Level = 2 Then
                         ' The ancestor checks run top-down. A changed depth-0 prefix inserts its
                         ' gray node and resets the deeper counters before the depth-1 check runs.
@@ -247,7 +247,7 @@ Public Class frmComptesPGCTria
                         Next
                         TreeView1.Nodes(Contador(0)).Nodes.Add(Node1)
                         CodiSup(1) = myRow2.Item("ComCodi")
-                        TextSup(1) = myRow2.Item("ComDescripció")
+                        TextSup(1) = myRow2.Item("ComDescripció") & ""
                     ElseIf Level = 3 Then
                         If CodiSup(0) <> Microsoft.VisualBasic.Left(myRow2.Item("ComCodi"), 1) Then
                             myRow = myDat.Rows.Find(Microsoft.VisualBasic.Left(myRow2.Item("ComCodi"), 1))
@@ -285,7 +285,7 @@ Public Class frmComptesPGCTria
                         Next
                         TreeView1.Nodes(Contador(0)).Nodes(Contador(1)).Nodes.Add(Node1)
                         CodiSup(2) = myRow2.Item("ComCodi")
-                        TextSup(2) = myRow2.Item("ComDescripció")
+                        TextSup(2) = myRow2.Item("ComDescripció") & ""
                     ElseIf Level = 4 Then
                         If CodiSup(0) <> Microsoft.VisualBasic.Left(myRow2.Item("ComCodi"), 1) Then
                             myRow = myDat.Rows.Find(Microsoft.VisualBasic.Left(myRow2.Item("ComCodi"), 1))
@@ -338,7 +338,7 @@ Public Class frmComptesPGCTria
                         Next
                         TreeView1.Nodes(Contador(0)).Nodes(Contador(1)).Nodes(Contador(2)).Nodes.Add(Node1)
                         CodiSup(3) = myRow2.Item("ComCodi")
-                        TextSup(3) = myRow2.Item("ComDescripció")
+                        TextSup(3) = myRow2.Item("ComDescripció") & ""
                     ElseIf Level = 5 Then
                         If CodiSup(0) <> Microsoft.VisualBasic.Left(myRow2.Item("ComCodi"), 1) Then
                             myRow = myDat.Rows.Find(Microsoft.VisualBasic.Left(myRow2.Item("ComCodi"), 1))
@@ -406,7 +406,7 @@ Public Class frmComptesPGCTria
                         Next
                         TreeView1.Nodes(Contador(0)).Nodes(Contador(1)).Nodes(Contador(2)).Nodes(Contador(3)).Nodes.Add(Node1)
                         CodiSup(4) = myRow2.Item("ComCodi")
-                        TextSup(4) = myRow2.Item("ComDescripció")
+                        TextSup(4) = myRow2.Item("ComDescripció") & ""
                     Else
                         MsgBox("Error " & Node1.Text)
                     End If
