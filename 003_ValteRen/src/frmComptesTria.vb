@@ -19,7 +19,7 @@ Public Class frmComptesTria
     Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 10, 400, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 10, 550, pbYmax)
 
@@ -44,9 +44,11 @@ Public Class frmComptesTria
 
             If pbTriatCompteFiltreNom <> "" Then
                 optD.Checked = True
-                ' Setting the text raises TextChanged, so timer1 rebuilds the tree once more 400
-                ' ms after load. optD is checked first because zOmpleTreeView reads the options.
+                ' Setting the text raises TextChanged and starts timer1, which is stopped here
+                ' because the tree is filled just below. optD is checked first because
+                ' zOmpleTreeView reads the options.
                 txtBusca.Text = pbTriatCompteFiltreNom
+                timer1.Stop()
             Else
                 optC.Checked = True
             End If
@@ -119,9 +121,10 @@ Public Class frmComptesTria
     End Sub
 
     Private Sub zOmpleTreeView()
+        Dim ConexioLocal As OleDb.OleDbConnection = Nothing
         Try
             TreeView1.Nodes.Clear()
-            Dim ConexioLocal As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            ConexioLocal = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             ConexioLocal.Open()
             ' The whole table is always loaded, even when filtering, because the ancestors of
             ' filtered matches are taken from it.
@@ -223,7 +226,7 @@ Public Class frmComptesTria
             Else
 
                 ' Mostra les dades amb filtres
-                Dim NumNod(QuantsNivells) As Integer
+                Dim NumNod(QuantsNivells) As String
                 Dim NomNod(QuantsNivells) As String
                 Dim Patro As String = Nothing
                 ' Codi matches as a prefix, while description and NIF match anywhere in the text.
@@ -497,6 +500,8 @@ Public Class frmComptesTria
             ConexioLocal.Close()
         Catch ex As Exception
             MsgBox("Error zOmpleTreeView" & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If ConexioLocal IsNot Nothing Then ConexioLocal.Dispose()
         End Try
     End Sub
 
@@ -574,8 +579,8 @@ Public Class frmComptesTria
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles timer1.Tick
         ' Clearing the text also refills through here, which brings back the full unfiltered tree.
-        zOmpleTreeView()
         timer1.Stop()
+        zOmpleTreeView()
     End Sub
 
     Private Sub TreeView1_Click(sender As Object, e As EventArgs) Handles TreeView1.Click
