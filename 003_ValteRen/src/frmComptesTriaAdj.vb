@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Dialog listing only accounts whose code starts with 6, 20, 21, 22 or 23, nested by code length
+''' Dialog listing only account 2 and accounts whose code starts with 6, 20, 21, 22 or 23, nested by code length
 ''' into a tree. Accepting writes pbTriatCompteCodi and pbTriatCompteDescripció. Any other way of
 ''' closing leaves both empty.
 ''' </summary>
@@ -47,7 +47,7 @@ Public Class frmComptesTriaAdj
             '-------------------------------------------------------
 
             Me.Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Name, 10, 400, pbXmax)
             Me.Height = FormSettingHeight(Name, 10, 550, pbYmax)
 
@@ -189,7 +189,7 @@ Public Class frmComptesTriaAdj
             ' below, so keep all four in step.
             mSelect = "SELECT Comptes.*, DadesFiscals.* FROM Comptes " _
              & "LEFT JOIN DadesFiscals ON Comptes.ComNif = DadesFiscals.DadFisNif " _
-             & "WHERE(((Left([ComCodi], 1)) ='6') Or ((Left([ComCodi],2))='20') Or ((Left([ComCodi],2))='21') Or ((Left([ComCodi], 2)) ='22') Or ((Left([ComCodi],2))='23')) " _
+             & "WHERE(((Left([ComCodi], 1)) ='6') Or ([ComCodi]='2') Or ((Left([ComCodi],2))='20') Or ((Left([ComCodi],2))='21') Or ((Left([ComCodi], 2)) ='22') Or ((Left([ComCodi],2))='23')) " _
              & "Order by ComCodi"
 
             ' The reads use the read-only connection. mConn is swapped for a writable one only to
@@ -302,7 +302,7 @@ Public Class frmComptesTriaAdj
                         ' A code whose length matches no level can be deleted. On Yes, the row is
                         ' removed through the writable connection and the tree is rebuilt by a
                         ' nested call.
-                        If MsgBox(Replace(mMsg, "#", mNod.Text), vbQuestion + vbYesNo + vbCritical) = vbYes Then
+                        If MsgBox(Replace(mMsg, "#", mNod.Text), vbYesNo + vbCritical) = vbYes Then
                             Dim ClCompte As New clsGwCompte
 
                             mConn.Close()
@@ -319,6 +319,7 @@ Public Class frmComptesTriaAdj
                             mConn.Dispose()
 
                             zTreeViewOmplir()
+                            Exit For
 
                         End If
                     End If
@@ -596,6 +597,8 @@ Public Class frmComptesTriaAdj
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, vbExclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Close()
         End Try
 
     End Sub
