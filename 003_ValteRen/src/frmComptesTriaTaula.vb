@@ -141,7 +141,7 @@ Public Class frmComptesTriaTaula
         '
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
-        pbTriat = "" : pbTriatDescripció = "" : pbTriatId = 0
+        pbTriat = "" : pbTriatDescripció = "" : pbTriatId = 0 : pbTriatCompteCodi = ""
         Me.Close()
     End Sub
     Private Sub txtBusca_TextChanged(sender As Object, e As EventArgs) Handles txtBusca.TextChanged
@@ -150,7 +150,7 @@ Public Class frmComptesTriaTaula
         Else
             ' Apostrophes are doubled so they don't end the string literal in the RowFilter
             ' expression. For example, "d'obra" becomes "d''obra".
-            Dim lBusca As String = txtBusca.Text.Replace("'", "''")
+            Dim lBusca As String = System.Text.RegularExpressions.Regex.Replace(txtBusca.Text.Replace("'", "''"), "[\[\]*%]", "[$0]")
             ' The code and tax ID filters match a prefix, and the description filter matches
             ' anywhere in the text. If no option is checked, the current filter stays as it is.
             If optC.Checked Then mGridTable.DefaultView.RowFilter = "ComCodi like '" & lBusca & "%'"
