@@ -24,13 +24,13 @@ Public Class frmCorregirXML
             ' the temporary root.
             UpdateNodeStructure(newXmlDoc.DocumentElement, newNodes.DocumentElement)
 
-            ' Clears the old root's attributes and children but keeps its name, so the copied root
-            ' nests inside it.
+            ' Clears the old root's attributes and children; the old root is then replaced by the
+            ' copied root.
             oldXmlDoc.DocumentElement.RemoveAll()
 
             For Each newNode As XmlNode In newNodes.DocumentElement.ChildNodes
                 ' Nodes from another document must be imported before appending.
-                oldXmlDoc.DocumentElement.AppendChild(oldXmlDoc.ImportNode(newNode, True))
+                oldXmlDoc.ReplaceChild(oldXmlDoc.ImportNode(newNode, True), oldXmlDoc.DocumentElement)
             Next
 
             oldXmlDoc.Save(xml2FilePath)
