@@ -105,13 +105,17 @@ Public Class frmCostosResumGeneralExplotació
             ' inclusive text comparisons.
             Dim sSQL As String = "Select CenCodi, CenDescripció From Centres Where CenCodi >= ? And CenCodi <= ? And Len(CenCodi)=" & LaActual.LongitudCentreCostOperatiu & " Order by CenCodi"
             Dim cn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
-            cn.Open()
             Dim cmd As New OleDb.OleDbCommand(sSQL, cn)
             cmd.Parameters.AddWithValue("?", Me.txtCodiA.Text)
             cmd.Parameters.AddWithValue("?", Me.txtCodiZ.Text)
             Dim da As New OleDb.OleDbDataAdapter(cmd)
             Dim dt As New DataTable
-            da.Fill(dt)
+            Try
+                cn.Open()
+                da.Fill(dt)
+            Finally
+                cn.Dispose()
+            End Try
             For Each drCentre As DataRow In dt.Rows
                 LaTemporal.CostosExplotacióRow = LaTemporal.CostosExplotacióTable.NewRow
                 With LaTemporal.CostosExplotacióRow
@@ -132,7 +136,6 @@ Public Class frmCostosResumGeneralExplotació
             ' level, because those carry the balances.
             sSQL = "Select * From Centres Where CenCodi >= ? And CenCodi <= ? And Len(CenCodi)=" & LaActual.NivellsCostosComptes(LaActual.NivellsCostosCentresQuants) & " Order by CenCodi"
             cn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
-            cn.Open()
             cmd = New OleDb.OleDbCommand(sSQL, cn)
             cmd.Parameters.AddWithValue("?", Me.txtCodiA.Text)
             ' The upper bound has nines appended so that longer sub-centre codes under the top
@@ -141,7 +144,12 @@ Public Class frmCostosResumGeneralExplotació
             cmd.Parameters.AddWithValue("?", Me.txtCodiZ.Text & "999999999")
             da = New OleDb.OleDbDataAdapter(cmd)
             dt = New DataTable
-            da.Fill(dt)
+            Try
+                cn.Open()
+                da.Fill(dt)
+            Finally
+                cn.Dispose()
+            End Try
             ' These hold indexes 0 to 14, which covers every index the period list can return.
             Dim mDeures(14) As Double
             Dim mHavers(14) As Double
