@@ -17,7 +17,7 @@ Public Class frmCostosSumesiSaldosLlistat
     Dim Periode As Integer
     Dim CentreMinMax() As String
     Dim StrSQL As String
-    Dim ConMDB As OleDb.OleDbConnection
+    Dim ConMDB As OleDb.OleDbConnection = Nothing
     Dim daMDB As OleDb.OleDbDataAdapter
     Dim dtMDB As DataTable
     Dim drMDB As DataRow
@@ -104,6 +104,7 @@ Public Class frmCostosSumesiSaldosLlistat
       ListPeriodes.SelectedIndex = LaActual.MesToPer(CByte(DateAndTime.Today.Month))
 
     Catch ex As Exception
+      If ConMDB IsNot Nothing Then ConMDB.Dispose()
       MsgBox(ex.Message)
     End Try
   End Sub
@@ -171,6 +172,7 @@ Public Class frmCostosSumesiSaldosLlistat
               Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), _
                   MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, Nothing) = vbNo Then
             Cursor = Cursors.Default
+            frmCrViewer.Dispose()
             Exit Sub
           End If
         End If
@@ -239,6 +241,8 @@ Public Class frmCostosSumesiSaldosLlistat
 
     Catch ex As Exception
       Cursor = Cursors.Default
+      frmCrViewer.mCryRpt.Dispose()
+      frmCrViewer.Dispose()
       MsgBox(ex.Message)
     End Try
 
