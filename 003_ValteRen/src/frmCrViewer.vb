@@ -39,7 +39,7 @@ Public Class frmCrViewer
     Private Sub frmCrViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
         Me.Width = FormSettingWidth(Me.Name, 10, 800, pbXmax)
         Me.Height = FormSettingHeight(Me.Name, 10, 600, pbYmax)
 
