@@ -66,7 +66,7 @@ Public Class frmDadesFiscals
             mPrimeraActivació = True
             mAcceptat = False
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, 800, 800, pbXmax)
             Height = FormSettingHeight(Name, 600, 600, pbYmax)
             Text = Trad(Tag, Text)
@@ -205,6 +205,10 @@ Public Class frmDadesFiscals
                 mSelect &= " Where DadFisNom like ? " &
                            "   Or DadFisNif like ?"
                 mFiltre = "%" & txtBusca.Text & "%"
+            End If
+            If Not IsNothing(pbConexió) Then
+                pbConexió.Close()
+                pbConexió.Dispose()
             End If
             pbConexió = New OleDbConnection(LaActual.CadenaConnexió)
             pbConexió.Open()
@@ -638,8 +642,8 @@ Public Class frmDadesFiscals
         Dim mCadena As String
         Dim mAdapt As OleDbDataAdapter
         Dim mTable As DataTable
-        Dim mConAltre As OleDbConnection
-        Dim mConAquesta As OleDbConnection
+        Dim mConAltre As OleDbConnection = Nothing
+        Dim mConAquesta As OleDbConnection = Nothing
         Dim mFase As String = ""
         Dim mAltraDadesFiscals As New clsGwDadesFiscals
         Dim mEstaDadesFiscals As New clsGwDadesFiscals
@@ -710,6 +714,8 @@ Public Class frmDadesFiscals
             MsgBox(Trad(201, "Procés finalitzat"))
         Catch ex As Exception
             MessageBox.Show("ERROR  _mnuImportarDadesAltraComptabilitat_Click" & fCR(1) & mFase & " del NIF " & mNif & fCR(1) & mNomCompta & fCR(2) & LaActual.Camí & fCR(2) & ex.Message)
+            If Not IsNothing(mConAltre) Then mConAltre.Dispose()
+            If Not IsNothing(mConAquesta) Then mConAquesta.Dispose()
         End Try
     End Sub
 
