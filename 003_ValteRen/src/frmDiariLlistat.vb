@@ -230,6 +230,7 @@ Public Class frmDiariLlistat
         Catch ex As Exception
             ' The wait cursor is restored on both the success path and the error path.
             Me.Cursor = Cursors.Default
+            If xConnexió IsNot Nothing Then xConnexió.Dispose()
             MsgBox(ex.Message)
         End Try
 
@@ -276,7 +277,10 @@ Public Class frmDiariLlistat
 
         ' Assigning Text raises TextChanged again. The second pass yields the same text, so the
         ' loop stops. For example, "abc" becomes "0".
-        txtNum1aPag.Text = CInt(Val(txtNum1aPag.Text))
+        If txtNum1aPag.Text <> CStr(CInt(Val(txtNum1aPag.Text))) Then
+            txtNum1aPag.Text = CInt(Val(txtNum1aPag.Text))
+            txtNum1aPag.SelectionStart = txtNum1aPag.Text.Length
+        End If
 
     End Sub
 End Class
