@@ -37,6 +37,7 @@ Public Class frmDiariResum3
     Private Sub btnLlistar_Click(sender As Object, e As EventArgs) Handles btnLlistar.Click
 
         Cursor = Cursors.WaitCursor
+        Dim ConnexioTemporal As OleDb.OleDbConnection = Nothing
 
         Try
 
@@ -54,7 +55,7 @@ Public Class frmDiariResum3
 
             ' Only accounts whose code is exactly three characters long.
             Dim sSql As String = "SELECT * FROM Comptes Where Len(ComCodi)=3 Order by ComCodi "
-            Dim ConnexioTemporal As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            ConnexioTemporal = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             ConnexioTemporal.Open()
             Dim Adaptador As New OleDb.OleDbDataAdapter(sSql, ConnexioTemporal)
             Dim TaulaComptes As New DataTable
@@ -277,6 +278,8 @@ Public Class frmDiariResum3
             Me.Cursor = Cursors.Default
             Dim FraseError As String = ex.Message
             MsgBox(FraseError)
+        Finally
+            If ConnexioTemporal IsNot Nothing Then ConnexioTemporal.Dispose()
         End Try
 
     End Sub
