@@ -26,7 +26,7 @@ Public Class frmDiaris
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 350, 350, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 400, 400, pbYmax)
 
@@ -166,6 +166,8 @@ Public Class frmDiaris
             End If
 
         Catch ex As Exception
+            mConn.Close()
+            mConn.Dispose()
             MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -215,6 +217,8 @@ Public Class frmDiaris
                 End If
             End If
         Catch ex As Exception
+            mConn.Close()
+            mConn.Dispose()
             MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
