@@ -105,8 +105,8 @@ Public Class frmDiarisMoureAssentaments
                 txtNúmeroZ.Text = Canvi
             End If
 
-            ' Hidden and disabled so the move cannot be started twice while it runs; the form
-            ' closes afterwards either way.
+            ' Hidden and disabled so the move cannot be started twice while it runs; they are
+            ' restored if it fails.
             btnAcceptar.Visible = False
             btnCancelar.Visible = False
 
@@ -155,7 +155,7 @@ Public Class frmDiarisMoureAssentaments
             odbCommand = New OleDb.OleDbCommand(xSql, mConn)
             odbCommand.Parameters.AddWithValue("@NumeroA", CLng(txtNúmeroA.Text))
             odbCommand.Parameters.AddWithValue("@NumeroZ", CLng(txtNúmeroZ.Text))
-            odbCommand.Parameters.AddWithValue("@Diari", CStr(LaActual.DiariActiuId))
+            odbCommand.Parameters.AddWithValue("@Diari", xDiariOrigen)
             Temp2 = NullToZero(odbCommand.ExecuteScalar)           'Línies que seran traslladades
 
             Me.Cursor = Cursors.Default
@@ -239,6 +239,11 @@ Public Class frmDiarisMoureAssentaments
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            btnAcceptar.Visible = True
+            btnCancelar.Visible = True
+            txtNúmeroA.Enabled = True
+            txtNúmeroZ.Enabled = True
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCr(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
