@@ -17,7 +17,7 @@ Public Class frmDiarisTria
         ' posar el primer per defecte
         comboDiaris.Text = comboDiaris.Items(0)
         Dim pbArray
-        If pbTriat <> "" Then
+        If mDiari <> "" Then
             For Each pbArray In comboDiaris.Items
                 ' Items begin with the two-character journal code; if several match mDiari, the
                 ' last one wins.
