@@ -27,12 +27,14 @@ Public Class frmDivises
   End Sub
 
   Sub zOmplirGrid(Optional ByVal xCodi As String = "")
+    Dim odcConnection As OleDb.OleDbConnection = Nothing
+    Dim OleConsulta As OleDb.OleDbDataAdapter = Nothing
     Try
       ' Mode=Read opens the database read-only; writes go through clsGwDivisa instead.
       Dim cnGwGeneral As String = "Provider=Microsoft.Jet.OLEDB.4.0;Mode=Read;" & "Data Source=" & pbGwDadCamí & ";" & "Jet OLEDB:Database Password=;"
-      Dim odcConnection As New OleDb.OleDbConnection(cnGwGeneral)
+      odcConnection = New OleDb.OleDbConnection(cnGwGeneral)
       odcConnection.Open()
-      Dim OleConsulta As New OleDb.OleDbDataAdapter(pbCnsDivises, odcConnection)
+      OleConsulta = New OleDb.OleDbDataAdapter(pbCnsDivises, odcConnection)
       Dim DataTable As New DataTable
       OleConsulta.Fill(DataTable)
       ' The grid binds to the table's DefaultView, so this sort makes rows appear in DivCodi
@@ -111,6 +113,9 @@ Public Class frmDivises
 
     Catch ex As Exception
       MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+    Finally
+      If OleConsulta IsNot Nothing Then OleConsulta.Dispose()
+      If odcConnection IsNot Nothing Then odcConnection.Dispose()
     End Try
   End Sub
 
