@@ -39,7 +39,7 @@ Public Class frmDivisesTria
             '            i això fa que l'enquadrament falli; ho faig amb pbxmax i pbymax que venen del Form de Menú o GirNavega
             '            que ja és sabut que és a la pantalla
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
             '
