@@ -68,7 +68,7 @@ Public Class frmDonacióEdit
         Try
             '--------------------
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Me.Name, Height, MinimumSize.Height, pbYmax)
             '---------------------------------------
@@ -114,7 +114,7 @@ Public Class frmDonacióEdit
         Try
             Dim lResultat As Long
             '------------------------
-            If mAlta Then
+            If mAlta AndAlso mClsDonació.D182Id = 0 Then
                 ' A new line is created in the database before any field is saved. If creation
                 ' returns 0 the handler leaves and the form stays open with nothing saved.
                 lResultat = mClsDonació.CrearNouRegistre(LaActual)
@@ -193,6 +193,8 @@ Public Class frmDonacióEdit
             '--------------
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            frmA.Dispose()
         End Try
     End Sub
 
@@ -243,10 +245,14 @@ Public Class frmDonacióEdit
                 '-----------
                 mRiba = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
                 mRiba.Open()
-                mRstDonacióDa = New OleDbDataAdapter(mSQL, mRiba)
-                mRstDonacióDa.SelectCommand.Parameters.AddWithValue("@AsdIdCap", mClsAssentCap.AscIdCap)
-                mRstDonacióDa.SelectCommand.Parameters.AddWithValue("@AsdLinia", mClsAssentDet.AsdLínia)
-                mRstDonacióDa.Fill(mRstDonació)
+                Try
+                    mRstDonacióDa = New OleDbDataAdapter(mSQL, mRiba)
+                    mRstDonacióDa.SelectCommand.Parameters.AddWithValue("@AsdIdCap", mClsAssentCap.AscIdCap)
+                    mRstDonacióDa.SelectCommand.Parameters.AddWithValue("@AsdLinia", mClsAssentDet.AsdLínia)
+                    mRstDonacióDa.Fill(mRstDonació)
+                Finally
+                    mRiba.Dispose()
+                End Try
                 '----------------
                 mClsDonació.Buidar()
                 mClsDonació.ClsComptabilitat = LaActual
