@@ -336,7 +336,7 @@ Public Class frmAmortitzacions
                     ' Assets with a stored total of 0 are never flagged. Both values are rounded
                     ' to 2 decimals so that floating-point noise does not turn a row red.
                     If x.Cells("xACTotalAmortitzat").Value <> 0 Then
-                        If Math.Round(x.Cells("xSumaADImport").Value, 2) <> Math.Round(x.Cells("xACTotalAmortitzat").Value, 2) Then
+                        If Math.Round(IIf(IsDBNull(x.Cells("xSumaADImport").Value), 0, x.Cells("xSumaADImport").Value), 2) <> Math.Round(x.Cells("xACTotalAmortitzat").Value, 2) Then
                             x.DefaultCellStyle.BackColor = Color.Red
                             ' mAvisDescuadre is reset only in Load, so the message appears once
                             ' per opening of the form however many reloads follow.
@@ -453,6 +453,7 @@ Public Class frmAmortitzacions
             mConn.Close()
 
         Catch ex As Exception
+            mConn.Close()
             MsgBox(Name & " zCarregarDGV" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -576,7 +577,11 @@ Public Class frmAmortitzacions
                 ' xEditar, because xEditar edits dgv1's current row.
                 If IdNou <> 0 Then
                     zCarregarDGV(IdNou, 0)
-                    xEditar()
+                    If IsNothing(dgv1.CurrentRow) OrElse dgv1.CurrentRow.Cells("ACId").Value <> IdNou Then
+                        comboFiltreImmob.SelectedIndex = 3
+                        zCarregarDGV(IdNou, 0)
+                    End If
+                    If Not IsNothing(dgv1.CurrentRow) AndAlso dgv1.CurrentRow.Cells("ACId").Value = IdNou Then xEditar()
                 End If
             End With
 
@@ -657,6 +662,7 @@ Public Class frmAmortitzacions
                     .mAcId = mAcId
                     .ShowDialog()
                 End With
+                Finestra.Dispose()
                 ' This reloads the grid and reselects the edited asset.
                 zCarregarDGV(mAcId)
             End If
@@ -709,6 +715,7 @@ Public Class frmAmortitzacions
                     .mEditar = xEdit
                     .ShowDialog()
                 End With
+                Finestra.Dispose()
                 ' This reselects both the asset and the line after the editor closes.
                 zCarregarDGV(mAcId, mAdId)
 
@@ -924,6 +931,7 @@ Public Class frmAmortitzacions
                             mClsAmortDetDel.Eliminar(LaActual)
                         Next
                     Else
+                        mConn2.Close()
                         Exit Sub
                     End If
                 End If
@@ -964,6 +972,7 @@ Public Class frmAmortitzacions
             Next mRow
             zCarregarDGV()
         Catch ex As Exception
+            mConn2.Close()
             MsgBox(Name & " btAmortitzacions_Click" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -1007,7 +1016,7 @@ Public Class frmAmortitzacions
 #End Region
 
     Private Sub zLlistatResum(xAgrupat As Boolean)
-        Dim mConn As OleDbConnection
+        Dim mConn As OleDbConnection = Nothing
         Dim mDA As OleDbDataAdapter
         Dim mDT As DataTable
         Dim Sql As String
@@ -1082,7 +1091,7 @@ Public Class frmAmortitzacions
                     End If
                     xACId = Fila("ACId")
                     _ACDocument = Fila("ACDocument") & ""
-                    If Not IsDBNull(Fila("ACData")) Then _ACData = Fila("ACData")
+                    If Not IsDBNull(Fila("ACData")) Then _ACData = Fila("ACData") Else _ACData = Nothing
                     _ACProveidorNom = Fila("ACProveidorNom") & ""
                     _ACDescripcioBe = Fila("ACDescripcioBe") & ""
                     _ACBaixa = Fila("ACBaixa")
@@ -1183,6 +1192,8 @@ Public Class frmAmortitzacions
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            If mConn IsNot Nothing Then mConn.Close()
+            If LaTemporal.Connexió IsNot Nothing Then LaTemporal.Connexió.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -1229,12 +1240,13 @@ Public Class frmAmortitzacions
 
                             ' Both tables of the current file are emptied before copying, so the
                             ' import replaces the data rather than merging with it.
+                            Dim Tx As OleDbTransaction = mConn.BeginTransaction()
                             ActualSQL = "delete from AmortCap"
-                            ActualOLE = New OleDbCommand(ActualSQL, mConn)
+                            ActualOLE = New OleDbCommand(ActualSQL, mConn, Tx)
                             Resultat = ActualOLE.ExecuteNonQuery
 
                             ActualSQL = "delete from AmortDet"
-                            ActualOLE = New OleDbCommand(ActualSQL, mConn)
+                            ActualOLE = New OleDbCommand(ActualSQL, mConn, Tx)
                             Resultat = ActualOLE.ExecuteNonQuery
 
                             ' The Access IN clause copies from another database file. Single
@@ -1242,11 +1254,11 @@ Public Class frmAmortitzacions
                             ' SELECT * also copies ACId and ADId, so the lines keep pointing at
                             ' their headers through ADACId; both files must have the same columns.
                             ActualSQL = "insert into AmortCap in '" & Replace(LaActual.Camí, "'", "''") & "' select AmortCap.* from AmortCap in '" & Replace(nICF, "'", "''") & "'"
-                            ActualOLE = New OleDbCommand(ActualSQL, mConn)
+                            ActualOLE = New OleDbCommand(ActualSQL, mConn, Tx)
                             Resultat = ActualOLE.ExecuteNonQuery
 
                             ActualSQL = "insert into AmortDet in '" & Replace(LaActual.Camí, "'", "''") & "' select AmortDet.* from AmortDet in '" & Replace(nICF, "'", "''") & "'"
-                            ActualOLE = New OleDbCommand(ActualSQL, mConn)
+                            ActualOLE = New OleDbCommand(ActualSQL, mConn, Tx)
                             Resultat = ActualOLE.ExecuteNonQuery
 
                             ' Lines that were posted in the previous file get -1 instead of that
@@ -1256,8 +1268,9 @@ Public Class frmAmortitzacions
                             ' later import, which counts > 0, and it can still be deleted as the
                             ' last line, which accepts <= 0.
                             ActualSQL = "update AmortDet set ADAsdIdDet = -1 where ADAsdIdDet <> 0"
-                            ActualOLE = New OleDbCommand(ActualSQL, mConn)
+                            ActualOLE = New OleDbCommand(ActualSQL, mConn, Tx)
                             Resultat = ActualOLE.ExecuteNonQuery
+                            Tx.Commit()
 
                             mConn.Close()
                             mConn.Dispose()
@@ -1276,6 +1289,8 @@ Public Class frmAmortitzacions
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(Name & "mnuImportarAmortExerciciAnterior" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn.State <> ConnectionState.Closed Then mConn.Close()
         End Try
 
     End Sub

@@ -112,7 +112,17 @@ Namespace Global.System.Data.OleDb
                 Dim keys As New Dictionary(Of String, String) From {{"data source", a(1)}}
                 Dim file = OleDbConnection.FilePath(keys)
                 If Not IO.File.Exists(file) Then Throw New Exception("Could not find file '" & file & "'.")
-                OleDbConnection.Exec(mConn.Inner, "ATTACH DATABASE '" & file.Replace("'", "''") & "' AS " & a(0))
+                ' The connection's own file is its main database, also under its transaction.
+                If IO.Path.GetFullPath(file) = IO.Path.GetFullPath(mConn.DataSource) Then
+                    c.CommandText = c.CommandText.Replace(a(0) & ".", "main.")
+                    Continue For
+                End If
+                ' In a transaction SQLite keeps a file a command used attached; a later command reuses it.
+                Dim used = CStr(OleDbConnection.Scalar(mConn.Inner, "SELECT file FROM pragma_database_list WHERE name = '" & a(0) & "'"))
+                If used <> IO.Path.GetFullPath(file) Then
+                    If used <> "" Then OleDbConnection.Exec(mConn.Inner, "DETACH DATABASE " & a(0))
+                    OleDbConnection.Exec(mConn.Inner, "ATTACH DATABASE '" & file.Replace("'", "''") & "' AS " & a(0))
+                End If
                 Dim stored = CInt(OleDbConnection.Scalar(mConn.Inner, "PRAGMA " & a(0) & ".user_version"))
                 If stored <> 0 AndAlso stored <> OleDbConnection.JetPassword(a(2)) Then
                     Detach(plan)
