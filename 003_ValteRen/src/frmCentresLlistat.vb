@@ -26,7 +26,7 @@ Public Class frmCentresLlistat
             ' Form.Posició.Tamany
             '------------------
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, MyClass.Size.Width, MyClass.MinimumSize.Width, 300)
             Me.Height = FormSettingHeight(Me.Name, MyClass.Size.Height, MyClass.MaximumSize.Height, 400)
 
