@@ -277,8 +277,8 @@ Public Class frmComptabilitatCrearBuida
             'comprovem si ja existeix
             If System.IO.File.Exists(xRutaNova) Then
                 ' The currently open set is never deleted. An existing file whose path string
-                ' equals LaActual.Camí stops here, before the overwrite prompt.
-                If xRutaNova = LaActual.Camí Then
+                ' equals LaActual.Camí in any letter case stops here, before the overwrite prompt.
+                If String.Equals(xRutaNova, LaActual.Camí, StringComparison.OrdinalIgnoreCase) Then
                     MsgBox(Trad(6120.001, "Atenció, aquesta és la comptabilitat que teniu oberta actualment.", False) + fCR(2) + Trad(6120.002, "No es pot sobreescriure", False), MsgBoxStyle.OkOnly)
 
                     Exit Sub

@@ -152,7 +152,7 @@ Public Class frmConsolidacio
             If IO.File.Exists(mNouCamí) Then
                 Dim xMissatge As String
                 ' Overwriting the books that are open now is refused before anything is moved.
-                If mNouCamí = LaActual.Camí Then
+                If String.Equals(mNouCamí, LaActual.Camí, StringComparison.OrdinalIgnoreCase) Then
                     xMissatge = Trad(6120.001, "Atenció, aquesta és la comptabilitat que teniu oberta actualment.", False) & fCR(2) & Trad(6120.002, "No es pot sobreescriure", False)
                     MsgBox(xMissatge, MsgBoxStyle.Exclamation)
                     Exit Sub
