@@ -161,6 +161,25 @@ Public Class ComptabilitatTests
         Assert.Equal("5720", ConsultaActual("Select AsdCompte From AssentDet Where AsdDH = 'H'"))
     End Sub
 
+    ' From a source with a database password, the new accounting (made from the template, with
+    ' none) comes with the reminder to give it one.
+    <Fact>
+    Public Sub CrearDesDUnaAmbContrasenyaRecordaPosarNe()
+        NovaComptabilitat("Empresa A SL", 2024)
+        Assert.True(LaActual.Compactar("", pbPWgenèric, False))
+        MsgBoxes.Vigilar()
+        QuanSObri(Of frmComptabilitatCrearPlena)(Sub(f)
+                                                    f.optPladeComptes.Checked = True
+                                                    f.txtNomEmpresa.Text = "Empresa A 2025"
+                                                    f.txtNouFitxer.Text = "Nova.mdb"
+                                                    f.btnAcceptar.PerformClick()
+                                                End Sub)
+        Clicar(mMenú.mnuUtilsCrearComptabilitatPlena)
+
+        Assert.Equal("", LaActual.PasswordMDB)
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.StartsWith("La base de dades actual està protegida amb contrasenya"))
+    End Sub
+
     ' Two accountings, A with 100 and B with 50 in bank account 572000001.
     Private Function zDuesComptabilitats() As String()
         Dim xA = NovaComptabilitat("Empresa A SL")
@@ -272,6 +291,37 @@ Public Class ComptabilitatTests
         Assert.Equal("B12345674", LaActual.NIF)
         Assert.Equal(xIrpf, LaActual.OpcióIrpf)
         Assert.Equal(PassCodifica("clau"), LaActual.PasswordE)
+    End Sub
+
+    ' Cost control switched off and on again with fewer levels: only the new level's default centre
+    ' is made, none of the old levels'.
+    <Fact>
+    Public Sub CostosReactivatsAmbMenysNivellsNoFanCentresDelsVells()
+        NovaComptabilitat(xOpcions:=Sub(c)
+                                        AmbCostos(c)
+                                        c.txtQuantsNivellsCostos.Text = "2"
+                                        c.txtNivellsCostos2.Text = "4"
+                                    End Sub)
+        MsgBoxes.Vigilar()
+        For Each xResposta In {DialogResult.Yes, DialogResult.OK, DialogResult.Yes}
+            MsgBoxes.Respostes.Enqueue(xResposta)
+        Next
+        Dim xClic = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        QuanSObri(Of frmComptabActualCaracterístiques)(
+            Sub(f)
+                f.btnModificar.PerformClick()
+                xClic.Invoke(f.chkCostos, {EventArgs.Empty})
+                QuanSObri(Of frmComptabActualActivarCostos)(Sub(a)
+                                                               a.txtNivellsCostos1.Text = "3"
+                                                               a.btnAcceptar.PerformClick()
+                                                           End Sub)
+                xClic.Invoke(f.chkCostos, {EventArgs.Empty})
+                f.btnSortir.PerformClick()
+            End Sub)
+        Clicar(mMenú.mnuUtilsActualCaracterístiques)
+
+        Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From Centres")))
+        Assert.Equal("000", ConsultaActual("Select CenCodi From Centres"))
     End Sub
 
     ' An accounting with a password for entering asks for it on opening: a wrong one is refused
