@@ -68,7 +68,7 @@ Partial Public Class frmAnexionar
                     '26.02.2018
                     LiniActual = LiniActual + 1
 
-                    If (IvSAnt("IvSAsdIdDet") <> 0) Then
+                    If Not IsDBNull(IvSAnt("IvSAsdIdDet")) AndAlso IvSAnt("IvSAsdIdDet") <> 0 Then
                         ' This reads the annexed database. The row's journal-line id is replaced
                         ' by that line's AsdAuxiliar value, and that value is what gets stored as
                         ' IvSAsdIdDet.
@@ -211,7 +211,7 @@ Partial Public Class frmAnexionar
                     ToolStripProcesEnCurs.Text = Trad(5600.006, "Efectes a Cobrar", False) & "..." & VenCobAnt("VenCobId") & " " & VenCobAnt("VenCobData")
                     StatusStrip1.Refresh()
 
-                    If (VenCobAnt("VenCobAsdIdDet") <> 0) Then
+                    If Not IsDBNull(VenCobAnt("VenCobAsdIdDet")) AndAlso VenCobAnt("VenCobAsdIdDet") <> 0 Then
                         ' As for IvaSup, the link becomes the source line's AsdAuxiliar, or 0 when
                         ' there is none.
                         wSQL = "Select AsdAuxiliar From AssentDet Where AsdAuxiliar > 0 and AsdIdDet=" & VenCobAnt("VenCobAsdIdDet")

@@ -46,7 +46,7 @@ Partial Public Class frmAnexionar
                     StatusStrip1.Refresh()
                     ' A bill whose entry line was not copied finds no row here. ExecuteScalar then
                     ' returns Nothing, which converts to 0, so the copy is stored unlinked.
-                    If RowVenciment.Item("VenPagAsdIdDet") <> 0 Then
+                    If Not IsDBNull(RowVenciment.Item("VenPagAsdIdDet")) AndAlso RowVenciment.Item("VenPagAsdIdDet") <> 0 Then
                         Sql = "Select AsdAuxiliar From AssentDet Where AsdAuxiliar > 0 and AsdIdDet=" & RowVenciment.Item("VenPagAsdIdDet")
                         MySelectComand = New OleDb.OleDbCommand(Sql, ConnexioSelect)
                         ' In the annexed books, AsdAuxiliar > 0 holds the id that the copied entry
@@ -141,7 +141,7 @@ Partial Public Class frmAnexionar
                     NumRetenc = NumRetenc + 1
                     ' This uses the same entry-line lookup as the payable bills: an uncopied or
                     ' missing line gives 0.
-                    If RowIRPF.Item("RetAsdIdDet") <> 0 Then
+                    If Not IsDBNull(RowIRPF.Item("RetAsdIdDet")) AndAlso RowIRPF.Item("RetAsdIdDet") <> 0 Then
                         Sql = "Select AsdAuxiliar From AssentDet Where AsdAuxiliar > 0 and AsdIdDet=" & RowIRPF.Item("RetAsdIdDet")
                         MySelectComand = New OleDb.OleDbCommand(Sql, ConnexioSelect)
                         IdDetSel = MySelectComand.ExecuteScalar()
@@ -226,7 +226,7 @@ Partial Public Class frmAnexionar
                     ToolStripProcesEnCurs.Text = Trad(5600.012, "Donacions (mod.182)") & "..." & RowDon182.Item("D182Número") & " " & RowDon182.Item("D182Nom")
                     StatusStrip1.Refresh()
                     NumRetenc = NumRetenc + 1
-                    If RowDon182.Item("D182AsdIdDet") <> 0 Then
+                    If Not IsDBNull(RowDon182.Item("D182AsdIdDet")) AndAlso RowDon182.Item("D182AsdIdDet") <> 0 Then
                         Sql = "Select AsdAuxiliar From AssentDet Where AsdAuxiliar > 0 and AsdIdDet=" & RowDon182.Item("D182AsdIdDet")
                         MySelectComand = New OleDb.OleDbCommand(Sql, ConnexioSelect)
                         IdDetSel = MySelectComand.ExecuteScalar()
