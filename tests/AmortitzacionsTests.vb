@@ -113,6 +113,32 @@ Public Class AmortitzacionsTests
         Assert.Equal(600.5, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = -1", xId)))
     End Sub
 
+    ' Importar de l'exercici anterior from an older accounting that has no lines table: the copy
+    ' fails, and the current assets stay as they were.
+    <Fact>
+    Public Sub ImportacioFallidaConservaElsImmobilitzats()
+        Dim xActual = LaActual.Camí
+        Dim xAnterior = NovaComptabilitat("Fusteria Prova SL", 2023)
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection)
+            xConn.Open()
+            Using xCmd = xConn.CreateCommand()
+                xCmd.CommandText = "Drop Table AmortDet"
+                xCmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Assert.True(LaActual.Carregar(xActual))
+        mMenú.zActivarMenú(True)
+        Call New clsGwAmortCap().CrearNouRegistre(LaActual)
+        MsgBoxes.Vigilar()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        mDialegs.TriarFitxer(xAnterior)
+        mDialegs.EnObrir(Of frmAmortitzacions)(Sub(f) f.mnuImportarAmortExerciciAnterior.PerformClick())
+        mMenú.mnuAmortitzacions.PerformClick()
+
+        Assert.StartsWith("frmAmortitzacionsmnuImportarAmortExerciciAnterior", MsgBoxes.Vistos.Last())
+        Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From AmortCap")))
+    End Sub
+
     Private Shared Function zParàmetre(xRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument, xNom As String) As Object
         Return CType(xRpt.DataDefinition.ParameterFields.Single(Function(p) p.Name = xNom).CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value
     End Function
