@@ -195,6 +195,27 @@ Public Class AssentamentTests
         Assert.Equal(0.0, xC.ComDeure(13))
     End Sub
 
+    ' Arxius > Assentaments > Modificar > Eliminar línia on a sale's VAT line: its VAT record goes
+    ' with it, and the question is the only message.
+    <Fact>
+    Public Sub EliminarLíniaDIvaEsborraElSeuRegistre()
+        IvaTests.zFacturaEmesa("F-1", 100)
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        j.dgvAssentaments.CurrentCell = j.dgvAssentaments.Rows(0).Cells("AscNúmero")
+        QuanSObri(Of frmAssentamentFitxa)(Sub(c)
+                                              c.dgv1.CurrentCell = c.dgv1.Rows(2).Cells("AsdLínia")
+                                              Respostes.Enqueue(DialogResult.Yes)
+                                              c.mnuLíniaEliminar.PerformClick()
+                                          End Sub)
+        Clicar(j.mnuEditarModificar)
+        j.Close()
+
+        Assert.Equal(1, MsgBoxes.Vistos.Count)
+        Assert.Equal(0L, CLng(ConsultaActual("SELECT Count(*) FROM IvaRep")))
+        Assert.Equal(2L, CLng(ConsultaActual("SELECT Count(*) FROM AssentDet")))
+    End Sub
+
     ' Assentaments predefinits > Utilitats > Importar, from another accounting: the lines come over
     ' as they are there, with no box.
     <Fact>
