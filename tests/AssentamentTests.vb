@@ -107,6 +107,51 @@ Public Class AssentamentTests
         Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("F-1"))
     End Sub
 
+    ' A budget code that does not exist, with the item box empty, is refused on saving: the editor
+    ' stays open and saves nothing.
+    <Fact>
+    Public Sub PressupostInexistentNoEsDesa()
+        Dim xCap As clsGwAssentCap = Nothing
+        Dim xId = zNovaLínia(xCap)
+        Dim xObert As Boolean
+        Dim xDet = zEditar(xCap, xId, Sub(f)
+                                          f.txtAsdCompte.Text = "572000001"
+                                          f.txtAsdDH.Text = "H"
+                                          f.txtAsdImport.Text = "100"
+                                          f.txtPressupost.Text = "P9"
+                                          f.btnSortir.PerformClick()
+                                          xObert = f.Visible
+                                      End Sub)
+
+        Assert.True(xObert)
+        Assert.Equal("", xDet.AsdCompte)
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("Pressupost"))
+    End Sub
+
+    ' A stored note whose link line ends in a bare line feed: the note editor shows the text after
+    ' the link and keeps it when closed.
+    <Fact>
+    Public Sub NotaAmbEnllaçISaltDeLíniaSolGuardaElText()
+        Dim xCap As clsGwAssentCap = Nothing
+        Dim xId = zNovaLínia(xCap)
+        Dim xL As New clsGwAssentDet With {.clsAssentCap = xCap}
+        xL.Carregar(xId)
+        xL.AsdnNota = "#link#C:\factura.pdf" & vbLf & "Pagada en efectiu"
+        xL.Desar()
+        Dim xText As String = "", xNota As String = ""
+        zEditar(xCap, xId, Sub(f)
+                               QuanSObri(Of frmAssentamentEditNota)(Sub(n)
+                                                                        xText = n.txtNota.Text
+                                                                        n.btnSortir.PerformClick()
+                                                                    End Sub)
+                               f.btnNota1.PerformClick()
+                               xNota = f.lblAsdnNota.Text
+                           End Sub)
+
+        Assert.Contains("Pagada en efectiu", xText)
+        Assert.Equal("Pagada en efectiu" & vbCrLf & "#link#C:\factura.pdf", xNota)
+    End Sub
+
     ' A double-click of the user on a cell of xGrid.
     Private Shared Sub zDobleClic(xGrid As DataGridView, xColumna As String, xFila As Integer)
         xGrid.CurrentCell = xGrid.Rows(xFila).Cells(xColumna)
