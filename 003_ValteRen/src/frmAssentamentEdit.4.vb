@@ -409,17 +409,24 @@ Partial Public Class frmAssentamentEdit
         Dim SQL As String
         Dim EWSC As New OleDbCommand
         Dim ConnexióBBDD As New OleDbConnection(LaActual.CadenaConnexió)
-        ConnexióBBDD.Open()
-        SQL = "SELECT p.ParCodi FROM  AssentDet ad LEFT JOIN Partides p ON ad.PrePParId = p.ParId" & " WHERE ad.PrePParId  = ?"
-        EWSC = New OleDbCommand(SQL, ConnexióBBDD)
-        EWSC.Parameters.AddWithValue("@PrePParId", mClsLíniaAnterior.PrePParId)
-        ' This is the same lookup as Ctrl+Enter in txtPartida_KeyDown, so it also needs an
-        ' AssentDet row with this PrePParId.
-        Dim CodiPartida As String = CType(EWSC.ExecuteScalar, String)
-        txtPartida.Text = CodiPartida
-        txtPartida.Focus()
-        ConnexióBBDD.Close()
-        ConnexióBBDD.Dispose()
+        Try
+            ConnexióBBDD.Open()
+            SQL = "SELECT p.ParCodi FROM  AssentDet ad LEFT JOIN Partides p ON ad.PrePParId = p.ParId" & " WHERE ad.PrePParId  = ?"
+            EWSC = New OleDbCommand(SQL, ConnexióBBDD)
+            EWSC.Parameters.AddWithValue("@PrePParId", mClsLíniaAnterior.PrePParId)
+            ' This is the same lookup as Ctrl+Enter in txtPartida_KeyDown, so it also needs an
+            ' AssentDet row with this PrePParId.
+            Dim ObjecteVariant As Object = EWSC.ExecuteScalar
+            Dim CodiPartida As String = Nothing
+            If Not IsDBNull(ObjecteVariant) Then CodiPartida = CType(ObjecteVariant, String)
+            txtPartida.Text = CodiPartida
+            txtPartida.Focus()
+        Catch ex As Exception
+            MsgBox(Me.Name & " - " & GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            ConnexióBBDD.Close()
+            ConnexióBBDD.Dispose()
+        End Try
     End Sub
 
     Private Sub txtAsdCentreCost_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAsdCentreCost.GotFocus
