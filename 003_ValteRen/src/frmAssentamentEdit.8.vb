@@ -111,7 +111,7 @@ Partial Public Class frmAssentamentEdit
     Private Sub zCalculaImports()
         Try
             Dim lNum = Function(xText As String) As Double
-                           Return IIf(Trim(xText) = "", 0, CDbl(PuntToComa(xText, False)))
+                           Return If(Trim(xText) = "", 0, CDbl(PuntToComa(xText, False)))
                        End Function
             Dim lEur As Double = lNum(txtImportEuros.Text)
             Dim lDiv As Double = lNum(txtAsdImportDivisa.Text)
