@@ -152,6 +152,28 @@ Public Class AssentamentTests
         Assert.Equal("Pagada en efectiu" & vbCrLf & "#link#C:\factura.pdf", xNota)
     End Sub
 
+    ' On an accounting with currencies, a line in currency with the local amount calculated: typing
+    ' the currency amount recalculates the local amount at the rate (200 at 2 gives 100).
+    <Fact>
+    Public Sub ImportEnDivisaRecalculaLImportLocal()
+        NovaComptabilitat(xAny:=Today.Year, xOpcions:=Sub(c) c.chkDivi.Checked = True)
+        MsgBoxes.Vigilar()
+        Dim xCap As clsGwAssentCap = Nothing
+        Dim xId = zNovaLínia(xCap)
+        Dim xLocal As String = ""
+        zEditar(xCap, xId, Sub(f)
+                               f.optDivisa.Checked = True
+                               f.optImportEur.Checked = True
+                               f.txtCanvi.Text = "2"
+                               f.txtAsdImportDivisa.Text = "200"
+                               PerdreFocus(f.txtAsdImportDivisa)
+                               xLocal = f.txtAsdImport.Text
+                           End Sub)
+
+        Assert.Equal(Format(100, "#,0.00"), xLocal)
+        Assert.Empty(MsgBoxes.Vistos)
+    End Sub
+
     ' A double-click of the user on a cell of xGrid.
     Private Shared Sub zDobleClic(xGrid As DataGridView, xColumna As String, xFila As Integer)
         xGrid.CurrentCell = xGrid.Rows(xFila).Cells(xColumna)
