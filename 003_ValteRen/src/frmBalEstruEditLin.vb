@@ -39,7 +39,7 @@ Public Class frmBalEstruEditLin
             mPrimeraActivació = True
             mSortir = False
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Size.Height, MinimumSize.Height, pbYmax)
 
