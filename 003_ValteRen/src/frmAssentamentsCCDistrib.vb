@@ -377,7 +377,7 @@ Public Class frmAssentamentsCCDistrib
       End If
 
       'Treballam la columna de partides
-      If dgv1.CurrentRow.Cells("ParDesc").Value <> "" And IsDBNull(dgv1.CurrentRow.Cells("ParDesc").Value) = False Then
+      If dgv1.Columns(e.ColumnIndex).Name = "ParCodi" Then
         dgv1.CurrentRow.Cells("ParDesc").Value = xExtreureDescPartida()
       End If
 
