@@ -186,6 +186,7 @@ Public Class frmPercentPressupostsDistrib
       Dim mDistribPercent As New clsGwCentreCost
       Dim mPreCodi As String
       Dim mParCodi As String
+      Dim mFiles As New List(Of Object())
 
 
       ' mTotalPendent is not recomputed here. It holds whatever the last zTotalitzar or Quadrar
@@ -217,9 +218,13 @@ Public Class frmPercentPressupostsDistrib
             End If
 
             ' Each kept row is appended as centre, budget, budget line and amount, in that order.
-            pbCCDistribCentres.Add({mCodiCentre, mPreCodi, mParCodi, mImport})
+            mFiles.Add({mCodiCentre, mPreCodi, mParCodi, mImport})
 
           End If
+        Next
+
+        For Each mFila As Object() In mFiles
+          pbCCDistribCentres.Add(mFila)
         Next
 
         ' Closing raises FormClosing, which saves the position and size.
@@ -407,12 +412,12 @@ Public Class frmPercentPressupostsDistrib
 
       '
       'Update de la descripció del compte - Pressupost
-      If dgv1.CurrentRow.Cells("PreDesc").Value <> "" And Not IsDBNull(dgv1.CurrentRow.Cells("PreDesc").Value) Then
+      If dgv1.Columns(e.ColumnIndex).Name = "PreCodi" Then
         dgv1.CurrentRow.Cells("PreDesc").Value = xExtreureDescPressupost()
       End If
       '
       'Update de la descripció del compte - Partida
-      If dgv1.CurrentRow.Cells("ParDesc").Value <> "" And Not IsDBNull(dgv1.CurrentRow.Cells("ParDesc").Value) Then
+      If dgv1.Columns(e.ColumnIndex).Name = "ParCodi" Then
         dgv1.CurrentRow.Cells("ParDesc").Value = xExtreureDescPartida()
       End If
       '
@@ -487,6 +492,8 @@ Public Class frmPercentPressupostsDistrib
     mComm = New OleDbCommand(mSqlSelect, cn)
     mComm.Parameters.AddWithValue("?", mPressupost)
     mCompte = mComm.ExecuteScalar
+    cn.Close()
+    cn.Dispose()
     ' An empty pick keeps the previous code and description.
     If mPressupost <> "" Then
       dgv1.CurrentRow.Cells("PreCodi").Value = mPressupost             '2-PreCodi
@@ -523,6 +530,8 @@ Public Class frmPercentPressupostsDistrib
     mComm = New OleDbCommand(mSqlSelect, cn)
     mComm.Parameters.AddWithValue("?", mCodi)
     mPressDesc = mComm.ExecuteScalar    ' '5-Descripcio
+    cn.Close()
+    cn.Dispose()
     If mCodi <> "" Then
       dgv1.CurrentRow.Cells("ParCodi").Value = mCodi            '4-Codi
       dgv1.CurrentRow.Cells("ParDesc").Value = mPressDesc       '5-Descripcio
@@ -659,6 +668,7 @@ Public Class frmPercentPressupostsDistrib
 
         If row.Cells("PreCodi").Value = "" Or IsDBNull(row.Cells("PreCodi").Value) Then
           'No l'ha informat
+          cn.Dispose()
           cn = New OleDbConnection(LaActual.CadenaConnexió)
           cn.Open()
           'Comprovem si existeix la partida
@@ -685,7 +695,7 @@ Public Class frmPercentPressupostsDistrib
           If mPressupost <> "" Then
             mSQLQuery = "Select PreId from Pressupost where PreCodi Like ?"
             mComm = New OleDbCommand(mSQLQuery, cn)
-            mComm.Parameters.AddWithValue("?", row.Cells("ParCodi").Value & "")
+            mComm.Parameters.AddWithValue("?", row.Cells("PreCodi").Value & "")
             mPreId = mComm.ExecuteScalar
           Else
             MsgBox(Trad("El Pressupost" & row.Cells("PreCodi").Value & "no existeix.{ES}El Presupuesto" & row.Cells("PreCodi").Value & "no existe.", "", False), vbExclamation)
@@ -816,6 +826,8 @@ Public Class frmPercentPressupostsDistrib
     xComprovacioFinalAssignaUpdate = True
 
 Sortir:
+    cn.Close()
+    cn.Dispose()
   End Function
   Public Function xExtreureDescPressupost() As String
 
@@ -834,10 +846,10 @@ Sortir:
       xExtreureDescPressupost = mComm.ExecuteScalar
     Else
       xExtreureDescPressupost = ""
-
-      cn.Close()
-      cn.Dispose()
     End If
+
+    cn.Close()
+    cn.Dispose()
 
     Return xExtreureDescPressupost
 
@@ -859,10 +871,10 @@ Sortir:
       xExtreureDescPartida = mComm.ExecuteScalar
     Else
       xExtreureDescPartida = ""
-
-      cn.Close()
-      cn.Dispose()
     End If
+
+    cn.Close()
+    cn.Dispose()
 
     Return xExtreureDescPartida
   End Function
