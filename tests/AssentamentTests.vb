@@ -283,6 +283,30 @@ Public Class AssentamentTests
         Assert.Equal(2L, CLng(ConsultaActual("SELECT Count(*) FROM AssentDet")))
     End Sub
 
+    ' Arxius > Assentaments > Cercar by currency: the line in USD is found.
+    <Fact>
+    Public Sub CercarAssentamentsPerDivisa()
+        Dim xCap = CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"572000001", "H", 100.0})
+        Dim xDet As New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = 3,
+            .AsdCompte = "629000001", .AsdDH = "D", .AsdImport = 0, .AsdIdDivisa = "USD", .AsdDescripció = "Compra en dòlars"}
+        Assert.True(xDet.CrearNouAssentDet())
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        Dim xTrobades As String() = Nothing
+        QuanSObri(Of frmAssentamentsCercar)(Sub(f)
+                                                f.optDivisa.Checked = True
+                                                f.txtDivisa.Text = "USD"
+                                                f.btnCercar.PerformClick()
+                                                xTrobades = f.dgv1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("xDescripció").Value)).ToArray()
+                                                f.Close()
+                                            End Sub)
+        Clicar(j.mnuCercarAssentaments)
+        j.Close()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal({"Compra en dòlars"}, xTrobades)
+    End Sub
+
     ' Assentaments predefinits > Utilitats > Importar, from another accounting: the lines come over
     ' as they are there, with no box.
     <Fact>
