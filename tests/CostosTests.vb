@@ -189,4 +189,29 @@ Public Class CostosTests
         Assert.Equal(250.0, CDbl(zConsultaTemporal("Select EstrDetCImport From EstruBalDetC Where EstrDetCCentre = ? And EstrDetCTipus = ?", "A1", "TT0")))
     End Sub
 
+    ' The same run with the line given as a group of accounts (629******): the centre's accounts of
+    ' that group are found after the centre itself, whose code sorts above the group's prefix.
+    <Fact>
+    Public Sub BalançEstructuratDeCostosAmbGrupDeComptes()
+        zDespesaAlCentre()
+        Dim xCap As New clsGwEstruBalCap With {.EstrCapId = 1, .EstrCapDescripció = "Costos taller"}
+        Assert.True(xCap.Crear(LaActual, True))
+        Dim xDet As New clsGwEstruBalDet With {.EstrDetBalanç = 1}
+        xDet.EstrDetId = xDet.CrearNouRegistre(LaActual, True)
+        xDet.EstrDetLínia = xDet.EstrDetId
+        xDet.EstrDetTipus = "COM"
+        xDet.EstrDetCompte = "629******"
+        xDet.EstrDetDescripció = "Compres"
+        xDet.EstrDetFormat = ""
+        Assert.True(xDet.Desar(LaActual, True))
+        Clicar(mMenú.mnuLlistatsBalançosEstructuratsCost)
+        Dim f = Application.OpenForms.OfType(Of frmBalEstruExecCost).Single()
+        f.ListPeriodes.SelectedIndex = 12
+        f.dgvCentres.Rows(0).Selected = True
+        f.btnLlistar.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(250.0, CDbl(zConsultaTemporal("Select EstrDetCImport From EstruBalDetC Where EstrDetCCentre = ? And EstrDetCCompte = ?", "A1", "629000001")))
+    End Sub
+
 End Class
