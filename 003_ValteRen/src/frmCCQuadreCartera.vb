@@ -87,9 +87,8 @@ Public Class frmCCQuadreCartera
                         .Item("ccCS_Descripció") = mFila("ComDescripció") & ""
                         ' xSaldo is the whole account balance, repeated on every bill row of that
                         ' account, while CarImport is the single bill. If no account matches,
-                        ' xSaldo is DBNull, this line throws, and the whole run stops in the outer
-                        ' Catch.
-                        .Item("ccCS_Saldo") = Math.Round(mFila("xSaldo"), 2)
+                        ' xSaldo is DBNull and the balance is 0.
+                        .Item("ccCS_Saldo") = If(IsDBNull(mFila("xSaldo")), 0, Math.Round(mFila("xSaldo"), 2))
                         .Item("ccCS_Nif") = mFila("ComNif") & ""
                         .Item("ccCS_Serie") = mFila("FacSerie") & ""
                         .Item("ccCS_Número") = mFila("FacNúmero")
