@@ -160,6 +160,34 @@ Public Class CarteraTests
         Assert.Equal("C", ConsultaActual("Select XecSituació From ccXecs"))
     End Sub
 
+    ' A cheque taken out of a deposit leaves the stored deposit amount at the cheques that remain.
+    <Fact>
+    Public Sub XecTretDeLIngresBaixaLImport()
+        Dim xIngrés As New clsGwCCXecIngrCap
+        xIngrés.Carregar(LaActual, xIngrés.CrearNouRegistre(LaActual))
+        Dim xXecs As New Collection
+        For Each xImport In {500, 200}
+            Dim xXec As New clsGwCCXec With {.XecClient = "430000001", .XecImport = xImport}
+            xXec.XecId = xXec.CrearNouRegistre(LaActual)
+            Assert.True(xXec.Desar(LaActual))
+            xXecs.Add(xXec.XecId)
+        Next
+        Assert.Equal(2, xIngrés.AfegirXecs(LaActual, xXecs))
+        xIngrés.IngrCapImport = 700
+        Assert.True(xIngrés.Desar(LaActual))
+        mDialegs.EnObrir(Of frmCCXecsIngressosFitxa)(
+            Sub(f)
+                f.dgv1.CurrentCell = f.dgv1.Rows(1).Cells("IngrDetXec")
+                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                f.btnEliminarXec.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmCCXecsIngressos)(Sub(f) f.tsbtnEditar.PerformClick())
+        mMenú.mnuCCXecsIngrés.PerformClick()
+
+        Assert.Equal(CStr(xXecs(1)), CStr(ConsultaActual("Select Group_Concat(IngrDetXec) From ccIngrDet")))
+        Assert.Equal(500.0, CDbl(ConsultaActual("Select IngrCapImport From ccIngrCap")))
+    End Sub
+
     ' An invoice of series "A" of the client with one effect; returns the effect's CarId.
     Private Shared Function zEfecte(xNúmero As Long, xImport As Double, xSituació As String, Optional xDescompte As String = "") As Long
         Dim xF As New clsGwCCFactura
@@ -200,6 +228,29 @@ Public Class CarteraTests
         Assert.Equal("300 ", ConsultaActual("Select CarImport & ' ' & CarSituació From ccCartera Where CarFacturaEfecte = 51"))
         Assert.Equal("572000001 H 300|430000001 H -300", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
             "Select AsdCompte & ' ' & AsdDH & ' ' & AsdImport From AssentDet Where AsdLínia = ?", n))))
+    End Sub
+
+    ' An effect in another currency returned the same way: the client line negates the currency
+    ' amount as it does the amount, so the entry balances in the currency too.
+    <Fact>
+    Public Sub EfecteEnDivisaRetornatQuadraEnDivisa()
+        Dim xE As New clsGwCCEfecte
+        xE.Carregar(LaActual, zEfecte(7, 300, "C"))
+        xE.CarImportDivisa = 330
+        Assert.True(xE.Desar(LaActual))
+        mDialegs.EnObrir(Of frmCCTriaEfecteImpagat)(Sub(f) f.btnAcceptar.PerformClick())
+        mDialegs.EnObrir(Of frmCCImpagats)(
+            Sub(f)
+                f.txtClient.Text = "430000001"
+                f.btnTriaEfecte.PerformClick()
+                f.txtCaixa.Text = "572000001"
+                f.dtpData.Value = LaActual.DataInici.AddMonths(3)
+                f.btnAcceptar.PerformClick()
+            End Sub)
+        mMenú.mnuCCImpagats.PerformClick()
+
+        Assert.Equal("300 330|-300 -330", String.Join("|", {1, 2}.Select(Function(n) ConsultaActual(
+            "Select AsdImport & ' ' & AsdImportDivisa From AssentDet Where AsdLínia = ?", n))))
     End Sub
 
     ' Remeses > Nou: a remittance at the bank takes a pending effect picked from the portfolio and
@@ -301,6 +352,26 @@ Public Class CarteraTests
         Finally
             xVisor.Close()
         End Try
+    End Sub
+
+    ' Quadre de la cartera, from the portfolio's Llistats menu: a discounted effect whose invoice names
+    ' no discount account has no balance to match, and the check still reaches ccQuadreCartera.rpt.
+    <Fact>
+    Public Sub QuadreDeCarteraAmbDescomptatSenseCompte()
+        zEfecte(8, 50, "D")
+        Dim xVisor As frmCrViewer = Nothing
+        mDialegs.EnObrir(Of frmCCQuadreCartera)(
+            Sub(f)
+                f.btnLlistar.PerformClick()
+                xVisor = Application.OpenForms.OfType(Of frmCrViewer).SingleOrDefault()
+            End Sub)
+        mMenú.mnuCCFacturesIEfectesACobrar.PerformClick()
+        ValteRen.My.MyProject.Forms.frmCCCarteraTria.mnuLlistats4.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.NotNull(xVisor)
+        Assert.Equal("ccQuadreCartera.rpt", Path.GetFileName(xVisor.mCryRpt.FileName))
+        xVisor.Close()
     End Sub
 
     ' Baixa per cobrament d'efectes descomptats: discounted effects due by the date are listed; the one
