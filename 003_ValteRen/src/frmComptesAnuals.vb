@@ -553,7 +553,7 @@ Public Class frmComptesAnuals
             '--            Valors per defecte en iniciar per primera volta     --
             '--------------------------------------------------------------------
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 800, 800, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 600, pbYmax)
             grpComptesActual.Width = SplitContainer2.Panel1.Width

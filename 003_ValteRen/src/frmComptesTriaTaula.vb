@@ -9,7 +9,7 @@ Public Class frmComptesTriaTaula
     Private Sub frmComptesTriaTaula_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Trad("Selecciona un Compte{ES}Seleccione una Cuenta")
         Me.Top = FormSettingTop(Me.Name, 150, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 300, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 300, 0, pbXmax * 0.75)
         If Not Me.Tag = "" Then Me.Text = Trad(Me.Tag, Me.Text)
         For Each lControl In Me.Controls
             If lControl.tag <> "" Then lControl.text = Trad(lControl.Tag, lControl.Text)
