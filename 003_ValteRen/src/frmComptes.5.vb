@@ -272,6 +272,7 @@ Partial Public Class frmComptes
         mComAdapt = New OleDb.OleDbDataAdapter(mSelect, mConn)
         mComTable = New DataTable 'Ens cal un dataTable per carregar les dades obtingudes amb el dataAdapter
         mComAdapt.Fill(mComTable)
+        mConn.Close()
         ' Making ComCodi the primary key throws if the query returns duplicate codes. It also lets
         ' rows be found by code.
         Dim PrimaryKeyColumns(0) As System.Data.DataColumn
