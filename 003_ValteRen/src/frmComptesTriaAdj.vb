@@ -177,7 +177,7 @@ Public Class frmComptesTriaAdj
             Dim mRow As DataRow
             Dim mNod As TreeNode
             Dim mNodAnt As TreeNode
-            Dim mNods() As Integer
+            Dim mNods() As String
             Dim mDescs() As String
             Dim mNumNivell() As Integer
             Dim mNivellQuants As Byte
@@ -391,19 +391,17 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes.Add(mNod)
-                        ' Codes start with 6 or 2, so CInt keeps every digit. The Integer is
-                        ' compared below with the string prefix of later codes.
-                        mNods(0) = CInt(mCodi)
+                        ' The code is compared below with the string prefix of later codes.
+                        mNods(0) = CStr(mCodi)
                         mDescs(0) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(1) Then
                         ' Because of the ComCodi order, a root that matched was already stored
-                        ' here, so no gray duplicate is added. If the ancestor is absent from
-                        ' mComTable, Find returns Nothing and the next line throws. The fill then
-                        ' ends with the message from the Catch.
+                        ' here, so no gray duplicate is added. An ancestor absent from mComTable
+                        ' is shown by its code alone.
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(0)))
-                            mNods(0) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
                             For mN = 1 To mNivellQuants
@@ -421,13 +419,13 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes.Add(mNod)
-                        mNods(1) = CInt(mCodi)
+                        mNods(1) = CStr(mCodi)
                         mDescs(1) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(2) Then
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(0)))
-                            mNods(0) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
                             For mN = 1 To mNivellQuants
@@ -441,8 +439,8 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes.Add(mNodAnt)
                         End If
                         If mNods(1) <> Strings.Left(mCodi, LaActual.Nivells(1)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(1)))
-                            mNods(1) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(1)))
+                            mNods(1) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(1) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(1) += 1
                             For mN = 2 To mNivellQuants
@@ -460,13 +458,13 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes.Add(mNod)
-                        mNods(2) = CInt(mCodi)
+                        mNods(2) = CStr(mCodi)
                         mDescs(2) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(3) Then
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(0)))
-                            mNods(0) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
                             For mN = 1 To mNivellQuants
@@ -480,8 +478,8 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes.Add(mNodAnt)
                         End If
                         If mNods(1) <> Strings.Left(mCodi, LaActual.Nivells(1)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(1)))
-                            mNods(1) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(1)))
+                            mNods(1) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(1) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(1) += 1
                             For mN = 2 To mNivellQuants
@@ -495,8 +493,8 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes(mNumNivell(0)).Nodes.Add(mNodAnt)
                         End If
                         If mNods(2) <> Strings.Left(mCodi, LaActual.Nivells(2)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(2)))
-                            mNods(2) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(2)))
+                            mNods(2) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(2) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(2) += 1
                             For mN = 3 To mNivellQuants
@@ -514,13 +512,13 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes(mNumNivell(2)).Nodes.Add(mNod)
-                        mNods(3) = CInt(mCodi)
+                        mNods(3) = CStr(mCodi)
                         mDescs(3) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(4) Then
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(0)))
-                            mNods(0) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
                             For mN = 1 To mNivellQuants
@@ -534,8 +532,8 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes.Add(mNodAnt)
                         End If
                         If mNods(1) <> Strings.Left(mCodi, LaActual.Nivells(1)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(1)))
-                            mNods(1) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(1)))
+                            mNods(1) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(1) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(1) += 1
                             For mN = 2 To mNivellQuants
@@ -549,8 +547,8 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes(mNumNivell(0)).Nodes.Add(mNodAnt)
                         End If
                         If mNods(2) <> Strings.Left(mCodi, LaActual.Nivells(2)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(2)))
-                            mNods(2) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(2)))
+                            mNods(2) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(2) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(2) += 1
                             For mN = 3 To mNivellQuants
@@ -564,8 +562,8 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes.Add(mNodAnt)
                         End If
                         If mNods(3) <> Strings.Left(mCodi, LaActual.Nivells(3)) Then
-                            mRow = mComTable.Rows.Find(Strings.Left(mCodi, LaActual.Nivells(3)))
-                            mNods(3) = CInt(mRow.Item("ComCodi") & "")
+                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(3)))
+                            mNods(3) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(3) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(3) += 1
                             For mN = 4 To mNivellQuants
@@ -583,7 +581,7 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes(mNumNivell(2)).Nodes(mNumNivell(3)).Nodes.Add(mNod)
-                        mNods(4) = CInt(mCodi)
+                        mNods(4) = CStr(mCodi)
                         mDescs(4) = mDesc
 
                     Else
@@ -602,6 +600,19 @@ Public Class frmComptesTriaAdj
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Returns the account row for xCodi, or a detached row holding only that code when the
+    ''' account is not in mComTable.
+    ''' </summary>
+    Private Function zFilaAvantpassat(ByVal xCodi As String) As DataRow
+        Dim xFila As DataRow = mComTable.Rows.Find(xCodi)
+        If xFila Is Nothing Then
+            xFila = mComTable.NewRow()
+            xFila("ComCodi") = xCodi
+        End If
+        Return xFila
+    End Function
 
     ''' <summary>
     ''' Walks down from the roots using successive prefixes of pbTriatCompteCodi and selects the
