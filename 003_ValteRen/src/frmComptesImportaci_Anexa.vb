@@ -177,6 +177,7 @@ FiBucle:
 CompSuperiors:
                 Resp = zComprovarComptesSuperiors()
                 If Resp = "Cancelar" Then
+                    LaTemporal.TancarConnexió()
                     Me.Cursor = Cursors.Default
                     btnImportar.Enabled = True
                     Exit Sub
@@ -247,6 +248,7 @@ CompSuperiors:
             btnImportar.Enabled = True
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             btnImportar.Enabled = True
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
