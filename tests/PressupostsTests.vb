@@ -302,6 +302,24 @@ Public Class PressupostsTests
         End Using
     End Sub
 
+    ' Adjudicacions > the account picker, on a chart whose first level has 1 digit and an account of
+    ' group 20: the tree shows it under account 2, beside group 6.
+    <Fact>
+    Public Sub TriaDeCompteMostraElGrup20SotaElCompte2()
+        NovaComptabilitat(xNivells:="1249", xOpcions:=AddressOf AmbCostos)
+        mMenú.zActivarMenú(True)
+        MsgBoxes.Vigilar()
+        CrearCompte("200000001")
+        CrearCompte("629000001")
+        Dim xArrels As String = Nothing
+        QuanSObri(Of frmAdjudicacions)(Sub(f) f.btnTriaCompte.PerformClick())
+        QuanSObri(Of frmComptesTriaAdj)(Sub(t) xArrels = String.Join(" ", t.TreeView1.Nodes.Cast(Of TreeNode).Select(Function(n) n.Name & "/" & n.Nodes.Count)))
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Equal("2/1 6/1", xArrels)
+        Assert.Empty(MsgBoxes.Vistos)
+    End Sub
+
     ' Lines 3 and 4 of the expense entry: xImport more on 629000001 for centre xCentre, with the
     ' budget and item given, and its counterpart on 572000001.
     Private Shared Sub zLíniaDespesa(xImport As Double, xCentre As String, Optional xPreId As Long = 0, Optional xParId As Long = 0)
