@@ -12,7 +12,7 @@ Public Class frmDivises
   Private Sub frmDivises_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Try
       Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-      Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+      Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
       Width = FormSettingWidth(Name, 350, 350, pbXmax)
       Height = FormSettingHeight(Name, 400, 400, pbYmax)
       Text = Trad(Tag, Text, False)
