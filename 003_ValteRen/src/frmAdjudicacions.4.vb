@@ -7,7 +7,7 @@ Partial Public Class frmAdjudicacions
         Try
             mPrimeraActivació = True
             Top = FormSettingTop(Name, 150, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 300, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 300, 0, pbXmax * 0.75)
 
             ' Size comes from saved settings bounded by the minimum size and pbXmax/pbYmax. It is
             ' then capped at pbfrmlogo, so the window never exceeds that area.

@@ -69,7 +69,7 @@ Public Class frmAssentaments
             mPrimeraActivació = True
             lblImportDesquadratDiari.Visible = False
             Me.Top = FormSettingTop(Me.Name, 10, 0, (pbYmax * 0.75))
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, (pbYmax * 0.75))
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, (pbXmax * 0.75))
             ' Saved width and height are also capped at the size of pbfrmlogo.
             Me.Width = Math.Min(FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax), pbfrmlogo.Width)
             Me.Height = Math.Min(FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax), pbfrmlogo.Height)

@@ -32,7 +32,7 @@ Public Class frmDivisa
         Try
             ' limits del formulari
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, MyBase.Size.Width, MyBase.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, MyBase.Size.Height, MyBase.MinimumSize.Height, pbYmax)
 

@@ -27,7 +27,7 @@ Public Class frmDonacions
         Try
 
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Size.Height, MinimumSize.Height, pbYmax)
 

@@ -100,7 +100,7 @@ Public Class frmExtracteFitxa
             End With
 
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = Math.Min(FormSettingWidth(Me.Name, 950, 950, pbXmax), pbfrmlogo.Width)
             Me.Height = Math.Min(FormSettingHeight(Me.Name, 600, 600, pbYmax), pbfrmlogo.Height)
 

@@ -63,7 +63,7 @@ Public Class frmFinalExerciciObertura
             mPrimeraActivació = True
 
             Me.Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Name, Size.Height, MinimumSize.Height, pbYmax)
 

@@ -56,7 +56,7 @@ Public Class frmFinalExerciciOberturaPressuposts
             mPrimeraActivació = True
             'FormSettings
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax)
             'Tradueix el form

@@ -30,7 +30,7 @@ Public Class frmImportarContaPlus
         '· restaura posición del formulario
 
         Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
         Me.Width = FormSettingWidth(Me.Name, 770, 770, pbXmax)
         Me.Height = FormSettingHeight(Me.Name, 520, 400, pbYmax)
 

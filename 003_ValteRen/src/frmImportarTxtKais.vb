@@ -36,7 +36,7 @@ Public Class frmImportarTxtKais
 
         ' Ubicació i mida del formulari
         Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
         Me.Width = FormSettingWidth(Me.Name, 770, 770, pbXmax)
         Me.Height = FormSettingHeight(Me.Name, 520, 400, pbYmax)
 

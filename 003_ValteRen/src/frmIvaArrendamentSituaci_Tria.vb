@@ -40,7 +40,7 @@ Public Class frmIvaArrendamentSituacióTria
 
         ' Propietats del formulari des del Setting
         Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
         Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)
         Me.Height = FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)
 

@@ -22,7 +22,7 @@ Public Class frmIvaRepRefCadTria
     Private Sub me_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, 675, 675, pbXmax)
             Height = FormSettingHeight(Name, 422, 422, pbYmax)
 

@@ -44,7 +44,7 @@ Partial Public Class frmIvaRepSiiExcel
             '
 
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, 1000, 800, pbXmax)
             Height = FormSettingHeight(Name, 600, 400, pbYmax)
 

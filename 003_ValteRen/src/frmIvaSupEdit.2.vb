@@ -56,7 +56,7 @@ Partial Public Class frmIvaSupEdit
         Try
             'Restaurar la posicio del formulari
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Height, MinimumSize.Height, pbYmax)
 

@@ -11,7 +11,7 @@ Public Class frmIvaSupLlistat
 
         Try
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, Width, Me.MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Me.Name, Height, Me.MinimumSize.Height, pbYmax)
 

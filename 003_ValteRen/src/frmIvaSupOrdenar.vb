@@ -34,7 +34,7 @@ Public Class frmIvaSupOrdenar
         mPrimeraActivació = True
         Try
             Me.Top = FormSettingTop(Me.Name, 150%, 100%, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 150%, 100%, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 150%, 100%, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)
 

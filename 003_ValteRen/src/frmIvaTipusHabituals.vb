@@ -30,7 +30,7 @@ Public Class frmIvaTipusHabituals
       mPrimeraActivació = True
 
       Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)              ' SESSIONS
-      Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)            ' SESSIONS
+      Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)            ' SESSIONS
       Me.Width = FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax)   ' SESSIONS
       Me.Height = FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax)
 

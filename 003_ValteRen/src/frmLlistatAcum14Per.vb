@@ -19,7 +19,7 @@ Public Class frmLlistatAcum14Per
         'Al carregar el formulari
         Try
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax)
             'Idioma

@@ -29,7 +29,7 @@ Public Class frmPartides
             ' Saved settings are read for the position, and width and height are capped at the
             ' size of pbfrmlogo.
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = Math.Min(FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax), pbfrmlogo.Width)
             Height = Math.Min(FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax), pbfrmlogo.Height)
             Text = Trad("Partides{ES}Partidas", "", False)

@@ -30,7 +30,7 @@ Public Class frmPartidesFitxa
             ' reached the text boxes.
             mCarregat = False
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Height, MinimumSize.Height, pbYmax)
             ' Emplena controls

@@ -36,7 +36,7 @@ Public Class frmPressupost
 
             '--- Dades pantalla
             Me.Top = FormSettingTop(Me.Name, 150, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 300, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 300, 0, pbXmax * 0.75)
             ' A stored size is kept between the form's minimum size and the main window's size.
             Me.Width = Math.Min(FormSettingWidth(Me.Name, Me.Size.Width, Me.MinimumSize.Width, pbXmax), pbfrmlogo.Width)
             Me.Height = Math.Min(FormSettingHeight(Me.Name, Me.Size.Height, Me.MinimumSize.Height, pbYmax), pbfrmlogo.Height)

@@ -30,7 +30,7 @@ Partial Public Class frmPressupostCentre
         Try
             mPrimeraActivació = True
             Me.Top = FormSettingTop(Me.Name, 60, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 60, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 60, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 560, 560, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 400, 400, pbYmax)
             Me.Text = Trad("Centres{ES}Centros")

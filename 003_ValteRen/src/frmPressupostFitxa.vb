@@ -18,7 +18,7 @@ Public Class frmPressupostFitxa
     Private Sub frmPressupostFitxa_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Height, MinimumSize.Height, pbYmax)
             Text = Trad(Tag, "", True)

@@ -38,7 +38,7 @@ Public Class frmPressupostPartides
             ' The form Name is the key under which Me_FormClosing stores the geometry with
             ' FormSettingsDesar.
             Top = FormSettingTop(Name, 60, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 60, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 60, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, 460, 460, pbXmax)
             Height = FormSettingHeight(Name, 400, 400, pbYmax)
             'Traduccions

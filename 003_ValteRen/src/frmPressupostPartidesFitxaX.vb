@@ -29,7 +29,7 @@ Public Class frmPressupostPartidesFitxaX
             mCarregat = False
 
             Me.Top = modFuncions.FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = modFuncions.FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = modFuncions.FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = modFuncions.FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = modFuncions.FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)
 

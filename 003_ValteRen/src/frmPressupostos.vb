@@ -52,7 +52,7 @@ Public Class frmPressupostos
             mPrimeraActivació = True
 
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             ' The restored size is capped by pbfrmlogo's size.
             Me.Width = Math.Min(FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax), pbfrmlogo.Width)
             Me.Height = Math.Min(FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax), pbfrmlogo.Height)

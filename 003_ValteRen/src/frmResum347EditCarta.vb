@@ -39,7 +39,7 @@ Partial Public Class frmResum347EditCarta
 
             '--- posició i mides de l'inici
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             ' MinimumSize and MaximumSize are both 750x500, so the form stays that size whatever
             ' these calls return.
             Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)

@@ -54,9 +54,9 @@ Public Class frmRetenIRPFEdit
         Try
 
 
-            ' Saved position is clamped with pbYmax * 0.75 as the limit for both Top and Left.
+            ' Saved position is clamped to three quarters of the screen: pbYmax for Top, pbXmax for Left.
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Me.Name, Height, MinimumSize.Height, pbYmax)
 

@@ -14,7 +14,7 @@ Public Class frmSeleccionaPartida
             ' swallowed and leaves it False.
             mCarregat = False
             Me.Top = FormSettingTop(Me.Name, 150, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 300, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 300, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)
             Me.Text = Trad(Me.Tag, "", True)

@@ -21,7 +21,7 @@ Public Class frmSeleccionaPartides
 
         Me.Text = "Selecciona Partida"
         Me.Top = FormSettingTop(Me.Name, 150, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 300, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 300, 0, pbXmax * 0.75)
 
         If Me.Tag <> "" Then
             Me.Text = Trad(Me.Tag, Me.Text, False)

@@ -21,7 +21,7 @@ Public pbCommandBuilder As OleDb.OleDbCommandBuilder
         Me.Text = Trad("Selecciona un Pressupost{ES}Selecciona un Presupuesto", "", False)
         'Posició incial del formulari
         Me.Top = FormSettingTop(Me.Name, 150, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 300, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 300, 0, pbXmax * 0.75)
 
         'Traduir formulari
         If Me.Tag <> "" Then Me.Text = Trad(Me.Tag, Me.Text, False)

@@ -26,7 +26,7 @@ Public Class frmSumesiSaldosLlistat
             ' Geometry comes from the saved settings. These are the values written back by
             ' FormSettingsDesar on closing.
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, Size.Width, MinimumSize.Width, pbXmax)
             Height = FormSettingHeight(Name, Size.Height, MinimumSize.Height, pbYmax)
 

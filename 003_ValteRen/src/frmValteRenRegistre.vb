@@ -106,7 +106,7 @@ Public Class frmValteRenRegistre
     Private Sub frmValteRenRegistre_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim pOK As Boolean = True
         Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+        Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
         Me.Width = FormSettingWidth(Me.Name, Me.Width, Me.MinimumSize.Width, pbXmax)
         Me.Height = FormSettingHeight(Me.Name, Me.Height, Me.MinimumSize.Height, pbYmax)
 

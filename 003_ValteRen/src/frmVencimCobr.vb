@@ -66,7 +66,7 @@ Public Class frmVencimCobr
             Me.Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
             '=================================================
             'LEFT
-            Me.Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             '=================================================
             'WIDTH
             Me.Width = FormSettingWidth(Name, 1000, 800, pbXmax)

@@ -21,7 +21,7 @@ Public Class frmVencimCobrCobr
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax)
             Me.Text = Trad(Me.Tag, Me.Text, False)

@@ -22,7 +22,7 @@ Public Class frmVencimCobrEntr
             ' Restores the saved position and size within the given bounds. Width and height never
             ' go below the form's minimum size.
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, Size.Width, MinimumSize.Width, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, Size.Height, MinimumSize.Height, pbYmax)
 

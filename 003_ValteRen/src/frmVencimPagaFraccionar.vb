@@ -35,7 +35,7 @@ Public Class frmVencimPagaFraccionar
         mFormClosing = False
         Try
             Top = FormSettingTop(Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Name, 1000, 800, pbXmax)
             Height = FormSettingHeight(Name, 600, 400, pbYmax)
             If Me.Tag <> "" Then Me.Text = Trad(Me.Tag, Me.Text, False)

@@ -13,7 +13,7 @@ Public Class frmVencimPagaImportar
     Private Sub frmVencimPagaImportar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 1000, 800, pbXmax)
             Me.Height = FormSettingHeight(Me.Name, 600, 400, pbYmax)
             Me.Text = Trad(Me.Tag, Me.Text, True)

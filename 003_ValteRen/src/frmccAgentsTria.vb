@@ -24,7 +24,7 @@ Public Class frmccAgentsTria
     Private Sub frmAgentsTria_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Try
             Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
-            Left = FormSettingLeft(Me.Name, 10, 0, pbYmax * 0.75)
+            Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Width = FormSettingWidth(Me.Name, 400, 400, pbXmax)
             Height = FormSettingHeight(Me.Name, 422, 422, pbYmax)
 
