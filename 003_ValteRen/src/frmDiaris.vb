@@ -272,6 +272,8 @@ Public Class frmDiaris
                 End If
             End If
         Catch ex As Exception
+            mConn.Close()
+            mConn.Dispose()
             MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
