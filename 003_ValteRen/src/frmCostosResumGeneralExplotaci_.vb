@@ -91,7 +91,7 @@ Public Class frmCostosResumGeneralExplotació
                     Me.Cursor = Cursors.Default
                     ' No is the default button, so pressing Enter cancels printing when the
                     ' balances fail the check.
-                    If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+                    If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo) = MsgBoxResult.No Then frmCrV.Dispose() : Exit Sub
                 End If
             End If
 

@@ -132,7 +132,7 @@ Public Class frmLlistatAcum14Per
                     If LaActual.ComprovarAcumulats(mPer) = False Then
                         Me.Cursor = Cursors.Default
                         If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) _
-                            & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+                            & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then frm.Dispose() : Exit Sub
                     End If
                 Next
             End If

@@ -379,7 +379,7 @@ Public Class frmSumesiSaldosLlistat
                         If LaActual.ComprovarAcumulats(pMesOCompta) = False Then
                             Me.Cursor = Cursors.Default
                             ' DefaultButton2 makes No the default, so Enter stops the print.
-                            If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+                            If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then fCrV.Dispose() : Exit Sub
                         End If
                     Next
                 End If
@@ -392,7 +392,7 @@ Public Class frmSumesiSaldosLlistat
                         lblProcésEnCurs.Refresh()
                         If LaComparada.ComprovarAcumulats(pMesOCompta) = False Then
                             Me.Cursor = Cursors.Default
-                            If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+                            If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then fCrV.Dispose() : Exit Sub
                         End If
                     Next
                 End If
@@ -479,7 +479,7 @@ Public Class frmSumesiSaldosLlistat
                         lblProcésEnCurs.Refresh()
                         If LaActual.ComprovarAcumulats(pMesOCompta) = False Then
                             Me.Cursor = Cursors.Default
-                            If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+                            If MsgBox(Trad(3200.011, "Hi ha errors en els acumulats.", False) & fCR(1) & Trad(3200.012, "Voleu imprimir de totes maneres el balanç ?", False), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then fCrV.Dispose() : Exit Sub
                         End If
                     Next
                 End If
