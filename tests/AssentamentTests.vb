@@ -307,6 +307,41 @@ Public Class AssentamentTests
         Assert.Equal({"Compra en dòlars"}, xTrobades)
     End Sub
 
+    ' Arxius > Assentaments > Moure, from the main journal, entry 1 of journal 01 (two lines) to the
+    ' main journal (whose entry 1 has three lines): the question counts the lines of journal 01.
+    <Fact>
+    Public Sub MoureAssentamentsComptaLesLíniesDelDiariDOrigen()
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
+            xConn.Open()
+            xCmd.CommandText = "INSERT INTO Diaris (DiaId, DiaDescripció) VALUES ('01', 'Vendes')"
+            xCmd.ExecuteNonQuery()
+        End Using
+        LaActual.OpcióMultiDiari = True
+        CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"472000001", "D", 21.0}, {"400000001", "H", 121.0})
+        Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
+        xCap.BuscarNouAscNúmero("01")
+        xCap.AscData = LaActual.DataInici.AddDays(9)
+        Assert.True(xCap.CrearNouAssentCap())
+        For n = 1 To 2
+            Assert.True(New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = n, .AsdCompte = "572000001", .AsdDH = "D", .AsdImport = 1}.CrearNouAssentDet())
+        Next
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        QuanSObri(Of frmDiarisMoureAssentaments)(Sub(f)
+                                                     f.comboOrigen.Text = f.comboOrigen.Items(1)
+                                                     f.txtNúmeroA.Text = "1"
+                                                     f.txtNúmeroZ.Text = "1"
+                                                     Respostes.Enqueue(DialogResult.No)
+                                                     f.btnAcceptar.PerformClick()
+                                                 End Sub)
+        j.btnMoure.PerformClick()
+        j.Close()
+        LaActual.OpcióMultiDiari = False
+
+        Assert.Equal(1, MsgBoxes.Vistos.Count)
+        Assert.StartsWith("Es traspassaran 1 assentaments 2 línies", MsgBoxes.Vistos(0))
+    End Sub
+
     ' Assentaments predefinits > Utilitats > Importar, from another accounting: the lines come over
     ' as they are there, with no box.
     <Fact>
