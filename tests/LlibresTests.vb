@@ -57,6 +57,20 @@ Public Class LlibresTests
         Assert.Equal("Empresa A SL", Paràmetre(xVisor.mCryRpt, "pNomEmpresa"))
     End Sub
 
+    ' Diari d'Assentaments: the user empties the first page's box and types 5; Diari.rpt starts at
+    ' page 5.
+    <Fact>
+    Public Sub DiariLlistatPrimeraPàginaTeclejada()
+        Clicar(mMenú.mnuLlistatsDiariAssentaments)
+        Dim f = zObert(Of frmDiariLlistat)()
+        f.txtNum1aPag.Text = ""
+        f.txtNum1aPag.SelectedText = "5"
+        f.btnLlistar.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(5L, Paràmetre(zObert(Of frmCrViewer)().mCryRpt, "pPrimeraPàgina"))
+    End Sub
+
     ' Diari resumit mensual a 3 dígits: the summary is built in the temporary database and shown
     ' with DiariResum3.rpt.
     <Fact>
