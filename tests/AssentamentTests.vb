@@ -307,16 +307,21 @@ Public Class AssentamentTests
         Assert.Equal({"Compra en dòlars"}, xTrobades)
     End Sub
 
-    ' Arxius > Assentaments > Moure, from the main journal, entry 1 of journal 01 (two lines) to the
-    ' main journal (whose entry 1 has three lines): the question counts the lines of journal 01.
-    <Fact>
-    Public Sub MoureAssentamentsComptaLesLíniesDelDiariDOrigen()
+    ' The multi-journal option, with journal 01 besides the main one.
+    Private Shared Sub zDiari01()
         Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
             xConn.Open()
             xCmd.CommandText = "INSERT INTO Diaris (DiaId, DiaDescripció) VALUES ('01', 'Vendes')"
             xCmd.ExecuteNonQuery()
         End Using
         LaActual.OpcióMultiDiari = True
+    End Sub
+
+    ' Arxius > Assentaments > Moure, from the main journal, entry 1 of journal 01 (two lines) to the
+    ' main journal (whose entry 1 has three lines): the question counts the lines of journal 01.
+    <Fact>
+    Public Sub MoureAssentamentsComptaLesLíniesDelDiariDOrigen()
+        zDiari01()
         CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"472000001", "D", 21.0}, {"400000001", "H", 121.0})
         Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
         xCap.BuscarNouAscNúmero("01")
@@ -340,6 +345,19 @@ Public Class AssentamentTests
 
         Assert.Equal(1, MsgBoxes.Vistos.Count)
         Assert.StartsWith("Es traspassaran 1 assentaments 2 línies", MsgBoxes.Vistos(0))
+    End Sub
+
+    ' A job that posts asks for the journal with the active one, 01, chosen: accepted as it opens,
+    ' 01 stays active.
+    <Fact>
+    Public Sub TriaDeDiariProposaElDiariActiu()
+        zDiari01()
+        LaActual.DiariActiuId = "01"
+        QuanSObri(Of frmDiarisTria)(Sub(f) f.btnAcceptar.PerformClick())
+        Assert.True(EscollirDiariActiu(LaActual))
+        LaActual.OpcióMultiDiari = False
+
+        Assert.Equal("01", LaActual.DiariActiuId)
     End Sub
 
     ' Assentaments predefinits > Utilitats > Importar, from another accounting: the lines come over
