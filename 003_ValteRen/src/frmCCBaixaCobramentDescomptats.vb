@@ -371,7 +371,7 @@ Public Class frmCCBaixaCobramentDescomptats
 
                 ' Both accounts must be present and pass zComprovarCompte before anything is
                 ' posted for this bill. The customer discount account is checked first.
-                If f.Cells("FacDescompte").Value <> "" Then
+                If Not IsDBNull(f.Cells("FacDescompte").Value) AndAlso f.Cells("FacDescompte").Value <> "" Then
                     comprovar = zComprovarCompte(f.Cells("FacDescompte").Value, False, True, "", "", True)
                 Else
                     comprovar = False
