@@ -404,6 +404,32 @@ Public Class CarteraTests
         Assert.Equal("C|D", ConsultaActual("Select CarSituació From ccCartera Where CarId = ?", xBo) & "|" & ConsultaActual("Select CarSituació From ccCartera Where CarId = ?", xSense))
     End Sub
 
+    ' A discounted effect that is in no remittance is skipped with a warning, and the run goes on
+    ' to the next one.
+    <Fact>
+    Public Sub EfecteDescomptatSenseRemesaNoAturaLaBaixa()
+        CrearCompte("431100001")
+        CrearCompte("520800001")
+        Dim xSense = zEfecte(7, 50, "D", "431100001")
+        Dim xBo = zEfecte(8, 300, "D", "431100001")
+        Dim xRem As New clsGwCCDescompte
+        xRem.Carregar(LaActual, xRem.CrearNouRegistre(LaActual))
+        xRem.DescCapDescompte = "520800001"
+        Assert.True(xRem.Desar(LaActual))
+        Assert.Equal(1, xRem.AfegirEfectes(LaActual, New Collection From {xBo}))
+        mDialegs.EnObrir(Of frmCCBaixaCobramentDescomptats)(
+            Sub(f)
+                f.dtpData.Value = LaActual.DataInici.AddMonths(3)
+                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                MsgBoxes.Respostes.Enqueue(DialogResult.OK)
+                f.btnCobrar.PerformClick()
+            End Sub)
+        mMenú.mnuCCBaixaCobramentDescomptats.PerformClick()
+
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.StartsWith("A l'efecte A/7, no hi figura o és incorrecte el compte de Descompte"))
+        Assert.Equal("D|C", ConsultaActual("Select CarSituació From ccCartera Where CarId = ?", xSense) & "|" & ConsultaActual("Select CarSituació From ccCartera Where CarId = ?", xBo))
+    End Sub
+
     ' Eliminació d'elements antics: an invoice before the date whose effects were all settled before
     ' it goes; one with a pending effect stays.
     <Fact>
@@ -421,6 +447,22 @@ Public Class CarteraTests
 
         Assert.Equal("Procés finalitzat", MsgBoxes.Vistos.Last())
         Assert.Equal("8", CStr(ConsultaActual("Select Group_Concat(FacNúmero) From ccFactures")))
+    End Sub
+
+    ' An invoice whose effect was grouped (@) on the date itself is kept.
+    <Fact>
+    Public Sub FacturaAmbEfecteAgrupatALaDataEsQueda()
+        zEfecte(7, 300, "@")
+        mDialegs.EnObrir(Of frmCCEliminacióAntics)(
+            Sub(f)
+                f.dtpDataEliminació.Value = LaActual.DataInici.AddMonths(2)
+                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                f.btnAcceptar.PerformClick()
+            End Sub)
+        mMenú.mnuCCEliminacióAntics.PerformClick()
+
+        Assert.Equal("Procés finalitzat", MsgBoxes.Vistos.Last())
+        Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From ccFactures")))
     End Sub
 
     ' Exportació d'efectes de cartera: the effects of the chosen situation go to a workbook, one row
