@@ -38,9 +38,9 @@ Public Class frmBancs
     End Sub
 
     Sub zOmplirGrid(Optional ByVal xBanCodi As String = "")
-
+        Dim ocnDades As OleDb.OleDbConnection = Nothing
         Try
-            Dim ocnDades As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            ocnDades = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
 
             ocnDades.Open()
 
@@ -114,6 +114,8 @@ Public Class frmBancs
             Dt.Dispose()
         Catch ex As Exception
             MsgBox(Me.Name & ".zOmplirGrid" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If ocnDades IsNot Nothing Then ocnDades.Dispose()
         End Try
 
     End Sub
