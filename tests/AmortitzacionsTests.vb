@@ -139,6 +139,26 @@ Public Class AmortitzacionsTests
         Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From AmortCap")))
     End Sub
 
+    ' Importar de l'exercici anterior: the previous accounting's two assets replace the current one.
+    <Fact>
+    Public Sub ImportacioDeLExerciciAnteriorCopiaElsImmobilitzats()
+        Dim xActual = LaActual.Camí
+        Dim xAnterior = NovaComptabilitat("Fusteria Prova SL", 2023)
+        Call New clsGwAmortCap().CrearNouRegistre(LaActual)
+        Call New clsGwAmortCap().CrearNouRegistre(LaActual)
+        Assert.True(LaActual.Carregar(xActual))
+        mMenú.zActivarMenú(True)
+        Call New clsGwAmortCap().CrearNouRegistre(LaActual)
+        MsgBoxes.Vigilar()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        mDialegs.TriarFitxer(xAnterior)
+        mDialegs.EnObrir(Of frmAmortitzacions)(Sub(f) f.mnuImportarAmortExerciciAnterior.PerformClick())
+        mMenú.mnuAmortitzacions.PerformClick()
+
+        Assert.DoesNotContain(MsgBoxes.Vistos, Function(m) m.StartsWith("frmAmortitzacions"))
+        Assert.Equal(2, CInt(ConsultaActual("Select Count(*) From AmortCap")))
+    End Sub
+
     Private Shared Function zParàmetre(xRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument, xNom As String) As Object
         Return CType(xRpt.DataDefinition.ParameterFields.Single(Function(p) p.Name = xNom).CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value
     End Function
