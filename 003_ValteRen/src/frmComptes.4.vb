@@ -207,7 +207,7 @@ Partial Public Class frmComptes
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
                                 ' Ancestors come from mComTable, which holds every account,
                                 ' because the search query returns only the matches.
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -234,7 +234,7 @@ Partial Public Class frmComptes
                             ' Ancestor levels are checked from the top down, so a new gray parent
                             ' exists and control points at it before its gray child is added.
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -249,7 +249,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes.Add(node_l1)
                             End If
                             If currOmplert(1) <> Strings.Left(codi, LaActual.Nivells(1)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(1)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(1)))
                                 currOmplert(1) = row("ComCodi") & ""
                                 currOcodis(1) = row("ComDescripció") & ""
                                 control(1) += 1
@@ -272,7 +272,7 @@ Partial Public Class frmComptes
                             currOcodis(2) = tmpS
                         ElseIf mis = LaActual.Nivells(3) Then
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -287,7 +287,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes.Add(node_l1)
                             End If
                             If currOmplert(1) <> Strings.Left(codi, LaActual.Nivells(1)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(1)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(1)))
                                 currOmplert(1) = row("ComCodi") & ""
                                 currOcodis(1) = row("ComDescripció") & ""
                                 control(1) += 1
@@ -302,7 +302,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes(control(0)).Nodes.Add(node_l1)
                             End If
                             If currOmplert(2) <> Strings.Left(codi, LaActual.Nivells(2)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(2)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(2)))
                                 currOmplert(2) = row("ComCodi") & ""
                                 currOcodis(2) = row("ComDescripció") & ""
                                 control(2) += 1
@@ -325,7 +325,7 @@ Partial Public Class frmComptes
                             currOcodis(3) = tmpS
                         ElseIf mis = LaActual.Nivells(4) Then
                             If currOmplert(0) <> Strings.Left(codi, LaActual.Nivells(0)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(0)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(0)))
                                 currOmplert(0) = row("ComCodi") & ""
                                 currOcodis(0) = row("ComDescripció") & ""
                                 control(0) += 1
@@ -340,7 +340,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes.Add(node_l1)
                             End If
                             If currOmplert(1) <> Strings.Left(codi, LaActual.Nivells(1)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(1)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(1)))
                                 currOmplert(1) = row("ComCodi") & ""
                                 currOcodis(1) = row("ComDescripció") & ""
                                 control(1) += 1
@@ -355,7 +355,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes(control(0)).Nodes.Add(node_l1)
                             End If
                             If currOmplert(2) <> Strings.Left(codi, LaActual.Nivells(2)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(2)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(2)))
                                 currOmplert(2) = row("ComCodi") & ""
                                 currOcodis(2) = row("ComDescripció") & ""
                                 control(2) += 1
@@ -370,7 +370,7 @@ Partial Public Class frmComptes
                                 TreeView1.Nodes(control(0)).Nodes(control(1)).Nodes.Add(node_l1)
                             End If
                             If currOmplert(3) <> Strings.Left(codi, LaActual.Nivells(3)) Then
-                                row = zFilaAvantpassat(Strings.Left(codi, LaActual.Nivells(3)))
+                                row = FilaAvantpassat(mComTable, Strings.Left(codi, LaActual.Nivells(3)))
                                 currOmplert(3) = row("ComCodi") & ""
                                 currOcodis(3) = row("ComDescripció") & ""
                                 control(3) += 1
@@ -409,18 +409,5 @@ Partial Public Class frmComptes
             MsgBox(Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Returns the account row for codiPare, or a detached row holding only that code when the
-    ''' account is not in mComTable.
-    ''' </summary>
-    Private Function zFilaAvantpassat(ByVal codiPare As String) As System.Data.DataRow
-        Dim fila As System.Data.DataRow = mComTable.Rows.Find(codiPare)
-        If fila Is Nothing Then
-            fila = mComTable.NewRow()
-            fila("ComCodi") = codiPare
-        End If
-        Return fila
-    End Function
 
 End Class

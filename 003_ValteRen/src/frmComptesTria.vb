@@ -288,7 +288,7 @@ Public Class frmComptesTria
                             ' account that isn't in Comptes is shown by its code alone.
                             ' Reusing RowLocal here doesn't disturb the For Each, because the next
                             ' row comes from the enumerator.
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
                             NumNod(0) = RowLocal("ComCodi")
                             NomNod(0) = RowLocal("ComDescripció") & ""
                             NumDeNodes(0) += 1
@@ -314,7 +314,7 @@ Public Class frmComptesTria
 
                     ElseIf LongitudDelCodiActual = LaActual.Nivells(2) Then
                         If NumNod(0) <> Strings.Left(Codi, LaActual.Nivells(0)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
                             NumNod(0) = RowLocal("ComCodi")
                             NomNod(0) = RowLocal("ComDescripció") & ""
                             NumDeNodes(0) += 1
@@ -329,7 +329,7 @@ Public Class frmComptesTria
                             TreeView1.Nodes.Add(Node00)
                         End If
                         If NumNod(1) <> Strings.Left(Codi, LaActual.Nivells(1)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(1)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(1)))
                             NumNod(1) = RowLocal("ComCodi")
                             NomNod(1) = RowLocal("ComDescripció") & ""
                             NumDeNodes(1) += 1
@@ -355,7 +355,7 @@ Public Class frmComptesTria
 
                     ElseIf LongitudDelCodiActual = LaActual.Nivells(3) Then
                         If NumNod(0) <> Strings.Left(Codi, LaActual.Nivells(0)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
                             NumNod(0) = RowLocal("ComCodi")
                             NomNod(0) = RowLocal("ComDescripció") & ""
                             NumDeNodes(0) += 1
@@ -370,7 +370,7 @@ Public Class frmComptesTria
                             TreeView1.Nodes.Add(Node00)
                         End If
                         If NumNod(1) <> Strings.Left(Codi, LaActual.Nivells(1)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(1)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(1)))
                             NumNod(1) = RowLocal("ComCodi")
                             NomNod(1) = RowLocal("ComDescripció") & ""
                             NumDeNodes(1) += 1
@@ -386,7 +386,7 @@ Public Class frmComptesTria
 
                         End If
                         If NumNod(2) <> Strings.Left(Codi, LaActual.Nivells(2)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(2)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(2)))
                             NumNod(2) = RowLocal("ComCodi")
                             NomNod(2) = RowLocal("ComDescripció") & ""
                             NumDeNodes(2) += 1
@@ -412,7 +412,7 @@ Public Class frmComptesTria
 
                     ElseIf LongitudDelCodiActual = LaActual.Nivells(4) Then
                         If NumNod(0) <> Strings.Left(Codi, LaActual.Nivells(0)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(0)))
                             NumNod(0) = RowLocal("ComCodi")
                             NomNod(0) = RowLocal("ComDescripció") & ""
                             NumDeNodes(0) += 1
@@ -427,7 +427,7 @@ Public Class frmComptesTria
                             TreeView1.Nodes.Add(Node00)
                         End If
                         If NumNod(1) <> Strings.Left(Codi, LaActual.Nivells(1)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(1)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(1)))
                             NumNod(1) = RowLocal("ComCodi")
                             NomNod(1) = RowLocal("ComDescripció") & ""
                             NumDeNodes(1) += 1
@@ -443,7 +443,7 @@ Public Class frmComptesTria
 
                         End If
                         If NumNod(2) <> Strings.Left(Codi, LaActual.Nivells(2)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(2)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(2)))
                             NumNod(2) = RowLocal("ComCodi")
                             NomNod(2) = RowLocal("ComDescripció") & ""
                             NumDeNodes(2) += 1
@@ -459,7 +459,7 @@ Public Class frmComptesTria
 
                         End If
                         If NumNod(3) <> Strings.Left(Codi, LaActual.Nivells(3)) Then
-                            RowLocal = zFilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(3)))
+                            RowLocal = FilaAvantpassat(TaulaLocal, Strings.Left(Codi, LaActual.Nivells(3)))
                             NumNod(3) = RowLocal("ComCodi")
                             NomNod(3) = RowLocal("ComDescripció") & ""
                             NumDeNodes(3) += 1
@@ -503,16 +503,6 @@ Public Class frmComptesTria
             If ConexioLocal IsNot Nothing Then ConexioLocal.Dispose()
         End Try
     End Sub
-
-    Private Function zFilaAvantpassat(ByVal xTaula As DataTable, ByVal xCodi As String) As DataRow
-        ' The account row for xCodi, or a detached row holding only that code when it is missing.
-        Dim xFila As DataRow = xTaula.Rows.Find(xCodi)
-        If xFila Is Nothing Then
-            xFila = xTaula.NewRow()
-            xFila("ComCodi") = xCodi
-        End If
-        Return xFila
-    End Function
 
     Private Sub zTreeViewSituaSeleccionat()
         ' Situar node seleccionat per defecte

@@ -400,7 +400,7 @@ Public Class frmComptesTriaAdj
                         ' here, so no gray duplicate is added. An ancestor absent from mComTable
                         ' is shown by its code alone.
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(0)))
                             mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
@@ -424,7 +424,7 @@ Public Class frmComptesTriaAdj
 
                     ElseIf mNivell = LaActual.Nivells(2) Then
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(0)))
                             mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
@@ -439,7 +439,7 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes.Add(mNodAnt)
                         End If
                         If mNods(1) <> Strings.Left(mCodi, LaActual.Nivells(1)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(1)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(1)))
                             mNods(1) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(1) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(1) += 1
@@ -463,7 +463,7 @@ Public Class frmComptesTriaAdj
 
                     ElseIf mNivell = LaActual.Nivells(3) Then
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(0)))
                             mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
@@ -478,7 +478,7 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes.Add(mNodAnt)
                         End If
                         If mNods(1) <> Strings.Left(mCodi, LaActual.Nivells(1)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(1)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(1)))
                             mNods(1) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(1) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(1) += 1
@@ -493,7 +493,7 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes(mNumNivell(0)).Nodes.Add(mNodAnt)
                         End If
                         If mNods(2) <> Strings.Left(mCodi, LaActual.Nivells(2)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(2)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(2)))
                             mNods(2) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(2) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(2) += 1
@@ -517,7 +517,7 @@ Public Class frmComptesTriaAdj
 
                     ElseIf mNivell = LaActual.Nivells(4) Then
                         If mNods(0) <> Strings.Left(mCodi, LaActual.Nivells(0)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(0)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(0)))
                             mNods(0) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(0) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(0) += 1
@@ -532,7 +532,7 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes.Add(mNodAnt)
                         End If
                         If mNods(1) <> Strings.Left(mCodi, LaActual.Nivells(1)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(1)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(1)))
                             mNods(1) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(1) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(1) += 1
@@ -547,7 +547,7 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes(mNumNivell(0)).Nodes.Add(mNodAnt)
                         End If
                         If mNods(2) <> Strings.Left(mCodi, LaActual.Nivells(2)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(2)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(2)))
                             mNods(2) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(2) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(2) += 1
@@ -562,7 +562,7 @@ Public Class frmComptesTriaAdj
                             TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes.Add(mNodAnt)
                         End If
                         If mNods(3) <> Strings.Left(mCodi, LaActual.Nivells(3)) Then
-                            mRow = zFilaAvantpassat(Strings.Left(mCodi, LaActual.Nivells(3)))
+                            mRow = FilaAvantpassat(mComTable, Strings.Left(mCodi, LaActual.Nivells(3)))
                             mNods(3) = CStr(mRow.Item("ComCodi") & "")
                             mDescs(3) = CStr(mRow.Item("ComDescripció") & "")
                             mNumNivell(3) += 1
@@ -600,19 +600,6 @@ Public Class frmComptesTriaAdj
         End Try
 
     End Sub
-
-    ''' <summary>
-    ''' Returns the account row for xCodi, or a detached row holding only that code when the
-    ''' account is not in mComTable.
-    ''' </summary>
-    Private Function zFilaAvantpassat(ByVal xCodi As String) As DataRow
-        Dim xFila As DataRow = mComTable.Rows.Find(xCodi)
-        If xFila Is Nothing Then
-            xFila = mComTable.NewRow()
-            xFila("ComCodi") = xCodi
-        End If
-        Return xFila
-    End Function
 
     ''' <summary>
     ''' Walks down from the roots using successive prefixes of pbTriatCompteCodi and selects the

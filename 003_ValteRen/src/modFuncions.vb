@@ -959,6 +959,17 @@ FiNifCifBo:
         End If
     End Function
 
+    ' The account row for xCodi in xTaula (keyed on ComCodi), or a detached row holding only that
+    ' code when the account is missing, so that a tree shows a missing ancestor by its code.
+    Public Function FilaAvantpassat(ByVal xTaula As DataTable, ByVal xCodi As String) As DataRow
+        Dim xFila As DataRow = xTaula.Rows.Find(xCodi)
+        If xFila Is Nothing Then
+            xFila = xTaula.NewRow()
+            xFila("ComCodi") = xCodi
+        End If
+        Return xFila
+    End Function
+
     ' Ens retorna un tipus Double el valor de propietat Valor d’un objecte i no haurem de tenir en compte si els separadors decimals són punts o comes.
     '
     ' APLICACIO:
