@@ -190,14 +190,12 @@ Public Class frmComptesIngressos
         ' reads back as "4000" and "4100".
         Dim nomsComptes() As String = valorSetting.Split(","c)
         Dim valorComptes() As String = nomsComptes.Select(Function(x) x.Trim()).ToArray
-        Dim current As Integer = 0
 
         For i As Integer = 0 To Me.chkListBoxComptesAltresIngressosActivitatPròpia.Items.Count - 1
             ' An item is checked if its code appears anywhere in the saved codes. Example: with
             ' list 4000, 4100, 4200 and setting "4100, 4000", both 4000 and 4100 end up checked.
             If Array.IndexOf(valorComptes, Me.chkListBoxComptesAltresIngressosActivitatPròpia.Items(i).ToString()) >= 0 Then
                 Me.chkListBoxComptesAltresIngressosActivitatPròpia.SetItemChecked(i, True)
-                current += 1
             Else
                 Me.chkListBoxComptesAltresIngressosActivitatPròpia.SetItemChecked(i, False)
             End If
@@ -216,12 +214,10 @@ Public Class frmComptesIngressos
         valorSetting = GetSetting(Application.ProductName, "ComptesIngressos", "CompteSubvencionsITransferènciesRebudes", "")
         nomsComptes = valorSetting.Split(","c)
         valorComptes = nomsComptes.Select(Function(x) x.Trim()).ToArray
-        current = 0
 
         For i As Integer = 0 To Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.Items.Count - 1
             If Array.IndexOf(valorComptes, Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.Items(i).ToString()) >= 0 Then
                 Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.SetItemChecked(i, True)
-                current += 1
             Else
                 Me.chkListBoxComptesSubvencionsITrasnferènciesRebudes.SetItemChecked(i, False)
             End If
