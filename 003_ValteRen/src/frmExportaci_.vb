@@ -47,10 +47,10 @@ Public Class frmExportació
     Private mClsCentre As New clsGwCentreCost
 
     ''' <summary>
-    ''' The Excel instance is created together with the form, whatever format is chosen. Only the
+    ''' The Excel instance is created when an xls export starts. Only the
     ''' xls branch of zTancarArxiu quits it.
     ''' </summary>
-    Private mXlsApp As New Excel.Application
+    Private mXlsApp As Excel.Application
     Private mXlsBook As Excel.Workbook
     Private mXlsSheet As New Excel.Worksheet
     Private mExcelObert As Boolean = False
@@ -232,7 +232,7 @@ Public Class frmExportació
                 End If
                 mAdapt = New OleDbDataAdapter(Sql, mConn)
                 mAdapt.SelectCommand.Parameters.AddWithValue("@CodiA", txtCodiA.Text)
-                mAdapt.SelectCommand.Parameters.AddWithValue("@CodiZ", txtCodiZ.Text)
+                mAdapt.SelectCommand.Parameters.AddWithValue("@CodiZ", If(optFinancera.Checked, txtCodiZ.Text, txtCodiZ.Text & "999999999"))
                 ' The level parameter is added only for accounts, matching the third ? in that
                 ' query. It still applies when the level box is hidden in this mode.
                 If optFinancera.Checked Then mAdapt.SelectCommand.Parameters.AddWithValue("@Nivell", CDbl(txtNivell.Text))
@@ -507,23 +507,23 @@ Public Class frmExportació
                     Case "csv"
                         Select Case UCase(Strings.Right(txtNouFitxer.Text, 4))
                             Case ".CSV" ' No fer res
-                            Case ".XLS" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".xls", ".csv")
-                            Case ".TXT" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".txt", ".csv")
+                            Case ".XLS" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".xls", ".csv", Compare:=CompareMethod.Text)
+                            Case ".TXT" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".txt", ".csv", Compare:=CompareMethod.Text)
                             Case Else : txtNouFitxer.Text = txtNouFitxer.Text & ".csv"
                         End Select
 
                     Case "xls"
                         Select Case UCase(Strings.Right(txtNouFitxer.Text, 4))
-                            Case ".CSV" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".csv", ".xls")
+                            Case ".CSV" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".csv", ".xls", Compare:=CompareMethod.Text)
                             Case ".XLS" ' No fer res
-                            Case ".TXT" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".txt", ".xls")
+                            Case ".TXT" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".txt", ".xls", Compare:=CompareMethod.Text)
                             Case Else : txtNouFitxer.Text = txtNouFitxer.Text & ".xls"
                         End Select
 
                     Case "txt"
                         Select Case UCase(Strings.Right(txtNouFitxer.Text, 4))
-                            Case ".CSV" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".csv", ".txt")
-                            Case ".XLS" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".xls", ".txt")
+                            Case ".CSV" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".csv", ".txt", Compare:=CompareMethod.Text)
+                            Case ".XLS" : txtNouFitxer.Text = Replace(txtNouFitxer.Text, ".xls", ".txt", Compare:=CompareMethod.Text)
                             Case ".TXT" ' No fer res
                             Case Else : txtNouFitxer.Text = txtNouFitxer.Text & ".txt"
                         End Select
@@ -563,7 +563,7 @@ Public Class frmExportació
                     ' Runs once per period in the range. For example, periods 3..5 give 3 balance
                     ' columns or 6 D/H columns. When the end comes before the start the loop does
                     ' not run, and the rows carry no period values.
-                    For n = 1 To (mPeriFi - mPeriIni) + 1
+                    For n = 1 To (CInt(mPeriFi) - mPeriIni) + 1
 
                         If optSaldosAcum.Checked Or optSaldosMens.Checked Then lLinia &= LaActual.Periodes(mPeriIni + n - 1) & ";"
                         If optDHAcum.Checked Or optDHMens.Checked Then
@@ -574,6 +574,7 @@ Public Class frmExportació
                     PrintLine(mNumArxiu, lLinia)
 
                 Case "xls"
+                    mXlsApp = New Excel.Application
                     mXlsBook = mXlsApp.Workbooks.Add
                     mXlsSheet = mXlsBook.Sheets(1)
                     mExcelObert = True
@@ -581,7 +582,7 @@ Public Class frmExportació
                     With mXlsSheet
                         .Cells(1, 2) = LaActual.Nom
                         .Cells(2, 1) = Trad(9, "Compte")
-                        For n = 1 To (mPeriFi - mPeriIni) + 1
+                        For n = 1 To (CInt(mPeriFi) - mPeriIni) + 1
                             If optSaldosAcum.Checked Or optSaldosMens.Checked Then
                                 .Cells(2, 2).EntireRow.HorizontalAlignment = Excel.Constants.xlRight
                                 .Cells(2, 2 + n).value = LaActual.Periodes(mPeriIni + n - 1)
@@ -640,6 +641,7 @@ Public Class frmExportació
                                          Trad(38, "Tipus") & ";" & _
                                          "Id")
                 Case "xls"
+                    mXlsApp = New Excel.Application
                     mXlsBook = mXlsApp.Workbooks.Add
                     mXlsSheet = mXlsBook.Sheets(1)
                     With mXlsSheet
@@ -1032,9 +1034,12 @@ Public Class frmExportació
                 Case "xls"
                     ' xlExcel8 is the .xls workbook format, matching the extension set for this
                     ' option.
-                    mXlsBook.SaveAs(mNouCamí, FileFormat:=Excel.XlFileFormat.xlExcel8)
-                    mXlsBook.Close()
-                    mXlsApp.Quit()
+                    If mXlsBook IsNot Nothing Then
+                        mXlsBook.SaveAs(mNouCamí, FileFormat:=Excel.XlFileFormat.xlExcel8)
+                        mXlsBook.Close()
+                        mXlsApp.Quit()
+                        mXlsBook = Nothing
+                    End If
                     mExcelObert = False
             End Select
 
