@@ -24,7 +24,7 @@ Public Class frmExportarDadesFiscals
     Private mCancelar As Boolean = False
     Private mClsCompte As New clsGwCompte
     Private mClsCentre As New clsGwCentreCost
-    Private mXlsApp As New Microsoft.Office.Interop.Excel.Application
+    Private mXlsApp As Microsoft.Office.Interop.Excel.Application
     Private mXlsBook As Microsoft.Office.Interop.Excel.Workbook
     Private mXlsSheet As New Microsoft.Office.Interop.Excel.Worksheet
     Private mExcelObert As Boolean = False
@@ -49,7 +49,7 @@ Public Class frmExportarDadesFiscals
             Me.Cursor = Cursors.WaitCursor
             lblCancelarElProcés.Visible = True
 
-            xSql = "SELECT c.*, f.*, (select TOP 1  a.DAN_Valor from DadesAuxNif A where a.DAN_Nif ='12345678Z' and a.DAN_CLAU = 'contact' and a.DAN_NIF=c.ComNif) as contacte, (select TOP 1  a.DAN_Valor from DadesAuxNif A where a.DAN_Nif ='12345678Z' and a.DAN_CLAU = 'telef' and a.DAN_NIF=c.ComNif) as telf, (select TOP 1  a.DAN_Valor from DadesAuxNif A where a.DAN_Nif ='12345678Z' and a.DAN_CLAU = 'email' and a.DAN_NIF=c.ComNif) as email "
+            xSql = "SELECT c.*, f.*, (select TOP 1  a.DAN_Valor from DadesAuxNif A where a.DAN_CLAU = 'contact' and a.DAN_NIF=c.ComNif) as contacte, (select TOP 1  a.DAN_Valor from DadesAuxNif A where a.DAN_CLAU = 'telef' and a.DAN_NIF=c.ComNif) as telf, (select TOP 1  a.DAN_Valor from DadesAuxNif A where a.DAN_CLAU = 'email' and a.DAN_NIF=c.ComNif) as email "
             xSql += "FROM Comptes AS C "
             xSql += "LEFT JOIN dadesfiscals AS F ON c.comnif= f.DadFisNif "
             ' Only accounts whose code length equals the last character of LaActual.NivellsText,
@@ -128,7 +128,7 @@ Public Class frmExportarDadesFiscals
             mTable.Dispose()
             btnAcceptar.Visible = True
             Me.Cursor = Cursors.Default
-            zTancarArxiu()
+            If mTable.Rows.Count > 0 Then zTancarArxiu()
             ' Load reads this setting back as the default destination.
             SaveSetting(Application.ProductName, "settings", "UltimFitxerExportat", mNouCamí)
             lblCancelarElProcés.Visible = False
@@ -148,6 +148,7 @@ Public Class frmExportarDadesFiscals
         Try
             Select Case mFormat
                 Case "xls"
+                    If mXlsApp Is Nothing Then mXlsApp = New Microsoft.Office.Interop.Excel.Application
                     mXlsBook = mXlsApp.Workbooks.Add()
                     mXlsSheet = mXlsBook.Sheets(1)
                     mExcelObert = True
@@ -233,6 +234,7 @@ Public Class frmExportarDadesFiscals
                           AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
                     mXlsBook.Close()
                     mXlsApp.Quit()
+                    mXlsApp = Nothing
                     mExcelObert = False
                 Case Else
 
@@ -274,7 +276,7 @@ Public Class frmExportarDadesFiscals
                 xExt2 = Path.GetExtension(xSaveFileDialog1.FileName)
                 ' The extension already in the text box wins over the one picked in the dialog. If
                 ' the box had no extension, the picked one is removed.
-                If xExt2 <> xExt Then xSaveFileDialog1.FileName = Replace(xSaveFileDialog1.FileName, xExt2, xExt, 1, -1)
+                If xExt2 <> xExt Then xSaveFileDialog1.FileName = Microsoft.VisualBasic.Left(xSaveFileDialog1.FileName, Len(xSaveFileDialog1.FileName) - Len(xExt2)) & xExt
                 txtNouFitxer.Text = xSaveFileDialog1.FileName
             End If
             xSaveFileDialog1 = Nothing
@@ -317,6 +319,12 @@ Public Class frmExportarDadesFiscals
             If mConn.State <> ConnectionState.Closed Then
                 mConn.Close()
                 mConn.Dispose()
+            End If
+            If mXlsApp IsNot Nothing Then
+                If mExcelObert Then mXlsBook.Close(False)
+                mExcelObert = False
+                mXlsApp.Quit()
+                mXlsApp = Nothing
             End If
             FormSettingsDesar(Me.Name, Me.Left, Me.Top, Me.Width, Me.Height)
 
