@@ -129,6 +129,7 @@ Public Partial Class frmExtractesDeCentreLlistat
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MsgBox(ex.Message)
         End Try
     End Sub
 
