@@ -95,6 +95,7 @@ Public Class frmExtractesDeCompteLlistat
             If Len(ca) = 0 Then
                 MsgBox(Trad(3523, "Escolliu al menys un compte inicial", False))
                 txtCodiA.Focus()
+                FormRpt.Dispose()
                 Exit Sub
             End If
             cz = ca
@@ -182,6 +183,9 @@ Public Class frmExtractesDeCompteLlistat
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            FormRpt.mCryRpt.Dispose()
+            FormRpt.Dispose()
+            MsgBox(ex.Message)
         End Try
     End Sub
 
