@@ -80,8 +80,8 @@ Public Class frmFinalExerciciOberturaPressuposts
 
             ' SUM over no rows gives NULL, hence each IIf(... IS NULL, 0.00, ...). Posted amount
             ' is debit minus credit, skipping rows without a budget line and rows whose account is
-            ' exactly '7'. The difference is NULL when either side is, so a budget planned at
-            ' 1,000.00 with nothing posted shows 0.00, not 1,000.00.
+            ' exactly '7'. A missing side counts as 0.00 in the difference, so a budget planned at
+            ' 1,000.00 with nothing posted shows 1,000.00.
             mSql = "SELECT
                     p.PreCodi, 
                     p.PreDesc, 
@@ -90,7 +90,7 @@ Public Class frmFinalExerciciOberturaPressuposts
                     p.PreId, 
                     Format(IIf((SELECT SUM(pa.prepimport) FROM PressupostPartides pa WHERE pa.preppreid = p.preid) IS NULL, 0.00, (SELECT SUM(pa.prepimport) FROM PressupostPartides pa WHERE pa.preppreid = p.preid)), '#,0.00') AS imports, 
                     Format(IIf((SELECT SUM(IIf(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) FROM AssentDet ad WHERE ad.PreId = p.PreId AND ad.AsdCompte <> '7' AND ad.PrePParId IS NOT NULL AND ad.PrePParId <> 0) IS NULL, 0.00, (SELECT SUM(IIf(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) FROM AssentDet ad WHERE ad.PreId = p.PreId AND ad.AsdCompte <> '7' AND ad.PrePParId IS NOT NULL AND ad.PrePParId <> 0)), '#,0.00') AS sum_assentaments, 
-                    Format(IIf(((SELECT SUM(pa.prepimport) FROM PressupostPartides pa WHERE pa.preppreid = p.preid) - (SELECT SUM(IIf(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) FROM AssentDet ad WHERE ad.PreId = p.PreId AND ad.AsdCompte <> '7' AND ad.PrePParId IS NOT NULL AND ad.PrePParId <> 0)) IS NULL, 0.00, ((SELECT SUM(pa.prepimport) FROM PressupostPartides pa WHERE pa.preppreid = p.preid) - (SELECT SUM(IIf(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) FROM AssentDet ad WHERE ad.PreId = p.PreId AND ad.AsdCompte <> '7' AND ad.PrePParId IS NOT NULL AND ad.PrePParId <> 0))), '#,0.00') AS diferencia 
+                    Format(IIf((SELECT SUM(pa.prepimport) FROM PressupostPartides pa WHERE pa.preppreid = p.preid) IS NULL, 0.00, (SELECT SUM(pa.prepimport) FROM PressupostPartides pa WHERE pa.preppreid = p.preid)) - IIf((SELECT SUM(IIf(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) FROM AssentDet ad WHERE ad.PreId = p.PreId AND ad.AsdCompte <> '7' AND ad.PrePParId IS NOT NULL AND ad.PrePParId <> 0) IS NULL, 0.00, (SELECT SUM(IIf(ad.AsdDH = 'D', ad.AsdImport, ad.AsdImport * -1)) FROM AssentDet ad WHERE ad.PreId = p.PreId AND ad.AsdCompte <> '7' AND ad.PrePParId IS NOT NULL AND ad.PrePParId <> 0)), '#,0.00') AS diferencia 
                 FROM 
                     Pressupost AS p"
             Dim adpAssentaments As New OleDb.OleDbDataAdapter(mSql, mConnVella)
@@ -264,6 +264,7 @@ Public Class frmFinalExerciciOberturaPressuposts
                         End If
                     End If
                 End While
+                myReader.Close()
             Next
             For Each mpartida As String In wLlistaPartides
                 Dim paridesdominicode As String = ""
@@ -292,10 +293,10 @@ Public Class frmFinalExerciciOberturaPressuposts
                 lblValorActual.Text = wOldPreCodi & ""
                 lblValorActual.Refresh()
                 wFiles = wFiles + 1
-                ' The bar is 25 characters wide. On the 3rd row with 10 rows in the grid, Int(75 /
-                ' 10) = 7 blocks. The divisor is all grid rows, not the selected ones, so picking
-                ' 2 of 10 ends at 5 blocks.
-                wPreCodiCount = Int((25 * wFiles) / dgv1.Rows.Count)
+                ' The bar is 25 characters wide. On the 3rd of 10 selected rows, Int(75 /
+                ' 10) = 7 blocks. The divisor is the selected rows, so the bar is full at the
+                ' last one.
+                wPreCodiCount = Int((25 * wFiles) / dgv1.SelectedRows.Count)
                 ' Blocks followed by dots, cut to exactly 25 characters.
                 lblBarraProgrés.Text = Strings.Left(StrDup(CInt(wPreCodiCount), "█") & StrDup(25, "·"), 25)
                 lblBarraProgrés.Refresh()
@@ -336,6 +337,7 @@ Public Class frmFinalExerciciOberturaPressuposts
                             myReader1 = mCmd.ExecuteNonQuery()
                         End If
                     End While
+                    myReader.Close()
 
                     mSqlLectura = "SELECT pa.ParCodi, pr.PreCodi, pp.PrePPreId, pp.PrePParId, pp.PrePImport FROM ((PressupostPartides pp LEFT JOIN Partides pa ON pa.ParId = pp.PrePParId) LEFT JOIN Pressupost pr ON pr.PreId = pp.PrePPreId) WHERE pp.PrePPreId = ?"
                     mCmd = New OleDb.OleDbCommand(mSqlLectura, mConnVella)
