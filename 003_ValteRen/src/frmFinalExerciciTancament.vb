@@ -218,6 +218,8 @@ Public Class frmFinalExerciciTancament
         Dim mAmbControlSaldo As Boolean = False
         Dim mMissatgeControl As String = ""
         Dim mi As Integer = 0
+        Dim mReaderRO As OleDb.OleDbDataReader = Nothing
+        Dim mConnAssentaments As New OleDb.OleDbConnection       ' Connexió en acces de escriptura
 
         Try
 
@@ -266,8 +268,6 @@ Public Class frmFinalExerciciTancament
 
             Dim mSql As String = ""
             Dim mCmdRO As OleDb.OleDbCommand
-            Dim mReaderRO As OleDb.OleDbDataReader
-            Dim mConnAssentaments As New OleDb.OleDbConnection       ' Connexió en acces de escriptura
             Dim mCmdW As OleDb.OleDbCommand
             Dim mQuants As Integer
             Dim mClsComptePiG As New clsGwCompte
@@ -303,7 +303,7 @@ Public Class frmFinalExerciciTancament
             End If
 
             ' En recorrem tots els comptes
-            mSql = "Select ComCodi, ComDescripció, Round(ComDeure13-ComHaver13, 2) As xSaldo from Comptes Order by ComCodi"
+            mSql = "Select ComCodi, ComDescripció, Round(IIf(IsNull(ComDeure13),0,ComDeure13) - IIf(IsNull(ComHaver13),0,ComHaver13), 2) As xSaldo from Comptes Order by ComCodi"
             ' The accounts are read in code order, so the line numbers follow the order of the
             ' accounts.
             mCmdRO = New OleDb.OleDbCommand(mSql, mConnRO)
@@ -326,10 +326,10 @@ Public Class frmFinalExerciciTancament
 
                     ' Si el compte es actiu o passiu o patrimoni net l'analitzem
                     If mClsComptePiG.ComÉsOperatiu Then
-                        ' The line counter restarts only when it equals exactly 9999 as a new
-                        ' account starts. A zero counter then opens a new header below, so lines
-                        ' never pass that number within one header.
-                        If mi = 9999 Then mi = 0
+                        ' The line counter restarts when the lines this account may write would
+                        ' take it past 9999 as a new account starts. A zero counter then opens a
+                        ' new header below, so lines never pass that number within one header.
+                        If mi + 1 + If(mAmbSaldoDivisa, mDT.Select("AsdCompte = '" & mAscCodi & "' And xSaldoDivisa <> 0").Length, 0) > 9999 Then mi = 0
                         ' Cal un assentament. El capçalera el creem i el guardem només si es el primer que anem a escriure
                         If mi = 0 Then
                             With mClsCapTmp
@@ -353,6 +353,7 @@ Public Class frmFinalExerciciTancament
                             End With
 
                             ' Obrir la connexió per poder escriure els moviments
+                            mConnAssentaments.Close()
                             mConnAssentaments = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                             mConnAssentaments.Open()
                         End If
@@ -523,6 +524,9 @@ Public Class frmFinalExerciciTancament
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCr(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mReaderRO IsNot Nothing Then mReaderRO.Close()
+            mConnAssentaments.Close()
         End Try
 
     End Sub
