@@ -55,7 +55,7 @@ Public Class frmFtpPujarComptabilitat
             If optZip.Checked Then
                 ' The zip name comes from swapping the extension, e.g. "Conta.mdb" becomes
                 ' "Conta.zip" in the temp folder.
-                mFitxerLocalNom = Replace(LaActual.NomArxiu, ".mdb", ".zip")
+                mFitxerLocalNom = Replace(LaActual.NomArxiu, ".mdb", ".zip", 1, -1, CompareMethod.Text)
                 mFitxerLocalCamí = Path.Combine(Path.GetTempPath(), mFitxerLocalNom)
                 ' A leftover zip is deleted first, so the File.Exists check after Comprimir passes
                 ' only when a new archive was written.
@@ -99,8 +99,8 @@ Public Class frmFtpPujarComptabilitat
                 btnContinuar.Enabled = False
                 Cursor.Current = Cursors.WaitCursor
 
-                ' Errors raised inside the transfer loop are shown there and not rethrown, so the
-                ' credential saving and the end message below still run.
+                ' Errors raised inside the transfer loop are shown there and rethrown, so the
+                ' credential saving and the end message below are skipped.
                 CarregarArchiuFTP(mFitxerLocalCamí, mFitxerLocalNom, txtFtpServidor.Text, txtFtpUser.Text, txtFtpPassword.Text)
 
                 If chkDesarCredencials.Checked Then
@@ -131,6 +131,8 @@ Public Class frmFtpPujarComptabilitat
                 Me.Close()
             End If
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            btnContinuar.Enabled = True
             MsgBox("btnContinuar_click" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -161,7 +163,7 @@ Public Class frmFtpPujarComptabilitat
         Dim lpLong As Integer
         Dim lpCpt As Int64
         Dim lpFs As FileStream
-        Dim lpStream As Stream
+        Dim lpStream As Stream = Nothing
         Dim lpLectorsBytes As Integer
 
         lpURI = xHost & "/" & xRemot
@@ -212,6 +214,10 @@ Public Class frmFtpPujarComptabilitat
         Catch ex As Exception
             MessageBox.Show("CarregarArchiuFTP" & fCR(1) & ex.Message, _
              "Upload Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
+        Finally
+            If lpStream IsNot Nothing Then lpStream.Close()
+            lpFs.Close()
         End Try
 
     End Sub
