@@ -6,14 +6,15 @@ Public Class frmIdiomaInicial
 
     ''' <summary>
     ''' Setting Checked from code raises no Click, so the caption and button keep their Catalan text
-    ''' and Tag keeps the value the caller passed. An unmatched Tag leaves the designer default,
-    ''' Català, checked.
+    ''' and Tag keeps the value the caller passed. An empty or unmatched Tag checks Català
+    ''' and is set to "CA".
     ''' </summary>
     Private Sub frmIdiomaInicial_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         'si li esta passat l'idioma a utilitzar en el TAG el selecciona, si no li esta passat el posa a catala
         Select Case Me.Tag
             Case "CA", ""
                 rbCatala.Checked = True
+                Me.Tag = "CA"
             Case "ES"
                 rbEspañol.Checked = True
             Case "EN"
@@ -22,6 +23,9 @@ Public Class frmIdiomaInicial
                 rbFrançais.Checked = True
             Case "AN"
                 rbAndorra.Checked = True
+            Case Else
+                rbCatala.Checked = True
+                Me.Tag = "CA"
         End Select
 
     End Sub
@@ -62,7 +66,7 @@ Public Class frmIdiomaInicial
     End Sub
 
     Private Sub BtnContinuar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinuar.Click
-        ' Tag is saved as it stands, so continuing without a click stores the caller's value; with
+        ' Tag is saved as it stands, so continuing without a click stores the shown choice; with
         ' no control box this button is the way out.
         SaveSetting(Application.ProductName, "Settings", "IdiomaInicial", Me.Tag)
 
