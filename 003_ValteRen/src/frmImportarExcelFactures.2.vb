@@ -157,7 +157,7 @@ Partial Public Class frmImportarExcelFactures
                 lSuplertsCcost = Trim(lFila.Cells("SuplertsCCost0").Value)
 
                 lRecTipus = Trim(lFila.Cells("RecTipus").Value & "")
-                lRecData = Trim(lFila.Cells("RecData").Value & "")
+                lRecData = If(IsDate(Trim(lFila.Cells("RecData").Value & "")), CDate(Trim(lFila.Cells("RecData").Value & "")), pbDataBuida)
                 lRecSerie = Trim(lFila.Cells("RecSerie").Value & "")
                 lRecNumFac = Trim(lFila.Cells("RecNumFac").Value & "")
                 lRecBase = lFila.Cells("RecBase").Value
@@ -453,6 +453,7 @@ Partial Public Class frmImportarExcelFactures
                                     Else
                                         .PrePParId = 0
                                     End If
+                                    conn.Dispose()
                                 End If
                                 .AsdDH = IIf(optEmeses.Checked = True, "H", "D")
                                 .AsdDescripció = Trim(lFila.Cells("Descripció").Value)
