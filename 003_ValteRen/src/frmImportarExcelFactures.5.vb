@@ -219,7 +219,7 @@ Partial Public Class frmImportarExcelFactures
                                 laQuotes += laIvaBase(2) + laIvaQuota(2)
                             End If
                         End If
-                        If Math.Round(laBase - elSuplert - laQuotes) <> 0 Then
+                        If Math.Round(laBase - elSuplert - laQuotes, 2) <> 0 Then
                             ' Both total checks flag the same TotalFra marker, so a row failing
                             ' both gets it twice and adds 2 to elQuants.
                             aFila.Cells("ERROR").Value += "(" & DGV1.Columns("TotalFra").Index & ")"
@@ -566,6 +566,7 @@ Partial Public Class frmImportarExcelFactures
             ' Any exception during validation leaves the generate button hidden so unvalidated
             ' data cannot be posted.
             btnGenerarAssentaments.Visible = False
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             ToolStripBarraProgrés.Text = ""
             ToolStripProcésEnCurs.Text = ""
