@@ -167,13 +167,14 @@ Partial Public Class frmImportarExcelFactures
     End Sub
 
     Private Sub zOmplirComboFulls()
+        Dim ExcelApp As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
 
             comboFulls.Items.Clear()
 
             If txtArxiuExcelCamí.Text <> "" Then
                 If File.Exists(txtArxiuExcelCamí.Text) Then
-                    Dim ExcelApp As New Microsoft.Office.Interop.Excel.Application
+                    ExcelApp = New Microsoft.Office.Interop.Excel.Application
                     Dim Wb As Microsoft.Office.Interop.Excel.Workbook = ExcelApp.Workbooks.Open(txtArxiuExcelCamí.Text)
                     If Wb.Worksheets.Count > 0 Then
                         Dim i As Integer
@@ -188,6 +189,7 @@ Partial Public Class frmImportarExcelFactures
             End If
 
         Catch ex As Exception
+            If ExcelApp IsNot Nothing Then ExcelApp.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
