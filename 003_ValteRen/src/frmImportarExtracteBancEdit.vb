@@ -49,7 +49,7 @@ Public Class frmImportarExtracteBancEdit
             lblCCostDescripció.Text = mClsGwCCost.CenDescripció
 
             ' This must run after the account section, because the check reads
-            ' mClsGwCompte.ComCalCentreCost. It also runs when no cost centre is given.
+            ' mClsGwCompte.ComCalCentreCost.
             zComprovarCCost()
 
             '------- Número de Document -------------------
@@ -178,6 +178,7 @@ Public Class frmImportarExtracteBancEdit
         ' The normal colour is restored first, so a red mark from an earlier check clears when the
         ' centre passes.
         txtCCost.BackColor = txtImport.BackColor
+        If Trim$(txtCCost.Text) = "" Then Exit Sub
 
         ' Comprovar que el compte te cal centre de cost
         If mClsGwCompte.ComCalCentreCost = False Then
