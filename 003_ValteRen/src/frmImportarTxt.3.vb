@@ -22,9 +22,9 @@ Partial Public Class frmImportarTxt
 
         ' Pas 0 Validar dades d'entrada i Obrir BBDD
 
-        Try
+        Dim wNumFitxer As Integer
 
-            Dim wNumFitxer As Integer
+        Try
 
             wContinuarAvisant = True
 
@@ -111,7 +111,7 @@ Partial Public Class frmImportarTxt
 
                         ' This is built before the checks so that a rejected header shows which
                         ' header was read. It is cleared again once the file is accepted.
-                        mMsg = Strings.Left(mLínia, 24) & fCR(2) & Trad(1057.101, "No es reconeix el format de l'arxiu de traspàs :") & " " & Strings.Left(mLínia, 6) & " " & wVersió & fCR(2)
+                        mMsg = Strings.Left(mLínia, 24) & fCR(2) & Trad(1057.101, "No es reconeix el format de l'arxiu de traspàs :") & " " & Strings.Left(mLínia, 6) & " " & Mid(mLínia, 19, 6) & fCR(2)
 
                         If Len(mLínia) >= 24 Then
 
@@ -156,6 +156,8 @@ Partial Public Class frmImportarTxt
                 ' From here on, the closing error messages are not shown, so the user sees only
                 ' this cancellation.
                 wContinuarAvisant = False     ' para que no de mas mensajes   - Mantis 3208
+                btnCancelar2.Visible = True
+                Exit Sub
 
 
             Else
@@ -478,13 +480,13 @@ Partial Public Class frmImportarTxt
             If pbResoldreNomNifCancelar Then   ' Si hi ha hagut cancel·lació en la resolució automàtica de nom/nif
 
                 Me.Cursor = System.Windows.Forms.Cursors.Default
-                MsgBox(Trad(1057.103, Trad(3.002, "Procés cancelat")), MsgBoxStyle.Exclamation) ' Hi ha alguns errors en la informació de traspàs # Procés cancelat.
+                MsgBox(Trad(1057.103, "Hi ha alguns errors en la informació de traspàs") & fCR(1) & Trad(3.002, "Procés cancelat"), MsgBoxStyle.Exclamation) ' Hi ha alguns errors en la informació de traspàs # Procés cancelat.
                 Me.Close()
                 Exit Sub
 
             End If
 
-            btnAcceptar2.Visible = True
+            btnAcceptar2.Visible = wProcedir
             btnCancelar2.Visible = True
 
             ' A critical error hides Accept, leaving only Cancel. Other errors still allow the
@@ -508,6 +510,7 @@ Partial Public Class frmImportarTxt
             End If
 
         Catch ex As Exception
+            If wNumFitxer <> 0 Then FileClose(wNumFitxer)
             Me.Cursor = System.Windows.Forms.Cursors.Default
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
