@@ -134,6 +134,7 @@ Partial Public Class frmImportarTxt
             Else
                 MsgBox("num. " & w_Número & fCR(1) & Trad(1054.91, "Numeració fora de seqüència", False))
                 wProcedir = False
+                Exit Sub
             End If
 
             Select Case xTipus
@@ -255,6 +256,7 @@ Partial Public Class frmImportarTxt
                                         End If
 
                                         mFrmNomNif.ShowDialog()
+                                        mFrmNomNif.Dispose()
 
                                         ' Answer 2 turns off the name/NIF comparison for the rest
                                         ' of the import. Answer 3 turns it off and also cancels
@@ -686,9 +688,10 @@ Partial Public Class frmImportarTxt
             LaTemporal.ImportacióTxtAdapter.Update(LaTemporal.ImportacióTxtTable)
 Er_L:
         Catch ex As Exception
-            ' The exception is shown and swallowed. The caller goes on with the next line, and
-            ' wProcedir is not changed here.
+            ' The exception is shown and wProcedir is set to False, so the caller stops reading
+            ' and the import does not go ahead.
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message & fCR(1) & m_Id & fCR(1) & xLin, MsgBoxStyle.Exclamation)
+            wProcedir = False
         End Try
     End Sub
 
