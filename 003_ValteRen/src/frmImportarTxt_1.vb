@@ -93,7 +93,7 @@ Partial Public Class frmImportarTxt
                         lblLíniaActual.Refresh()
                         ' F lines are skipped before the Select. Values that only become "F" after
                         ' trimming or upper-casing reach the empty Case "F" instead.
-                        If .Item("Txt_TipusLin") = "F" Then
+                        If .Item("Txt_TipusLin") & "" = "F" Then
                         Else
                             ' Appending "" turns a null line type into an empty string, so it is
                             ' treated as an account line.
@@ -116,6 +116,7 @@ Partial Public Class frmImportarTxt
                                         lAssentament.AscTipus = ""
                                         If lAssentament.CrearNouAssentCap() = False Then
                                             Me.Close()
+                                            Exit Sub
                                         End If
                                     End If
 
@@ -144,6 +145,7 @@ Partial Public Class frmImportarTxt
                                     lAssentamentD.AsdnNota = .Item("Txt_Nota") & ""
                                     If lAssentamentD.CrearNouAssentDet(Nothing) = False Then
                                         Me.Close()
+                                        Exit Sub
                                     End If
                                     lAssentamentD.AcumularAssentament(1)
                                     ' This keeps the first and last detail ids created in this
@@ -158,7 +160,7 @@ Partial Public Class frmImportarTxt
                                     ' exceptional for "W" and that the line has no correction
                                     ' type.
                                     If LaActual.OpcióVencimPaga And chkGenerarCancelarVencimPaga.Checked Then
-                                        If LaActual.ÉsExcepcional(.Item("Txt_Compte"), "W") And (.Item("Txt_TipusCor") = "") Then
+                                        If LaActual.ÉsExcepcional(.Item("Txt_Compte"), "W") And (.Item("Txt_TipusCor") & "" = "") Then
                                             Dim lVenciment As New clsGwVencimPaga
                                             ' A credit (H) on such an account creates a new
                                             ' payable due record dated on the entry date. A debit
@@ -204,7 +206,7 @@ Partial Public Class frmImportarTxt
                                     End If
 
                                     If LaActual.OpcióVencimCobr And chkGenerarCancelarVencimCobr.Checked Then
-                                        If LaActual.ÉsExcepcional(.Item("Txt_Compte"), "V") And (.Item("Txt_TipusCor") = "") Then
+                                        If LaActual.ÉsExcepcional(.Item("Txt_Compte"), "V") And (.Item("Txt_TipusCor") & "" = "") Then
                                             Dim lVenciment As New clsGwVencimCobr
                                             ' This mirrors the payable logic in reverse. A debit
                                             ' (D) creates a receivable and tags the detail V; a
@@ -573,7 +575,7 @@ Partial Public Class frmImportarTxt
                             ' one invoice with bills 1 and 2, and concepts 1 and 2 on bill 2. For
                             ' C, K, C the K resets the counter, so the second C starts a new
                             ' invoice.
-                            If .Item("Txt_TipusLin") <> "C" And .Item("Txt_TipusLin") <> "F" Then
+                            If .Item("Txt_TipusLin") & "" <> "C" And .Item("Txt_TipusLin") & "" <> "F" Then
                                 iNumEfecte = 0
                             End If
                         End If
