@@ -355,7 +355,7 @@ Partial Public Class frmImportarXmlFactures
                                         .VenPagSituació = "" : .VenPagDataSituació = vData2
                                         .VenPagObservacions = "" : .VenPagAsdIdDet = Det.AsdIdDet
                                     End With
-                                    If Not VPa.Desar(LaActual) Then mCancelar = True : Exit For
+                                    If Not VPa.Desar(LaActual) Then If MsgBox(Trad(3.001, pbVoleuCancelar, False), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then mCancelar = True : Exit For
                                 End If
                         End Select
                     End If
@@ -893,7 +893,7 @@ Partial Public Class frmImportarXmlFactures
                         End If
                     End If
                     '5
-                    If vIvComp5 <> "" And vIvBase5 <> 0 And vIvBase1 <> 5 Then '<--- 20240617 no invertim la costa
+                    If vIvComp5 <> "" And vIvBase5 <> 0 Then
                         vC3 = vC3 + 1
                         With Det
                             .Buidar()
