@@ -117,7 +117,7 @@ Partial Public Class frmImportarXmlFactures
 
                 Total = MyRow.Cells("TotalFra").Value
 
-                Sumas = CDbl(MyRow.Cells("TotalFra").Value) - (MyRow.Cells("IvaQuota1").Value + MyRow.Cells("IvaQuota2").Value + MyRow.Cells("IvaQuota3").Value + MyRow.Cells("IvaQuota4").Value + MyRow.Cells("IvaQuota5").Value + MyRow.Cells("IvaQuota6").Value + MyRow.Cells("IvaQuota7").Value + MyRow.Cells("RecEqQuota1").Value + MyRow.Cells("RecEqQuota2").Value + MyRow.Cells("RecEqQuota3").Value + MyRow.Cells("RecEqQuota4").Value + MyRow.Cells("RecEqQuota5").Value + MyRow.Cells("RecEqQuota6").Value + MyRow.Cells("RecEqQuota7").Value - MyRow.Cells("DescompteQuantitat").Value)
+                Sumas = CDbl(MyRow.Cells("VenComImport0").Value)
 
                 Base(0) = MyRow.Cells("VenComImport0").Value
 
@@ -566,6 +566,7 @@ Partial Public Class frmImportarXmlFactures
             ' Any exception hides btnGenerarAssentaments, so a run that failed cannot go on to
             ' posting.
             btnGenerarAssentaments.Visible = False
+            Me.Cursor = Cursors.Default
             'Si hi ha error...
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             ToolStripBarraProgrés.Text = ""
