@@ -22,11 +22,11 @@ Partial Public Class frmImportarXmlFactures
         Dim i As Integer
 
         With DGV1
-            ' Index 86 is the last one addressed below, so 87 is enough. Adding a column block
+            ' Index 87 is the last one addressed below, so 88 is enough. Adding a column block
             ' without raising this count makes DGV1.Columns(i) throw ArgumentOutOfRangeException.
             ' The columns created here are unbound and untyped; each block below only names and
             ' styles one of them.
-            .ColumnCount = 87
+            .ColumnCount = 88
             ' With theme header painting switched off, the per-column HeaderCell.Style settings
             ' below are honoured instead of being overridden by the visual style.
             .EnableHeadersVisualStyles = False
@@ -973,6 +973,7 @@ Partial Public Class frmImportarXmlFactures
             .ReadOnly = True
             .Visible = False
         End With
+        i = i + 1
         With DGV1.Columns(i)
             .Name = "SuplertsCompte0XLS"
             .ReadOnly = True
