@@ -202,8 +202,10 @@ Partial Public Class frmIvaRepEdit
 
   Private Sub btnTriaTipusIdentificador_Click(sender As Object, e As EventArgs) Handles btnTriaTipusIdentificador.Click
     Dim yCodi As String = TriaClauSiiTaula("L4", txtIvRTipusIdentificació.Text)
-    txtIvRTipusIdentificació.Text = Trim(yCodi)
-    lblTipusIdentificador.Text = pbTriatDescripció
+    If Len(yCodi) > 0 Then
+      txtIvRTipusIdentificació.Text = Trim(yCodi)
+      lblTipusIdentificador.Text = pbTriatDescripció
+    End If
   End Sub
 
   Private Sub btnTriaTipusOperació_Click(sender As Object, e As EventArgs) Handles btnTriaTipusOperació.Click
