@@ -56,10 +56,11 @@ Partial Public Class frmIvaRepEdit
                 txtIvRRectQuotaRecarRectificada.Text = 0
 
                 Dim da As OleDbDataAdapter
-                Dim cn As OleDbConnection = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
-                cn.Open()
-                da = New OleDbDataAdapter(Sql, cn)
-                da.Fill(r)
+                Using cn As OleDbConnection = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
+                    cn.Open()
+                    da = New OleDbDataAdapter(Sql, cn)
+                    da.Fill(r)
+                End Using
                 For Each Rw As DataRow In r.Rows
                     ' Once set, the flag is never cleared in this pass. Every earlier line stops
                     ' adding to the base.
