@@ -240,6 +240,9 @@ Public Class frmIvaRepLlistat
 
     Catch ex As Exception
       Me.Cursor = Cursors.Default
+      Llistat.mCryRpt.Close()
+      Llistat.mCryRpt.Dispose()
+      Llistat.Dispose()
       MsgBox(ex.Message)
     End Try
 
