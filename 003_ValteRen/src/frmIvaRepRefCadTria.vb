@@ -53,7 +53,7 @@ Public Class frmIvaRepRefCadTria
             mAdapt = New OleDb.OleDbDataAdapter(mSelect, mConn)
             mTable = New DataTable
             mAdapt.Fill(mTable)
-            mTable.DefaultView.Sort = "IvRNif"
+            mTable.DefaultView.Sort = "IvRArrRefCad"
 
             With dgv1
                 .ReadOnly = True
@@ -91,7 +91,7 @@ Public Class frmIvaRepRefCadTria
             End With
 
             ' Find searches the view's sort column, so it relies on the Sort set above and matches
-            ' mTriaId against IvRNif. It returns -1 when nothing matches, and the grid keeps its
+            ' mTriaId against IvRArrRefCad. It returns -1 when nothing matches, and the grid keeps its
             ' default current cell. Row positions in the view match grid rows because the grid
             ' shows the table's DefaultView.
             mFilaGrid = mTable.DefaultView.Find(mTriaId)
