@@ -33,7 +33,7 @@ Partial Public Class frmIvaRepSiiExcel
                 If MsgBox(Cadena, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim ct As OleDbCommand
                     Dim vCadena As String
-                    Dim cn = New OleDbConnection(LaActual.CadenaConnexió)
+                    Using cn = New OleDbConnection(LaActual.CadenaConnexió)
                     cn.Open()
                     Dim dgvFila As DataGridViewRow
                     Dim xIvRegId As Long
@@ -53,10 +53,12 @@ Partial Public Class frmIvaRepSiiExcel
                     Next
                     cn.Close()
                     cn.Dispose()
+                    End Using
                     ' Reload so the grid shows the new statuses.
                     zOmplirGrid()
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub
@@ -92,11 +94,11 @@ Partial Public Class frmIvaRepSiiExcel
                 If Trim(fila.Cells("IvRDescripcióOperació").Value & "") = "" Then vMis = vMis & Trad("Hi ha factures sense descripció de l'operació{ES}Hay facturas sin descripción de la operación") & fCR(1)
                 If Trim(fila.Cells("IvRDocument").Value & "") = "" Then vMis = vMis & Trad("Hi ha factures sense número de factura{ES}Hay facturas sin número de factura") & fCR(1)
                 ' si 'IvRTipusIdentificació' està buit i el 'IvRPaís' no és Espanya
-                If Trim(fila.Cells("IvRTipusIdentificació").Value & "") = "" And Trim(fila.Cells("IvRPaís").Value) <> "ES" And Trim(fila.Cells("IvRPaís").Value) <> "" Then
+                If Trim(fila.Cells("IvRTipusIdentificació").Value & "") = "" And Trim(fila.Cells("IvRPaís").Value & "") <> "ES" And Trim(fila.Cells("IvRPaís").Value & "") <> "" Then
                     vMis = vMis & Trad("Hi ha factures d'estranger sense especificar el tipus d'identificador{ES}Hay facturas de extranjero sin especificar el tipo de identificador") & fCR(1)
                 End If
                 ' si 'IvRTipusIdentificació' és '02' i 'IvRPaís' és Espanya i el 'IvRNif' té 9 dígits, és un NIF nacional i el tipus és incorrecte
-                If Trim(fila.Cells("IvRTipusIdentificació").Value & "") = "02" And Trim(fila.Cells("IvRPaís").Value) = "ES" And Len(Trim(fila.Cells("IvRNif").Value)) = 9 Then
+                If Trim(fila.Cells("IvRTipusIdentificació").Value & "") = "02" And Trim(fila.Cells("IvRPaís").Value & "") = "ES" And Len(Trim(fila.Cells("IvRNif").Value & "")) = 9 Then
                     vMis = vMis & Trad("Hi ha factures nacionals amb el tipus d'identificador '02' Nif/Iva comunitari{ES}Hay facturas nacionales con el tipo de identificador '02' Nif/Iva comunitario") & fCR(1)
                 End If
                 ' SI és Exportació (clau 02) i operaciones no especificat
@@ -110,7 +112,7 @@ Partial Public Class frmIvaRepSiiExcel
                 End If
                 ' Rows that already have a submission status are counted, and each distinct status
                 ' is listed once.
-                xSii = Trim(UCase(fila.Cells("IvRSiiTramesa").Value) & "")
+                xSii = Trim(UCase(fila.Cells("IvRSiiTramesa").Value & ""))
                 If xSii <> "" Then
                     nEnviats = nEnviats + 1
                     ' Each status is stored as " status," so the search matches whole values only;
