@@ -56,6 +56,7 @@ Partial Public Class frmIvaRepSiiExcel
         Dim S_NDocuments As String = ""
 
         Dim LiniesFactura As Integer = 0
+        Dim CnTmp As OleDbConnection = Nothing
 
         Try
 
@@ -302,7 +303,7 @@ Partial Public Class frmIvaRepSiiExcel
             Cursor = Cursors.WaitCursor
 
             ' One read-only connection is shared by every Regim.Carregar call in the loop.
-            Dim CnTmp As OleDbConnection = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            CnTmp = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
             CnTmp.Open()
             For Each fila In dgv1.Rows
                 If fila.Selected Then
@@ -507,6 +508,7 @@ Partial Public Class frmIvaRepSiiExcel
             ' The file is closed before it is offered for opening, so its contents are complete
             ' when opened.
             FileClose(nFile)
+            nFile = 0
             lblProcésEnCurs.Text = "-"
             lblProcésEnCurs.Refresh()
             Cursor = Cursors.Default
@@ -522,6 +524,9 @@ Partial Public Class frmIvaRepSiiExcel
             ' The wait cursor set before the second pass is cleared on any error.
             Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If CnTmp IsNot Nothing Then CnTmp.Dispose()
+            If nFile <> 0 Then FileClose(nFile)
         End Try
     End Sub
 
