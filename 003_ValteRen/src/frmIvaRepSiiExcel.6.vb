@@ -18,6 +18,8 @@ Partial Public Class frmIvaRepSiiExcel
         Dim ObjSh As New XL.Worksheet
         ObjSh = ObjBk.Sheets(1)
 
+        Dim lExcelCnn As OleDb.OleDbConnection = Nothing
+
         Try
             Dim pAra As Date = Now
 
@@ -38,7 +40,10 @@ Partial Public Class frmIvaRepSiiExcel
                 ' Cancelling leaves before anything is written or saved.
                 Select Case .ShowDialog
                     Case Windows.Forms.DialogResult.OK : fExcelCami = .FileName
-                    Case Else : Exit Sub
+                    Case Else
+                        ObjBk.Close(False)
+                        ObjEx.Quit()
+                        Exit Sub
                 End Select
             End With
 
@@ -223,7 +228,7 @@ Partial Public Class frmIvaRepSiiExcel
 
             Me.Cursor = Cursors.WaitCursor
 
-            Dim lExcelCnn As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            lExcelCnn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             lExcelCnn.Open()
 
             For Each fLín In dgv1.Rows
@@ -471,7 +476,9 @@ Partial Public Class frmIvaRepSiiExcel
             ' The workbook is closed and Excel quit before the file is opened again below.
             ObjBk.SaveAs(fExcelCami, XL.XlFileFormat.xlExcel8)
             ObjBk.Close()
+            ObjBk = Nothing
             ObjEx.Quit()
+            ObjEx = Nothing
 
             Dim fStmNastyStr As String = Gw.Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?")
             If MsgBox(fStmNastyStr, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1) = MsgBoxResult.Yes Then
@@ -485,8 +492,9 @@ Partial Public Class frmIvaRepSiiExcel
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
-            ObjBk.Close()
-            ObjEx.Quit()
+            If lExcelCnn IsNot Nothing Then lExcelCnn.Dispose()
+            If ObjBk IsNot Nothing Then ObjBk.Close()
+            If ObjEx IsNot Nothing Then ObjEx.Quit()
         End Try
 
     End Sub
