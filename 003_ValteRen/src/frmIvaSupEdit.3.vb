@@ -203,10 +203,11 @@ Partial Public Class frmIvaSupEdit
         Dim xTriada As String
 
         xTriada = TriaClauSiiTaula("L4", txtIvSTipusIdentificació.Text)
-        ' Unlike the other lookups, this one has no empty check: an empty pick clears the field
-        ' and sets the label to pbTriatDescripció.
-        txtIvSTipusIdentificació.Text = Trim(xTriada)
-        lblTipusIdentificador.Text = pbTriatDescripció
+        ' An empty pick means nothing was chosen, so the type and its label stay as they were.
+        If Len(xTriada) > 0 Then
+            txtIvSTipusIdentificació.Text = Trim(xTriada)
+            lblTipusIdentificador.Text = pbTriatDescripció
+        End If
 
     End Sub
 
@@ -409,11 +410,10 @@ Partial Public Class frmIvaSupEdit
     End Sub
 
     Private Sub txtIvSTipusFactura_LostFocus(sender As Object, e As System.EventArgs) Handles txtIvSTipusFactura.LostFocus
-        ' The label is refreshed before zCampsRectificativa, which trims and uppercases the type.
-        ' A lower-case or padded code may therefore get its description only on the next focus
-        ' loss.
-        lblTipusFactura.Text = mClsSiiTaulesDet.xDescripció("L2_RECI", txtIvSTipusFactura.Text, "")
+        ' The label is refreshed after zCampsRectificativa, which trims and uppercases the type,
+        ' so the description matches the normalised code.
         zCampsRectificativa()
+        lblTipusFactura.Text = mClsSiiTaulesDet.xDescripció("L2_RECI", txtIvSTipusFactura.Text, "")
     End Sub
 
     Private Sub txtIvSTipusIdentificació_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtIvSTipusIdentificació.KeyDown
