@@ -5,7 +5,7 @@ Partial Public Class frmIvaSupEdit
 
         Dim DAd As OleDb.OleDbDataAdapter
         Dim tAssentDet As DataTable
-        Dim mConn As OleDb.OleDbConnection
+        Dim mConn As OleDb.OleDbConnection = Nothing
         Dim strCmd As String
         Dim mFins632 As Boolean
         Dim mFinsPrS As Boolean
@@ -307,6 +307,8 @@ Partial Public Class frmIvaSupEdit
             ' On any error the form stays open with whatever fields were filled before the
             ' failure.
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
     End Sub
