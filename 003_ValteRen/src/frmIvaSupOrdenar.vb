@@ -110,8 +110,9 @@ Public Class frmIvaSupOrdenar
                 ' date, cancels the whole run before anything is renumbered. The date test only
                 ' applies when a closing date is set.
                 If Dwr.Item("IvSBloquejat") _
-                    Or (LaActual.DataBloqueig <> pbDataBuida _
-                              And Dwr.Item("AscData") <= LaActual.DataBloqueig) Then
+                    OrElse (LaActual.DataBloqueig <> pbDataBuida _
+                              AndAlso Not IsDBNull(Dwr.Item("AscData")) _
+                              AndAlso Dwr.Item("AscData") <= LaActual.DataBloqueig) Then
                     mMissatge = Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
                     MsgBox(mMissatge, MsgBoxStyle.Exclamation)
                     Dtb.Dispose()
