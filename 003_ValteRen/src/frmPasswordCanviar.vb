@@ -19,7 +19,7 @@ Public Class frmPasswordCanviar
     Private Sub btnAcceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAcceptar.Click
         If txtPassword0.Text = txtPassword1.Text Then
             ' A blank password is stored only after the user answers Yes.
-            If txtPassword0.Text = "" Then
+            If Trim(txtPassword0.Text) = "" Then
                 If MsgBox(Trad(60.004, "Segur que voleu deixar el password en blanc ?", False), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                     Exit Sub
                 End If
