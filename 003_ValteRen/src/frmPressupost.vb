@@ -352,7 +352,14 @@ Public Class frmPressupost
             dgv1.ReadOnly = True
             dgv1.DataSource = BS_DGV
 
+            If xId <> "" Then
+                Dim mFila As Integer = pbTable.DefaultView.Find(xId)
+                If mFila >= 0 Then dgv1.CurrentCell = dgv1.Item(0, mFila)
+            End If
+
         Catch ex As Exception : MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If pbConexió IsNot Nothing Then pbConexió.Close()
         End Try
     End Sub
 
@@ -526,6 +533,8 @@ Public Class frmPressupost
 
         Catch ex As Exception
             MsgBox(Me.Name & " " & MethodBase.GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            pbConexió.Close()
         End Try
     End Sub
 
@@ -642,7 +651,7 @@ Public Class frmPressupost
                     ' Colours the allocated amount when the posted amount exceeds it, e.g. imports
                     ' 1,000 against sum_assentaments 1,200. DBNull gives "" from ToString, so a
                     ' budget with no partides is not coloured.
-                    If dgv1.Rows(e.RowIndex).Cells("sum_assentaments").Value.ToString <> "" And dgv1.Rows(e.RowIndex).Cells("imports").Value.ToString <> "" Then
+                    If e.RowIndex <> -1 AndAlso (dgv1.Rows(e.RowIndex).Cells("sum_assentaments").Value.ToString <> "" And dgv1.Rows(e.RowIndex).Cells("imports").Value.ToString <> "") Then
                         If e.RowIndex <> -1 Then
                             Dim precioTexto As String = dgv1.Rows(e.RowIndex).Cells("imports").Value.ToString()
                             Dim cantidadTexto As String = dgv1.Rows(e.RowIndex).Cells("sum_assentaments").Value.ToString()
