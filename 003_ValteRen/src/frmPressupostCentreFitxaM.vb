@@ -8,7 +8,7 @@ Public Class frmPressupostCentreFitxaM
     Private mClsCodi As New clsCodi
     Private mCarregat As Boolean
     Private mPrimeraActivació As Boolean
-    Private mF1Actiu As Boolean = True
+    Private mF1Actiu As Boolean = False
     Private mCentre As String = ""
     Private mClsCompte As New clsGwCompte
     Private mClsCentreCost As New clsGwCentreCost
@@ -58,8 +58,8 @@ Public Class frmPressupostCentreFitxaM
         End Try
     End Sub
     Private Sub btnSortir_Click(sender As Object, e As EventArgs) Handles btnSortir.Click
+        Dim Connexió As New OleDbConnection(LaActual.CadenaConnexióReadOnly)
         Try
-            Dim Connexió As New OleDbConnection(LaActual.CadenaConnexióReadOnly)
             Dim Codi As String
             Dim strConsultaSQL As String
             Dim cmdConsulta As OleDbCommand
@@ -102,6 +102,8 @@ Public Class frmPressupostCentreFitxaM
             Me.Close()
         Catch ex As Exception
             MsgBox(Name & " _Sortir" & fCR(1) & ex.Message, vbExclamation)
+        Finally
+            Connexió.Dispose()
         End Try
     End Sub
 
@@ -125,6 +127,7 @@ Public Class frmPressupostCentreFitxaM
                     Next
                 End If
             Next
+            mClsFrmPressupostCentre.PreCenCodi = txtAsdCentreCost.Text
             ' With the cost option on, an empty box is filled with the default centre. With it
             ' off, the group is hidden and the code cleared, so saving just closes.
             wVisualitzarCentre(txtAsdCentreCost.Text)
@@ -183,10 +186,9 @@ Public Class frmPressupostCentreFitxaM
         Try
             Dim xActualitzarControlCentre As Boolean = False
             mCentre = Trim(UCase(txtAsdCentreCost.Text))
-            ' Validation runs only after the picker has finished at least once, because mF1Actiu
-            ' starts True and is set False only at the end of btnTriaCentreCost_Click. Leaving the
-            ' box by clicking the picker skips the check, since the picker validates its own
-            ' choice.
+            ' Validation is skipped while the picker is running, because mF1Actiu is True only
+            ' during btnTriaCentreCost_Click. Leaving the box by clicking the picker skips the
+            ' check, since the picker validates its own choice.
             If Len(mCentre) > 0 And mF1Actiu = False And Me.ActiveControl.Name <> "btnTriaCentreCost" Then
                 ' The raw text is checked here, while Carregar below uses the trimmed, upper-cased
                 ' code.
@@ -227,6 +229,7 @@ Public Class frmPressupostCentreFitxaM
                 If clsCentre.CenCodi = "" Then
                     lblNomCentre.ForeColor = Color.Red
                 Else
+                    lblNomCentre.ResetForeColor()
                     lblNomCentre.Text = clsCentre.CenDescripció
                 End If
             Else
