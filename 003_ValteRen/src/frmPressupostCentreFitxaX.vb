@@ -62,9 +62,10 @@ Public Class frmPressupostCentreFitxaX
     End Sub
 
     Private Sub btnSortir_Click(sender As Object, e As EventArgs) Handles btnSortir.Click
+        Dim mConnex As OleDb.OleDbConnection = Nothing
         Try
 
-            Dim mConnex As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            mConnex = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConnex.Open()
 
             'Comprovació final del codi centre de cost
@@ -112,6 +113,8 @@ Public Class frmPressupostCentreFitxaX
 
         Catch ex As Exception
             MsgBox(Me.Name & " _Sortir" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConnex IsNot Nothing Then mConnex.Dispose()
         End Try
     End Sub
 
