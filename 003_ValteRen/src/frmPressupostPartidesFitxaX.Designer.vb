@@ -31,6 +31,8 @@ Partial Class frmPressupostPartidesFitxaX
         Me.lblCodi = New System.Windows.Forms.Label()
         Me.txtParDesc = New System.Windows.Forms.TextBox()
         Me.lblDescripcio = New System.Windows.Forms.Label()
+        Me.dgvPartides = New System.Windows.Forms.DataGridView()
+        CType(Me.dgvPartides, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'btnTriaCodi
@@ -139,6 +141,11 @@ Partial Class frmPressupostPartidesFitxaX
         Me.lblDescripcio.Text = "Descripció"
         Me.lblDescripcio.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
+        'dgvPartides
+        '
+        Me.dgvPartides.Name = "dgvPartides"
+        Me.dgvPartides.Visible = False
+        '
         'frmPressupostPartidesFitxaX
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -153,8 +160,10 @@ Partial Class frmPressupostPartidesFitxaX
         Me.Controls.Add(Me.lblImport)
         Me.Controls.Add(Me.txtPreCodi)
         Me.Controls.Add(Me.lblCodi)
+        Me.Controls.Add(Me.dgvPartides)
         Me.Name = "frmPressupostPartidesFitxaX"
         Me.Text = "frmPressupostPartidesFitxaX"
+        CType(Me.dgvPartides, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
