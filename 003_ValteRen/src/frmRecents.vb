@@ -130,6 +130,8 @@ Public Class frmRecents
             ' xPosició must be an existing row index; any error here or in the reload is caught
             ' and shown in a message box rather than propagated.
             dgv.CurrentCell = dgv.Item(0, xPosició)
+            btnAmunt.Enabled = (dgv.CurrentCell.RowIndex > 0)
+            btnAvall.Enabled = (dgv.CurrentCell.RowIndex < dgv.Rows.Count - 1)
 
         Catch ex As Exception
             MsgBox(ex.Message)
