@@ -348,7 +348,7 @@ Public Class frmRelacDespeses
             If optDespeses.Checked Then
                 mNif = mFoundRows(0).Item("IvSNif") & ""
                 mNom = mFoundRows(0).Item("IvSNom") & ""
-                mIvaNum = mFoundRows(0).Item("IvSNúmero")
+                mIvaNum = NullToZero(mFoundRows(0).Item("IvSNúmero"))
             Else
                 mNif = mFoundRows(0).Item("IvRNif") & ""
                 mNom = mFoundRows(0).Item("IvRNom") & ""
@@ -367,8 +367,8 @@ Public Class frmRelacDespeses
         Dim DH As String
         Dim Import As Double
         Dim CmdSql As String
-        Dim Cmd As OleDb.OleDbCommand
-        Dim mObrirReader As OleDb.OleDbDataReader
+        Dim Cmd As OleDb.OleDbCommand = Nothing
+        Dim mObrirReader As OleDb.OleDbDataReader = Nothing
         Dim Trobat30 As Boolean = False
         Dim Trobat40 As Boolean = False
 
@@ -403,7 +403,7 @@ Public Class frmRelacDespeses
                 For xLin As Integer = 0 To mFoundRows.Count - 1
                     Compte = mFoundRows(xLin).Item("AsdCompte") & ""
                     DH = mFoundRows(xLin).Item("AsdDH") & ""
-                    Import = mFoundRows(xLin).Item("AsdImport")
+                    Import = NullToZero(mFoundRows(xLin).Item("AsdImport"))
                     If Trobat30 Then
                         If (Strings.Left(Compte, 2) = "40" Or Strings.Left(Compte, 2) = "41") And DH = "H" And Import <> 0 Then
                             CmdSql = "SELECT ComDescripció, ComNIF FROM Comptes Where ComCodi = " & aSqlString(Compte, False) & ""
@@ -411,8 +411,8 @@ Public Class frmRelacDespeses
                             mObrirReader = Cmd.ExecuteReader()
                             If mObrirReader.HasRows Then
                                 Do While mObrirReader.Read
-                                    mNif = mObrirReader("ComNIF")
-                                    mNom = mObrirReader("ComDescripció")
+                                    mNif = mObrirReader("ComNIF") & ""
+                                    mNom = mObrirReader("ComDescripció") & ""
                                 Loop
                             End If
                             mObrirReader.Close()
@@ -425,8 +425,8 @@ Public Class frmRelacDespeses
                             mObrirReader = Cmd.ExecuteReader()
                             If mObrirReader.HasRows Then
                                 Do While mObrirReader.Read
-                                    mNif = mObrirReader("ComNIF")
-                                    mNom = mObrirReader("ComDescripció")
+                                    mNif = mObrirReader("ComNIF") & ""
+                                    mNom = mObrirReader("ComDescripció") & ""
                                 Loop
                             End If
                             mObrirReader.Close()
@@ -437,6 +437,8 @@ Public Class frmRelacDespeses
                 mIvaNum = 0
             End If
         Catch ex As Exception
+            If mObrirReader IsNot Nothing AndAlso Not mObrirReader.IsClosed Then mObrirReader.Close()
+            If Cmd IsNot Nothing Then Cmd.Dispose()
             MsgBox(System.Reflection.MethodInfo.GetCurrentMethod.DeclaringType.Name & "  " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, vbExclamation)
         End Try
     End Sub
