@@ -54,6 +54,7 @@ Partial Public Class frmResum347
                         If LaComparada.MesInici <> LaActual.MesInici Or LaComparada.AnyInici <> LaActual.AnyInici - 1 Then
                             MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad(1039.153, "La comptabilitat escollida, no correspon a l'exercici anterior de la", False) & fCR(1) & Trad(1039.154, "comptabilitat en la que esteu treballant.", False), MsgBoxStyle.Exclamation)
                             Me.Close()
+                            Exit Sub
                         End If
                         lblArxiuAnterior.Text = LaComparada.NomArxiu
                         mDosExercicis = True
