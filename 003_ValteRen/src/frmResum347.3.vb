@@ -188,7 +188,7 @@ Partial Public Class frmResum347
 
                                 Else
 
-                                    dblResult = zAcumulatHaver(13 - LaActual.MesInici + 1, 13, mRow)
+                                    dblResult = zAcumulatHaver(13 - LaActual.MesInici + 1, 12, mRow)
 
                                     For intNumMes = 13 - LaActual.MesInici + 1 To 12
                                         Dim intM As Byte = LaActual.MesInici + intNumMes - 1 - 12
@@ -207,7 +207,7 @@ Partial Public Class frmResum347
                                 If intNumAny = 1 Then
                                     mClsCompte.Carregar(LaActual, mRow.Item("ComCodi"), mConnActual)
                                 Else
-                                    mClsCompte.Carregar(LaActual, mRow.Item("ComCodi"), mConnComparada)
+                                    mClsCompte.Carregar(LaComparada, mRow.Item("ComCodi"), mConnComparada)
                                 End If
 
                                 ' Only accounts flagged as operative reach the summary.
