@@ -121,56 +121,59 @@ Partial Public Class frmResum347
         Dim vQuants(2) As Long
 
         Call LaTemporal.ObrirConnexió()
+        Try
 
-        vSql = "Select * From Res347Net Order by R347_AB, R347_Descripció, R347_NIF"
-        mTmpAdapt = New OleDbDataAdapter(vSql, LaTemporal.Connexió)
-        mTmpTable = New DataTable
-        mTmpAdapt.Fill(mTmpTable)
+            vSql = "Select * From Res347Net Order by R347_AB, R347_Descripció, R347_NIF"
+            mTmpAdapt = New OleDbDataAdapter(vSql, LaTemporal.Connexió)
+            mTmpTable = New DataTable
+            mTmpAdapt.Fill(mTmpTable)
 
-        ' The sort goes on mTmpTable.DefaultView, which BS_DGV binds to, so the chosen order
-        ' survives every reload of the table.
-        Call zOrdenar()
-        BS_DGV.DataSource = mTmpTable
-        BS_DGV.Filter = ""
-        With BN_DGV
-            .DeleteItem.Visible = False
-            .AddNewItem.Visible = False
-            .BindingSource = BS_DGV
-        End With
+            ' The sort goes on mTmpTable.DefaultView, which BS_DGV binds to, so the chosen order
+            ' survives every reload of the table.
+            Call zOrdenar()
+            BS_DGV.DataSource = mTmpTable
+            BS_DGV.Filter = ""
+            With BN_DGV
+                .DeleteItem.Visible = False
+                .AddNewItem.Visible = False
+                .BindingSource = BS_DGV
+            End With
 
-        dgv1.ReadOnly = True
-        dgv1.DataSource = BS_DGV
-        Call zConfiguraGrid()
+            dgv1.ReadOnly = True
+            dgv1.DataSource = BS_DGV
+            Call zConfiguraGrid()
 
-        ' Index 0 holds the rows at or above the minimum, index 1 the rows below it, and index 2
-        ' all rows, so slot 2 always equals slot 0 plus slot 1.
-        vTotal(0) = 0 : vTotal(1) = 0 : vTotal(2) = 0
-        vQuants(0) = 0 : vQuants(1) = 0 : vQuants(2) = 0
+            ' Index 0 holds the rows at or above the minimum, index 1 the rows below it, and index 2
+            ' all rows, so slot 2 always equals slot 0 plus slot 1.
+            vTotal(0) = 0 : vTotal(1) = 0 : vTotal(2) = 0
+            vQuants(0) = 0 : vQuants(1) = 0 : vQuants(2) = 0
 
-        For Each mRow In mTmpTable.Rows
-            vQuants(2) += 1
-            vTotal(2) += mRow("R347_Acumulat")
-            ' The threshold rule is ">= minimum" for large and "< minimum" for small, and it must
-            ' match dgv1_CellFormatting and btnSelCartaGrans_Click. With a minimum of 1000, a row
-            ' of exactly 1000 counts as large. txtImportMinim must hold a number, because CDbl
-            ' throws otherwise.
-            If mRow("R347_Acumulat") >= CDbl(txtImportMinim.Text) Then
-                vQuants(0) += 1
-                vTotal(0) += mRow("R347_Acumulat")
-            Else
-                vQuants(1) += 1
-                vTotal(1) += mRow("R347_Acumulat")
-            End If
-        Next
+            For Each mRow In mTmpTable.Rows
+                vQuants(2) += 1
+                vTotal(2) += mRow("R347_Acumulat")
+                ' The threshold rule is ">= minimum" for large and "< minimum" for small, and it must
+                ' match dgv1_CellFormatting and btnSelCartaGrans_Click. With a minimum of 1000, a row
+                ' of exactly 1000 counts as large. txtImportMinim must hold a number, because CDbl
+                ' throws otherwise.
+                If mRow("R347_Acumulat") >= CDbl(txtImportMinim.Text) Then
+                    vQuants(0) += 1
+                    vTotal(0) += mRow("R347_Acumulat")
+                Else
+                    vQuants(1) += 1
+                    vTotal(1) += mRow("R347_Acumulat")
+                End If
+            Next
 
-        lblQuantsGrans.Text = vQuants(0)
-        txtTotalGrans.Text = Format(vTotal(0), "#,0.00")
-        lblQuantsPetits.Text = vQuants(1)
-        txtTotalPetits.Text = Format(vTotal(1), "#,0.00")
-        lblQuants.Text = vQuants(2)
-        txtTotal.Text = Format(vTotal(2), "#,0.00")
+            lblQuantsGrans.Text = vQuants(0)
+            txtTotalGrans.Text = Format(vTotal(0), "#,0.00")
+            lblQuantsPetits.Text = vQuants(1)
+            txtTotalPetits.Text = Format(vTotal(1), "#,0.00")
+            lblQuants.Text = vQuants(2)
+            txtTotal.Text = Format(vTotal(2), "#,0.00")
 
-        Call LaTemporal.TancarConnexió()
+        Finally
+            Call LaTemporal.TancarConnexió()
+        End Try
 
     End Sub
 
@@ -186,7 +189,7 @@ Partial Public Class frmResum347
         vValid = "abcçdefghijklmnñopqrstuvwxyz ABCÇDEFGHIJKLMNÑOPQRSTUVWXYZÁÉÍÓÚáéíóú0123456789-."
 
         vString = xNom
-        For i = 1 To Len(vString)
+        For i = Len(vString) To 1 Step -1
             If InStr(vValid, Mid(vString, i, 1)) = 0 Then
                 ' Replace removes every occurrence of the rejected character at once, not only the
                 ' one at position i.
@@ -423,7 +426,7 @@ Partial Public Class frmResum347
                 Case "R347_Acumulat"
                     ' Amounts below the minimum are shaded, using the same rule as the totals in
                     ' zCarregarDGV.
-                    If e.Value < CDbl(txtImportMinim.Text) Then
+                    If IsNumeric(txtImportMinim.Text) AndAlso e.Value < CDbl(txtImportMinim.Text) Then
                         e.CellStyle.BackColor = Color.PeachPuff
                     End If
             End Select
@@ -485,13 +488,12 @@ Partial Public Class frmResum347
 
     Private Sub btnSelCartaGrans_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelCartaGrans.Click
         Try
-            Call LaTemporal.ObrirConnexió()
-
             Dim vSQL As String
             Dim vNumReg As Long
             ' The database evaluates the comparison for each row, so rows at or above the minimum
             ' are set to True and all others to False.
             vSQL = "UPDATE Res347Net SET R347_Selector = (R347_Acumulat >= " + aSqlPunt(CDbl(txtImportMinim.Text)) + ")"
+            Call LaTemporal.ObrirConnexió()
             Dim vOrdre As New OleDbCommand(vSQL, LaTemporal.Connexió)
             vNumReg = vOrdre.ExecuteNonQuery
 
