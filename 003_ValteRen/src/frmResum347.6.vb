@@ -22,6 +22,7 @@ Partial Public Class frmResum347
         Dim MsgExcepció As String
 
         Dim NúmReg As Long
+        Dim l As Long = 0
 
         Try
             ' This message is only informational and the export carries on afterwards.
@@ -67,7 +68,7 @@ Partial Public Class frmResum347
             ' The running sum is rounded to 2 decimals at each step and then turned into cents,
             ' e.g. 1234.50 + 10.25 = 1244.75 → 124475.
             Base = Math.Round(Base * 100, 0)
-            Dim l As Long = FreeFile()
+            l = FreeFile()
             'Mètode per exportar un fitxer:
             FileOpen(l, strRecValue, OpenMode.Output)
 
@@ -206,6 +207,8 @@ Partial Public Class frmResum347
             MsgInfo = MsgInfo & Trad(1039.204, "l'Agència Tributària.", False) & vbCrLf
             MsgBox(MsgInfo)
         Catch ex As Exception
+            If l <> 0 Then FileClose(l)
+            Me.Cursor = Cursors.Default
             MsgExcepció = Me.Name & "btnExportar_Click" & fCR(2) & ex.Message
             MsgBox(MsgExcepció, MsgBoxStyle.Exclamation)
         End Try
