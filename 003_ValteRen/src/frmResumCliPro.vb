@@ -133,6 +133,7 @@ Public Class frmResumCliPro
         ' Read once at the start. Both passes and the report parameters use these same values.
         Dim wAcumulatA As Double = CDbl(txtAcumulatA.Text)
         Dim wAcumulatZ As Double = CDbl(txtAcumulatZ.Text)
+        Dim wConnexió As OleDbConnection = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ' -- Crea un nou Directori de treball --
@@ -154,7 +155,7 @@ Public Class frmResumCliPro
             ' -- LLegir tots els Comptes --
             ' -----------------------------
             wCadena = "Select * From Comptes Where ComCodi >= ? And ComCodi <= ? Order by ComCodi"
-            Dim wConnexió As New OleDbConnection(LaActual.CadenaConnexió)
+            wConnexió = New OleDbConnection(LaActual.CadenaConnexió)
             wConnexió.Open()
             Dim wAdapter As New OleDbDataAdapter(wCadena, wConnexió)
             wAdapter.SelectCommand.Parameters.AddWithValue("@CodiA", txtCodiA.Text)
@@ -282,6 +283,7 @@ Public Class frmResumCliPro
                     ' would otherwise lump every blank NIF into one total.
                     If LaTemporal.ResCliProNetRow("RCP_NIF") & "" = "" Then
                         LaTemporal.ResCliProNetRow("RCP_AcumulatNif") = LaTemporal.ResCliProNetRow("RCP_AcumulatCompte")
+                        LaTemporal.ResCliProNetAdapter.Update(LaTemporal.ResCliProNetTable)
                     Else
                         LaTemporal.ResCliProNetRow("RCP_AcumulatNif") = 0
                         For Each wRowNif As DataRow In wTableNif.Rows
@@ -474,6 +476,7 @@ Public Class frmResumCliPro
             Exit Sub
 
         Catch ex As Exception
+            If wConnexió IsNot Nothing Then wConnexió.Dispose()
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
             Exit Sub
