@@ -59,7 +59,7 @@ Public Class frmRetenIRPFOrdenar
     End Sub
 
     Private Sub txtNúmeroA_LostFocus(sender As Object, e As EventArgs) Handles txtNúmeroA.LostFocus
-        txtNúmeroA.Text = CLng(PuntToComa(txtNúmeroA.Text, True))
+        If IsNumeric(PuntToComa(txtNúmeroA.Text, True)) Then txtNúmeroA.Text = CLng(PuntToComa(txtNúmeroA.Text, True))
     End Sub
 
     Private Sub txtNúmeroZ_GotFocus(sender As Object, e As EventArgs) Handles txtNúmeroZ.GotFocus
@@ -67,13 +67,15 @@ Public Class frmRetenIRPFOrdenar
     End Sub
 
     Private Sub txtNúmeroZ_LostFocus(sender As Object, e As EventArgs) Handles txtNúmeroZ.LostFocus
-        txtNúmeroZ.Text = CLng(PuntToComa(txtNúmeroZ.Text, True))
+        If IsNumeric(PuntToComa(txtNúmeroZ.Text, True)) Then txtNúmeroZ.Text = CLng(PuntToComa(txtNúmeroZ.Text, True))
     End Sub
 
     Private Sub btnAcceptar_Click(sender As Object, e As EventArgs) Handles btnAcceptar.Click
         Dim mCad As String
+        Dim MConn As OleDbConnection = Nothing
+        Dim mConnAct As OleDbConnection = Nothing
         Try
-            Dim MConn As New OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            MConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
             Dim MRs As OleDbDataAdapter
             Dim MTaula As DataTable
             MConn.Open()
@@ -93,7 +95,7 @@ Public Class frmRetenIRPFOrdenar
                 ToolStripBarraProgrés.Visible = True
 
                 For Each mRow As DataRow In MTaula.Rows
-                    If mRow.Item("RetBloquejat") Or (LaActual.DataBloqueig <> pbDataBuida And mRow.Item("AscData") <= LaActual.DataBloqueig) Then
+                    If mRow.Item("RetBloquejat") OrElse (LaActual.DataBloqueig <> pbDataBuida AndAlso Not IsDBNull(mRow.Item("AscData")) AndAlso mRow.Item("AscData") <= LaActual.DataBloqueig) Then
                         mCad = Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
                         MsgBox(mCad, MsgBoxStyle.Exclamation)
                         MTaula.Dispose()
@@ -104,7 +106,7 @@ Public Class frmRetenIRPFOrdenar
                     End If
 
                     MRegistre += 1
-                    MPercentatge = (10 * (MRegistre + 1)) \ MTaula.Rows.Count
+                    MPercentatge = (10 * MRegistre) \ MTaula.Rows.Count
                     ToolStripBarraProgrés.Text = Strings.Left(StrDup(MPercentatge, "█") & StrDup(10, "·"), 10)
                     ToolStripProcésEnCurs.Text = MRegistre & " / " & MTaula.Rows.Count
                     StatusStrip1.Refresh()
@@ -131,7 +133,7 @@ Public Class frmRetenIRPFOrdenar
             MNúmero = Math.Max(1, MNúmero)
 
             Dim mRet As New clsGWRetenIRPF
-            Dim mConnAct As New OleDbConnection(LaActual.CadenaConnexió)
+            mConnAct = New OleDbConnection(LaActual.CadenaConnexió)
             mConnAct.Open()
 
             mCad = Replace(Trad(1730.002, "Heu seleccionat # registres.", False), "#", MTaula.Rows.Count) & fCR(1)
@@ -154,7 +156,7 @@ Public Class frmRetenIRPFOrdenar
                     MNúmero += 1
 
                     MRegistre += 1
-                    MPercentatge = (10 * (MRegistre + 1)) \ MTaula.Rows.Count
+                    MPercentatge = (10 * MRegistre) \ MTaula.Rows.Count
                     ToolStripBarraProgrés.Text = Strings.Left(StrDup(MPercentatge, "█") & StrDup(10, "·"), 10)
                     ToolStripProcésEnCurs.Text = MRegistre & " / " & MTaula.Rows.Count
                     StatusStrip1.Refresh()
@@ -177,6 +179,9 @@ Public Class frmRetenIRPFOrdenar
 
         Catch ex As Exception
             MsgBox(Me.Name & "_btnAcceptar" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If mConnAct IsNot Nothing Then mConnAct.Dispose()
+            If MConn IsNot Nothing Then MConn.Dispose()
         End Try
     End Sub
 
