@@ -51,6 +51,7 @@ Public Class frmSeleccionaPartides
         End If
         pbTable = New DataTable
         pbAdapt.Fill(pbTable)
+        pbConexió.Close()
         ReDim lcColumn1(0)
         lcColumn1(0) = pbTable.Columns("ParId")
         pbTable.DefaultView.Sort = "ParId"
@@ -148,9 +149,20 @@ Public Class frmSeleccionaPartides
             ' Single quotes are doubled so the typed text stays inside the filter's string
             ' literal. The description matches anywhere and the code only as a prefix: typing "12"
             ' shows codes starting with 12 and descriptions containing 12.
-            pbTable.DefaultView.RowFilter = "ParDesc like '%" & txtBusca.Text.Replace("'", "''") & "%' Or ParCodi like '" & txtBusca.Text.Replace("'", "''") & "%'"
+            pbTable.DefaultView.RowFilter = "ParDesc like '%" & xEscapaLike(txtBusca.Text.Replace("'", "''")) & "%' Or ParCodi like '" & xEscapaLike(txtBusca.Text.Replace("'", "''")) & "%'"
         End If
     End Sub
+    Private Function xEscapaLike(ByVal pText As String) As String
+        Dim lcResultat As String = ""
+        For Each c As Char In pText
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                lcResultat &= "[" & c & "]"
+            Else
+                lcResultat &= c
+            End If
+        Next
+        Return lcResultat
+    End Function
     Private Sub Me_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             pbfrmMenúGeneral.mnuArxiusAssentaments.Checked = False
