@@ -40,7 +40,7 @@ Public pbCommandBuilder As OleDb.OleDbCommandBuilder
         ' filter wins: it is assigned next and replaces both the select and its parameter.
         If mParId <> "" Then mSelect = "Select PreId, PreCodi, PreDesc from Pressupost p left join PressupostPartides pp on p.PreId = pp.PrePPreId Where pp.PrePParId = ? Order by p.PreCodi" : mParametre = CLng(mParId)
         If mCenCodi <> "" Then mSelect = "Select distinct PreId, PreCodi, PreDesc from Pressupost p left join PressupostCentres pc on p.PreId = pc.PreCenPreId Where pc.PreCenCodi = ?" & " Order by p.PreCodi" : mParametre = CStr(mCenCodi)
-        If IsNothing(mParId) And IsNothing(mCenCodi) Then mSelect = "Select PreId, PreCodi, PreDesc from Pressupost Order by PreCodi"
+        If mParId = "" And mCenCodi = "" Then mSelect = "Select PreId, PreCodi, PreDesc from Pressupost Order by PreCodi"
 
         pbConexió = New OleDb.OleDbConnection(LaActual.CadenaConnexió) : pbConexió.Open()
         pbAdapt = New OleDb.OleDbDataAdapter(mSelect, pbConexió)
@@ -180,6 +180,7 @@ Public pbCommandBuilder As OleDb.OleDbCommandBuilder
             pbfrmMenúGeneral.mnuArxiusAssentaments.Checked = False
 
             FormSettingsDesar(Me.Name, Me.Left, Me.Top, Me.Width, Me.Height)
+            If pbConexió IsNot Nothing Then pbConexió.Close()
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
