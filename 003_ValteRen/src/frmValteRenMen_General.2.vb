@@ -476,7 +476,7 @@ Partial Public Class frmValteRenMenúGeneral
                         Me.ToolStripTmpFile.Text = ""
                     End If
                 Catch ex As Exception
-                    MsgBox(Trad("ERROR tancant les bases de dades{ES}Error cerrando las bases de datos" & fCR(2) & ex.Message, vbExclamation, False))
+                    MsgBox(Trad("ERROR tancant les bases de dades{ES}Error cerrando las bases de datos", "", False) & fCR(2) & ex.Message, vbExclamation)
                     ' After a cleanup error this returns without setting Cancel. The form still
                     ' closes, but the exit prompt and the settings save are skipped.
                     Exit Sub
