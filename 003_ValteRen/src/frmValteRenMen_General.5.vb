@@ -561,8 +561,8 @@ Partial Public Class frmValteRenMenúGeneral
                             pMsg = "La Cartera d'aquesta comptabilitat encara no hi ha estat traspassada." &
                                     "{ES}La Cartera de esta contabilidad aún no ha sido traspasada."
                         Case Else
-                            pMsg = "La Cartera d'aquesta comptabilitat està en situació [." &
-                                    "{ES}La Cartera de esta contabilidad está en situación [." & LaActual.CarCliSituació & "]"
+                            pMsg = "La Cartera d'aquesta comptabilitat està en situació [" & LaActual.CarCliSituació & "]." &
+                                    "{ES}La Cartera de esta contabilidad está en situación [" & LaActual.CarCliSituació & "]."
                     End Select
                     pMsg = Trad(pMsg) & fCR(1)
                     pMsg = pMsg & Trad("Segur que hi voleu accedir ?" &
