@@ -296,7 +296,7 @@ Partial Public Class frmValteRenMenúGeneral
             Exit Sub
         End If
         xResposta = LaActual.Camí & " : " & fCR(1) & LaActual.VersióMDB & fCR(2) & "( Actual : " & pbDadVersió & " )" & fCR(2) & Trad(9020.003, "Voleu actualitzar-ne la versió ?", False)
-        If MsgBox(xResposta, vbYesNo + vbCritical + vbQuestion) = vbYes Then
+        If MsgBox(xResposta, vbYesNo + vbQuestion) = vbYes Then
             LaActual.ActualitzarVersioGWmod()
         End If
     End Sub
