@@ -116,22 +116,24 @@ Public Class frmVencimCobrFitxa
             If mClsVencimCobr.VenCobAsdIdDet > 0 Then
                 ' CONNEXIÓ
                 Dim CnDetall As New OleDbConnection(LaActual.CadenaConnexióReadOnly)
-                CnDetall.Open()
+                Try
+                    CnDetall.Open()
 
-                ' The linked line and its header are read through a read-only connection, which is
-                ' closed once the fields are filled.
-                mClsAssentDet.Carregar(pbClsVencimCobr.VenCobAsdIdDet, CnDetall)
-                txtAscDiari.Text = mClsAssentDet.clsAssentCap.AscDiari
-                txtAscNúmero.Text = mClsAssentDet.clsAssentCap.AscNúmero
-                txtAscData.Text = mClsAssentDet.clsAssentCap.AscData
-                txtAsdCompte.Text = mClsAssentDet.AsdCompte
-                txtAsdDescripció.Text = mClsAssentDet.AsdDescripció
-                txtAsdControl.Text = mClsAssentDet.AsdControl
-                txtAsdImport.Text = Format(mClsAssentDet.AsdImport, "0.00")
-                txtAsdIdDet.Text = pbClsVencimCobr.VenCobAsdIdDet
-
-                CnDetall.Close()
-                CnDetall.Dispose()
+                    ' The linked line and its header are read through a read-only connection, which is
+                    ' closed once the fields are filled.
+                    mClsAssentDet.Carregar(pbClsVencimCobr.VenCobAsdIdDet, CnDetall)
+                    txtAscDiari.Text = mClsAssentDet.clsAssentCap.AscDiari
+                    txtAscNúmero.Text = mClsAssentDet.clsAssentCap.AscNúmero
+                    txtAscData.Text = mClsAssentDet.clsAssentCap.AscData
+                    txtAsdCompte.Text = mClsAssentDet.AsdCompte
+                    txtAsdDescripció.Text = mClsAssentDet.AsdDescripció
+                    txtAsdControl.Text = mClsAssentDet.AsdControl
+                    txtAsdImport.Text = Format(mClsAssentDet.AsdImport, "0.00")
+                    txtAsdIdDet.Text = pbClsVencimCobr.VenCobAsdIdDet
+                Finally
+                    CnDetall.Close()
+                    CnDetall.Dispose()
+                End Try
             End If
 
             ' FORMES DE PAGAMENT
@@ -145,7 +147,7 @@ Public Class frmVencimCobrFitxa
             For i As Integer = 0 To comboForPag.Items.Count - 1
                 ' Items are matched to the stored payment method by their first two characters.
                 ' When nothing matches, the combo stays empty.
-                If Strings.Left(comboForPag.Items(i), 2) = mClsVencimCobr.VenCobFormaPaga Then
+                If Strings.Left(comboForPag.Items(i), 2) = Strings.Left(mClsVencimCobr.VenCobFormaPaga, 2) Then
                     comboForPag.Text = comboForPag.Items(i)
                     Exit For
                 End If
@@ -283,6 +285,7 @@ Public Class frmVencimCobrFitxa
                 .mModeConsulta = True
                 .ShowDialog()
             End With
+            mForm.Dispose()
         End If
 
     End Sub
