@@ -291,6 +291,9 @@ Public Class frmVencimCobrLlistat
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
+                objFormViewer.mCryRpt.Close()
+                objFormViewer.mCryRpt.Dispose()
+                objFormViewer.Dispose()
                 MsgBox(ex.Message)
             End Try
         End If
