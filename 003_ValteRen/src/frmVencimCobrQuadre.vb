@@ -75,7 +75,8 @@ Public Class frmVencimCobrQuadre
         Dim mOleDbDataAdapter As OleDbDataAdapter
         Dim mDataTable As DataTable
         Dim mDataRow As DataRow
-        Dim mCxO As OleDbConnection
+        Dim mCxO As OleDbConnection = Nothing
+        Dim mTempOberta As Boolean = False
         Dim mFilesVencim() As DataRow
         Dim mFilesComptes() As DataRow
         Dim mSt As String = ""
@@ -103,6 +104,7 @@ Public Class frmVencimCobrQuadre
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
+            mTempOberta = True
             ' Starting with "Where True" lets each ticked situation append " And ..." without
             ' checking whether it is the first condition.
             mCdn = "Where True"
@@ -139,7 +141,7 @@ Public Class frmVencimCobrQuadre
                     .Item("ccCS_Compte") = mDataRow.Item("VenCobClient") & ""
                     .Item("ccCS_Descripció") = mDataRow.Item("ComDescripció") & ""
                     ' Rounds the balance to 2 decimals, for example 10.456 becomes 10.46.
-                    .Item("ccCS_Saldo") = Math.Round(mDataRow.Item("xSaldo"), 2)
+                    .Item("ccCS_Saldo") = If(IsDBNull(mDataRow.Item("xSaldo")), 0, Math.Round(mDataRow.Item("xSaldo"), 2))
                     .Item("ccCS_Nif") = mDataRow.Item("ComNif") & ""
                     .Item("ccCS_Serie") = Strings.Left(mDataRow.Item("VenCobControl") & "", 10)
                     .Item("ccCS_Número") = mDataRow.Item("VenCobId")
@@ -208,6 +210,7 @@ Public Class frmVencimCobrQuadre
             Next
 
             LaTemporal.TancarConnexió()
+            mTempOberta = False
             lblProcésEnCurs.Visible = False
 
             mfrmV = New frmCrViewer
@@ -247,7 +250,11 @@ Public Class frmVencimCobrQuadre
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            If mTempOberta Then LaTemporal.TancarConnexió()
+            lblProcésEnCurs.Visible = False
             MsgBox(ex.Message)
+        Finally
+            If mCxO IsNot Nothing Then mCxO.Close()
         End Try
 
     End Sub
