@@ -191,6 +191,8 @@ Public Class frmVencimPagaFraccionar
         Dim sImportOriginal As Double
         Dim sImportDivOriginal As Double
         Dim sVenPagId As Long = 0
+        Dim sImportNoFraccionat As Double = 0
+        Dim sImportDivNoFraccionat As Double = 0
 
         Try
             ' Rounding to 2 decimals keeps float noise from failing the check, e.g. 33.33 + 33.33
@@ -247,8 +249,7 @@ Public Class frmVencimPagaFraccionar
                 ' before each one.
                 nou.Buidar()
                 sVenPagId = nou.CrearNouRegistre(LaActual)
-                ' A zero id skips this part with no message, and the original is still reduced to
-                ' part 1 below.
+                ' A zero id skips this part, and its amounts stay in the original below.
                 If sVenPagId <> 0 Then
                     With nou
                         ' Every field except id, amounts and due date is copied from the original.
@@ -270,6 +271,9 @@ Public Class frmVencimPagaFraccionar
                         .VenPagRefDocument = pbClsVencimPaga.VenPagRefDocument
                         .Desar(LaActual)
                     End With
+                Else
+                    sImportNoFraccionat += CDbl(txtImport2.Text)
+                    sImportDivNoFraccionat += CDbl(txtImportDiv2.Text)
                 End If
             End If
 
@@ -296,6 +300,9 @@ Public Class frmVencimPagaFraccionar
                         .VenPagRefDocument = pbClsVencimPaga.VenPagRefDocument
                         .Desar(LaActual)
                     End With
+                Else
+                    sImportNoFraccionat += CDbl(txtImport3.Text)
+                    sImportDivNoFraccionat += CDbl(txtImportDiv3.Text)
                 End If
             End If
 
@@ -322,15 +329,18 @@ Public Class frmVencimPagaFraccionar
                         .VenPagRefDocument = pbClsVencimPaga.VenPagRefDocument
                         .Desar(LaActual)
                     End With
+                Else
+                    sImportNoFraccionat += CDbl(txtImport4.Text)
+                    sImportDivNoFraccionat += CDbl(txtImportDiv4.Text)
                 End If
             End If
 
             'corregir el registre original
             With pbClsVencimPaga
-                .VenPagImport = CDbl(txtImport1.Text)
-                .VenPagImportDivisa = CDbl(txtImportDiv1.Text)
-                ' Part 1 always replaces the original's due date, whatever its amounts are.
-                .VenPagVenciment = CDate(txtVenciment1.Text)
+                .VenPagImport = CDbl(txtImport1.Text) + sImportNoFraccionat
+                .VenPagImportDivisa = CDbl(txtImportDiv1.Text) + sImportDivNoFraccionat
+                ' Part 1 replaces the original's due date whenever it has one, whatever its amounts are.
+                If IsDate(txtVenciment1.Text) Then .VenPagVenciment = CDate(txtVenciment1.Text)
                 .Desar(LaActual)
             End With
 
