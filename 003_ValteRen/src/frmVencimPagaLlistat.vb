@@ -452,6 +452,10 @@ Public Class frmVencimPagaLlistat
                 'Restaurem el cursor
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                ' The viewer was not shown, so its report and the form are released here.
+                mCrw.mCryRpt.Close()
+                mCrw.mCryRpt.Dispose()
+                mCrw.Dispose()
 
             End Try
 
