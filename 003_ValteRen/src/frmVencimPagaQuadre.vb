@@ -81,7 +81,7 @@ Public Class frmVencimPagaQuadre
         Dim aVencimPaga As DataTable
         Dim vRow As DataGridViewRow
         Dim VenPagDr As DataRow
-        Dim aConnexió As OleDb.OleDbConnection
+        Dim aConnexió As OleDb.OleDbConnection = Nothing
         Dim infComptes() As DataRow
         Dim infEfectes() As DataRow
         Dim aParàmetres As New List(Of Object)
@@ -329,6 +329,8 @@ Public Class frmVencimPagaQuadre
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
+        Finally
+            If aConnexió IsNot Nothing Then aConnexió.Dispose()
         End Try
 
     End Sub
