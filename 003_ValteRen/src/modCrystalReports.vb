@@ -62,8 +62,13 @@ Friend Module modCrystalReports
                 Next
                 ' Actualizar la vista del reporte
                 xViewer.ReportSource = xCryRpt
+            Else
+                xCryRpt.Close()
+                xCryRpt.Dispose()
             End If
         Catch ex As Exception
+            xCryRpt.Close()
+            xCryRpt.Dispose()
             MsgBox("Error al eliminar el grupo: " & ex.Message)
         End Try
     End Sub
