@@ -679,7 +679,8 @@ Fallada:
     ' Per als prefixos de país de la UE comprova la longitud i, en la majoria, que
     ' a partir de la 3a posició només hi hagi dígits.
     ' Si no és vàlid i la cadena té 9 caràcters, comprova l'estructura d'un NIF o CIF
-    ' espanyol: si comença per un dígit, comprova la lletra del NIF.
+    ' espanyol: si comença per un dígit o per K, L, M, X, Y o Z, comprova la lletra del NIF, i
+    ' si no, el caràcter de control del CIF.
     '
     ' APLICACIONS;
     ' FuncordValidada = NifCifBo(xCadena As String) As Boolean
@@ -784,6 +785,10 @@ Fallada:
                     ' is "Z", so 12345678Z passes. A letter within the first eight makes CLng
                     ' throw; the message is shown and False is returned.
                     rValidada = (Right(xCadena, 1) = Mid("TRWAGMYFPDXBNJZSQVHLCKE", CLng(Left(xCadena, 8)) Mod 23 + 1, 1))
+                ElseIf InStr("KLMXYZ", Left(xCadena, 1)) <> 0 Then
+                    ' An NIE, or a K, L or M NIF, takes the same control letter. Its initial counts as 0,
+                    ' Y as 1 and Z as 2, so X1234567L passes.
+                    rValidada = (Right(xCadena, 1) = Mid("TRWAGMYFPDXBNJZSQVHLCKE", CLng(Mid("000012", InStr("KLMXYZ", Left(xCadena, 1)), 1) & Mid(xCadena, 2, 7)) Mod 23 + 1, 1))
                 Else
 
                     ' lCalculDC is a Byte. The largest possible sum is 4 × 9 + 3 × 9 = 63, so it
@@ -809,7 +814,7 @@ Fallada:
                         lDCNif = Chr(lCalculDC + 64) & Trim(Str(lCalculDC))
                     End If
 
-                    rValidada = (Left(xCadena, 1) = Left(lDCNif, 1) Or Left(xCadena, 1) <> Right(lDCNif, 1))
+                    rValidada = (Right(xCadena, 1) = Left(lDCNif, 1) Or Right(xCadena, 1) = Right(lDCNif, 1))
                 End If
             End If
         Catch lError As Exception
@@ -1490,7 +1495,7 @@ fiPuntToComa:
         Try
             ' CreateSubKey also opens an existing key, so calling this again overwrites the value
             ' instead of failing.
-            My.Computer.Registry.CurrentUser.CreateSubKey(xSubcarpeta)
+            My.Computer.Registry.CurrentUser.CreateSubKey(xSubcarpeta).Close()
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" & xSubcarpeta, _
             xClauRegistre, xValorClauRegistre)
         Catch lError As Exception
