@@ -105,8 +105,8 @@ Module modGemWinComú
 
     Function AssRegIvaRBloquejat(xIdAss As Long, ByRef xRegNúmero As Long, ByRef xRegId As Long, Optional xConn As OleDbConnection = Nothing) As Boolean
         AssRegIvaRBloquejat = False
+        Dim mConnZ As OleDbConnection = Nothing
         Try
-            Dim mConnZ As OleDbConnection
             If IsNothing(xConn) Then
                 mConnZ = New OleDbConnection(LaActual.CadenaConnexió)
                 mConnZ.Open()
@@ -127,6 +127,7 @@ Module modGemWinComú
                 mConnZ.Dispose()
             End If
         Catch ex As Exception
+            If IsNothing(xConn) AndAlso Not IsNothing(mConnZ) Then mConnZ.Dispose()
             MsgBox("Funció  " & GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Function
@@ -643,12 +644,12 @@ Module modGemWinComú
         End Try
     End Function
     Function AssPredefEntrarParam(xAssDescripció As String,
-                                  xA1SíNo As Boolean, xA1Descripció As String, xA1Valor As String,
-                                  xA2SíNo As Boolean, xA2Descripció As String, xA2Valor As String,
-                                  xN1SíNo As Boolean, xN1Descripció As String, xN1Valor As Double,
-                                  xN2SíNo As Boolean, xN2Descripció As String, xN2Valor As Double,
-                                  xN3SíNo As Boolean, xN3Descripció As String, xN3Valor As Double,
-                                  xN4SíNo As Boolean, xN4Descripció As String, xN4Valor As Double) As Boolean
+                                  xA1SíNo As Boolean, xA1Descripció As String, ByRef xA1Valor As String,
+                                  xA2SíNo As Boolean, xA2Descripció As String, ByRef xA2Valor As String,
+                                  xN1SíNo As Boolean, xN1Descripció As String, ByRef xN1Valor As Double,
+                                  xN2SíNo As Boolean, xN2Descripció As String, ByRef xN2Valor As Double,
+                                  xN3SíNo As Boolean, xN3Descripció As String, ByRef xN3Valor As Double,
+                                  xN4SíNo As Boolean, xN4Descripció As String, ByRef xN4Valor As Double) As Boolean
         AssPredefEntrarParam = False
         Try
 
@@ -843,15 +844,15 @@ Module modGemWinComú
     End Sub
 
     Sub EscrDadGen(xTaula As String, xCampConsulta As String, xCampModifica As String, xClau As String, xValor As Object, xComptabilitat As clsGwComptabilitat, xEliminar As Boolean)
+        Dim mConn As OleDbConnection = Nothing
         Try
             Dim mCmd As OleDbCommand
             Dim mResult As Long
             Dim mSQL As String
-            Dim mConn As OleDbConnection
             If xEliminar Then
                 If ExisteixValorTaulaDadesGenerals(xTaula, xCampConsulta, xClau, xComptabilitat.CadenaConnexióReadOnly) Then
                     mSQL = "DELETE * FROM " & xTaula & " WHERE " & xCampConsulta & "= ?"
-                    mConn = New OleDbConnection(LaActual.CadenaConnexió)
+                    mConn = New OleDbConnection(xComptabilitat.CadenaConnexió)
                     mConn.Open()
                     mCmd = New OleDbCommand(mSQL, mConn)
                     mCmd.Parameters.AddWithValue("?", If(xClau, ""))
@@ -898,6 +899,7 @@ Module modGemWinComú
                 mConn.Dispose()
             End If
         Catch ex As Exception
+            If Not IsNothing(mConn) Then mConn.Dispose()
             MsgBox("modGemWinComu-> " & GetCurrentMethod.Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
