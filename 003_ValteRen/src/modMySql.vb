@@ -30,13 +30,15 @@ Module modMySql
 
             ' Set only after the query has run, so an error still leaves the empty string.
             Versió = "0"
-            If Not IsNothing(res) Then Versió = res.ToString
+            If Not IsNothing(res) AndAlso Not IsDBNull(res) Then Versió = res.ToString
 
             pbfrmMenúGeneral.ToolStripProcésEnCurs.Text = ""
             MySqlConnection.Close()
         Catch ex As Exception
             ' The user sees the message and the function still returns, without rethrowing.
             MsgBox(ex.Message, vbExclamation)
+        Finally
+            If Not IsNothing(MySqlConnection) Then MySqlConnection.Dispose()
         End Try
 
         Return Versió
