@@ -109,42 +109,45 @@ Module modValteRen
             End If
             '
             If directorio = "" Then directorio = "."
-            Dim s As New ZipInputStream(File.OpenRead(zipFic))
-            Dim theEntry As ZipEntry
-            Do While True
-                theEntry = s.GetNextEntry()
-                If theEntry Is Nothing Then
-                    Exit Do
-                Else
-                    ' Only the file name is kept, so every entry lands directly in directorio. Two
-                    ' entries with the same name overwrite each other, because File.Create
-                    ' truncates.
-                    Dim fileName As String = Path.GetFileName(theEntry.Name)
-                    Dim numBytes As Integer
-                    ' VB arrays take an upper bound, so this buffer holds 2049 bytes.
-                    Dim data(2048) As Byte
-                    Dim strmWriter As FileStream
-                    Dim sFileDestí As String = directorio & "\" & fileName
-                    Try
-                        strmWriter = File.Create(sFileDestí)
-                    Catch ex As DirectoryNotFoundException
-                        Directory.CreateDirectory(Path.GetDirectoryName(sFileDestí))
-                        strmWriter = File.Create(sFileDestí)
-                    End Try
-                    Do While True
-                        numBytes = s.Read(data, 0, data.Length)
-                        If numBytes > 0 Then
-                            strmWriter.Write(data, 0, numBytes)
-                        Else
-                            Exit Do
-                        End If
-                    Loop
-                    strmWriter.Close()
-                End If
-            Loop
+            Using s As New ZipInputStream(File.OpenRead(zipFic))
+                Dim theEntry As ZipEntry
+                Do While True
+                    theEntry = s.GetNextEntry()
+                    If theEntry Is Nothing Then
+                        Exit Do
+                    Else
+                        ' Only the file name is kept, so every entry lands directly in directorio. Two
+                        ' entries with the same name overwrite each other, because File.Create
+                        ' truncates.
+                        Dim fileName As String = Path.GetFileName(theEntry.Name)
+                        Dim numBytes As Integer
+                        ' VB arrays take an upper bound, so this buffer holds 2049 bytes.
+                        Dim data(2048) As Byte
+                        Dim strmWriter As FileStream
+                        Dim sFileDestí As String = directorio & "\" & fileName
+                        Try
+                            strmWriter = File.Create(sFileDestí)
+                        Catch ex As DirectoryNotFoundException
+                            Directory.CreateDirectory(Path.GetDirectoryName(sFileDestí))
+                            strmWriter = File.Create(sFileDestí)
+                        End Try
+                        Try
+                            Do While True
+                                numBytes = s.Read(data, 0, data.Length)
+                                If numBytes > 0 Then
+                                    strmWriter.Write(data, 0, numBytes)
+                                Else
+                                    Exit Do
+                                End If
+                            Loop
+                        Finally
+                            strmWriter.Close()
+                        End Try
+                    End If
+                Loop
             ' The zip is closed here, before it is copied or deleted, because an open file cannot
             ' be deleted.
-            s.Close()
+            End Using
             ' This is a copy, not a rename. Since it runs before the delete, passing both flags
             ' leaves only the .descomprimido copy.
             If renombrar Then File.Copy(zipFic, zipFic & ".descomprimido")
@@ -228,22 +231,23 @@ Module modValteRen
                     ' code must be added before the parent code. Swapping the two AddWithValue
                     ' calls would move the rows the other way.
                     Dim conn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
-                    conn.Open()
-                    Dim SQLcmd As New OleDb.OleDbCommand(xSQL, conn)
-                    SQLcmd.Parameters.AddWithValue("@AsdCompteNou", xCodi)
-                    ' A missing parent becomes "", so the UPDATE then only touches lines whose
-                    ' account is empty.
-                    SQLcmd.Parameters.AddWithValue("@AsdCompte", If(nComptePare.ComPare, ""))
-                    x = SQLcmd.ExecuteNonQuery()
-                    If x > 0 Then
-                        'És quan es posen els assentaments inicials de nou al seu pare. 
-                        'En els altres casos no costa de traspassar-los al nou compte.
-                        Dim mMissatge As String = Replace(Trad(9.043, "S'han modificat # línies d'assentament.", False), "#", x) & fCR(2)
-                        mMissatge &= Trad(3501.002, "Caldrà que efectueu el procés -Reacumular els assentaments-", False) & fCR(1)
-                        mMissatge &= Trad(3501.003, "Menú Gral. / Utilitats / Comptabilitat actual", False)
-                        MsgBox(mMissatge)
-                    End If
-                    conn.Close()
+                    Try
+                        conn.Open()
+                        Dim SQLcmd As New OleDb.OleDbCommand(xSQL, conn)
+                        SQLcmd.Parameters.AddWithValue("@AsdCompteNou", xCodi)
+                        SQLcmd.Parameters.AddWithValue("@AsdCompte", If(nComptePare.ComPare, ""))
+                        x = SQLcmd.ExecuteNonQuery()
+                        If x > 0 Then
+                            'És quan es posen els assentaments inicials de nou al seu pare. 
+                            'En els altres casos no costa de traspassar-los al nou compte.
+                            Dim mMissatge As String = Replace(Trad(9.043, "S'han modificat # línies d'assentament.", False), "#", x) & fCR(2)
+                            mMissatge &= Trad(3501.002, "Caldrà que efectueu el procés -Reacumular els assentaments-", False) & fCR(1)
+                            mMissatge &= Trad(3501.003, "Menú Gral. / Utilitats / Comptabilitat actual", False)
+                            MsgBox(mMissatge)
+                        End If
+                    Finally
+                        conn.Close()
+                    End Try
                 End If
                 '---
                 pbTriatCompteCodi = xCodi
@@ -257,7 +261,7 @@ Module modValteRen
     End Function
 
     'Esbrinen si el codi és bo, i proposar el pare. Amb un MsgBox comunicarà el motiu de que no es bo.
-    Public Function NouCodiésBo(xClsComptabilitat As clsGwComptabilitat, xCodi As String, xTraspassarPrimerSubcompte As Boolean) As Boolean
+    Public Function NouCodiésBo(xClsComptabilitat As clsGwComptabilitat, xCodi As String, ByRef xTraspassarPrimerSubcompte As Boolean) As Boolean
         Dim xNouCodiÉsBo As Boolean = True
         Dim xCodiPare As String, classe As Byte
         Dim xMissatge As String
@@ -325,7 +329,7 @@ Module modValteRen
                                     xMissatge &= Replace(Replace(Trad(9.041, "els assentaments del compte # al compte @.", False), "#", xCodiPare), "@", xCodi)
                                     ' DefaultButton2 makes Cancel the default, so pressing Enter
                                     ' refuses the move of the entries.
-                                    If MsgBox(xMissatge, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, xTitol) = MsgBoxResult.Ok Then
+                                    If MsgBox(xMissatge, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, xTitol) = MsgBoxResult.Ok Then
                                         xNouCodiÉsBo = True
                                         xTraspassarPrimerSubcompte = True
                                     Else
@@ -386,7 +390,7 @@ Module modValteRen
             End If
         Next
         If Not xNouCodiÉsBo Then
-            xMissatge = Trad(9.034, "El nombre de dígits del codi de compte, ha de ser de:", False) & fCR(2) & LaActual.NivellsText
+            xMissatge = Trad(9.034, "El nombre de dígits del codi de compte, ha de ser de:", False) & fCR(2) & LaActual.NivellsCostosCentresText
             MsgBox(xMissatge, MsgBoxStyle.Exclamation, xTitol)
         Else
             'i que no existeixi.
@@ -428,6 +432,7 @@ Module modValteRen
         pbTriat = xCodi
         Dim f As New frmccAgentsTria
         f.ShowDialog()
+        f.Dispose()
         Return pbTriat & ""
     End Function
     Public Function TriaCentre(xCen As String) As String
@@ -554,6 +559,7 @@ Module modValteRen
         ' pbTriatNif.
         f.mModeTria = True
         f.ShowDialog()
+        f.Dispose()
         Return pbTriatNif & ""
     End Function
     Public Function TriaDiari(xComptabilitat As clsGwComptabilitat, Optional xDiari As String = "") As String
@@ -572,6 +578,7 @@ Module modValteRen
         pbTriat = xCodi
         Dim fSiiTDades As New frmSiiTaulesTria
         fSiiTDades.ShowDialog()
+        fSiiTDades.Dispose()
         Return pbTriat & ""
     End Function
 
@@ -637,14 +644,15 @@ Module modValteRen
             Dim xUrlToCheck As String = "https://ifconfig.me/"
             ' Prepare web request...
             Dim myRequest As Net.HttpWebRequest = Net.HttpWebRequest.Create(xUrlToCheck)
-            Dim myResponse As Net.HttpWebResponse = myRequest.GetResponse()
-            Dim newStream As System.IO.Stream = myResponse.GetResponseStream()
-            Dim sr As New System.IO.StreamReader(newStream)
-            Dim myString As String = String.Empty
-            ' Read the contents.
-            myString = sr.ReadToEnd()
-            sr.Dispose()
-            xRetorn = myString
+            Using myResponse As Net.HttpWebResponse = myRequest.GetResponse()
+                Dim newStream As System.IO.Stream = myResponse.GetResponseStream()
+                Dim sr As New System.IO.StreamReader(newStream)
+                Dim myString As String = String.Empty
+                ' Read the contents.
+                myString = sr.ReadToEnd()
+                sr.Dispose()
+                xRetorn = myString
+            End Using
         Catch ex As Exception
         End Try
         Return xRetorn
