@@ -91,7 +91,7 @@ Public Class frmDonacions
                     ' Grey marks records dated on or before the lock date. The check is skipped
                     ' when no lock date is set.
                     If LaActual.DataBloqueig <> pbDataBuida Then
-                        If dgv1.Rows(e.RowIndex).Cells("AscData").Value <= LaActual.DataBloqueig Then
+                        If Not IsDBNull(dgv1.Rows(e.RowIndex).Cells("AscData").Value) AndAlso dgv1.Rows(e.RowIndex).Cells("AscData").Value <= LaActual.DataBloqueig Then
                             e.CellStyle.BackColor = Color.LightGray
                         End If
                     End If
@@ -129,8 +129,8 @@ Public Class frmDonacions
             If Not IsNothing(dgv1.CurrentRow) Then
                 Dim xClsDona As New clsGWDonació
                 Dim xId As Long = dgv1.CurrentRow.Cells("D182Id").Value
-                Dim xIdLnFra As Long = dgv1.CurrentRow.Cells("D182AsdIdDet").Value
-                Dim xData As Date = dgv1.CurrentRow.Cells("AscData").Value
+                Dim xIdLnFra As Long = If(IsDBNull(dgv1.CurrentRow.Cells("D182AsdIdDet").Value), 0, dgv1.CurrentRow.Cells("D182AsdIdDet").Value)
+                Dim xData As Date = If(IsDBNull(dgv1.CurrentRow.Cells("AscData").Value), Nothing, dgv1.CurrentRow.Cells("AscData").Value)
                 If MsgBox(Trad(21.005, "Segur que voleu esborrar aquesta línia ?", False), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     xClsDona.Eliminar(LaActual, xId, xIdLnFra, Nothing)
                     zOmplirGrid("D182Número", xId)
@@ -154,9 +154,9 @@ Public Class frmDonacions
             Dim xData As Date
             Cursor = Cursors.WaitCursor
             For Each xRow As DataGridViewRow In dgv1.SelectedRows
-                xId = dgv1.CurrentRow.Cells("D182Id").Value
-                xIdLnFra = dgv1.CurrentRow.Cells("D182AsdIdDet").Value
-                xData = dgv1.CurrentRow.Cells("AscData").Value
+                xId = xRow.Cells("D182Id").Value
+                xIdLnFra = If(IsDBNull(xRow.Cells("D182AsdIdDet").Value), 0, xRow.Cells("D182AsdIdDet").Value)
+                xData = If(IsDBNull(xRow.Cells("AscData").Value), Nothing, xRow.Cells("AscData").Value)
             Next
             Dim xTexte As String = "Segur que voleu esborrar les # línies seleccionades ?{ES}Seguro que desea eliminar las # lineas seleccionadas ?"
             ' With 3 rows selected, "#" becomes 3 in the translated question.
@@ -170,14 +170,17 @@ Public Class frmDonacions
                 ' single delete passes Nothing instead.
                 Dim xConnexió As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                 xConnexió.Open()
-                For Each xRow As DataGridViewRow In dgv1.SelectedRows
-                    xId = xRow.Cells("D182Id").Value
-                    xIdLnFra = xRow.Cells("D182AsdIdDet").Value
-                    xClsDona.Eliminar(LaActual, xId, xIdLnFra, xConnexió)
-                Next
-                xConnexió.Close()
-                xConnexió.Dispose()
-                Cursor = Cursors.Default
+                Try
+                    For Each xRow As DataGridViewRow In dgv1.SelectedRows
+                        xId = xRow.Cells("D182Id").Value
+                        xIdLnFra = xRow.Cells("D182AsdIdDet").Value
+                        xClsDona.Eliminar(LaActual, xId, xIdLnFra, xConnexió)
+                    Next
+                Finally
+                    xConnexió.Close()
+                    xConnexió.Dispose()
+                    Cursor = Cursors.Default
+                End Try
                 ' No Id is passed here because the selected records no longer exist.
                 zOmplirGrid("D182Número")
             End If
