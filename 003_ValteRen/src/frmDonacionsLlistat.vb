@@ -129,6 +129,9 @@ Public Class frmDonacionsLlistat
       Me.Cursor = Cursors.Default
     Catch ex As Exception
       Me.Cursor = Cursors.Default
+      lForm.mCryRpt.Close()
+      lForm.mCryRpt.Dispose()
+      lForm.Dispose()
       MsgBox(ex.Message)
     End Try
     ' This runs again after the Try, so the chosen print date is kept even when the report fails.
