@@ -129,6 +129,7 @@ Public Class frmExtracteFitxaCostos
     End Sub
 
     Private Sub btnAssentament_Click(sender As System.Object, e As System.EventArgs) Handles btnAssentament.Click
+        If dgv1.CurrentRow Is Nothing Then Exit Sub
         Dim mIDoc2 As New frmAssentamentFitxa
         With mIDoc2
             .mClsComptabilitat = LaActual
@@ -504,6 +505,8 @@ Public Class frmExtracteFitxaCostos
             dgv1.Focus()
 
         Catch ex As Exception
+            Cursor = Cursors.Default
+            If Not IsNothing(mConn) Then mConn.Close()
             MsgBox(Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
