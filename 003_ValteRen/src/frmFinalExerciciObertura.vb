@@ -186,6 +186,7 @@ Public Class frmFinalExerciciObertura
                 End If
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     txtNovaCarpeta.Text = .SelectedPath
+                    lblNouCamí.Text = Path.Combine(Trim(txtNovaCarpeta.Text), Trim(txtNouFitxer.Text))
                 End If
             End With
         Catch ex As Exception
