@@ -258,6 +258,8 @@ Public Class frmFinalExerciciRegularitzar6i7
     Private Sub btnAcceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAcceptar.Click
         Dim miCompte As String = ""
         Dim miNom As String = ""
+        Dim mConnAssent As New OleDb.OleDbConnection
+        Dim Dr As OleDb.OleDbDataReader = Nothing
 
         Try
             If Not xComprovarCompte(txtCompte.Text) Then
@@ -307,8 +309,6 @@ Public Class frmFinalExerciciRegularitzar6i7
             tsslProcésEnCurs.Text = ".."
 
             Dim cmd As OleDb.OleDbCommand
-            Dim mConnAssent As New OleDb.OleDbConnection
-            Dim Dr As OleDb.OleDbDataReader
             Dim strSql As String = ""
             Dim nReg As Integer
             Dim miLinia As Integer
@@ -335,7 +335,7 @@ Public Class frmFinalExerciciRegularitzar6i7
                 ' The period-13 totals are used as each account's closing balance. Rows whose
                 ' balance rounds to zero at two decimals are skipped, so leftover sub-cent amounts
                 ' never produce a line.
-                strSql = "Select ComCodi, ComDescripció, ComDeure13-ComHaver13 as xSaldo from Comptes Where Left(ComCodi,1) = " & i & " Order by ComCodi"
+                strSql = "Select ComCodi, ComDescripció, IIf(IsNull(ComDeure13),0,ComDeure13) - IIf(IsNull(ComHaver13),0,ComHaver13) as xSaldo from Comptes Where Left(ComCodi,1) = " & i & " Order by ComCodi"
                 cmd = New OleDb.OleDbCommand(strSql, mConn)
                 Dr = cmd.ExecuteReader
                 Do While Dr.Read
@@ -478,10 +478,11 @@ Public Class frmFinalExerciciRegularitzar6i7
                         .clsAssentCap = mAsc
 
                         ' The balancing line goes through CrearNouAssentDet rather than an inline
-                        ' INSERT. On failure the method returns without a message and the form
-                        ' stays open.
+                        ' INSERT. On failure the process is cancelled and the form is closed.
                         If Not .CrearNouAssentDet() Then
                             Me.Cursor = Cursors.Default
+                            MsgBox(Trad(3.002, "Procés cancel·lat"), MsgBoxStyle.Exclamation)
+                            Me.Close()
                             Exit Sub
                         End If
 
@@ -511,6 +512,9 @@ Public Class frmFinalExerciciRegularitzar6i7
 
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & miCompte & miNom & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
+            mConnAssent.Close()
         End Try
     End Sub
 
