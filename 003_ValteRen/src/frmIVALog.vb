@@ -8,6 +8,7 @@ Public Class frmIVALog
     Private Sub frmIVALog_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Try
+            Me.KeyPreview = True
             Me.Top = FormSettingTop(Me.Name, 10, 0, pbYmax * 0.75)
             Me.Left = FormSettingLeft(Me.Name, 10, 0, pbXmax * 0.75)
             Me.Width = FormSettingWidth(Me.Name, 1000, 800, pbXmax)
@@ -78,13 +79,13 @@ Public Class frmIVALog
     End Sub
 
     Private Sub zOmplirGrid()
+        Dim cnnAux As New OleDbConnection
         Try
 
             'el select
             mSelect = "SELECT * FROM LogIVA "
 
             'obrim taula
-            Dim cnnAux As New OleDbConnection
             cnnAux = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
             cnnAux.Open()
 
@@ -117,6 +118,8 @@ Public Class frmIVALog
 
         Catch ex As Exception
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            cnnAux.Dispose()
         End Try
 
     End Sub
