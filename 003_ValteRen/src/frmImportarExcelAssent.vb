@@ -13,7 +13,7 @@ Public Class frmImportarExcelAssent
         Dim cDet As clsGwAssentDet
         Dim lngNumAssents, lngNumLínies, intProgrés As Integer
 
-        Dim cn As OleDb.OleDbConnection
+        Dim cn As OleDb.OleDbConnection = Nothing
         Dim nivells As Integer
         Dim n As Integer
         Dim mgwcompte_cerca As clsGwCompte
@@ -127,6 +127,8 @@ Public Class frmImportarExcelAssent
             ToolStripBarraProgrés.Visible = False
             StatusStrip1.Refresh()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            If cn IsNot Nothing Then cn.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
@@ -167,8 +169,10 @@ Public Class frmImportarExcelAssent
         '
         Dim mProgrés As Integer
         '
-        Dim cnPrimer As System.Data.OleDb.OleDbConnection
+        Dim cnPrimer As System.Data.OleDb.OleDbConnection = Nothing
         Dim clsGwCompteTmp As New clsGwCompte
+        Dim xlApp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook = Nothing
 
         ToolStripProcésEnCurs.BackColor = Color.Azure
         ToolStripBarraProgrés.BackColor = Color.Azure
@@ -191,8 +195,6 @@ Public Class frmImportarExcelAssent
                 End If
             End If
 
-            Dim xlApp As Microsoft.Office.Interop.Excel.Application
-            Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
             Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
             Dim xlRange As Object           ' Contenidor de la lectura de cada cel·la de Excel
 
@@ -232,7 +234,7 @@ Public Class frmImportarExcelAssent
             xlWorkSheet = xlWorkBook.Worksheets.Item(mWorkSheet)
 
             Me.Cursor = Cursors.WaitCursor
-            mErrorsCrítics = 0
+            If DGV1.Rows.Count = 0 Then mErrorsCrítics = 0
 
             ' Ja tinc obert el Excel i la BD de treball.
             '___________________________________________
@@ -242,7 +244,7 @@ Public Class frmImportarExcelAssent
                     intError = (xlRange.value & "")
                 End If
 
-                If intError = "" And chkFilesEnBlanc.Checked Then
+                If mColNúmAss <> 0 And intError = "" And chkFilesEnBlanc.Checked Then
                     Continue For
                 End If
 
@@ -323,6 +325,7 @@ Public Class frmImportarExcelAssent
                 If Not LaActual.ÉsExercici(mAssData) Then
                     ' Cas de la data fora de l'exercici.
                     mErrMsg = "00 -" & Trad(8.014, "La data és fora de l'exercici.", False)
+                    mErrorsCrítics += 1
                 Else
                     If clsGwCompteTmp.ComCodi = "" Then
                         ' No existeix el compte: (Si és un de nivell superior, encara el podem crear).
@@ -355,6 +358,8 @@ Public Class frmImportarExcelAssent
             End If
             xlWorkBook.Close()
             xlApp.Quit()
+            xlWorkBook = Nothing
+            xlApp = Nothing
             Me.Cursor = Cursors.Default
 
             ' Desa els paràmetres entrats per facilitar una posterior carrega si s'escau.
@@ -370,6 +375,10 @@ Public Class frmImportarExcelAssent
                 MsgBox(Msg)
             End If
         Catch ex As Exception
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            If xlApp IsNot Nothing Then xlApp.Quit()
+            If cnPrimer IsNot Nothing Then cnPrimer.Close()
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -703,11 +712,11 @@ Public Class frmImportarExcelAssent
         SaveSetting(Application.ProductName, "ImportarExcelAssent", "ColControl", txtColControl.Text)
     End Sub
     Private Sub zOmplirComboFulls()
+        Dim xlApp As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
             Dim i As Integer
             comboFulls.Items.Clear()
             If txtArxiutxtCamí.Text <> "" Then
-                Dim xlApp As Microsoft.Office.Interop.Excel.Application
                 Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
 
                 xlApp = New Microsoft.Office.Interop.Excel.Application
@@ -723,6 +732,7 @@ Public Class frmImportarExcelAssent
                 xlApp.Quit()
             End If
         Catch ex As Exception
+            If xlApp IsNot Nothing Then xlApp.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
