@@ -123,14 +123,14 @@ Public Class frmImportarExcelDadesFiscals
         End Try
     End Sub
     Private Sub btnLlegir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLlegir.Click
-        Dim xlApp As Excel.Application
-        Dim xlBook As Excel.Workbook
+        Dim xlApp As Excel.Application = Nothing
+        Dim xlBook As Excel.Workbook = Nothing
         Dim xlSheet As Excel.Worksheet
         Dim Fila As Integer
         Dim Rw As DataRow
         Dim Sql As String
-        Dim cn As OleDb.OleDbConnection
-        Dim da As OleDb.OleDbDataAdapter
+        Dim cn As OleDb.OleDbConnection = Nothing
+        Dim da As OleDb.OleDbDataAdapter = Nothing
         Dim dt As DataTable
         Dim c(0) As DataColumn
         Dim a(0) As DataColumn
@@ -374,11 +374,20 @@ Public Class frmImportarExcelDadesFiscals
 
             'Fi de la l'ús de l'objecte de la aplicació Excel --------
             xlBook.Close()
+            xlBook = Nothing
             xlApp.Quit()
+            xlApp = Nothing
             Me.Cursor = Cursors.Default
 
             ' Keeps the file, rows and column mapping used for this read.
             zDesarSettings()
+
+            ' Formats the checked cells of every row, painted or not, so DGV1_CellFormatting
+            ' sets mHiHaErrors for all of them.
+            For Each dgvr As DataGridViewRow In DGV1.Rows
+                Dim fvPaís As Object = dgvr.Cells("País").FormattedValue
+                Dim fvComNif As Object = dgvr.Cells("ComNif").FormattedValue
+            Next
 
             'Si hi ha errors no es permet anexionar
             If mHiHaErrors Then
@@ -391,6 +400,11 @@ Public Class frmImportarExcelDadesFiscals
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            If xlBook IsNot Nothing Then xlBook.Close(False)
+            If xlApp IsNot Nothing Then xlApp.Quit()
+            If da IsNot Nothing Then da.Dispose()
+            If cn IsNot Nothing Then cn.Close()
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -916,8 +930,8 @@ Public Class frmImportarExcelDadesFiscals
     ''' Omplir la combo dels fulls dins de l'arxiu
     ''' </summary>
     Private Sub zOmplirComboFulls()
-        Dim app As Microsoft.Office.Interop.Excel.Application
-        Dim doc As Microsoft.Office.Interop.Excel.Workbook
+        Dim app As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim doc As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim i As Integer
         Try
             ' Cleared first, so an empty path or a failed open leaves the combo empty and
@@ -939,10 +953,14 @@ Public Class frmImportarExcelDadesFiscals
                 End If
 
                 doc.Close()
+                doc = Nothing
                 app.Quit()
+                app = Nothing
             End If
 
         Catch ex As Exception
+            If doc IsNot Nothing Then doc.Close(False)
+            If app IsNot Nothing Then app.Quit()
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
