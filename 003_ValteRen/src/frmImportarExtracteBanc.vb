@@ -185,7 +185,7 @@ Public Class frmImportarExtracteBanc
             Exit Sub
         End If
 
-        iResposta = MsgBox("S'han trobat " & iNumCanvis & " coincidències amb l'expressió buscada." & fCR(1) & "Voleu procedir a l'assignació de la contrapartida " & txtColContrapartida.Text & " ?", MsgBoxStyle.YesNo)
+        iResposta = MsgBox("S'han trobat " & iNumCanvis & " coincidències amb l'expressió buscada." & fCR(1) & "Voleu procedir a l'assignació de la contrapartida " & txtContrapartida.Text & " ?", MsgBoxStyle.YesNo)
 
         If iResposta = vbYes Then
 
@@ -523,7 +523,7 @@ Public Class frmImportarExtracteBanc
 
     Private Sub btnLlegir_Click(sender As System.Object, e As System.EventArgs) Handles btnLlegir.Click
 
-        Dim oApp As New Excel.Application
+        Dim oApp As Excel.Application = Nothing
 
         Dim bExcelEjecutant As Boolean = False          'True si cal tancar l'excel en cas d'error.
 
@@ -601,7 +601,7 @@ Public Class frmImportarExtracteBanc
             iColCCost = 0
             If txtColCCost.Text <> "" Then iColCCost = Asc(UCase(txtColCCost.Text)) - 64
 
-            iFilaActual = -1
+            iFilaActual = DGV1.Rows.Count - 1
 
             oApp = New Excel.Application
             bExcelEjecutant = True
@@ -622,7 +622,11 @@ Public Class frmImportarExtracteBanc
             For iI As Integer = iFilaExcelPrimer To iFilaExcelÚltim
                 'Posa la Data
                 oRng = oWS.Cells(iI, iColData)
-                dData = CDate(oRng.value & "")
+                If oRng.value & "" = "" Then
+                    dData = DateTime.MinValue
+                Else
+                    dData = CDate(oRng.value & "")
+                End If
 
                 'Posa la Descripció
                 oRng = oWS.Cells(iI, iColDescripcio)
@@ -693,7 +697,7 @@ Public Class frmImportarExtracteBanc
 
             'Posar la primera fila com a actual.
             If iFilaActual >= 0 Then
-                ' Reached only when at least one movement was added; the cursor goes back to the
+                ' Reached when the grid holds at least one row; the cursor goes back to the
                 ' first row so searches start from the top.
                 DGV1.CurrentCell = DGV1(0, 0)          ' Mou el cursor a la primera fila
             End If
@@ -890,7 +894,12 @@ Public Class frmImportarExtracteBanc
 
     Private Sub txtCercarContrImport_LostFocus(sender As Object, e As System.EventArgs) Handles txtCercarContrImport.LostFocus
         ' Kept at two decimals so it compares exactly with the grid's Import values.
-        txtCercarContrImport.Text = Format(CDbl(PuntToComa(txtCercarContrImport.Text, True)), "0.00")
+        Dim sImport As String = PuntToComa(txtCercarContrImport.Text, True)
+        If IsNumeric(sImport) Then
+            txtCercarContrImport.Text = Format(CDbl(sImport), "0.00")
+        Else
+            txtCercarContrImport.Text = Format(0, "0.00")
+        End If
     End Sub
 
     Private Sub txtColData_LostFocus(sender As Object, e As System.EventArgs) Handles txtColData.LostFocus
@@ -1189,7 +1198,7 @@ Public Class frmImportarExtracteBanc
     Private Sub zOmplirDGV1deXML()
         'Omple el Grid amb les dades que hi han al fitxer xml local.
         Dim sCamí As String
-        Dim xmlReader As Xml.XmlReader
+        Dim xmlReader As Xml.XmlReader = Nothing
         Dim oRow(DGV1.Columns.Count - 1) As Object
         Dim xmlDataSet As New DataSet
         Dim xmlDataTable As New DataTable
@@ -1247,6 +1256,8 @@ Public Class frmImportarExtracteBanc
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If xmlReader IsNot Nothing Then xmlReader.Close()
         End Try
 
     End Sub
