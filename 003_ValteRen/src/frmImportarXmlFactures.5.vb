@@ -91,7 +91,7 @@ Partial Public Class frmImportarXmlFactures
             End If
 
             If DGV1.Columns(e.ColumnIndex).Name = "IvaCompte0" Then
-                If e.Value <> DGV1.Rows(e.RowIndex).Cells("IvaCompte0").Value Then e.CellStyle.BackColor = Color.LightCyan
+                If e.Value <> DGV1.Rows(e.RowIndex).Cells("IvaCompte0XLS").Value Then e.CellStyle.BackColor = Color.LightCyan
                 If InStr(DGV1.Rows(e.RowIndex).Cells("ERROR").Value, "(17)") Then e.CellStyle.BackColor = Color.Red
             End If
             If DGV1.Columns(e.ColumnIndex).Name = "IvaCompte1" Then
@@ -171,7 +171,6 @@ Partial Public Class frmImportarXmlFactures
             For Each Ctl In grpIva.Controls
                 Ctl.enabled = LaActual.OpcióIva
             Next
-            chkDivisa.Enabled = True
             LaActual.DiarisOmplirCombo(comboDiaris)
 
             ' Type configuration runs before the grid is configured, and settings are read last.
