@@ -83,6 +83,10 @@ Public Class frmIvaRepOrdenar
         ' Reading uses the read-only connection. Saves go through the separate connection opened
         ' below.
         Dim DBSta As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+        Dim DBAdapte As OleDb.OleDbDataAdapter = Nothing
+        Dim TaulaIvaR As System.Data.DataTable = Nothing
+        Dim DBCnx As OleDb.OleDbConnection = Nothing
+        Try
         DBSta.Open()
         Dim Sentencia As String
         ' This query is used only for the lock check. The rows to renumber are read again below,
@@ -91,8 +95,8 @@ Public Class frmIvaRepOrdenar
             & "AssentCap RIGHT JOIN (IvaRep LEFT JOIN AssentDet ON IvaRep.IvRAsdIdDet = AssentDet.AsdIdDet) " _
             & "ON AssentCap.AscIdCap = AssentDet.AsdIdCap Where IvRNúmero >= " & CLng(txtNúmeroA.Text) _
             & " and IvRNúmero <= " & CLng(txtNúmeroZ.Text)
-        Dim DBAdapte As New OleDb.OleDbDataAdapter(Sentencia, DBSta)
-        Dim TaulaIvaR As New System.Data.DataTable
+        DBAdapte = New OleDb.OleDbDataAdapter(Sentencia, DBSta)
+        TaulaIvaR = New System.Data.DataTable
         DBAdapte.Fill(TaulaIvaR)
         Dim Registres As Long : Registres = 0
         Dim ProgressBar As Integer : ProgressBar = 0
@@ -104,7 +108,7 @@ Public Class frmIvaRepOrdenar
                 ' A single locked entry, or a posting date on or before the lock date, cancels the
                 ' whole run before anything is written. The date test applies only when a lock
                 ' date is set.
-                If Fila.Item("IvRBloquejat") Or (LaActual.DataBloqueig <> pbDataBuida And Fila.Item("AscData") <= LaActual.DataBloqueig) Then
+                If Fila.Item("IvRBloquejat") OrElse (LaActual.DataBloqueig <> pbDataBuida AndAlso Not IsDBNull(Fila.Item("AscData")) AndAlso Fila.Item("AscData") <= LaActual.DataBloqueig) Then
                     Missatge = Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
                     MsgBox(Missatge, vbExclamation)
                     TaulaIvaR.Dispose()
@@ -159,7 +163,7 @@ Public Class frmIvaRepOrdenar
         Dim mAftNti As Long : mAftNti = CLng(Me.txtNúmeroA.Text)
         mAftNti = Math.Max(1, mAftNti)
         Dim mGwIvaR As New clsGwIvaRep
-        Dim DBCnx As OleDb.OleDbConnection : DBCnx = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+        DBCnx = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
         DBCnx.Open()
         Registres = 0
         Missatge = Replace(Trad(1730.002, "Heu seleccionat # registres.", False), "#", CStr(TaulaIvaR.Rows.Count)) & fCR(1) _
@@ -200,6 +204,13 @@ Public Class frmIvaRepOrdenar
         DBSta.Close()
         DBSta.Dispose()
         Me.Close()
+        Finally
+            If Not Me.IsDisposed Then Me.Cursor = System.Windows.Forms.Cursors.Default
+            If DBCnx IsNot Nothing Then DBCnx.Dispose()
+            If TaulaIvaR IsNot Nothing Then TaulaIvaR.Dispose()
+            If DBAdapte IsNot Nothing Then DBAdapte.Dispose()
+            DBSta.Dispose()
+        End Try
     End Sub
 
     Private Sub btnCancelar_Click(sender As System.Object, e As System.EventArgs) Handles btnCancelar.Click
