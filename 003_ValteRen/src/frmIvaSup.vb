@@ -998,10 +998,10 @@ Public Class frmIvaSup
 
             ''//////////Validem
             Me.Cursor = Cursors.WaitCursor
-            ' Any selected row with its lock flag set cancels the whole change before anything is
-            ' written.
+            ' Any selected row with its lock flag set, or with its journal date on or before the
+            ' company lock date, cancels the whole change before anything is written.
             For Each mFila In dgv1.SelectedRows
-                If mFila.Cells("IvSBloquejat").Value Then
+                If mFila.Cells("IvSBloquejat").Value Or (LaActual.DataBloqueig <> pbDataBuida And NullToDataBuida(mFila.Cells("AscData").Value) <> pbDataBuida And NullToDataBuida(mFila.Cells("AscData").Value) <= LaActual.DataBloqueig) Then
                     Me.Cursor = Cursors.Default
                     MsgBox(Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(1) & Trad(3.002, "Procés cancelat.", False), vbExclamation)
                     Exit Sub
