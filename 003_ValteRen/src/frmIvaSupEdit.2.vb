@@ -169,7 +169,7 @@ Partial Public Class frmIvaSupEdit
         Try
             ' Opens the linked journal entry modally and read-only, looked up by the detail id
             ' shown in txtAsdIdDet.
-            Dim frm As New frmAssentamentFitxa
+            Using frm As New frmAssentamentFitxa
             With frm
                 .mClsComptabilitat = LaActual
                 .mAsdIdDet = txtAsdIdDet.Text
@@ -177,6 +177,7 @@ Partial Public Class frmIvaSupEdit
                 .mModeConsulta = True
                 .ShowDialog()
             End With
+            End Using
         Catch ex As Exception
             MsgBox(Name & " - " & MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
