@@ -128,7 +128,7 @@ Public Class frmIvaSupLlistat
             Nif = comboNif.Text
             If Nif = comboNif.Items(0) Then Nif = "*TOTS*"
             Index = InStr(Nif, " · ")
-            If Index Then Nif = Microsoft.VisualBasic.Left(Nif, Index)
+            If Index Then Nif = Microsoft.VisualBasic.Left(Nif, Index - 1)
             País = Trim(comboPaís.Text)
             If País = comboPaís.Items(0) Then País = "*TOTS*"
 
@@ -204,6 +204,8 @@ Public Class frmIvaSupLlistat
         Catch Ex As Exception
             Me.Cursor = Cursors.Default
             btnLlistar.Enabled = True
+            frmVisor.mCryRpt.Dispose()
+            frmVisor.Dispose()
             MsgBox(Ex.Message)
         End Try
         ' This runs after the Catch too, so the chosen print date is kept even when the report
