@@ -130,6 +130,7 @@ Public Class frmIvaTipusHabituals
 
       conConnexió = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly) ' Creem la connexió a la BD.
       conConnexió.Open()                                                ' Obrim la connexió
+      Try
 
       sSQL = "Select * from TipusIva"
       daTipIVA = New OleDb.OleDbDataAdapter(sSQL, conConnexió)
@@ -158,8 +159,10 @@ Public Class frmIvaTipusHabituals
 
       dtTipIVA.Dispose()
       daTipIVA.Dispose()
+      Finally
       conConnexió.Close()                                                ' Tanquem la connexió
       conConnexió.Dispose()
+      End Try
 
       ' The grid is kept in descending percentage order, the same order the first query uses.
       dgv1.Sort(dgv1.Columns.Item(0), System.ComponentModel.ListSortDirection.Descending)
