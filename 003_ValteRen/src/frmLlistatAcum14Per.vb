@@ -190,6 +190,7 @@ Public Class frmLlistatAcum14Per
             Me.Cursor = Cursors.Default
             '
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         '
