@@ -60,6 +60,10 @@ Public Class frmPartidesFitxa
 
     Private Sub btnSortir_Click(sender As Object, e As EventArgs) Handles btnSortir.Click
         Try
+            If Not mCarregat Then
+                Me.Close()
+                Exit Sub
+            End If
             With mClsFrmPartides
                 ' The code is trimmed but the description is saved exactly as typed.
                 .ParCodi = Trim(Me.txtParCodi.Text)
