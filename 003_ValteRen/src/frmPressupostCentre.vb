@@ -160,7 +160,8 @@ Partial Public Class frmPressupostCentre
                         dgv1.CurrentCell = dgv1(0, mFilaGrid)
                         xAgregar()
                         ' An empty code means the detail form was left without choosing a centre.
-                        If dgv1.CurrentRow.Cells("PreCenCodi").Value = "" Then
+                        mFilaGrid = pbTable.DefaultView.Find(.PreCenId)
+                        If mFilaGrid >= 0 AndAlso pbTable.DefaultView(mFilaGrid)("PreCenCodi").ToString = "" Then
                             Dim pbSql As String = "Delete * From PressupostCentres Where PreCenId =" & mTriaId
                             pbAdapt = New OleDbDataAdapter
                             cmd = New OleDbCommand(pbSql, pbConnection)
@@ -178,6 +179,9 @@ Partial Public Class frmPressupostCentre
             End With
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            pbConnection.Close()
+            pbConnection.Dispose()
         End Try
     End Sub
     Private Sub mnuEditarModificar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditarModificar.Click
@@ -197,49 +201,54 @@ Partial Public Class frmPressupostCentre
     Private Sub zTriaPressupost1()
 
         pbConexió = New OleDbConnection(LaActual.CadenaConnexió)
-        pbConexió.Open()
+        Try
+            pbConexió.Open()
 
-        Dim selPreCodi As String = TriaPressupostFiltrat("")
-        If selPreCodi <> "" Then
-            ' No wildcard is added, so this matches the selected code as given. ExecuteScalar
-            ' takes the first match.
-            Dim strSQL As String = "Select PreId from Pressupost where PreCodi Like ?"
-            Dim cmd As New OleDbCommand(strSQL, pbConexió)
-            cmd.Parameters.AddWithValue("@PreCodi", selPreCodi)
+            Dim selPreCodi As String = TriaPressupostFiltrat("")
+            If selPreCodi <> "" Then
+                ' No wildcard is added, so this matches the selected code as given. ExecuteScalar
+                ' takes the first match.
+                Dim strSQL As String = "Select PreId from Pressupost where PreCodi Like ?"
+                Dim cmd As New OleDbCommand(strSQL, pbConexió)
+                cmd.Parameters.AddWithValue("@PreCodi", selPreCodi)
 
-            ' If no budget matches, Nothing converts to 0 here.
-            Dim selPreId As Integer = cmd.ExecuteScalar
+                ' If no budget matches, Nothing converts to 0 here.
+                Dim selPreId As Integer = cmd.ExecuteScalar
 
-            strSQL = "SELECT PreCenCodi FROM PressupostCentres WHERE PreCenPreId = " & selPreId
+                strSQL = "SELECT PreCenCodi FROM PressupostCentres WHERE PreCenPreId = " & selPreId
 
-            cmd = New OleDbCommand(strSQL, pbConexió)
-            Dim pbReader As OleDbDataReader
-            pbReader = cmd.ExecuteReader
+                cmd = New OleDbCommand(strSQL, pbConexió)
+                Dim pbReader As OleDbDataReader
+                pbReader = cmd.ExecuteReader
 
-            ' This deletes every centre of the current budget, not only the ones being copied.
-            strSQL = "DELETE pc.* FROM PressupostCentres pc WHERE pc.PreCenPreId = " & selId
+                If pbReader.HasRows Then
+                    ' This deletes every centre of the current budget, not only the ones being copied.
+                    strSQL = "DELETE pc.* FROM PressupostCentres pc WHERE pc.PreCenPreId = " & selId
 
-            cmd = New OleDbCommand(strSQL, pbConexió)
-            cmd.ExecuteNonQuery()
-
-            If pbReader.HasRows Then
-                While pbReader.Read
-                    strSQL = "INSERT INTO PressupostCentres (PreCenCodi, PreCenPreId) VALUES(?, " & selId & ")"
                     cmd = New OleDbCommand(strSQL, pbConexió)
-                    cmd.Parameters.AddWithValue("@PreCenCodi", pbReader.GetString(0))
                     cmd.ExecuteNonQuery()
-                End While
-                pbReader.Close()
-                pbReader.Dispose()
-            Else
-                MsgBox(Trad("El pressupust seleccionat no compta amb centres per a clonar {ES}El presupuesto seleccionado no contiene centros para clonar"), MsgBoxStyle.Exclamation)
+
+                    While pbReader.Read
+                        strSQL = "INSERT INTO PressupostCentres (PreCenCodi, PreCenPreId) VALUES(?, " & selId & ")"
+                        cmd = New OleDbCommand(strSQL, pbConexió)
+                        cmd.Parameters.AddWithValue("@PreCenCodi", pbReader.GetString(0))
+                        cmd.ExecuteNonQuery()
+                    End While
+                    pbReader.Close()
+                    pbReader.Dispose()
+                Else
+                    MsgBox(Trad("El pressupust seleccionat no compta amb centres per a clonar {ES}El presupuesto seleccionado no contiene centros para clonar"), MsgBoxStyle.Exclamation)
+                End If
+
+
             End If
 
-
-        End If
-
-        pbConexió.Close()
-        pbConexió.Dispose()
+        Catch ex As Exception
+            MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            pbConexió.Close()
+            pbConexió.Dispose()
+        End Try
 
     End Sub
     ''' <summary>
@@ -335,6 +344,8 @@ Partial Public Class frmPressupostCentre
             pbConexió.Dispose()
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If Not IsNothing(pbConexió) Then pbConexió.Dispose()
         End Try
     End Sub
     Private Sub frmPressupostPartides_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
