@@ -85,8 +85,8 @@ Public Class frmPressupostPartidesFitxaM
         Dim frmPressupostPartides = New frmPressupostPartides
         Dim frmPressupost = New frmPressupost
 
+        Dim mConnectionR As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
         Try
-            Dim mConnectionR As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConnectionR.Open()
 
             Dim mCodi As String = txtPreCodi.Text
@@ -145,14 +145,16 @@ Public Class frmPressupostPartidesFitxaM
 
         Catch ex As Exception
             MsgBox(Me.Name + " _Sortir" + fCR(1) + ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            mConnectionR.Dispose()
         End Try
 
     End Sub
 
     Private Sub txtPreCodi_LostFocus(sender As Object, e As System.EventArgs) Handles txtPreCodi.LostFocus
 
+        Dim mConnectionR As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
         Try
-            Dim mConnectionR As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConnectionR.Open()
 
             Dim mCodi As String = txtPreCodi.Text
@@ -171,6 +173,8 @@ Public Class frmPressupostPartidesFitxaM
 
         Catch ex As Exception
             MsgBox(Me.Name + " _LostFocus" + fCR(1) + ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            mConnectionR.Dispose()
         End Try
 
     End Sub
