@@ -66,8 +66,9 @@ Public Class frmPressupostPartidesFitxaX
         zTriaCodi()
     End Sub
     Private Sub btnSortir_Click(sender As Object, e As EventArgs) Handles btnSortir.Click
+        Dim LaConnexio As OleDb.OleDbConnection = Nothing
         Try
-            Dim LaConnexio As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            LaConnexio = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             LaConnexio.Open()
             Dim Codi As String = txtPreCodi.Text
             ' With an empty code nothing is checked or saved and the form stays open, with no
@@ -108,19 +109,22 @@ Public Class frmPressupostPartidesFitxaX
                     ' Closing first runs the FormClosing handlers, which store the window position
                     ' before the budget list is refreshed.
                     Me.Close()
-                    Dim Pressupost As New frmPressupost
-
-                    Pressupost.zOmplirGrid("")
+                    For Each Pressupost As Form In Application.OpenForms
+                        If TypeOf Pressupost Is frmPressupost Then DirectCast(Pressupost, frmPressupost).zOmplirGrid("")
+                    Next
                 End If
             End If
 
         Catch ex As Exception
             MsgBox(Me.Name & " _Sortir" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If LaConnexio IsNot Nothing Then LaConnexio.Dispose()
         End Try
     End Sub
     Private Sub txtPreCodi_LostFocus(sender As Object, e As EventArgs) Handles txtPreCodi.LostFocus
+        Dim LaConnexio As OleDb.OleDbConnection = Nothing
         Try
-            Dim LaConnexio As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            LaConnexio = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             LaConnexio.Open()
             Dim Codi As String = txtPreCodi.Text
             If Codi <> "" Then
@@ -133,6 +137,8 @@ Public Class frmPressupostPartidesFitxaX
             End If
         Catch ex As Exception
             MsgBox(Me.Name & " _LostFocus" & fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If LaConnexio IsNot Nothing Then LaConnexio.Dispose()
         End Try
     End Sub
     Private Sub zLlegirPressupostPartida()
@@ -147,13 +153,17 @@ Public Class frmPressupostPartidesFitxaX
 
         ' Crea la comanda.
         Dim laSQL As String
-        laSQL = "SELECT ParCodi, PrePImport FROM PressupostPartides pp left join Partides p on pp.PrePParId = p.ParIdWhere Valor = ? Order by PrePCodi"
+        laSQL = "SELECT ParCodi, PrePImport FROM PressupostPartides pp left join Partides p on pp.PrePParId = p.ParId Where ParCodi = ? Order by ParCodi"
 
         ' Crea l'adaptador.
         Dim adaptador As New OleDb.OleDbDataAdapter(laSQL, laconnexio)
         adaptador.SelectCommand.Parameters.AddWithValue("?", txtPreCodi.Text)
         Dim TaulaAuxiliar As New DataTable
-        adaptador.Fill(TaulaAuxiliar)
+        Try
+            adaptador.Fill(TaulaAuxiliar)
+        Finally
+            laconnexio.Dispose()
+        End Try
 
         ' Actualitza el grid.
         dgvPartides.DataSource = TaulaAuxiliar
