@@ -100,7 +100,8 @@ Public Class frmRetenIRPFEdit
             If mAlta Then
                 ' The record is created only when saving. If no id comes back, the sub exits
                 ' without saving and the form stays open.
-                Dim xRetId As Long = mClsRetenIRPF.CrearNouRegistre(LaActual)
+                Dim xRetId As Long = mClsRetenIRPF.RetId
+                If xRetId = 0 Then xRetId = mClsRetenIRPF.CrearNouRegistre(LaActual)
                 If xRetId <> 0 Then
                     mClsRetenIRPF.RetId = xRetId
                     ' For a new record the number is looked up again at save time and written back
@@ -220,6 +221,8 @@ Public Class frmRetenIRPFEdit
                 Dim oDs As New OleDb.OleDbDataAdapter(xSQL, oCn)
                 Dim oDt As New DataTable
                 oDs.Fill(oDt)
+                oDs.Dispose()
+                oCn.Close()
 
                 ' Rows are the lines before the withholding line, newest first, so the walk goes
                 ' backwards through the entry.
