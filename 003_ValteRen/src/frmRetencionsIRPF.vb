@@ -110,7 +110,7 @@ Public Class frmRetencionsIRPF
                         e.CellStyle.BackColor = Color.LightGray
                     End If
                     If LaActual.DataBloqueig <> pbDataBuida Then
-                        If dgv1.Rows(e.RowIndex).Cells("AscData").Value <= LaActual.DataBloqueig Then e.CellStyle.BackColor = Color.LightGray
+                        If Not IsDBNull(dgv1.Rows(e.RowIndex).Cells("AscData").Value) AndAlso dgv1.Rows(e.RowIndex).Cells("AscData").Value <= LaActual.DataBloqueig Then e.CellStyle.BackColor = Color.LightGray
                     End If
 
                 Case "RetBase", "AsdImport"
@@ -221,6 +221,8 @@ Public Class frmRetencionsIRPF
             zOmplirGrid("RetNúmero", xId)
 
         Catch ex As Exception
+            Cursor = Cursors.Default
+            If Cnn IsNot Nothing Then Cnn.Dispose()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -292,6 +294,8 @@ Public Class frmRetencionsIRPF
             zOmplirGrid("RetNúmero", xId)
 
         Catch ex As Exception
+            Cursor = Cursors.Default
+            If Cnn IsNot Nothing Then Cnn.Dispose()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -352,6 +356,7 @@ Public Class frmRetencionsIRPF
         Dim xRetBloquejat As Boolean
         Dim xAscData As Date
         Dim xMissatge As String
+        Dim Cnn As OleDbConnection = Nothing
 
         Try
 
@@ -398,7 +403,7 @@ Public Class frmRetencionsIRPF
 
                 Cursor = Cursors.WaitCursor
 
-                Dim Cnn As New OleDbConnection(LaActual.CadenaConnexió)
+                Cnn = New OleDbConnection(LaActual.CadenaConnexió)
 
                 Cnn.Open()
 
@@ -423,6 +428,8 @@ Public Class frmRetencionsIRPF
 
 
         Catch ex As Exception
+            Cursor = Cursors.Default
+            If Cnn IsNot Nothing Then Cnn.Dispose()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
@@ -770,6 +777,7 @@ Public Class frmRetencionsIRPF
             zConfiguraGrid()
 
         Catch ex As Exception
+            If Cnn IsNot Nothing Then Cnn.Dispose()
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
