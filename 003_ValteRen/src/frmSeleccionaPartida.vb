@@ -11,7 +11,7 @@ Public Class frmSeleccionaPartida
     Private Sub frmPartides_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' mCarregat becomes True only after the whole load succeeds; any exception here is
-            ' swallowed and leaves it False.
+            ' reported and leaves it False.
             mCarregat = False
             Me.Top = FormSettingTop(Me.Name, 150, 0, pbYmax * 0.75)
             Me.Left = FormSettingLeft(Me.Name, 300, 0, pbXmax * 0.75)
@@ -38,6 +38,7 @@ Public Class frmSeleccionaPartida
             zLlegirPartides()
             mCarregat = True
         Catch ex As Exception
+            MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -61,24 +62,25 @@ Public Class frmSeleccionaPartida
         ' A blank or all-space code skips the query, so the list stays unfilled.
         If Trim(txtParCodi.Text) = "" Then Exit Sub
         '
-        Dim auxConexio As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
-        auxConexio.Open()
-        Dim auxSQLComanda As String
-        Dim auxSQLDa As OleDb.OleDbDataAdapter
-        Dim auxTable As New DataTable
-        '
-        auxSQLComanda = "SELECT ParCodi FROM Pressupost Where Valor = ? Order by ParCodi"
-        auxSQLDa = New OleDb.OleDbDataAdapter(auxSQLComanda, auxConexio)
-        ' OLE DB binds "?" placeholders by position, so the parameter name is not used and the
-        ' order of the Add calls must match the placeholders.
-        auxSQLDa.SelectCommand.Parameters.AddWithValue("Valor", txtParCodi.Text)
+        Using auxConexio As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            auxConexio.Open()
+            Dim auxSQLComanda As String
+            Dim auxSQLDa As OleDb.OleDbDataAdapter
+            Dim auxTable As New DataTable
+            '
+            auxSQLComanda = "SELECT ParCodi FROM Pressupost Where Valor = ? Order by ParCodi"
+            auxSQLDa = New OleDb.OleDbDataAdapter(auxSQLComanda, auxConexio)
+            ' OLE DB binds "?" placeholders by position, so the parameter name is not used and the
+            ' order of the Add calls must match the placeholders.
+            auxSQLDa.SelectCommand.Parameters.AddWithValue("Valor", txtParCodi.Text)
 
-        auxSQLDa.Fill(auxTable)
-        '
-        dgvPartides.DataSource = auxTable
-        dgvPartides.ColumnHeadersVisible = False
-        With dgvPartides.Columns("ParCodi") : .AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells : End With
-        With dgvPartides.Columns("ParDesc") : .AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells : End With
+            auxSQLDa.Fill(auxTable)
+            '
+            dgvPartides.DataSource = auxTable
+            dgvPartides.ColumnHeadersVisible = False
+            With dgvPartides.Columns("ParCodi") : .AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells : End With
+            If dgvPartides.Columns.Contains("ParDesc") Then dgvPartides.Columns("ParDesc").AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        End Using
     End Sub
     Private Sub Me_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
