@@ -104,6 +104,7 @@ Public Class frmSumesiSaldosLlistat
         Dim myConn As New ConnectionInfo
         Dim CrTable As Table
         Dim pMesOCompta As Integer
+        Dim ConnObert As System.Data.OleDb.OleDbConnection = Nothing
         Try
             ' segons combo, un període o tots els períodes
             Dim PerAmesA As Integer
@@ -141,9 +142,9 @@ Public Class frmSumesiSaldosLlistat
                 End If
 
                 ' creem una taula temporal
-                If Not LaTemporal.CreaDbTemporal Then Exit Sub
+                If Not LaTemporal.CreaDbTemporal Then Me.Cursor = Cursors.Default : Exit Sub
                 ' obrim la base de dades temporal, les taules de treball dels informes del balanç de sumes i saldos.
-                If Not LaTemporal.BalSumCompar_BuidariObrir Then Exit Sub
+                If Not LaTemporal.BalSumCompar_BuidariObrir Then Me.Cursor = Cursors.Default : Exit Sub
 
                 ' Canviem els rangs de nivells dels dos balancos ja que poden ser diferents. es quedak amb els maxims
                 ' comprovem a veure si cal canviar els rangs de nivells dels dos comptes
@@ -162,8 +163,8 @@ Public Class frmSumesiSaldosLlistat
                     If tPlaZ(1) > tPlaA(1) Then txtCodiZ.Text = tPlaZ(1) ' la de la comptabilitat comparada amb codi mes gros
                 End If
 
-                If Not LaTemporal.CreaDbTemporal Then Exit Sub
-                If Not LaTemporal.BalSumCompar_BuidariObrir Then Exit Sub
+                If Not LaTemporal.CreaDbTemporal Then Me.Cursor = Cursors.Default : Exit Sub
+                If Not LaTemporal.BalSumCompar_BuidariObrir Then Me.Cursor = Cursors.Default : Exit Sub
 
                 ' Preparem la query dels comptes de A
                 Dim cSQL As String = "Select * From Comptes" &
@@ -174,6 +175,7 @@ Public Class frmSumesiSaldosLlistat
                     " Order by ComCodi"
                 Dim Conn As New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
                 Conn.Open()
+                ConnObert = Conn
                 Dim Adapter As New System.Data.OleDb.OleDbDataAdapter(cSQL, Conn)
                 AfegirParametresComptes(Adapter)
                 Dim dtComptes As New DataTable
@@ -278,6 +280,7 @@ Public Class frmSumesiSaldosLlistat
                 ' ** injectem elscomptes que no hi hagi a la temporal i corresponguin a B i recorrem tots els períodes (o no) de B ****
                 Conn = New System.Data.OleDb.OleDbConnection(LaComparada.CadenaConnexió)
                 Conn.Open()
+                ConnObert = Conn
                 ' A new adapter is needed, because the parameters belong to its SelectCommand and
                 ' this connection points to the compared database.
                 Adapter = New System.Data.OleDb.OleDbDataAdapter(cSQL, Conn)
@@ -307,7 +310,7 @@ Public Class frmSumesiSaldosLlistat
                             ' Key order must match the table's primary key (code, period). For a
                             ' single period the A index is used, not B's, so B's month lands on
                             ' A's row.
-                            If ListPeriodes.SelectedIndex <= 14 Then keys(1) = ListPeriodes.SelectedIndex Else keys(1) = pMesOCompta ' ojo a com enviem la clau al mètode
+                            If ListPeriodes.SelectedIndex < 14 Then keys(1) = ListPeriodes.SelectedIndex Else keys(1) = pMesOCompta ' ojo a com enviem la clau al mètode
                             Dim Inserir As Boolean = False
                             LaTemporal.BalSumComparRow = LaTemporal.BalSumComparTable.Rows.Find(keys)
 
@@ -319,7 +322,7 @@ Public Class frmSumesiSaldosLlistat
                                 With LaTemporal.BalSumComparRow
                                     .Item("BSC_Codi") = rPG.Item("ComCodi")
                                     .Item("BSC_ADescripció") = "??" ' descripció de A
-                                    If ListPeriodes.SelectedIndex <= 14 Then .Item("BSC_Periode") = ListPeriodes.SelectedIndex Else .Item("BSC_Periode") = pMesOCompta
+                                    If ListPeriodes.SelectedIndex < 14 Then .Item("BSC_Periode") = ListPeriodes.SelectedIndex Else .Item("BSC_Periode") = pMesOCompta
                                     .Item("BSC_PeriodeText") = "" ' període de A
                                 End With
                             End If
@@ -367,6 +370,7 @@ Public Class frmSumesiSaldosLlistat
                     End If
                 Next
                 Conn.Close()
+                LaTemporal.TancarConnexió()
 
                 ' Verification runs after the temporary table is filled. Answering No leaves the
                 ' filled table unused.
@@ -489,9 +493,9 @@ Public Class frmSumesiSaldosLlistat
                 If ListPeriodes.SelectedIndex >= 14 Then ' 14.... tots els periodes o tots els trimestres
                     fCrV.mCryRpt.Load(Application.StartupPath & "\SumesiSaldos14.rpt")
                     ' crear taula temporal
-                    If Not LaTemporal.CreaDbTemporal Then Exit Sub
+                    If Not LaTemporal.CreaDbTemporal Then Me.Cursor = Cursors.Default : Exit Sub
                     ' obrim la base de dades temporal, les taules de treball dels informes del balanç de sumes i saldos.
-                    If Not LaTemporal.BalSumCompar_BuidariObrir Then Exit Sub
+                    If Not LaTemporal.BalSumCompar_BuidariObrir Then Me.Cursor = Cursors.Default : Exit Sub
                     Dim cSQL As String = "Select * From Comptes" &
                         " Where ComCodi >= ?" &
                         "   And ComCodi <= ?" &
@@ -500,6 +504,7 @@ Public Class frmSumesiSaldosLlistat
                         " Order by ComCodi"
                     Dim Conn As New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
                     Conn.Open()
+                    ConnObert = Conn
                     Dim Adapter As New System.Data.OleDb.OleDbDataAdapter(cSQL, Conn)
                     AfegirParametresComptes(Adapter)
                     Dim dtComptes As New DataTable
@@ -578,6 +583,8 @@ Public Class frmSumesiSaldosLlistat
                         End If
                     Next
 
+                    Conn.Close()
+
                     ' The table is complete before the report is pointed at the temporary file.
                     LaTemporal.TancarConnexió()
 
@@ -645,6 +652,7 @@ Public Class frmSumesiSaldosLlistat
                 Me.Cursor = Cursors.Default
             End If
         Catch ex As Exception
+            If ConnObert IsNot Nothing Then ConnObert.Close()
             Me.Cursor = Cursors.Default
             MsgBox(Me.Name & " - " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -685,11 +693,13 @@ Public Class frmSumesiSaldosLlistat
     ''' writes and btnLlistar reads with CDbl.
     ''' </summary>
     Private Sub txtSaldoA_LostFocus(sender As Object, e As EventArgs) Handles txtSaldoA.LostFocus
-        txtSaldoA.Text = Format(CDbl(PuntToComa(txtSaldoA.Text, True)), "0.00")
+        Dim vText As String = PuntToComa(txtSaldoA.Text, True)
+        If IsNumeric(vText) Then txtSaldoA.Text = Format(CDbl(vText), "0.00")
     End Sub
 
     Private Sub txtSaldoZ_LostFocus(sender As Object, e As EventArgs) Handles txtSaldoZ.LostFocus
-        txtSaldoZ.Text = Format(CDbl(PuntToComa(txtSaldoZ.Text, True)), "0.00")
+        Dim vText As String = PuntToComa(txtSaldoZ.Text, True)
+        If IsNumeric(vText) Then txtSaldoZ.Text = Format(CDbl(vText), "0.00")
     End Sub
 
     ''' <summary>
