@@ -76,8 +76,8 @@ Public Class frmTransferenciaBancariaDet
                     txtTrBnDetConcepte.Text = .TrBnDetConcepte
                     txtTrBnDetIban.Text = .TrBnDetIBAN
                     txtTrBnDetImport.Text = Format(.TrBnDetImport, "#,0.00")
-                    ' The red background flags an amount that differs from the due item. Nothing
-                    ' here sets the colour back when the amounts match again.
+                    ' The red background flags an amount that differs from the due item. Leaving
+                    ' the field sets the colour again.
                     If .TrBnDetImport <> .ClsVencimPaga.VenPagImport Then txtTrBnDetImport.BackColor = Color.Red
                     txtTrBnDetNom.Text = .TrBnDetNom
                 End With
@@ -109,10 +109,10 @@ Public Class frmTransferenciaBancariaDet
         End With
     End Sub
 
-    Private Sub txtVenPagImport_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVenPagImport.LostFocus
+    Private Sub txtVenPagImport_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTrBnDetImport.LostFocus
         txtTrBnDetImport.Text = PuntToComa(txtTrBnDetImport.Text, True)
-        ' The red flag is only ever set here, never cleared.
-        If txtTrBnDetImport.Text <> mClsTransDet.ClsVencimPaga.VenPagImport Then txtTrBnDetImport.BackColor = Color.Red
+        ' The red flag is set here when the amounts differ, and cleared when they match.
+        If txtTrBnDetImport.Text <> mClsTransDet.ClsVencimPaga.VenPagImport Then txtTrBnDetImport.BackColor = Color.Red Else txtTrBnDetImport.ResetBackColor()
     End Sub
 
 #End Region 'Accions Dels Controls
