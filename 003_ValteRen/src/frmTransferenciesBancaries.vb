@@ -146,6 +146,8 @@ Public Class frmTransferenciesBancaries
         ' The connection and the fills sit outside the Try, so a failure opening or reading
         ' reaches the handler of the calling method. Each call replaces mConn with a new read-only
         ' connection.
+        If mConn.State = ConnectionState.Open Then mConn.Close()
+        mConn.Dispose()
         mConn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
 
         mConn.Open()
