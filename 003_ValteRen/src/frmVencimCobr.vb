@@ -382,7 +382,7 @@ Public Class frmVencimCobr
             vImportDivisa = 0
 
             For Each vRow As DataGridViewRow In dgv1.SelectedRows
-                Dim vsit As String = vRow.Cells("VenCobSituació").Value
+                Dim vsit As String = vRow.Cells("VenCobSituació").Value & ""
                 If vsit <> "" Then
                     ' This collects the distinct non-blank situacions, separated by spaces, for
                     ' the warning below. The check uses InStr, so a code contained inside one
@@ -420,7 +420,7 @@ Public Class frmVencimCobr
                 If vCuantosFormasPag = 0 Then
                     vAgrupFormaPag = vRow.Cells("VenCobFormaPaga").Value & ""
                 Else
-                    If UCase(vRow.Cells("VenCobFormaPaga").Value & "") <> vAgrupFormaPag Then
+                    If UCase(vRow.Cells("VenCobFormaPaga").Value & "") <> UCase(vAgrupFormaPag) Then
                         vMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Diverses formes de pagament{ES}Diversas formas de pago", "", False)
                         MsgBox(vMsg, MsgBoxStyle.Exclamation)
                         Exit Sub
@@ -430,7 +430,7 @@ Public Class frmVencimCobr
                 If vCuantosFormasPag = 0 Then
                     vAgrupBanc = vRow.Cells("VenCobBanc").Value & ""
                 Else
-                    If UCase(vRow.Cells("VenCobBanc").Value & "") <> vAgrupBanc Then
+                    If UCase(vRow.Cells("VenCobBanc").Value & "") <> UCase(vAgrupBanc) Then
                         vMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Diversos bancs{ES}Diversos bancos", "", False)
                         MsgBox(vMsg, MsgBoxStyle.Exclamation)
                         Exit Sub
