@@ -317,10 +317,10 @@ Public Class frmVencimCobrEntr
                     With mClsVencimCobr
                         .ClsComptabilitat = LaActual
                         .VenCobAsdIdDet = mClsAssentDet.AsdIdDet
-                        .VenCobBanc = txtVenCobBanc.Text
-                        ' The first two characters of the combo text are stored as the
-                        ' payment-method code.
-                        .VenCobFormaPaga = Strings.Left(comboForPag.Text, 2)
+                        .VenCobBanc = iFila.Cells("VenCobBanc").Value
+                        ' The row's payment-method cell, which starts as the first two
+                        ' characters of the combo text, is stored as the payment-method code.
+                        .VenCobFormaPaga = iFila.Cells("VenCobFormaPaga").Value
                         .VenCobControl = iFila.Cells("VenCobControl").Value
                         .VenCobData = mClsAssentCap.AscData
                         .VenCobDataSituació = iFila.Cells("VenCobDataSituació").Value
@@ -335,10 +335,10 @@ Public Class frmVencimCobrEntr
                         .Desar(LaActual)
                     End With
                 End If
-                mClsAssentDet.AsdTipus = "V"
-                mClsAssentDet.Desar(Nothing)
-                Me.Close()
             Next
+            mClsAssentDet.AsdTipus = "V"
+            mClsAssentDet.Desar(Nothing)
+            Me.Close()
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
