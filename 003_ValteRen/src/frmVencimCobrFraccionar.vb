@@ -305,7 +305,7 @@ Public Class frmVencimCobrFraccionar
                 ' from the previous one.
                 ClsVencimCobr_AltaMenys1.Buidar()
                 mnUltimId = ClsVencimCobr_AltaMenys1.CrearNouRegistre(LaActual)
-                ' A zero id means no record was created, and this row is then not saved.
+                ' A zero id means no record was created; this row's amounts then stay with the original.
                 If mnUltimId <> 0 Then
                     With ClsVencimCobr_AltaMenys1
                         ' Every field except id, amounts and due date is copied from the original,
@@ -327,6 +327,9 @@ Public Class frmVencimCobrFraccionar
                         .VenCobVenciment = txtVenciment2.Text
                         .Desar(LaActual)
                     End With
+                Else
+                    txtImport1.Text = Format(CDbl(txtImport1.Text) + CDbl(txtImport2.Text), "0.00")
+                    txtImportDiv1.Text = Format(CDbl(txtImportDiv1.Text) + CDbl(txtImportDiv2.Text), "0.00")
                 End If
             End If
             If IsDate(txtVenciment3.Text) And (txtImport3.Text <> 0 Or txtImportDiv3.Text <> 0) Then
@@ -351,6 +354,9 @@ Public Class frmVencimCobrFraccionar
                         .VenCobVenciment = txtVenciment3.Text
                         .Desar(LaActual)
                     End With
+                Else
+                    txtImport1.Text = Format(CDbl(txtImport1.Text) + CDbl(txtImport3.Text), "0.00")
+                    txtImportDiv1.Text = Format(CDbl(txtImportDiv1.Text) + CDbl(txtImportDiv3.Text), "0.00")
                 End If
             End If
             If IsDate(txtVenciment4.Text) And (txtImport4.Text <> 0 Or txtImportDiv4.Text <> 0) Then
@@ -375,6 +381,9 @@ Public Class frmVencimCobrFraccionar
                         .VenCobVenciment = txtVenciment4.Text
                         .Desar(LaActual)
                     End With
+                Else
+                    txtImport1.Text = Format(CDbl(txtImport1.Text) + CDbl(txtImport4.Text), "0.00")
+                    txtImportDiv1.Text = Format(CDbl(txtImportDiv1.Text) + CDbl(txtImportDiv4.Text), "0.00")
                 End If
             End If
             ' Row 1 reuses the original record: only its amounts and due date change, and its id
@@ -382,7 +391,7 @@ Public Class frmVencimCobrFraccionar
             With pbClsVencimCobr
                 .VenCobImport = txtImport1.Text
                 .VenCobImportDivisa = txtImportDiv1.Text
-                .VenCobVenciment = txtVenciment1.Text
+                If IsDate(txtVenciment1.Text) Then .VenCobVenciment = txtVenciment1.Text
                 .Desar(LaActual)
             End With
 
