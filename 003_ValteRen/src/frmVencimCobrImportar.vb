@@ -19,6 +19,7 @@ Public Class frmVencimCobrImportar
     Private mDGV1_PrimeraColumnaVisible As Integer = 0
 
     Private Sub btnImportar_Click(sender As Object, e As EventArgs) Handles btnImportar.Click
+        Dim ConnConsulta As OleDb.OleDbConnection = Nothing
         Try
             If dgv1.SelectedRows.Count = 0 Then
                 MsgBox(Trad("Has de seleccionar algun efecte{ES}Tienes que seleccionar algún efecto", "", False))
@@ -28,7 +29,6 @@ Public Class frmVencimCobrImportar
             Dim xGridSelect As String
             Dim AdapteTmp As New OleDbDataAdapter
             Dim TaulaTmp As DataTable
-            Dim ConnConsulta As OleDb.OleDbConnection
 
 
             '-------
@@ -62,8 +62,8 @@ Public Class frmVencimCobrImportar
             For Each dr As DataGridViewRow In dgv1.SelectedRows
 
                 xWhere = ""
-                xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobData").Value), " IsNull(VenCobData) ", " VenCobData = #" & Format(dr.Cells("VenCobData").Value, "MM/dd/yyyy") & "#")
-                xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobVenciment").Value), " And IsNull(VenCobVenciment)", " And VenCobVenciment = #" & Format(dr.Cells("VenCobVenciment").Value, "MM/dd/yyyy") & "#")
+                xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobData").Value), " VenCobData Is Null ", " VenCobData = #" & Format(dr.Cells("VenCobData").Value, "MM/dd/yyyy") & "#")
+                xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobVenciment").Value), " And VenCobVenciment Is Null", " And VenCobVenciment = #" & Format(dr.Cells("VenCobVenciment").Value, "MM/dd/yyyy") & "#")
                 xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobClient").Value), " And VenCobClient = '' ", " And VenCobClient  = '" & Replace(dr.Cells("VenCobClient").Value & "", "'", "''") & "'")
                 xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobBanc").Value), " And VenCobBanc = '' ", " And VenCobBanc = '" & Replace(dr.Cells("VenCobBanc").Value & "", "'", "''") & "'")
                 xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobImport").Value), " And VenCobImport = 0 ", " And VenCobImport = " & Replace(dr.Cells("VenCobImport").Value & "", ",", "."))
@@ -109,8 +109,8 @@ Public Class frmVencimCobrImportar
                     For Each dr As DataGridViewRow In dgv1.SelectedRows
                         If xResp Then
                             xWhere = ""
-                            xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobData").Value), " IsNull(VenCobData) ", " VenCobData = #" & Format(dr.Cells("VenCobData").Value, "MM/dd/yyyy") & "#")
-                            xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobVenciment").Value), " And IsNull(VenCobVenciment)", " And VenCobVenciment = #" & Format(dr.Cells("VenCobVenciment").Value, "MM/dd/yyyy") & "#")
+                            xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobData").Value), " VenCobData Is Null ", " VenCobData = #" & Format(dr.Cells("VenCobData").Value, "MM/dd/yyyy") & "#")
+                            xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobVenciment").Value), " And VenCobVenciment Is Null", " And VenCobVenciment = #" & Format(dr.Cells("VenCobVenciment").Value, "MM/dd/yyyy") & "#")
                             xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobClient").Value), " And VenCobClient = '' ", " And VenCobClient  = '" & Replace(dr.Cells("VenCobClient").Value & "", "'", "''") & "'")
                             xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobBanc").Value), " And VenCobBanc = '' ", " And VenCobBanc = '" & Replace(dr.Cells("VenCobBanc").Value & "", "'", "''") & "'")
                             xWhere = xWhere + IIf(IsDBNull(dr.Cells("VenCobImport").Value), " And VenCobImport = 0 ", " And VenCobImport = " & Replace(dr.Cells("VenCobImport").Value & "", ",", "."))
@@ -158,6 +158,7 @@ Public Class frmVencimCobrImportar
             Me.Close()
         Catch ex As Exception
             MsgBox(Me.Name & " btnImportar" & modFuncions.fCR(1) & ex.Message, MsgBoxStyle.Exclamation)
+            If ConnConsulta IsNot Nothing Then ConnConsulta.Dispose()
         End Try
 
     End Sub
@@ -427,6 +428,7 @@ Public Class frmVencimCobrImportar
                     'Obrim i omplim la taula que posarem a la comptabilitat anterior
                     '----------------------------------------------------------------------
 
+                    mGridConn.Dispose()
                     mGridConn = New OleDb.OleDbConnection(LaComparada.CadenaConnexió)
                     mGridConn.Open()
                     mGridAdapt = New OleDbDataAdapter(xGridSelect, mGridConn)
