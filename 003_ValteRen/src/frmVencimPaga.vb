@@ -661,7 +661,7 @@ Public Class frmVencimPaga
                             ' All selected bills must share the first one's payment method, which
                             ' is then passed to the payment dialog.
                             If XFila2 = 0 Then
-                                XForPag = .Cells("VenPagFormaPaga").Value & ""
+                                XForPag = UCase(.Cells("VenPagFormaPaga").Value & "")
                             Else
                                 If UCase(.Cells("VenPagFormaPaga").Value & "") <> XForPag Then
                                     XMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Diverses formes de pagament{ES}Diversas formas de pago", "", False)
@@ -913,7 +913,7 @@ Public Class frmVencimPaga
                                 Exit Sub
                             End If
                         End If
-                        xImportDivisa = xImportDivisa + (.Cells("VenPagImportDivisa").Value & "")
+                        If (.Cells("VenPagImportDivisa").Value & "") <> "" Then xImportDivisa = xImportDivisa + (.Cells("VenPagImportDivisa").Value & "")
                     End If
 
                     If xFili = 0 Then 'Forma pagament
@@ -957,7 +957,7 @@ Public Class frmVencimPaga
             xMsg = Trad(2080.001, "Voleu agrupar els #1 efectes en un nou efecte per un import de #2 ?", False)
             xMsg = Replace(xMsg, "#1", dgv1.SelectedRows.Count)
             If xImportDivisa <> 0 Then
-                xMsg = Replace(xMsg, "#2", Format(xImport, "standard") & " €  (" & Format(xImportDivisa, "standard") & " " & xDivisa) & ") "
+                xMsg = Replace(xMsg, "#2", Format(xImport, "standard") & " €  (" & Format(xImportDivisa, "standard") & " " & xDivisa & ")")
             Else
                 xMsg = Replace(xMsg, "#2", Format(xImport, "standard") & " €")
             End If
