@@ -389,10 +389,10 @@ Public Class frmVencimPagaEntr
                     With mClsVencimPaga
                         .ClsComptabilitat = LaActual
                         .VenPagAsdIdDet = mClsAssentDet.AsdIdDet
-                        ' The bank and payment method come from the header controls, not from the
-                        ' row cells. Only the other columns are read per row.
-                        .VenPagBanc = txtVenPagBanc.Text
-                        .VenPagFormaPaga = Strings.Left(comboForPag.Text, 2)
+                        ' The bank and payment method are read from the row cells, like the
+                        ' other columns.
+                        .VenPagBanc = dR.Cells("VenPagBanc").Value
+                        .VenPagFormaPaga = dR.Cells("VenPagFormaPaga").Value
                         .VenPagControl = dR.Cells("VenPagControl").Value
                         ' The bill date is always the entry date, whatever the row's due date is.
                         .VenPagData = mClsAssentCap.AscData
@@ -408,11 +408,11 @@ Public Class frmVencimPagaEntr
                         Call .Desar(LaActual)
                     End With
                 End If
-                'Desem tot el detall de l'assentament "efecte a pagar" amb TIPUS="W" per poder afegir-li el vinculat
-                mClsAssentDet.AsdTipus = "W"
-                Call mClsAssentDet.Desar(Nothing)
-                Me.Close()
             Next
+            'Desem tot el detall de l'assentament "efecte a pagar" amb TIPUS="W" per poder afegir-li el vinculat
+            mClsAssentDet.AsdTipus = "W"
+            Call mClsAssentDet.Desar(Nothing)
+            Me.Close()
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
