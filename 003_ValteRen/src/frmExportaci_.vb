@@ -305,7 +305,7 @@ Public Class frmExportació
                         Dim mExt2 As String = System.IO.Path.GetExtension(.FileName)
 
                         If mExt2 <> mExt Then
-                            .FileName = Replace(.FileName, mExt2, mExt)
+                            .FileName = Strings.Left(.FileName, Len(.FileName) - Len(mExt2)) & mExt
                         End If
 
                         txtNouFitxer.Text = .FileName
