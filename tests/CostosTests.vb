@@ -42,6 +42,26 @@ Public Class CostosTests
         Next
     End Sub
 
+    ' Utilitats actual > Exportació de dades, journal lines by cost centre: an upper centre typed short
+    ' takes in the centres beneath it, as in the export of balances.
+    <Fact>
+    Public Sub ExportacióDeMovimentsFinsAUnCentreCurt()
+        zDespesaAlCentre()
+        Dim xFitxer = Path.Combine(CarpetaTemporal(), "moviments.csv")
+        QuanSObri(Of frmExportació)(Sub(f)
+                                        f.optCostos.Checked = True
+                                        f.optExtrMov.Checked = True
+                                        f.optFormatCSV.PerformClick()
+                                        f.txtNouFitxer.Text = xFitxer
+                                        f.comboMesosA.SelectedIndex = 1
+                                        f.txtCodiA.Text = "A" : f.txtCodiZ.Text = "A"
+                                        f.btnAcceptar.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.mnuUtilsActualExportació)
+
+        Assert.Contains(File.ReadAllLines(xFitxer), Function(l) l.Contains(";629000001;A1;"))
+    End Sub
+
     ' Arxius > Centres de Cost > Nou: the code asked for makes the centre, whose card opens at once
     ' to give it its description.
     <Fact>

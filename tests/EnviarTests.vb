@@ -109,4 +109,24 @@ Public Class EnviarTests
         End Using
     End Sub
 
+    ' A password the FTP server refuses stops the upload: no end message, and the credentials are not
+    ' saved in the accounting.
+    <Fact>
+    Public Sub PujadaAlFtpRefusadaNoDesaLesCredencials()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+
+        QuanSObri(Of frmFtpPujarComptabilitat)(Sub(f)
+                                                   f.txtFtpServidor.Text = "ftp://ftp.example"
+                                                   f.txtFtpUser.Text = "gwftp"
+                                                   f.txtFtpPassword.Text = "errada"
+                                                   f.optMdb.Checked = True
+                                                   f.chkDesarCredencials.Checked = True
+                                                   f.btnContinuar.PerformClick()
+                                               End Sub)
+        Clicar(mMenú.mnuFtpPujarActual)
+
+        Assert.DoesNotContain(Trad("Pujada finalitzada{ES}Subida finalizada", ""), MsgBoxes.Vistos)
+        Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From DadesGenerals Where DadClau = ? And DadValor = ?", "DadFtpPassword", "errada")))
+    End Sub
+
 End Class

@@ -93,6 +93,31 @@ Public Class OfficeTests
         End Using
     End Sub
 
+    ' Utilitats actual > Exportació de dades fiscals: an account's row carries the contact, phone and
+    ' e-mail kept with its NIF.
+    <Fact>
+    Public Sub ExportacióDadesFiscalsPortaElContacteDelNif()
+        Dim xD As New clsGwDadesFiscals With {.DadFisNif = "B12345678", .DadFisNom = "Client Gran SL", .DadFisPaís = "ES"}
+        Assert.True(xD.Crear(LaActual))
+        xD.DAN_contact = "Anna Puig" : xD.DAN_telef = "931234567" : xD.DAN_email = "anna@client.example"
+        Assert.True(xD.Desar(LaActual))
+        CrearCompte("430000001", "Client Gran", "B12345678")
+        CrearAssentament(LaActual.DataInici.AddDays(10), "Venda", {"430000001", "D", 121.0}, {"700000001", "H", 121.0})
+        Dim xFitxer = Path.Combine(Path.GetTempPath(), "fiscals-" & Guid.NewGuid.ToString("N") & ".xls")
+
+        Dim f As New frmExportarDadesFiscals
+        zObrir(f, Sub()
+                      f.txtNouFitxer.Text = xFitxer
+                      f.txtCodiA.Text = "430000001" : f.txtCodiZ.Text = "430000001"
+                      f.btnAcceptar.PerformClick()
+                  End Sub)
+
+        Using xLlibre As New XLWorkbook(New MemoryStream(File.ReadAllBytes(xFitxer)))
+            Dim xFila = xLlibre.Worksheet(1).Row(3)
+            Assert.Equal("Anna Puig 931234567 anna@client.example", xFila.Cell(5).GetString() & " " & xFila.Cell(6).GetString() & " " & xFila.Cell(11).GetString())
+        End Using
+    End Sub
+
     ' Importar extracte bancari: each line of the sheet becomes an entry of two lines, the bank
     ' debited for a receipt and credited for a payment, its counter-account on the other side.
     <Fact>
