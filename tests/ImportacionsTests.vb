@@ -87,6 +87,35 @@ Public Class ImportacionsTests
         Assert.Equal("F-22", ConsultaActual("Select AsdControl From AssentDet Where AsdCompte = ? And AsdDH = 'H' And AsdImport = 300", "400000001"))
     End Sub
 
+    ' Excel: a line dated outside the fiscal year is a critical error, so no entry can be made.
+    <Fact>
+    Public Sub ExcelAmbDataForaDeLExerciciNoGenera()
+        zComptabilitat()
+        CrearCompte("600000001", "Compres")
+        CrearCompte("572000001", "Banc")
+        Dim xCamí = Path.Combine(Path.GetDirectoryName(LaActual.Camí), "AssentsFora.xlsx")
+        Using xLlibre As New XLWorkbook
+            Dim xFull = xLlibre.AddWorksheet("Full1")
+            xFull.Cell(2, 1).Value = 7 : xFull.Cell(2, 2).Value = LaActual.DataInici.AddYears(-1) : xFull.Cell(2, 3).Value = "600000001" : xFull.Cell(2, 4).Value = 300
+            xFull.Cell(3, 1).Value = 7 : xFull.Cell(3, 2).Value = LaActual.DataInici.AddYears(-1) : xFull.Cell(3, 3).Value = "572000001" : xFull.Cell(3, 5).Value = 300
+            xLlibre.SaveAs(xCamí)
+        End Using
+        SaveSetting("ValteRen", "ImportarExcelAssent", "Arxiu", xCamí)
+        Dim xGenerar As Boolean = True
+
+        QuanSObri(Of frmImportarExcelAssent)(Sub(f)
+                                                 f.txtFilaPrimer.Text = "2" : f.txtFilaÚltim.Text = "3"
+                                                 For Each xCol In {"NúmAss:A", "LínAss:", "Data:B", "Descripció:", "Compte:C", "CompteDescripció:", "CCost:", "ImportD:D", "ImportH:E", "Control:"}
+                                                     f.Controls.Find("txtCol" & xCol.Split(":"c)(0), True)(0).Text = xCol.Split(":"c)(1)
+                                                 Next
+                                                 f.btnLlegir.PerformClick()
+                                                 xGenerar = f.btnGenerarAssentaments.Enabled
+                                             End Sub)
+        Clicar(mMenú.mnuUtilsActualImportacióAssentamentsExcel)
+
+        Assert.False(xGenerar)
+    End Sub
+
     ' Tax data from Excel: each row of two makes the fiscal data of its NIF, with the name and town
     ' of the columns given.
     <Fact>
@@ -114,6 +143,32 @@ Public Class ImportacionsTests
         Assert.Equal({"Procés finalitzat"}, MsgBoxes.Vistos)
         Assert.Equal("Fustes del Ter SL", ConsultaActual("Select DadFisNom From DadesFiscals Where DadFisNif = ?", "B17000003"))
         Assert.Equal("Besalú", ConsultaActual("Select DadFisPoblació From DadesFiscals Where DadFisNif = ?", "B17000004"))
+    End Sub
+
+    ' Tax data from Excel with a country written out in full, not as a code: it cannot be added.
+    <Fact>
+    Public Sub ExcelDadesFiscalsAmbPaísErroniNoSAnexiona()
+        zComptabilitat()
+        Dim xCamí = Path.Combine(Path.GetDirectoryName(LaActual.Camí), "DadesFiscalsPaís.xlsx")
+        Using xLlibre As New XLWorkbook
+            Dim xFull = xLlibre.AddWorksheet("Clients")
+            xFull.Cell(2, 1).Value = "B17000003" : xFull.Cell(2, 2).Value = "Fustes del Ter SL" : xFull.Cell(2, 3).Value = "Espanya"
+            xLlibre.SaveAs(xCamí)
+        End Using
+        SaveSetting("ValteRen", "ImportarDadesFiscals", "Arxiu", xCamí)
+        Dim xAnexionar As Boolean = True
+
+        QuanSObri(Of frmImportarExcelDadesFiscals)(Sub(f)
+                                                       f.txtFilaPrimer.Text = "2" : f.txtFilaÚltim.Text = "2"
+                                                       For Each xCol In {"Nif:A", "Nom:B", "Població:", "Carrer:", "CodiPostal:", "País:C", "Clave:", "Observacions:", "ComCodi:", "Contacte:", "Email:", "Telèfon:", "IBAN:", "BIC:"}
+                                                           f.Controls.Find("txtCol" & xCol.Split(":"c)(0), True)(0).Text = xCol.Split(":"c)(1)
+                                                       Next
+                                                       f.btnLlegir.PerformClick()
+                                                       xAnexionar = f.btnAnexionar.Visible
+                                                   End Sub)
+        Clicar(mMenú.mnuUtilsActualImportarDadesFiscalsIComplementàries)
+
+        Assert.False(xAnexionar)
     End Sub
 
     ' ContaPlus: the sub-account file brings the customer missing from the chart, with its tax

@@ -21,8 +21,8 @@ Public Class ImportarFacturesTests
         Return Path.Combine(Path.GetDirectoryName(LaActual.Camí), xNom)
     End Function
 
-    ' Invoice F-1 of supplier B12345678: base 100.00 at 21 %, total 121.00.
-    Private Shared Function zXml() As String
+    ' Invoice F-1 of supplier B12345678: base 100.00 at 21 %, total xTotal (121.00).
+    Private Shared Function zXml(Optional xTotal As String = "121.00") As String
         Dim xCamí = zFitxer("F-1.xml")
         File.WriteAllText(xCamí,
             "<?xml version=""1.0"" encoding=""UTF-8""?><fe:Facturae xmlns:fe=""http://www.facturae.es/Facturae/2014/v3.2.1/Facturae"">" &
@@ -32,7 +32,7 @@ Public Class ImportarFacturesTests
             "<Invoices><Invoice><InvoiceHeader><InvoiceNumber>F-1</InvoiceNumber></InvoiceHeader>" &
             "<InvoiceIssueData><IssueDate>2024-01-16</IssueDate><InvoiceCurrencyCode>EUR</InvoiceCurrencyCode></InvoiceIssueData>" &
             "<TaxesOutputs><Tax><TaxTypeCode>01</TaxTypeCode><TaxRate>21.00</TaxRate><TaxableBase><TotalAmount>100.00</TotalAmount></TaxableBase><TaxAmount><TotalAmount>21.00</TotalAmount></TaxAmount></Tax></TaxesOutputs>" &
-            "<InvoiceTotals><TotalGrossAmount>100.00</TotalGrossAmount><TotalGrossAmountBeforeTaxes>100.00</TotalGrossAmountBeforeTaxes><TotalTaxOutputs>21.00</TotalTaxOutputs><InvoiceTotal>121.00</InvoiceTotal></InvoiceTotals>" &
+            "<InvoiceTotals><TotalGrossAmount>100.00</TotalGrossAmount><TotalGrossAmountBeforeTaxes>100.00</TotalGrossAmountBeforeTaxes><TotalTaxOutputs>21.00</TotalTaxOutputs><InvoiceTotal>" & xTotal & "</InvoiceTotal></InvoiceTotals>" &
             "<Items><InvoiceLine><ItemDescription>Taulons</ItemDescription><Quantity>4</Quantity><UnitPriceWithoutTax>25.00</UnitPriceWithoutTax><TotalCost>100.00</TotalCost>" &
             "<TransactionDate>2024-01-15</TransactionDate></InvoiceLine></Items></Invoice></Invoices></fe:Facturae>")
         Return xCamí
@@ -45,10 +45,10 @@ Public Class ImportarFacturesTests
     End Function
 
     ' Reads the XML file into the grid and returns its rows.
-    Private Function zLlegirXml() As List(Of Dictionary(Of String, Object))
+    Private Function zLlegirXml(Optional xTotal As String = "121.00") As List(Of Dictionary(Of String, Object))
         Dim xFiles As New List(Of Dictionary(Of String, Object))
         QuanSObri(Of frmImportarXmlFactures)(Sub(f)
-                                                 f.txtArxiuXmlCamí.Text = zXml()
+                                                 f.txtArxiuXmlCamí.Text = zXml(xTotal)
                                                  f.txtTagNúmFra.Text = "InvoiceNumber"
                                                  f.txtDefVenComCompte0.Text = "600000001"
                                                  f.txtSeleccionaIvaCompte1.Text = "472000001"
@@ -71,6 +71,14 @@ Public Class ImportarFacturesTests
         Assert.Equal("600000001 100", xFila("VenComCompte0") & " " & xFila("VenComImport0"))
         Assert.Equal("472000001 100 21 21", xFila("IvaCompte1") & " " & xFila("Base1") & " " & xFila("IvaPerc1") & " " & xFila("IvaQuota1"))
         Assert.DoesNotContain("(As.", xFila("ERROR") & "")
+    End Sub
+
+    ' A total 0.30 above base plus VAT marks the total as wrong.
+    <Fact>
+    Public Sub FacturaXmlAmbTotalQueNoQuadraEsMarca()
+        Dim xFila = Assert.Single(zLlegirXml("121.30"))
+
+        Assert.Contains("(12)", xFila("ERROR") & "")
     End Sub
 
     ' The invoice is already posted (its purchase line: account, document and amount): the row is

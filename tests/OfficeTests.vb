@@ -176,6 +176,26 @@ Public Class OfficeTests
         Assert.Contains(MsgBoxes.Vistos, Function(m) m.StartsWith("frmImportarExtracteBanc_btnLlegir"))
     End Sub
 
+    ' A line with no date and no amount continues the description of the line above.
+    <Fact>
+    Public Sub ExtracteBancariLíniaSenseDataContinuaLaDescripció()
+        Dim xFitxer = zLlibre({LaActual.DataInici.AddDays(40), "Lloguer", -500.0}, {"", "febrer", ""})
+        Dim xDescripcions As New List(Of String)
+
+        Dim f As New frmImportarExtracteBanc
+        zObrir(f, Sub()
+                      f.DGV1.Rows.Clear()
+                      f.txtArxiutxtCamí.Text = xFitxer
+                      f.txtColData.Text = "A" : f.txtColDescripció.Text = "B" : f.txtColDescripció2.Text = "" : f.txtColImport.Text = "C"
+                      f.txtColContrapartida.Text = "" : f.txtColControl.Text = "" : f.txtColCCost.Text = ""
+                      f.txtFilaPrimer.Text = "1" : f.txtFilaÚltim.Text = "2"
+                      f.btnLlegir.PerformClick()
+                      xDescripcions.AddRange(f.DGV1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Descripció").Value)))
+                  End Sub)
+
+        Assert.Equal({"Lloguer febrer"}, xDescripcions)
+    End Sub
+
     ' Canvi de codis de comptes des d'Excel: a pair whose old code exists and whose new code is free
     ' is renamed; a pair whose new code is taken is left as it was.
     <Fact>
