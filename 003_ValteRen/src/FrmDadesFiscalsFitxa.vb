@@ -276,9 +276,8 @@ Public Class frmDadesFiscalsFitxa
     Private Sub btnTriaTipusIdentificador_Click(sender As Object, e As EventArgs) Handles btnTriaTipusIdentificador.Click
         Dim mResposta As String = ""
         mResposta = TriaClauSiiTaula("L4", Me.txtDadFisTipusId.Text)
-        ' Unlike the other pickers, any result that differs from the current text is accepted,
-        ' including an empty one, which clears the identifier type.
-        If mResposta <> Me.txtDadFisTipusId.Text Then
+        ' An empty return means nothing was picked, so the type and its label stay as they were.
+        If Len(mResposta) > 0 Then
             Me.txtDadFisTipusId.Text = Trim(mResposta)
             Me.lblTipusIdentificador.Text = pbTriatDescripció
         End If
