@@ -144,7 +144,7 @@ Partial Public Class frmIvaRepEdit
         zBloquejarDesbloquejar(chkIvRBloquejat.Checked)
     End Sub
     Private Sub btnAssentament_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAssentament.Click
-        Dim f As New frmAssentamentFitxa
+        Using f As New frmAssentamentFitxa
         With f
             .mClsComptabilitat = LaActual
             ' The entry is opened read-only and located by its detail id, with the header id set
@@ -154,6 +154,7 @@ Partial Public Class frmIvaRepEdit
             .mModeConsulta = True
             .ShowDialog()
         End With
+        End Using
     End Sub
     Private Sub btnCalendariDataCobrament_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalendariDataCobrament.Click
         Dim d As New Date
