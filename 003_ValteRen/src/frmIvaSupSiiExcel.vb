@@ -143,12 +143,12 @@ Public Class frmIvaSupSiiExcel
 
                 ' A foreign invoice (country neither "ES" nor blank) needs an identification type;
                 ' a blank country does not trigger this check.
-                If Trim(mDr1.Cells("IvSTipusIdentificació").Value & "") = "" And Trim(mDr1.Cells("IvSPaís").Value) <> "ES" And Trim(mDr1.Cells("IvSPaís").Value) <> "" Then
+                If Trim(mDr1.Cells("IvSTipusIdentificació").Value & "") = "" And Trim(mDr1.Cells("IvSPaís").Value & "") <> "ES" And Trim(mDr1.Cells("IvSPaís").Value & "") <> "" Then
                     mMissatge = mMissatge & Trad("Hi ha factures d'estranger sense especificar el tipus d'identificador{ES}Hay facturas de extranjero sin especificar el tipo de identificador", "", False) & fCR(1)
                 End If
                 ' Type "02" is rejected for a Spanish row whose NIF is exactly 9 characters; the
                 ' grid paints the same case red.
-                If Trim(mDr1.Cells("IvSTipusIdentificació").Value & "") = "02" And Trim(mDr1.Cells("IvSPaís").Value) = "ES" And Len(Trim(mDr1.Cells("IvSNif").Value)) = 9 Then
+                If Trim(mDr1.Cells("IvSTipusIdentificació").Value & "") = "02" And Trim(mDr1.Cells("IvSPaís").Value & "") = "ES" And Len(Trim(mDr1.Cells("IvSNif").Value & "")) = 9 Then
                     mMissatge = mMissatge & Trad("Hi ha factures nacionals amb el tipus d'identificador '02' Nif/Iva comunitari{ES}Hay facturas nacionales con el tipo de identificador '02' Nif/Iva comunitario", "", False) & fCR(1)
                 End If
 
@@ -674,9 +674,8 @@ Public Class frmIvaSupSiiExcel
                 mMsg = mMsg & fCR(2) & Trad(1820.004, "Voleu marcar la situació dels #1 registres seleccionats ?", False)
                 mMsg = Replace(mMsg, "#1", dgv1.SelectedRows.Count)
                 If MsgBox(mMsg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Dim mCn As OleDb.OleDbConnection
                     Dim mSql As String
-                    mCn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+                    Using mCn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                     mCn.Open()
                     Dim mIdIva As Long
                     For Each mDr3 As DataGridViewRow In dgv1.SelectedRows
@@ -694,9 +693,11 @@ Public Class frmIvaSupSiiExcel
                     Next
                     mCn.Close()
                     mCn.Dispose()
+                    End Using
                     zOmplirGrid()
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub
@@ -757,6 +758,7 @@ Public Class frmIvaSupSiiExcel
         Dim mDocCompta As Date
         Dim mDataAssentament As Date
         Dim mEmpDadesFiscals As clsGwDadesFiscals
+        Dim mCn As OleDb.OleDbConnection = Nothing
 
         Try
             Dim mNow As Date
@@ -1002,7 +1004,7 @@ Public Class frmIvaSupSiiExcel
             Me.Cursor = Cursors.WaitCursor
 
             ' One read-only connection serves the fiscal-data lookups for every row.
-            Dim mCn As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
+            mCn = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mCn.Open()
 
 
@@ -1160,6 +1162,7 @@ Public Class frmIvaSupSiiExcel
             mCn.Close()
             mCn.Dispose()
             FileClose(mFichero)
+            mFichero = 0
 
             lblProcésEnCurs.Text = "-"
             lblProcésEnCurs.Refresh()
@@ -1176,7 +1179,9 @@ Public Class frmIvaSupSiiExcel
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
-
+        Finally
+            If mCn IsNot Nothing Then mCn.Dispose()
+            If mFichero <> 0 Then FileClose(mFichero)
         End Try
 
     End Sub
@@ -1198,6 +1203,7 @@ Public Class frmIvaSupSiiExcel
 
         ' Indicamos que trabajaremos con la única hoja que tiene el libro que creamos
         mExcelHoja = mExcelLibro.Sheets(1)
+        Dim mConnection As OleDb.OleDbConnection = Nothing
 
         Try
             mNow = Now
@@ -1219,6 +1225,8 @@ Public Class frmIvaSupSiiExcel
             If mSaveFileDialog.ShowDialog() = DialogResult.OK Then
                 mNomFitxer = mSaveFileDialog.FileName
             Else
+                mExcelLibro.Close(False)
+                mExcelApp.Quit()
                 Exit Sub
             End If
             mSaveFileDialog = Nothing
@@ -1427,7 +1435,6 @@ Public Class frmIvaSupSiiExcel
 
             Dim mEmpDadesFiscals As New clsGwDadesFiscals
 
-            Dim mConnection As OleDb.OleDbConnection
             mConnection = New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
             mConnection.Open()
 
@@ -1606,7 +1613,9 @@ Public Class frmIvaSupSiiExcel
             ' xlExcel8 is the Excel 97-2003 workbook format that matches the .xls extension.
             mExcelLibro.SaveAs(mNomFitxer, Microsoft.Office.Interop.Excel.XlFileFormat.xlExcel8)
             mExcelLibro.Close()
+            mExcelLibro = Nothing
             mExcelApp.Quit()
+            mExcelApp = Nothing
 
             ' Hacemos visible a Excel y mostramos los datos guardados en el libro
             Dim MsgExcel As String = Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?", "", False)
@@ -1617,8 +1626,10 @@ Public Class frmIvaSupSiiExcel
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
-            mExcelLibro.Close()
-            mExcelApp.Quit()
+            If mExcelLibro IsNot Nothing Then mExcelLibro.Close()
+            If mExcelApp IsNot Nothing Then mExcelApp.Quit()
+        Finally
+            If mConnection IsNot Nothing Then mConnection.Dispose()
         End Try
 
     End Sub
