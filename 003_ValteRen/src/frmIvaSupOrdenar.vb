@@ -84,14 +84,16 @@ Public Class frmIvaSupOrdenar
         Dim SQL As String, mMissatge As String
         ' This connection is read-only, so it is used only for reading.
         Dim Cnn As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
-        Dim Adp As OleDb.OleDbDataAdapter
+        Dim Adp As OleDb.OleDbDataAdapter = Nothing
         Dim Dtb As New DataTable
         Dim Dwr As DataRow
 
         Dim mProgrés As Integer
         Dim mNumerador As Long
         Dim miva2 As Long
+        Dim mCnn As OleDb.OleDbConnection = Nothing
 
+        Try
         Cnn.Open()
         SQL = "SELECT IvaSup.IvSNúmero, IvaSup.IvSBloquejat, AssentCap.AsCData FROM AssentCap RIGHT JOIN (IvaSup LEFT JOIN AssentDet ON IvaSup.IvSAsdIdDet = AssentDet.AsdIdDet) ON AssentCap.AscIdCap = AssentDet.AsdIdCap Where IvSNúmero >= ? and IvSNúmero <= ?"
         Adp = New OleDb.OleDbDataAdapter(SQL, Cnn)
@@ -160,7 +162,7 @@ Public Class frmIvaSupOrdenar
         Dim mIvaSup As New clsGwIvaSup
         ' Writes go through a second, writable connection. The connection opened above uses the
         ' read-only string and is used only for the two queries.
-        Dim mCnn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+        mCnn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
         mCnn.Open()
 
         mMissatge = Replace(Trad(1730.002, "Heu seleccionat # registres.", False), "#", Dtb.Rows.Count) & fCR(1) & Replace(Trad(1730.003, "Es renumeraran consecutivament del # fins al @.", False), "#", mNumerador)
@@ -203,6 +205,13 @@ Public Class frmIvaSupOrdenar
         Cnn.Close()
         Cnn.Dispose()
         Me.Close()
+        Finally
+            If Not Me.IsDisposed Then Me.Cursor = Cursors.Default
+            If mCnn IsNot Nothing Then mCnn.Dispose()
+            If Adp IsNot Nothing Then Adp.Dispose()
+            Dtb.Dispose()
+            Cnn.Dispose()
+        End Try
     End Sub
     Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
         Me.Close()
