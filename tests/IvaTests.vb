@@ -191,4 +191,59 @@ Public Class IvaTests
         Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaSup")))
     End Sub
 
+    ' Llistats > Registre d'IVA > IVA Suportat for one NIF picked from the list: the report gets
+    ' the NIF alone, without the separator's space.
+    <Fact>
+    Public Sub LlistatIvaSuportatPerUnNif()
+        Dim xR As New clsGwIvaSup
+        xR.Carregar(LaActual, CStr(xR.CrearNouRegistre(LaActual)))
+        xR.IvSNif = "B12345678"
+        Assert.True(xR.Desar(LaActual))
+        pbfrmMenúGeneral.mnuLlistatsIvaSup.PerformClick()
+        Application.DoEvents()
+        Dim xLlistat = ValteRen.My.MyProject.Forms.frmIvaSupLlistat
+        xLlistat.comboNif.Text = xLlistat.comboNif.Items(1)
+        xLlistat.btnLlistar.PerformClick()
+        Dim xVisor = Application.OpenForms.OfType(Of frmCrViewer).Single()
+        xVisor.Close()
+        xLlistat.Close()
+        Assert.Equal("B12345678", Paràmetre(xVisor, "pNif"))
+    End Sub
+
+    ' Registre d'IVA > IVA Suportat > Ordenar over a record with no entry yet (as a new record stays
+    ' when its first save stops) and a purchase's record: both are numbered from 1.
+    <Fact>
+    Public Sub IvaSuportatOrdenaUnRegistreSenseAssentament()
+        zFacturaRebuda()
+        Call New clsGwIvaSup().CrearNouRegistre(LaActual)
+        MsgBoxes.Vigilar()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                            Sub(f) Modal(Of frmIvaSupOrdenar)(Sub() f.mnuEditarOrdenar.PerformClick(),
+                                                              Sub(o) o.btnAcceptar.PerformClick()))
+
+        Assert.Equal("1|2", ConsultaActual("Select Group_Concat(IvSNúmero, '|') From (Select IvSNúmero From IvaSup Order By IvSNúmero)"))
+        Assert.Equal(2, MsgBoxes.Vistos.Count)
+    End Sub
+
+    ' "Modificar la data de registre d'un bloc" on a record whose entry is on or before the
+    ' company's lock date: the change is refused and the date stays.
+    <Fact>
+    Public Sub IvaSuportatNoCanviaLaDataDeRegistreDinsElPeríodeBloquejat()
+        zFacturaRebuda()
+        LaActual.DataBloqueig = #1/31/2024#
+        MsgBoxes.Vigilar()
+        RespondreInputBox("05/02/2024")
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                            Sub(f)
+                                f.dgv1.Rows(0).Selected = True
+                                f.mnuUtilitatsModificarDataRegistreBloc.PerformClick()
+                            End Sub)
+        Oblidar()
+
+        Assert.Equal({"Hi ha algun registre bloquejat" & vbCrLf & "Procés cancelat."}, MsgBoxes.Vistos)
+        Assert.Equal(#1/15/2024#, CDate(ConsultaActual("Select IvSDataRegistreComptable From IvaSup")))
+    End Sub
+
 End Class
