@@ -7,7 +7,7 @@ Public Class frmPressupostCentreFitxaX
     Private mClsFrmPressupostCentre As New clsGwPressupostCentre
     Private mClsCodi As New clsCodi
     Private mPrimeraActivació As Boolean
-    Private mF1Actiu As Boolean = True
+    Private mF1Actiu As Boolean = False
     Private mCentre As String = ""
     Private mClsCompte As New clsGwCompte
     Private mClsCentreCost As New clsGwCentreCost
