@@ -93,6 +93,32 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Pressupostos > Centres > Clonar from budget OBRA2, which has no centres: OBRA1 is told so and
+    ' keeps its centre A1.
+    <Fact>
+    Public Sub ClonarDUnPressupostSenseCentresElsConserva()
+        Dim xPreId = zPressupostAmbDespesa()
+        Dim xPre As New clsGwPressupost
+        xPre.PreId = xPre.CrearNouRegistre(LaActual)
+        xPre.PreCodi = "OBRA2"
+        Assert.True(xPre.Desar(LaActual))
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        QuanSObri(Of frmPressupostCentre)(Sub(p)
+                                                                              QuanSObri(Of frmSeleccionaPressupost)(Sub(s)
+                                                                                                                        s.dgv1.CurrentCell = s.dgv1.Rows(1).Cells("PreCodi")
+                                                                                                                        s.btnAcceptar.PerformClick()
+                                                                                                                    End Sub)
+                                                                              p.btnClonaPressupost.PerformClick()
+                                                                              p.DialogResult = DialogResult.Cancel
+                                                                          End Sub)
+                                        f.btnSeleccionaCentreCost.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+
+        Assert.Equal({"El pressupust seleccionat no compta amb centres per a clonar "}, MsgBoxes.Vistos)
+        Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
+    End Sub
+
     ' Pressupostos > Partides > Nou on a budget that has item P1: the new line, refused for its
     ' unknown item ZZ and then for its amount "abc", is left by closing its window and leaves nothing.
     <Fact>
