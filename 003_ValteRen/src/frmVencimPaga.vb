@@ -919,7 +919,7 @@ Public Class frmVencimPaga
                     If xFili = 0 Then 'Forma pagament
                         xFormaPaga = .Cells("VenPagFormaPaga").Value & ""
                     Else
-                        If UCase(.Cells("VenPagFormaPaga").Value & "") <> xFormaPaga Then
+                        If UCase(.Cells("VenPagFormaPaga").Value & "") <> UCase(xFormaPaga) Then
                             xMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Diverses formes de pagament{ES}Diversas formas de pago", "", False)
                             MsgBox(xMsg, MsgBoxStyle.Exclamation)
                             Exit Sub
@@ -930,7 +930,7 @@ Public Class frmVencimPaga
                     If xFili = 0 Then 'Banc
                         xBank = .Cells("VenPagBanc").Value & ""
                     Else
-                        If UCase(.Cells("VenPagBanc").Value & "") <> xBank Then
+                        If UCase(.Cells("VenPagBanc").Value & "") <> UCase(xBank) Then
                             xMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Diversos bancs{ES}Diversos bancos", "", False)
                             MsgBox(xMsg, MsgBoxStyle.Exclamation)
                             Exit Sub
