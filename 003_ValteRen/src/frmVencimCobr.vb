@@ -405,16 +405,16 @@ Public Class frmVencimCobr
 
                 If LaActual.OpcióDivisa Then
                     If vCuantosVencimientos = 0 Then
-                        vMoneda = vRow.Cells("VenCobDivisa").Value
+                        vMoneda = vRow.Cells("VenCobDivisa").Value & ""
                     Else
                         ' Comprovem que la moneda és la mateixa per tots els escollits
-                        If vMoneda <> vRow.Cells("VenCobDivisa").Value Then
+                        If vMoneda <> vRow.Cells("VenCobDivisa").Value & "" Then
                             vMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad(2010.201, "Diversos tipus de divisa entre els venciments", False)
                             MsgBox(vMsg, MsgBoxStyle.Exclamation)
                             Exit Sub
                         End If
                     End If
-                    vImportDivisa = vImportDivisa + vRow.Cells("VenCobImportDivisa").Value
+                    vImportDivisa = vImportDivisa + NullToZero(vRow.Cells("VenCobImportDivisa").Value)
                 End If
 
                 If vCuantosFormasPag = 0 Then
