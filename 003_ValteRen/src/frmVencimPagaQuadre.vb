@@ -328,6 +328,7 @@ Public Class frmVencimPagaQuadre
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            LaTemporal.TancarConnexió()
             MsgBox(ex.Message)
         Finally
             If aConnexió IsNot Nothing Then aConnexió.Dispose()
