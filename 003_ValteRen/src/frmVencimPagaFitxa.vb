@@ -116,25 +116,28 @@ Public Class frmVencimPagaFitxa
                 If .VenPagAsdIdDet > 0 Then
                     Dim xConnexioReadOnlyObert As New OleDb.OleDbConnection(LaActual.CadenaConnexióReadOnly)
 
-                    xConnexioReadOnlyObert.Open()
-                    With mClsAssentDet
-                        .Carregar(pbClsVencimPaga.VenPagAsdIdDet, xConnexioReadOnlyObert)
-                        txtAscDiari.Text = mClsAssentDet.clsAssentCap.AscDiari
-                        txtAscNúmero.Text = mClsAssentDet.clsAssentCap.AscNúmero
-                        txtAscData.Text = mClsAssentDet.clsAssentCap.AscData
-                        txtAsdCompte.Text = mClsAssentDet.AsdCompte
-                        txtAsdDescripció.Text = mClsAssentDet.AsdDescripció
-                        txtAsdControl.Text = mClsAssentDet.AsdControl
-                        txtAsdImport.Text = Format(mClsAssentDet.AsdImport, "0.00")
-                        txtAsdIdDet.Text = pbClsVencimPaga.VenPagAsdIdDet
-                        ' Mirrors the save rule: with a linked line the reference lives on that
-                        ' line, so an empty item reference shows the line's one.
-                        If txtRefDocument.Text = "" Then
-                            txtRefDocument.Text = mClsAssentDet.AsdRefDocument
-                        End If
-                    End With
-                    xConnexioReadOnlyObert.Close()
-                    xConnexioReadOnlyObert.Dispose()
+                    Try
+                        xConnexioReadOnlyObert.Open()
+                        With mClsAssentDet
+                            .Carregar(pbClsVencimPaga.VenPagAsdIdDet, xConnexioReadOnlyObert)
+                            txtAscDiari.Text = mClsAssentDet.clsAssentCap.AscDiari
+                            txtAscNúmero.Text = mClsAssentDet.clsAssentCap.AscNúmero
+                            txtAscData.Text = mClsAssentDet.clsAssentCap.AscData
+                            txtAsdCompte.Text = mClsAssentDet.AsdCompte
+                            txtAsdDescripció.Text = mClsAssentDet.AsdDescripció
+                            txtAsdControl.Text = mClsAssentDet.AsdControl
+                            txtAsdImport.Text = Format(mClsAssentDet.AsdImport, "0.00")
+                            txtAsdIdDet.Text = pbClsVencimPaga.VenPagAsdIdDet
+                            ' Mirrors the save rule: with a linked line the reference lives on that
+                            ' line, so an empty item reference shows the line's one.
+                            If txtRefDocument.Text = "" Then
+                                txtRefDocument.Text = mClsAssentDet.AsdRefDocument
+                            End If
+                        End With
+                    Finally
+                        xConnexioReadOnlyObert.Close()
+                        xConnexioReadOnlyObert.Dispose()
+                    End Try
                 End If
 
                 'Formes de pags
