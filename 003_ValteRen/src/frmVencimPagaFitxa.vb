@@ -293,6 +293,7 @@ Public Class frmVencimPagaFitxa
                 .mAscIdCap = 0
                 .mModeConsulta = True
                 .ShowDialog()
+                .Dispose()
             End With
         End If
     End Sub
