@@ -88,6 +88,59 @@ Public Class VencimentsTests
         Assert.Equal(1000.0, CDbl(ConsultaActual("Select VenCobImport From VencimCobr")))
     End Sub
 
+    ' Part 1 left at zero with no due date: parts 2 and 3 take the whole amount, which is then
+    ' counted once.
+    <Fact>
+    Public Sub EfecteACobrarFraccionatSenseLaPrimeraPart()
+        CrearCompte("430000001", "Client Prova")
+        Dim xV As New clsGwVencimCobr
+        xV.Buidar()
+        xV.VenCobId = xV.CrearNouRegistre(LaActual)
+        xV.VenCobClient = "430000001" : xV.VenCobImport = 1000 : xV.VenCobVenciment = #3/15/2024# : xV.VenCobData = #1/15/2024#
+        xV.Desar(LaActual)
+        Modal(Of frmVencimCobr)(Sub() pbfrmMenúGeneral.mnuArxiusVencimCobr.PerformClick(),
+            Sub(f)
+                f.dgv1.CurrentCell = f.dgv1.Rows(0).Cells("VenCobId")
+                Modal(Of frmVencimCobrFraccionar)(Sub() f.mnuFraccionar.PerformClick(),
+                    Sub(c)
+                        c.txtImport1.Text = "0" : c.txtVenciment1.Text = ""
+                        c.txtImport2.Text = "600" : c.txtVenciment2.Text = "15/04/2024"
+                        c.txtImport3.Text = "400" : c.txtVenciment3.Text = "15/05/2024"
+                        c.btnAcceptar.PerformClick()
+                    End Sub)
+            End Sub)
+
+        Assert.Equal({"Procés finalitzat"}, MsgBoxes.Vistos)
+        Assert.Equal(1000.0, CDbl(ConsultaActual("Select Sum(VenCobImport) From VencimCobr")))
+    End Sub
+
+    ' Llistats > Comprovació de saldos: a bill whose client has no account is still listed.
+    <Fact>
+    Public Sub ComprovacióDeSaldosAmbUnClientSenseCompte()
+        Dim xV As New clsGwVencimCobr
+        xV.Buidar()
+        xV.VenCobId = xV.CrearNouRegistre(LaActual)
+        xV.VenCobClient = "430000009" : xV.VenCobImport = 100 : xV.VenCobVenciment = #3/15/2024# : xV.VenCobData = #1/15/2024#
+        xV.Desar(LaActual)
+        Dim xVisor As frmCrViewer = Nothing
+        Modal(Of frmVencimCobr)(Sub() pbfrmMenúGeneral.mnuArxiusVencimCobr.PerformClick(),
+            Sub(f)
+                Modal(Of frmVencimCobrLlistat)(Sub() f.mnuLlistats.PerformClick(),
+                    Sub(l)
+                        l.optComprovacióSaldos.Checked = True
+                        Modal(Of frmVencimCobrQuadre)(Sub() l.btnLlistar.PerformClick(),
+                            Sub(q)
+                                q.btnLlistar.PerformClick()
+                                xVisor = Application.OpenForms.OfType(Of frmCrViewer).SingleOrDefault()
+                                xVisor?.Close()
+                            End Sub)
+                    End Sub)
+            End Sub)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("ccQuadreCartera.rpt", Path.GetFileName(xVisor?.mCryRpt.FileName))
+    End Sub
+
     ' Arxius > Efectes a Pagar > Manteniment: a supplier's effect made on its card is paid from the
     ' bank (frmVencimPagaPaga2: one entry, effect left as 'PG', the card's direct debit chosen as
     ' the kind of payment); the listing goes to PagaRelac.rpt.
