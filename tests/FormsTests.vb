@@ -258,6 +258,28 @@ Public Class FormsTests
         Assert.Equal("P", zLínia(xDet.AsdIdDet).AsdTipus)
     End Sub
 
+    ' frmAssentamentEdit opens frmVencimCobrEntr for a "V" line: a bank typed on one generated row
+    ' goes to that row's bill only, and the line is marked "V".
+    <Fact>
+    Public Sub VencimentsDUnAssentamentAmbElBancDeLaFila()
+        Dim xDet = Assentament(LaActual.DataInici.AddDays(9), {"430000001", "D", 100.0, "F-9"}, {"700000001", "H", 100.0, "F-9"})(0)
+        Dim xF As New frmVencimCobrEntr
+        With xF
+            .mClsAssentCap = xDet.clsAssentCap
+            .mClsAssentDet = xDet
+            zObrir(xF, Sub()
+                           xF.txtQuants.Text = "2"
+                           xF.btnGenerar.PerformClick()
+                           xF.dgv1.Rows(1).Cells("VenCobBanc").Value = "B2"
+                           xF.btnDesar_i_Sortir.PerformClick()
+                       End Sub)
+            .Dispose()
+        End With
+        Assert.Equal(2, CInt(ConsultaActual("Select Count(*) From VencimCobr Where VenCobAsdIdDet = ?", xDet.AsdIdDet)))
+        Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From VencimCobr Where VenCobBanc = ?", "B2")))
+        Assert.Equal("V", zLínia(xDet.AsdIdDet).AsdTipus)
+    End Sub
+
     Private Shared Function zPagat(xVenPagControl As String) As String
         Return ConsultaActual("Select VenPagSituació From VencimPaga Where VenPagControl = ?", xVenPagControl) & ""
     End Function
