@@ -133,8 +133,8 @@ Module modGemWinComú
     End Function
     Function AssRegIvaSBloquejat(xIdAss As Long, ByRef xRegNúmero As Long, ByRef xRegId As Long, Optional xConn As OleDbConnection = Nothing) As Boolean
         AssRegIvaSBloquejat = False
+        Dim mConnZ As OleDbConnection = Nothing
         Try
-            Dim mConnZ As OleDbConnection
             If IsNothing(xConn) Then
                 mConnZ = New OleDbConnection(LaActual.CadenaConnexió)
                 mConnZ.Open()
@@ -155,13 +155,14 @@ Module modGemWinComú
                 mConnZ.Dispose()
             End If
         Catch ex As Exception
+            If IsNothing(xConn) AndAlso Not IsNothing(mConnZ) Then mConnZ.Dispose()
             MsgBox("Funció  " & GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Function
     Function AssRegRetIrpfBloquejat(xIdAss As Long, ByRef xRegNúmero As Long, ByRef xRegId As Long, Optional xConn As OleDbConnection = Nothing) As Boolean
         AssRegRetIrpfBloquejat = False
+        Dim mConnZ As OleDbConnection = Nothing
         Try
-            Dim mConnZ As OleDbConnection
             If IsNothing(xConn) Then
                 mConnZ = New OleDbConnection(LaActual.CadenaConnexió)
                 mConnZ.Open()
@@ -182,6 +183,7 @@ Module modGemWinComú
                 mConnZ.Dispose()
             End If
         Catch ex As Exception
+            If IsNothing(xConn) AndAlso Not IsNothing(mConnZ) Then mConnZ.Dispose()
             MsgBox("Funció  " & GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Function
