@@ -103,6 +103,8 @@ Module modMySql
 
             MySqlConnection.Close()
         Catch ex As Exception
+        Finally
+            If Not IsNothing(MySqlConnection) Then MySqlConnection.Dispose()
         End Try
 
         Return res
