@@ -293,6 +293,30 @@ Public Class ComptabilitatTests
         Assert.Equal(PassCodifica("clau"), LaActual.PasswordE)
     End Sub
 
+    ' Característiques, a password of only spaces is a blank one: the program asks before it leaves
+    ' the section without a password.
+    <Fact>
+    Public Sub UnaContrasenyaDEspaisDemanaSiEsVolEnBlanc()
+        NovaComptabilitat()
+        MsgBoxes.Vigilar()
+        MsgBoxes.Respostes.Enqueue(DialogResult.No)
+        QuanSObri(Of frmComptabActualCaracterístiques)(
+            Sub(f)
+                f.btnModificar.PerformClick()
+                QuanSObri(Of frmPasswordCanviar)(Sub(p)
+                                                     p.txtPassword0.Text = "   "
+                                                     p.txtPassword1.Text = "   "
+                                                     p.btnAcceptar.PerformClick()
+                                                 End Sub)
+                f.TabControl1.SelectedTab = f._tabSeguretat
+                f.btnPWE.PerformClick()
+                f.btnSortir.PerformClick()
+            End Sub)
+        Clicar(mMenú.mnuUtilsActualCaracterístiques)
+
+        Assert.Equal({"Segur que voleu deixar el password en blanc ?"}, MsgBoxes.Vistos)
+    End Sub
+
     ' Cost control switched off and on again with fewer levels: only the new level's default centre
     ' is made, none of the old levels'.
     <Fact>

@@ -114,6 +114,22 @@ Public Class MestresTests
                      ConsultaActual("Select Group_Concat(DadFisNif || ' ' || DadFisNom, '|') From (Select * From DadesFiscals Order By DadFisNif)"))
     End Sub
 
+    ' Pla de comptes, Comprovació NIF: a CIF whose control character is wrong stays not valid; a
+    ' right CIF and an NIE pass.
+    <Fact>
+    Public Sub ComprovacióNIFDeixaUnCIFErrat()
+        NovaComptabilitat()
+        CrearCompte("430000001", "Client A", "B12345678")
+        CrearCompte("430000002", "Client B", "B12345674")
+        CrearCompte("430000003", "Client C", "X1234567L")
+        MsgBoxes.Vigilar()
+        Clicar(mMenú.mnuArxiusPlaDeComptes)
+        Dim xPla = ValteRen.My.MyProject.Forms.frmComptes
+        Clicar(xPla.mnuComprovacióNIF)
+        xPla.Close()
+        Assert.Equal({"S'han corregit 0 registres del Pla de Comptes." & vbCrLf & vbCrLf & "Queden encara 1 registres que no s'han pogut validar."}, MsgBoxes.Vistos)
+    End Sub
+
     ' Bancs i Comptes bancaris, Nou: a bank with a right account code (entity, office, control digits,
     ' account), its IBAN prefix, BIC and ledger account is saved and listed.
     <Fact>
