@@ -5,7 +5,7 @@ Partial Public Class frmIvaRepEdit
   Private Sub btnDesar_i_Sortir_Click(sender As Object, e As EventArgs) Handles btnDesar_i_Sortir.Click
     Try
       Dim l As Long
-      If mAlta Then
+      If mAlta AndAlso mClsIvaRep.IvRId = 0 Then
         l = mClsIvaRep.CrearNouRegistre(LaActual)
         ' A zero id means the record was not created; leave without saving the entry or the
         ' journal line.

@@ -11,7 +11,7 @@ Partial Public Class frmIvaSupEdit
 
             Dim Rslt As Long
 
-            If mAlta Then
+            If mAlta AndAlso mClsIvaSup.IvSId = 0 Then
                 Rslt = mClsIvaSup.CrearNouRegistre(LaActual)
                 If Rslt <> 0 Then
                     ' Buidar comes before the new Id is assigned so that the clear does not wipe
