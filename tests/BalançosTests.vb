@@ -97,6 +97,25 @@ Public Class BalançosTests
         Assert.Equal(100.0, CDbl(CostosTests.zConsultaTemporal("Select BSC_BDeureAcum From BalSumCompar Where BSC_Codi = ?", "629000001")))
     End Sub
 
+    ' Comparatiu of all 14 periods: each period of the other accounting goes beside the same period
+    ' of the current one.
+    <Fact>
+    Public Sub SumesISaldosComparatsDels14Periodes()
+        Dim xAltra = zComptabilitat("Any Anterior SL", 100)
+        zComptabilitat("Fusteria Prova SL", 250)
+        Clicar(mMenú.mnuLlistatsSumesiSaldos)
+        Dim f = Application.OpenForms.OfType(Of frmSumesiSaldosLlistat).Single()
+        f.ListPeriodes.SelectedIndex = 14
+        zTriarFitxer(xAltra)
+        f.chkComparatiu.Checked = True
+        f.btnLlistar.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(14L, CLng(CostosTests.zConsultaTemporal("Select Count(*) From BalSumCompar Where BSC_Codi = ?", "629000001")))
+        Assert.Equal(100.0, CDbl(CostosTests.zConsultaTemporal("Select BSC_BDeureMes From BalSumCompar Where BSC_Codi = ? And BSC_Periode = 1", "629000001")))
+        Assert.Equal(100.0, CDbl(CostosTests.zConsultaTemporal("Select BSC_BDeureAcum From BalSumCompar Where BSC_Codi = ? And BSC_Periode = 12", "629000001")))
+    End Sub
+
     ' Crear i modificar estructures: a new structure, then two lines entered in its editor (the
     ' account's balance and the total); Imprimir balanços runs it into the temporary table.
     <Fact>

@@ -96,6 +96,20 @@ Public Class LlistatsTests
         Assert.Equal(121.0, CDbl(CostosTests.zConsultaTemporal("Select RCP_AcumulatCompte From ResCliProNet Where RCP_Compte = ?", "430000001")))
     End Sub
 
+    ' Grouped by NIF, a client with no NIF keeps its own amount as its group's, so a lower bound it
+    ' passes leaves it in the listing.
+    <Fact>
+    Public Sub ResumPerClientsSenseNifAmbUnMínim()
+        QuanSObri(Of frmResumCliPro)(Sub(f)
+                                         f.txtAcumulatA.Text = "100"
+                                         f.btnLlistar.PerformClick()
+                                     End Sub)
+        Clicar(mMenú.mnuLlistatsResumCliPro)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(121.0, CDbl(CostosTests.zConsultaTemporal("Select RCP_AcumulatNif From ResCliProNet Where RCP_Compte = ?", "430000001")))
+    End Sub
+
     ' Relació de Despeses: each expense line of the periods goes to the temporary table.
     <Fact>
     Public Sub RelacióDeDespeses()

@@ -74,6 +74,24 @@ Public Class ModelsTests
         Assert.Equal("1", IvaTests.Paràmetre(xVisor, "pNúmeroInicial"))
     End Sub
 
+    ' A new withholding whose save failed on a base that is no number is saved once, as one record,
+    ' when the base is put right and saved again.
+    <Fact>
+    Public Sub RetencionsIRPFAltaDesadaDesprésDUnError()
+        Dim xDets = Assentament(LaActual.DataInici.AddDays(20), {"623000001", "D", 1000.0, "H-1"},
+                                {"410000001", "H", 850.0, "H-1"}, {"475100001", "H", 150.0, "H-1"})
+        Dim xF As New frmRetenIRPFEdit With {.mAlta = True, .mClsAssentCap = xDets(2).clsAssentCap, .mClsAssentDet = xDets(2)}
+        AddHandler xF.Shown, Sub()
+                                 xF.txtRetBase.Text = "mil"
+                                 xF.btnDesar_i_Sortir.PerformClick()
+                                 xF.txtRetBase.Text = "1000"
+                             End Sub
+        zAlta(xF, xF.btnDesar_i_Sortir)
+        Assert.Single(MsgBoxes.Vistos)
+        Assert.Equal(1, CInt(ConsultaActual("Select Count(*) From RetenIRPF")))
+        Assert.Equal(1000.0, CDbl(ConsultaActual("Select RetBase From RetenIRPF")))
+    End Sub
+
     ' Arxius > Donacions (model 182): a donation received makes its record with the donor's NIF,
     ' province and key as chosen; Llistats > Donacions summarises that donor on Dona182Resum.rpt.
     <Fact>
@@ -209,6 +227,23 @@ Public Class ModelsTests
         Dim xLínies = File.ReadAllLines(Path.Combine(LaActual.CarpetaUbicació, "Exp347.txt"))
         Assert.Equal(1, xLínies.Length)
         Assert.Contains("000000000 000000000000000", xLínies(0))
+    End Sub
+
+    ' Editar > Ordenar: a withholding whose entry is gone, so it has no entry date, is renumbered
+    ' with the others.
+    <Fact>
+    Public Sub RetencionsIRPFOrdenarUnaSenseAssentament()
+        Dim xR As New clsGWRetenIRPF With {.RetNúmero = 7, .RetNif = "B12345678", .RetNom = "Assessoria Prova"}
+        xR.RetId = xR.CrearNouRegistre(LaActual)
+        Assert.True(xR.Desar(LaActual))
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmRetencionsIRPF)(Sub() pbfrmMenúGeneral.mnuArxiusRetenIRPF.PerformClick(),
+            Sub(f) Modal(Of frmRetenIRPFOrdenar)(Sub() f.mnuEditarOrdenar.PerformClick(),
+                Sub(o)
+                    o.txtNúmeroA.Text = "1"
+                    o.btnAcceptar.PerformClick()
+                End Sub))
+        Assert.Equal(1, CInt(ConsultaActual("Select RetNúmero From RetenIRPF")))
     End Sub
 
     ' Llistats > Retencions IRPF with no withholding yet: the listing opens without an error and
