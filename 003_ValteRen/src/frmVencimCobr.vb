@@ -450,7 +450,7 @@ Public Class frmVencimCobr
             If vSituació <> "" Then
                 vMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad(2010.202, "Heu seleccionat efectes en situació #1. Segur que voleu continuar?", False)
                 vMsg = Replace(vMsg, "#1", vSituació)
-                If MsgBox(vMsg, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then
+                If MsgBox(vMsg, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
             End If

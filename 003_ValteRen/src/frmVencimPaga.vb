@@ -676,7 +676,7 @@ Public Class frmVencimPaga
                     If xPG Then
                         XMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad(2010.202, "Heu seleccionat efectes en situació #1. Segur que voleu continuar?", False)
                         XMsg = Replace(XMsg, "#1", "'PG'")
-                        If MsgBox(XMsg, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then Exit Sub
+                        If MsgBox(XMsg, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then Exit Sub
                     End If
 
                     Dim XCls = New frmVencimPagaPaga2
@@ -951,7 +951,7 @@ Public Class frmVencimPaga
             If XSituació <> "" Then
                 xMsg = Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad(2010.202, "Heu seleccionat efectes en situació #1. Segur que voleu continuar?", False)
                 xMsg = Replace(xMsg, "#1", XSituació)
-                If MsgBox(xMsg, MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then Exit Sub
+                If MsgBox(xMsg, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then Exit Sub
             End If
 
             xMsg = Trad(2080.001, "Voleu agrupar els #1 efectes en un nou efecte per un import de #2 ?", False)
