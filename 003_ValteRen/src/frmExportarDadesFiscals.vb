@@ -58,7 +58,7 @@ Public Class frmExportarDadesFiscals
             xSql += "Where ComCodi >= ? And ComCodi <= ? And Len(ComCodi) = " & Microsoft.VisualBasic.Right(LaActual.NivellsText, 1)
             ' An account is kept when any of its twelve monthly debit or credit columns is above
             ' zero.
-            If chkQueTnguinMoviments.Checked Then xSql += "and ( comDeure01 >0 or comDeure02 >0 or comDeure03 >0 or comDeure04 >0 or comDeure05 >0 or comDeure06 >0 Or comDeure07 >0 Or comDeure08 >0 Or comDeure09 >0 Or comDeure10 >0 Or comDeure11 >0 Or comDeure12 >0 Or ComHaver01 >0 Or ComHaver02 >0 Or ComHaver03 >0 Or ComHaver04 >0 Or ComHaver05 >0 Or ComHaver06 >0 Or ComHaver07 >0 Or ComHaver08 >0 Or ComHaver09 >0 Or ComHaver10 >0 Or ComHaver11 >0 Or ComHaver12 >0  ) "
+            If chkQueTnguinMoviments.Checked Then xSql += " and ( comDeure01 >0 or comDeure02 >0 or comDeure03 >0 or comDeure04 >0 or comDeure05 >0 or comDeure06 >0 Or comDeure07 >0 Or comDeure08 >0 Or comDeure09 >0 Or comDeure10 >0 Or comDeure11 >0 Or comDeure12 >0 Or ComHaver01 >0 Or ComHaver02 >0 Or ComHaver03 >0 Or ComHaver04 >0 Or ComHaver05 >0 Or ComHaver06 >0 Or ComHaver07 >0 Or ComHaver08 >0 Or ComHaver09 >0 Or ComHaver10 >0 Or ComHaver11 >0 Or ComHaver12 >0  ) "
             xSql += " Order by ComCodi "
             mAdapt = New OleDbDataAdapter(xSql, mConn)
             ' OLE DB binds the ? placeholders by position, not by name, so @CodiA must stay added
