@@ -145,15 +145,15 @@ Partial Public Class frmIvaRepEdit
     End Sub
     Private Sub btnAssentament_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAssentament.Click
         Using f As New frmAssentamentFitxa
-        With f
-            .mClsComptabilitat = LaActual
-            ' The entry is opened read-only and located by its detail id, with the header id set
-            ' to 0.
-            .mAsdIdDet = CLng(txtAsdIdDet.Text)
-            .mAscIdCap = 0
-            .mModeConsulta = True
-            .ShowDialog()
-        End With
+            With f
+                .mClsComptabilitat = LaActual
+                ' The entry is opened read-only and located by its detail id, with the header id set
+                ' to 0.
+                .mAsdIdDet = CLng(txtAsdIdDet.Text)
+                .mAscIdCap = 0
+                .mModeConsulta = True
+                .ShowDialog()
+            End With
         End Using
     End Sub
     Private Sub btnCalendariDataCobrament_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalendariDataCobrament.Click

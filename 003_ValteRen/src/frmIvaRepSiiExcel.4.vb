@@ -34,25 +34,25 @@ Partial Public Class frmIvaRepSiiExcel
                     Dim ct As OleDbCommand
                     Dim vCadena As String
                     Using cn = New OleDbConnection(LaActual.CadenaConnexió)
-                    cn.Open()
-                    Dim dgvFila As DataGridViewRow
-                    Dim xIvRegId As Long
-                    ' Each selected row is updated on its own by its IvRId, all on one open
-                    ' connection.
-                    For Each dgvFila In dgv1.SelectedRows
-                        xIvRegId = dgvFila.Cells("IvRId").Value
-                        Select Case xMarca
-                            Case "11" : vCadena = "UPDATE IvaRep Set IvRSiiTramesa = ?, " & "IvRBloquejat  = True WHERE IvRId = " & xIvRegId
-                            Case Else : vCadena = "UPDATE IvaRep Set IvRSiiTramesa = ? WHERE IvRId = " & xIvRegId
-                        End Select
-                        ct = New OleDbCommand(vCadena, cn)
-                        ' Appending "" turns a Nothing mark into an empty string, so "pending" is
-                        ' stored as "" rather than NULL.
-                        ct.Parameters.AddWithValue("?", xMarca & "")
-                        ct.ExecuteNonQuery()
-                    Next
-                    cn.Close()
-                    cn.Dispose()
+                        cn.Open()
+                        Dim dgvFila As DataGridViewRow
+                        Dim xIvRegId As Long
+                        ' Each selected row is updated on its own by its IvRId, all on one open
+                        ' connection.
+                        For Each dgvFila In dgv1.SelectedRows
+                            xIvRegId = dgvFila.Cells("IvRId").Value
+                            Select Case xMarca
+                                Case "11" : vCadena = "UPDATE IvaRep Set IvRSiiTramesa = ?, " & "IvRBloquejat  = True WHERE IvRId = " & xIvRegId
+                                Case Else : vCadena = "UPDATE IvaRep Set IvRSiiTramesa = ? WHERE IvRId = " & xIvRegId
+                            End Select
+                            ct = New OleDbCommand(vCadena, cn)
+                            ' Appending "" turns a Nothing mark into an empty string, so "pending" is
+                            ' stored as "" rather than NULL.
+                            ct.Parameters.AddWithValue("?", xMarca & "")
+                            ct.ExecuteNonQuery()
+                        Next
+                        cn.Close()
+                        cn.Dispose()
                     End Using
                     ' Reload so the grid shows the new statuses.
                     zOmplirGrid()

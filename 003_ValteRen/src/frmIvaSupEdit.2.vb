@@ -170,13 +170,13 @@ Partial Public Class frmIvaSupEdit
             ' Opens the linked journal entry modally and read-only, looked up by the detail id
             ' shown in txtAsdIdDet.
             Using frm As New frmAssentamentFitxa
-            With frm
-                .mClsComptabilitat = LaActual
-                .mAsdIdDet = txtAsdIdDet.Text
-                .mAscIdCap = 0
-                .mModeConsulta = True
-                .ShowDialog()
-            End With
+                With frm
+                    .mClsComptabilitat = LaActual
+                    .mAsdIdDet = txtAsdIdDet.Text
+                    .mAscIdCap = 0
+                    .mModeConsulta = True
+                    .ShowDialog()
+                End With
             End Using
         Catch ex As Exception
             MsgBox(Name & " - " & MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)

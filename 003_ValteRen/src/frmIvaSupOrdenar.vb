@@ -94,117 +94,117 @@ Public Class frmIvaSupOrdenar
         Dim mCnn As OleDb.OleDbConnection = Nothing
 
         Try
-        Cnn.Open()
-        SQL = "SELECT IvaSup.IvSNúmero, IvaSup.IvSBloquejat, AssentCap.AsCData FROM AssentCap RIGHT JOIN (IvaSup LEFT JOIN AssentDet ON IvaSup.IvSAsdIdDet = AssentDet.AsdIdDet) ON AssentCap.AscIdCap = AssentDet.AsdIdCap Where IvSNúmero >= ? and IvSNúmero <= ?"
-        Adp = New OleDb.OleDbDataAdapter(SQL, Cnn)
-        Adp.SelectCommand.Parameters.AddWithValue("@A", CLng(txtNúmeroA.Text))
-        Adp.SelectCommand.Parameters.AddWithValue("@Z", CLng(txtNúmeroZ.Text))
-        Adp.Fill(Dtb)
-        mProgrés = 0
-        miva2 = 0
-        ' An empty range stops here, and nothing is asked or written.
-        If Dtb.Rows.Count > 0 Then
-            ToolStripBarraProgrés.BackColor = Color.Azure
-            ToolStripBarraProgrés.Text = StrDup(10, "·")
-            ToolStripBarraProgrés.Visible = True
-            For Each Dwr In Dtb.Rows
-                ' Any single row that is locked, or whose entry date is on or before the closing
-                ' date, cancels the whole run before anything is renumbered. The date test only
-                ' applies when a closing date is set.
-                If Dwr.Item("IvSBloquejat") _
-                    OrElse (LaActual.DataBloqueig <> pbDataBuida _
-                              AndAlso Not IsDBNull(Dwr.Item("AscData")) _
-                              AndAlso Dwr.Item("AscData") <= LaActual.DataBloqueig) Then
-                    mMissatge = Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
-                    MsgBox(mMissatge, MsgBoxStyle.Exclamation)
-                    Dtb.Dispose()
-                    Adp.Dispose()
-                    Cnn.Close()
-                    Cnn.Dispose()
-                    Exit Sub
-                End If
-                miva2 = miva2 + 1
-                ' Progress is measured in tenths of the range. With 4 rows, the first row gives
-                ' Int(10*2/4) = 5 blocks. The last row gives 12, which the Left(..., 10) on the
-                ' next line cuts back to 10.
-                mProgrés = CInt(Int(10 * (miva2 + 1) / Dtb.Rows.Count))
+            Cnn.Open()
+            SQL = "SELECT IvaSup.IvSNúmero, IvaSup.IvSBloquejat, AssentCap.AsCData FROM AssentCap RIGHT JOIN (IvaSup LEFT JOIN AssentDet ON IvaSup.IvSAsdIdDet = AssentDet.AsdIdDet) ON AssentCap.AscIdCap = AssentDet.AsdIdCap Where IvSNúmero >= ? and IvSNúmero <= ?"
+            Adp = New OleDb.OleDbDataAdapter(SQL, Cnn)
+            Adp.SelectCommand.Parameters.AddWithValue("@A", CLng(txtNúmeroA.Text))
+            Adp.SelectCommand.Parameters.AddWithValue("@Z", CLng(txtNúmeroZ.Text))
+            Adp.Fill(Dtb)
+            mProgrés = 0
+            miva2 = 0
+            ' An empty range stops here, and nothing is asked or written.
+            If Dtb.Rows.Count > 0 Then
+                ToolStripBarraProgrés.BackColor = Color.Azure
+                ToolStripBarraProgrés.Text = StrDup(10, "·")
+                ToolStripBarraProgrés.Visible = True
+                For Each Dwr In Dtb.Rows
+                    ' Any single row that is locked, or whose entry date is on or before the closing
+                    ' date, cancels the whole run before anything is renumbered. The date test only
+                    ' applies when a closing date is set.
+                    If Dwr.Item("IvSBloquejat") _
+                        OrElse (LaActual.DataBloqueig <> pbDataBuida _
+                                  AndAlso Not IsDBNull(Dwr.Item("AscData")) _
+                                  AndAlso Dwr.Item("AscData") <= LaActual.DataBloqueig) Then
+                        mMissatge = Trad(46.003, "Hi ha algun registre bloquejat", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
+                        MsgBox(mMissatge, MsgBoxStyle.Exclamation)
+                        Dtb.Dispose()
+                        Adp.Dispose()
+                        Cnn.Close()
+                        Cnn.Dispose()
+                        Exit Sub
+                    End If
+                    miva2 = miva2 + 1
+                    ' Progress is measured in tenths of the range. With 4 rows, the first row gives
+                    ' Int(10*2/4) = 5 blocks. The last row gives 12, which the Left(..., 10) on the
+                    ' next line cuts back to 10.
+                    mProgrés = CInt(Int(10 * (miva2 + 1) / Dtb.Rows.Count))
 
-                ToolStripBarraProgrés.Text = Strings.Left(StrDup(mProgrés, "█") & StrDup(10, "·"), 10)
-                ToolStripProcésEnCurs.Text = miva2 & " / " & Dtb.Rows.Count
-                StatusStrip1.Refresh()
+                    ToolStripBarraProgrés.Text = Strings.Left(StrDup(mProgrés, "█") & StrDup(10, "·"), 10)
+                    ToolStripProcésEnCurs.Text = miva2 & " / " & Dtb.Rows.Count
+                    StatusStrip1.Refresh()
 
-            Next
-        Else
-            mMissatge = Trad(1730.001, "No hi ha registres entre aquests límits.", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
-            MsgBox(mMissatge, MsgBoxStyle.Exclamation)
+                Next
+            Else
+                mMissatge = Trad(1730.001, "No hi ha registres entre aquests límits.", False) & fCR(2) & Trad(3.002, "Procés cancelat.", False)
+                MsgBox(mMissatge, MsgBoxStyle.Exclamation)
+                Dtb.Dispose()
+                Adp.Dispose()
+                Cnn.Close()
+                Cnn.Dispose()
+                Exit Sub
+            End If
+
+            ' This ordering sets the new numbering sequence: by entry date, then entry number, then
+            ' line. Rows with the same keys keep whatever order the database returns.
+            SQL = "SELECT IvaSup.IvSId, IvaSup.IvSNúmero, AssentDet.AsDLínia, AssentCap.AsCData FROM (IvaSup LEFT JOIN (AssentCap RIGHT JOIN AssentDet ON AssentCap.AscIdCap = AssentDet.AsdIdCap) ON IvaSup.IvSAsdIdDet = AssentDet.AsdIdDet) LEFT JOIN Comptes ON AssentDet.AsdCompte = Comptes.ComCodi Where IvSNúmero >= ? And IvSNúmero <= ?"
+            SQL = SQL & " Order by AsCData, AsCNúmero, AsDLínia"
+
+            Adp = New OleDb.OleDbDataAdapter(SQL, Cnn)
+            Adp.SelectCommand.Parameters.AddWithValue("@A", CLng(txtNúmeroA.Text))
+            Adp.SelectCommand.Parameters.AddWithValue("@Z", CLng(txtNúmeroZ.Text))
+            Dtb = New DataTable
+            Adp.Fill(Dtb)
+
+            mNumerador = CLng(txtNúmeroA.Text)
+            ' Numbering starts at the first number of the range, but never below 1.
+            mNumerador = Math.Max(1, mNumerador)
+
+            Dim mIvaSup As New clsGwIvaSup
+            ' Writes go through a second, writable connection. The connection opened above uses the
+            ' read-only string and is used only for the two queries.
+            mCnn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
+            mCnn.Open()
+
+            mMissatge = Replace(Trad(1730.002, "Heu seleccionat # registres.", False), "#", Dtb.Rows.Count) & fCR(1) & Replace(Trad(1730.003, "Es renumeraran consecutivament del # fins al @.", False), "#", mNumerador)
+            ' The last number is the start plus the row count minus one. For example, starting at 5
+            ' with 20 rows gives 5 to 24.
+            mMissatge = Replace(mMissatge, "@", (mNumerador + CLng(Dtb.Rows.Count) - 1))
+            miva2 = 0
+            If MsgBox(mMissatge, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                For Each Dwr In Dtb.Rows
+                    Me.Cursor = Cursors.WaitCursor
+                    Call mIvaSup.Carregar(LaActual, CStr(Dwr.Item("IvSId")), mCnn)
+                    ' Rows that already have their target number are not saved again.
+                    If mIvaSup.IvSNúmero = mNumerador Then
+                    Else
+                        mIvaSup.IvSNúmero = mNumerador
+                        Call mIvaSup.Desar(LaActual, mCnn)
+                    End If
+                    ' The counter advances for every row, including unsaved ones, so the numbers stay
+                    ' consecutive.
+                    mNumerador = mNumerador + 1
+
+                    miva2 = miva2 + 1
+                    mProgrés = CInt(Int(10 * (miva2 + 1) / Dtb.Rows.Count))
+                    ToolStripBarraProgrés.Text = Strings.Left(StrDup(mProgrés, "█") & StrDup(10, "·"), 10)
+                    ToolStripProcésEnCurs.Text = miva2 & " / " & Dtb.Rows.Count
+                    StatusStrip1.Refresh()
+
+                Next
+                mCnn.Close()
+                mCnn.Dispose()
+                Me.Cursor = Cursors.Default
+                MsgBox(Trad(23.002, "Ordenació finalitzada", False))
+            Else
+                mCnn.Close()
+                mCnn.Dispose()
+            End If
+
             Dtb.Dispose()
             Adp.Dispose()
             Cnn.Close()
             Cnn.Dispose()
-            Exit Sub
-        End If
-
-        ' This ordering sets the new numbering sequence: by entry date, then entry number, then
-        ' line. Rows with the same keys keep whatever order the database returns.
-        SQL = "SELECT IvaSup.IvSId, IvaSup.IvSNúmero, AssentDet.AsDLínia, AssentCap.AsCData FROM (IvaSup LEFT JOIN (AssentCap RIGHT JOIN AssentDet ON AssentCap.AscIdCap = AssentDet.AsdIdCap) ON IvaSup.IvSAsdIdDet = AssentDet.AsdIdDet) LEFT JOIN Comptes ON AssentDet.AsdCompte = Comptes.ComCodi Where IvSNúmero >= ? And IvSNúmero <= ?"
-        SQL = SQL & " Order by AsCData, AsCNúmero, AsDLínia"
-
-        Adp = New OleDb.OleDbDataAdapter(SQL, Cnn)
-        Adp.SelectCommand.Parameters.AddWithValue("@A", CLng(txtNúmeroA.Text))
-        Adp.SelectCommand.Parameters.AddWithValue("@Z", CLng(txtNúmeroZ.Text))
-        Dtb = New DataTable
-        Adp.Fill(Dtb)
-
-        mNumerador = CLng(txtNúmeroA.Text)
-        ' Numbering starts at the first number of the range, but never below 1.
-        mNumerador = Math.Max(1, mNumerador)
-
-        Dim mIvaSup As New clsGwIvaSup
-        ' Writes go through a second, writable connection. The connection opened above uses the
-        ' read-only string and is used only for the two queries.
-        mCnn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
-        mCnn.Open()
-
-        mMissatge = Replace(Trad(1730.002, "Heu seleccionat # registres.", False), "#", Dtb.Rows.Count) & fCR(1) & Replace(Trad(1730.003, "Es renumeraran consecutivament del # fins al @.", False), "#", mNumerador)
-        ' The last number is the start plus the row count minus one. For example, starting at 5
-        ' with 20 rows gives 5 to 24.
-        mMissatge = Replace(mMissatge, "@", (mNumerador + CLng(Dtb.Rows.Count) - 1))
-        miva2 = 0
-        If MsgBox(mMissatge, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            For Each Dwr In Dtb.Rows
-                Me.Cursor = Cursors.WaitCursor
-                Call mIvaSup.Carregar(LaActual, CStr(Dwr.Item("IvSId")), mCnn)
-                ' Rows that already have their target number are not saved again.
-                If mIvaSup.IvSNúmero = mNumerador Then
-                Else
-                    mIvaSup.IvSNúmero = mNumerador
-                    Call mIvaSup.Desar(LaActual, mCnn)
-                End If
-                ' The counter advances for every row, including unsaved ones, so the numbers stay
-                ' consecutive.
-                mNumerador = mNumerador + 1
-
-                miva2 = miva2 + 1
-                mProgrés = CInt(Int(10 * (miva2 + 1) / Dtb.Rows.Count))
-                ToolStripBarraProgrés.Text = Strings.Left(StrDup(mProgrés, "█") & StrDup(10, "·"), 10)
-                ToolStripProcésEnCurs.Text = miva2 & " / " & Dtb.Rows.Count
-                StatusStrip1.Refresh()
-
-            Next
-            mCnn.Close()
-            mCnn.Dispose()
-            Me.Cursor = Cursors.Default
-            MsgBox(Trad(23.002, "Ordenació finalitzada", False))
-        Else
-            mCnn.Close()
-            mCnn.Dispose()
-        End If
-
-        Dtb.Dispose()
-        Adp.Dispose()
-        Cnn.Close()
-        Cnn.Dispose()
-        Me.Close()
+            Me.Close()
         Finally
             If Not Me.IsDisposed Then Me.Cursor = Cursors.Default
             If mCnn IsNot Nothing Then mCnn.Dispose()

@@ -676,23 +676,23 @@ Public Class frmIvaSupSiiExcel
                 If MsgBox(mMsg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim mSql As String
                     Using mCn As New OleDb.OleDbConnection(LaActual.CadenaConnexió)
-                    mCn.Open()
-                    Dim mIdIva As Long
-                    For Each mDr3 As DataGridViewRow In dgv1.SelectedRows
-                        mIdIva = mDr3.Cells("IvSId").Value
-                        Select Case xMarca
-                            Case "11"
-                                ' xMarca is always one of the four literals passed by the buttons,
-                                ' and IvSId is numeric.
-                                mSql = "UPDATE IvaSup Set IvSSiiTramesa = '" & xMarca & "', " & "IvSBloquejat  = True WHERE IvSId = " & mIdIva
-                            Case Else
-                                mSql = "UPDATE IvaSup Set IvSSiiTramesa = '" & xMarca & "' WHERE IvSId = " & mIdIva
-                        End Select
-                        Dim mCmd As New OleDb.OleDbCommand(mSql, mCn)
-                        mCmd.ExecuteNonQuery()
-                    Next
-                    mCn.Close()
-                    mCn.Dispose()
+                        mCn.Open()
+                        Dim mIdIva As Long
+                        For Each mDr3 As DataGridViewRow In dgv1.SelectedRows
+                            mIdIva = mDr3.Cells("IvSId").Value
+                            Select Case xMarca
+                                Case "11"
+                                    ' xMarca is always one of the four literals passed by the buttons,
+                                    ' and IvSId is numeric.
+                                    mSql = "UPDATE IvaSup Set IvSSiiTramesa = '" & xMarca & "', " & "IvSBloquejat  = True WHERE IvSId = " & mIdIva
+                                Case Else
+                                    mSql = "UPDATE IvaSup Set IvSSiiTramesa = '" & xMarca & "' WHERE IvSId = " & mIdIva
+                            End Select
+                            Dim mCmd As New OleDb.OleDbCommand(mSql, mCn)
+                            mCmd.ExecuteNonQuery()
+                        Next
+                        mCn.Close()
+                        mCn.Dispose()
                     End Using
                     zOmplirGrid()
                 End If

@@ -132,36 +132,36 @@ Public Class frmIvaTipusHabituals
       conConnexió.Open()                                                ' Obrim la connexió
       Try
 
-      sSQL = "Select * from TipusIva"
-      daTipIVA = New OleDb.OleDbDataAdapter(sSQL, conConnexió)
-      dtTipIVA = New DataTable
-      daTipIVA.Fill(dtTipIVA)
+        sSQL = "Select * from TipusIva"
+        daTipIVA = New OleDb.OleDbDataAdapter(sSQL, conConnexió)
+        dtTipIVA = New DataTable
+        daTipIVA.Fill(dtTipIVA)
 
-      Dim RowAnt As Boolean
-      For Each rowTip In dtTipIVA.Rows                  ' Del que hi ha a la base de dades (%), incorporar els que no hi són al grid
-        RowAnt = False
-        For Each GridRow As DataGridViewRow In dgv1.Rows   ' comprovem que no hi sigui ja...
-          ' Each TipusIva record holds one percentage for one type ("R" or "S"). Matching on
-          ' percentage merges both types of the same rate into a single grid row with both boxes
-          ' ticked.
-          If GridRow.Cells("TpIPercent").Value = rowTip("TpIPercent") Then
-            If rowTip("TpIRS") = "R" Then GridRow.Cells("Rep").Value = True
-            If rowTip("TpIRS") = "S" Then GridRow.Cells("Sup").Value = True
-            RowAnt = True
+        Dim RowAnt As Boolean
+        For Each rowTip In dtTipIVA.Rows                  ' Del que hi ha a la base de dades (%), incorporar els que no hi són al grid
+          RowAnt = False
+          For Each GridRow As DataGridViewRow In dgv1.Rows   ' comprovem que no hi sigui ja...
+            ' Each TipusIva record holds one percentage for one type ("R" or "S"). Matching on
+            ' percentage merges both types of the same rate into a single grid row with both boxes
+            ' ticked.
+            If GridRow.Cells("TpIPercent").Value = rowTip("TpIPercent") Then
+              If rowTip("TpIRS") = "R" Then GridRow.Cells("Rep").Value = True
+              If rowTip("TpIRS") = "S" Then GridRow.Cells("Sup").Value = True
+              RowAnt = True
+            End If
+          Next
+          If Not RowAnt Then
+            ' A usual rate that is not among the current rates gets its own row with empty
+            ' observations.
+            dgv1.Rows.Add(rowTip("TpIPercent"), rowTip("TpIRS") = "R", rowTip("TpIRS") = "S", "")
           End If
         Next
-        If Not RowAnt Then
-          ' A usual rate that is not among the current rates gets its own row with empty
-          ' observations.
-          dgv1.Rows.Add(rowTip("TpIPercent"), rowTip("TpIRS") = "R", rowTip("TpIRS") = "S", "")
-        End If
-      Next
 
-      dtTipIVA.Dispose()
-      daTipIVA.Dispose()
+        dtTipIVA.Dispose()
+        daTipIVA.Dispose()
       Finally
-      conConnexió.Close()                                                ' Tanquem la connexió
-      conConnexió.Dispose()
+        conConnexió.Close()                                                ' Tanquem la connexió
+        conConnexió.Dispose()
       End Try
 
       ' The grid is kept in descending percentage order, the same order the first query uses.
