@@ -3504,7 +3504,7 @@ INSERT INTO Missatges (MisId, MisCA) VALUES
  (9510, 'Clave'),
  (9511, 'Clau d''operació (mod.340)');
 
--- The 347 job's texts (frmResum347EditCarta, frmResum347.6): the letter's greeting; its default body,
+-- The 347 job's texts (frmResum347EditCarta, frmResum347.Exportar): the letter's greeting; its default body,
 -- whose three pieces are joined as they are, #1# becoming the minimum amount and #2# the year; its
 -- farewell, two lines; the export's advice when a contact person or telephone is typed that the
 -- accounting lacks.
