@@ -480,8 +480,8 @@ Partial Public Class frmIvaRepSiiExcel
             ObjEx.Quit()
             ObjEx = Nothing
 
-            Dim fStmNastyStr As String = Gw.Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?")
-            If MsgBox(fStmNastyStr, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1) = MsgBoxResult.Yes Then
+            Dim fMsg As String = Gw.Trad("Voleu visualitzar el document excel creat ?{ES}Desea visualizar el documento excel creado ?")
+            If MsgBox(fMsg, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1) = MsgBoxResult.Yes Then
                 ' Opens the saved file with the program associated with .xls, independently of the
                 ' Excel instance used to build it.
                 ObrirAmbElSistema(fExcelCami)
