@@ -1584,13 +1584,13 @@ Public Class frmComptesAnuals
                         qt2DA.Fill(qt2TAB)
                         mCMD = New OleDb.OleDbCommandBuilder(qt2DA)
                         qt2DA.UpdateCommand = mCMD.GetUpdateCommand()
-                        For Each qt2Ross In qt2TAB.Rows
+                        For Each qt2Row In qt2TAB.Rows
                             If LaTemporal.BalOficialRow("BOOcultar") Then
-                                qt2Ross("BOOcultar") = True
+                                qt2Row("BOOcultar") = True
                                 qt2DA.Update(qt2TAB)
                             End If
                             Exit For
-                        Next qt2Ross
+                        Next qt2Row
                         qt2TAB.AcceptChanges()
                         qt2TAB.Dispose()
                         qt2DA.Dispose()
@@ -1626,7 +1626,7 @@ Public Class frmComptesAnuals
     Private Sub zImprimir()
         Dim mFrmVwr As New frmCrViewer(), mTableLogonInf As New CrystalDecisions.Shared.TableLogOnInfo(), mConnInf As New CrystalDecisions.Shared.ConnectionInfo()
         Dim mMes As Integer
-        Dim whereDoWeKnowFrom As String
+        Dim mExercici As String
 
         Try
             Me.Cursor = Cursors.WaitCursor 'Esperar...sisplau
@@ -1645,8 +1645,8 @@ Public Class frmComptesAnuals
             Next
 
             mMes = Strings.Left(comboPeriode.Text, 2)
-            whereDoWeKnowFrom = Trad(19, "Exercici", False) & ": " & LaActual.AnyInici
-            If LaActual.MesInici <> 1 Then whereDoWeKnowFrom &= "-" & LaActual.AnyInici + 1
+            mExercici = Trad(19, "Exercici", False) & ": " & LaActual.AnyInici
+            If LaActual.MesInici <> 1 Then mExercici &= "-" & LaActual.AnyInici + 1
 
             PasParamCR(mFrmVwr.mCryRpt, "pNomEmpresa", LaActual.Nom)
 
