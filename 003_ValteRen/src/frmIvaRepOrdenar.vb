@@ -160,17 +160,17 @@ Public Class frmIvaRepOrdenar
             DBAdapte.Fill(TaulaIvaR)
             ' The first new number is never below 1, so a start of 0 (the default text) renumbers from
             ' 1.
-            Dim mAftNti As Long : mAftNti = CLng(Me.txtNúmeroA.Text)
-            mAftNti = Math.Max(1, mAftNti)
+            Dim mNumerador As Long : mNumerador = CLng(Me.txtNúmeroA.Text)
+            mNumerador = Math.Max(1, mNumerador)
             Dim mGwIvaR As New clsGwIvaRep
             DBCnx = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
             DBCnx.Open()
             Registres = 0
             Missatge = Replace(Trad(1730.002, "Heu seleccionat # registres.", False), "#", CStr(TaulaIvaR.Rows.Count)) & fCR(1) _
-                     & Replace(Trad(1730.003, "Es renumeraran consecutivament del # fins al @.", False), "#", CStr(mAftNti))
+                     & Replace(Trad(1730.003, "Es renumeraran consecutivament del # fins al @.", False), "#", CStr(mNumerador))
             ' The last number is the first plus the row count minus one; starting at 5 with 20 rows
             ' gives 5 to 24.
-            Missatge = Replace(Missatge, "@", CStr(mAftNti + TaulaIvaR.Rows.Count - 1))
+            Missatge = Replace(Missatge, "@", CStr(mNumerador + TaulaIvaR.Rows.Count - 1))
             ' Nothing is written unless the user answers Yes. The write connection is closed on both
             ' answers.
             If MsgBox(Missatge, vbYesNo) = vbYes Then
@@ -179,12 +179,12 @@ Public Class frmIvaRepOrdenar
                     ' The same object is reloaded for each row before it is compared and saved.
                     mGwIvaR.Carregar(LaActual, Fila.Item("IvRId"), DBCnx)
                     ' Rows that already have their target number are not saved again.
-                    If mGwIvaR.IvRNúmero = mAftNti Then
+                    If mGwIvaR.IvRNúmero = mNumerador Then
                     Else
-                        mGwIvaR.IvRNúmero = mAftNti
+                        mGwIvaR.IvRNúmero = mNumerador
                         mGwIvaR.Desar(LaActual, DBCnx)
                     End If
-                    mAftNti = mAftNti + 1
+                    mNumerador = mNumerador + 1
                     Registres = Registres + 1
                     ProgressBar = Int(10 * (Registres + 1) / TaulaIvaR.Rows.Count)
                     ToolStripBarraProgrés.Text = Microsoft.VisualBasic.Left(StrDup(ProgressBar, "█") & StrDup(10, "·"), 10)
