@@ -331,7 +331,7 @@ FinsTotal:
         ' itself is not part of the result.
         Dim rDcIban As String = ""
         Dim lCâdena As String
-        Dim lReñelleria, lResultatIBan As Integer
+        Dim lResidu, lResultatIBan As Integer
         Dim lTrosIban As String, lAlfabet As String
         Dim lApuntador As Integer
         Try
@@ -351,12 +351,12 @@ FinsTotal:
             ' long the account is.
             For lApuntador = 1 To Microsoft.VisualBasic.Len(lCâdena)
                 ' Calculem el mòdul 97 dígit a dígit per a no desbordar.
-                lTrosIban = CStr(lReñelleria) & Mid(lCâdena, lApuntador, 1)
-                lReñelleria = CInt(lTrosIban) Mod 97
+                lTrosIban = CStr(lResidu) & Mid(lCâdena, lApuntador, 1)
+                lResidu = CInt(lTrosIban) Mod 97
             Next
             ' 98 minus the remainder gives 2 to 98. Format "00" pads single values, so 7 becomes
             ' "07".
-            lResultatIBan = 98 - lReñelleria
+            lResultatIBan = 98 - lResidu
             rDcIban = xPaís & Format(lResultatIBan, "00")
         Catch lError As Exception
             MsgBox("dcIBAN de " & xPaís & " " & xCCC & fCR() & lError.Message)
