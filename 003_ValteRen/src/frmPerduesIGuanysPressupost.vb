@@ -362,7 +362,7 @@ Public Class frmPerduesIGuanysPressupost
             Dim i As Integer
 
             For i = 0 To upperBound
-                Dim cleef = values(i, 0).ToString()
+                Dim clave = values(i, 0).ToString()
                 Dim value = values(i, 1).ToString()
 
                 ' Agregar el código correspondiente con el formato correcto
@@ -387,7 +387,7 @@ Public Class frmPerduesIGuanysPressupost
             Dim i As Integer
 
             For i = 0 To upperBound
-                Dim cleef = values1(i, 0).ToString()
+                Dim clave = values1(i, 0).ToString()
                 Dim value = values1(i, 1).ToString()
 
                 ' Agregar el código correspondiente con el formato correcto
