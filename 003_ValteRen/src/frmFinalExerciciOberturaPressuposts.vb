@@ -267,25 +267,25 @@ Public Class frmFinalExerciciOberturaPressuposts
                 myReader.Close()
             Next
             For Each mpartida As String In wLlistaPartides
-                Dim paridesdominicode As String = ""
-                Dim parsolestaId As Integer = 0
+                Dim mParDesc As String = ""
+                Dim mParIdVell As Integer = 0
                 mSql = "SELECT ParDesc FROM Partides WHERE ParCodi = ?"
                 mCmd = New OleDb.OleDbCommand(mSql, mConnVella)
                 mCmd.Parameters.AddWithValue("@ParCodi", mpartida)
                 mItm = mCmd.ExecuteScalar
                 If Not IsDBNull(mItm) And mItm.GetType = GetType(String) Then
-                    paridesdominicode = mItm
+                    mParDesc = mItm
                 End If
                 mSql = "SELECT ParId FROM Partides WHERE ParCodi = ?"
                 mCmd = New OleDb.OleDbCommand(mSql, mConnVella)
                 mCmd.Parameters.AddWithValue("@ParCodi", mpartida)
                 mItm = mCmd.ExecuteScalar
                 If Not IsDBNull(mItm) And mItm.GetType = GetType(Integer) Then
-                    parsolestaId = mItm
+                    mParIdVell = mItm
                 End If
                 Dim mparId1 As Long = clsCP.Crear(Nothing, mpartida, mConnNova, True, mConnVella)
                 mLlistaParId.Add(mparId1)
-                mLlistaParIdVell.Add(parsolestaId)
+                mLlistaParIdVell.Add(mParIdVell)
             Next
             For Each row As DataGridViewRow In dgv1.SelectedRows
                 dgv1.CurrentCell = row.Cells("PreCodi")
