@@ -618,8 +618,8 @@ Public Class frmAssentaments
                 xComando = "SELECT Count (*) as xQuants FROM AssentCap WHERE AscData <= " & aSqlDate(CDate(LaActual.DataBloqueig), True) & _
                             "   And AscDiari & '' = " & aSqlString(LaActual.DiariActiuId)
                 Dim xCommand As OleDbCommand = New OleDbCommand(xComando, xConn)
-                Dim xNomillar As Object = xCommand.ExecuteScalar()
-                If xNomillar > 0 Then
+                Dim xQuants As Object = xCommand.ExecuteScalar()
+                If xQuants > 0 Then
                     Dim xMissatge As String = Trad(46.003, "Hi ha algun registre bloquejat") & fCR(2) & Trad(6110.11, "Bloquejar qualsevol moviment fins a la data:") & "  " & LaActual.DataBloqueig
                     Me.Cursor = Cursors.Default
                     MsgBox(xMissatge, MsgBoxStyle.Exclamation)
