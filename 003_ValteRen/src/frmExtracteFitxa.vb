@@ -415,12 +415,12 @@ Public Class frmExtracteFitxa
                 ' currency filter, because a filtered sum can never match the stored totals. It
                 ' must also stay before the loop over additional files: at this point xDeure and
                 ' xHaver hold only the current company's lines.
-                Dim xCérc2 As Boolean = optVerificacióTots.Checked
-                If xCérc2 AndAlso LaActual.OpcióDivisa Then
-                    If comboDivises.Items.Count > 1 Then xCérc2 = (comboDivises.Text = comboDivises.Items(0))
+                Dim xComprovarAcumulats As Boolean = optVerificacióTots.Checked
+                If xComprovarAcumulats AndAlso LaActual.OpcióDivisa Then
+                    If comboDivises.Items.Count > 1 Then xComprovarAcumulats = (comboDivises.Text = comboDivises.Items(0))
                 End If
 
-                If xCérc2 Then
+                If xComprovarAcumulats Then
                     ' Differences are rounded to 2 decimals before comparing, so tiny
                     ' floating-point drift is not reported. Example: a summed Deure of 1000.004
                     ' against a stored 1000.00 rounds to 0.00 and raises no warning.
