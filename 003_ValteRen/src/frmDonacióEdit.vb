@@ -218,7 +218,7 @@ Public Class frmDonacióEdit
 
     Private Sub zOmplirTxts()
         Try
-            Dim mRiba As OleDbConnection
+            Dim mConn As OleDbConnection
             Dim mRstDonació As DataTable
             Dim mRstDonacióDa As OleDbDataAdapter
             Dim mSQL As String
@@ -243,15 +243,15 @@ Public Class frmDonacióEdit
                 Dim Compte As New clsGwCompte
                 Dim Nif As String = ""
                 '-----------
-                mRiba = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
-                mRiba.Open()
+                mConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)
+                mConn.Open()
                 Try
-                    mRstDonacióDa = New OleDbDataAdapter(mSQL, mRiba)
+                    mRstDonacióDa = New OleDbDataAdapter(mSQL, mConn)
                     mRstDonacióDa.SelectCommand.Parameters.AddWithValue("@AsdIdCap", mClsAssentCap.AscIdCap)
                     mRstDonacióDa.SelectCommand.Parameters.AddWithValue("@AsdLinia", mClsAssentDet.AsdLínia)
                     mRstDonacióDa.Fill(mRstDonació)
                 Finally
-                    mRiba.Dispose()
+                    mConn.Dispose()
                 End Try
                 '----------------
                 mClsDonació.Buidar()
