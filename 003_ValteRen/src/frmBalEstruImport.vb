@@ -195,12 +195,12 @@ Public Class frmBalEstruImport
     End Sub
 
     Private Sub btnTriaComptabilitat_Click(sender As System.Object, e As System.EventArgs) Handles btnTriaComptabilitat.Click
-        Dim xCtaDone As String = ""
-        xCtaDone = zExplorar(LaActual.Camí)
-        txtAnexa.Text = xCtaDone
+        Dim xCamí As String = ""
+        xCamí = zExplorar(LaActual.Camí)
+        txtAnexa.Text = xCamí
         ' An empty path means the dialog was cancelled, and the grid is left as it was.
-        If xCtaDone = "" Then Exit Sub
-        If LaAnexa.Carregar(xCtaDone, True, True, True, "") Then
+        If xCamí = "" Then Exit Sub
+        If LaAnexa.Carregar(xCamí, True, True, True, "") Then
             zCarregarDGV()
         End If
     End Sub
