@@ -279,7 +279,7 @@ Public Class frmBalOficialImportació
                     'en termes de comptes que no són al mmodel oficial
                     lblProcésEnCurs.Text = ""
                     lblProcésEnCurs.Visible = True
-                    Dim xBOdo As New clsGwBOCompte
+                    Dim xCompteBO As New clsGwBOCompte
                     Dim xNoCompatRow As DataRow
                     For Each XrowData As DataRow In mOrigTable.Rows
                         ' The loop blocks the UI thread, so Refresh is needed for the label to
@@ -292,7 +292,7 @@ Public Class frmBalOficialImportació
                         xNoCompatRow = LaTemporal.BalOficialNoCompatTable.Rows.Find(XrowData("BOComCom") & "")
                         If IsNothing(xNoCompatRow) Then
                             'el crear
-                            With xBOdo
+                            With xCompteBO
                                 .BOComPGC = XrowData("BOComPGC") & ""
                                 .BOComBO = XrowData("BOComBO") & ""
                                 .BOComCom = XrowData("BOComCom") & ""
