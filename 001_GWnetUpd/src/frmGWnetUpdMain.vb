@@ -247,23 +247,23 @@ Public Class frmGWnetUpdMain
 
         Try
             Dim NomFitx As Boolean = False
-            Dim mVScodeScript As String = ""
+            Dim VersióInstalada As String = ""
 
             For Each row As DataGridViewRow In dgv1.SelectedRows
                 mPrograma = row.Cells("VerPrograma").Value
 
                 Select Case mPrograma
                     Case "GWReport"
-                        mVScodeScript = mVersióGwReportInstalada
+                        VersióInstalada = mVersióGwReportInstalada
 
                     Case "GemWin"
-                        mVScodeScript = mVersióGemWinInstalada
+                        VersióInstalada = mVersióGemWinInstalada
 
                     Case "GemCar"
-                        mVScodeScript = mVersióGemCarInstalada
+                        VersióInstalada = mVersióGemCarInstalada
 
                     Case "SII"
-                        mVScodeScript = mVersióSiiInstalada
+                        VersióInstalada = mVersióSiiInstalada
 
                 End Select
 
@@ -285,7 +285,7 @@ Public Class frmGWnetUpdMain
                     .ActPrograma = mPrograma
                     .ActResultat = "PI"
                     .ActVersioDesc = mVerZip
-                    .ActVersioAnt = mVScodeScript
+                    .ActVersioAnt = VersióInstalada
                     .ActWinPc = Dns.GetHostName()
                     .ActWinUser = Replace(mWinIdent.Name, "\", "··")
                     mActId = .CrearNouRegistre(mMySqlConn)
