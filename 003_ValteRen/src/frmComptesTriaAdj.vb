@@ -392,7 +392,7 @@ Public Class frmComptesTriaAdj
                         Next
                         TreeView1.Nodes.Add(mNod)
                         ' The code is compared below with the string prefix of later codes.
-                        mNods(0) = CStr(mCodi)
+                        mNods(0) = mCodi
                         mDescs(0) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(1) Then
@@ -419,7 +419,7 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes.Add(mNod)
-                        mNods(1) = CStr(mCodi)
+                        mNods(1) = mCodi
                         mDescs(1) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(2) Then
@@ -458,7 +458,7 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes.Add(mNod)
-                        mNods(2) = CStr(mCodi)
+                        mNods(2) = mCodi
                         mDescs(2) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(3) Then
@@ -512,7 +512,7 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes(mNumNivell(2)).Nodes.Add(mNod)
-                        mNods(3) = CStr(mCodi)
+                        mNods(3) = mCodi
                         mDescs(3) = mDesc
 
                     ElseIf mNivell = LaActual.Nivells(4) Then
@@ -581,7 +581,7 @@ Public Class frmComptesTriaAdj
                             mNumNivell(mN) = -1
                         Next
                         TreeView1.Nodes(mNumNivell(0)).Nodes(mNumNivell(1)).Nodes(mNumNivell(2)).Nodes(mNumNivell(3)).Nodes.Add(mNod)
-                        mNods(4) = CStr(mCodi)
+                        mNods(4) = mCodi
                         mDescs(4) = mDesc
 
                     Else
