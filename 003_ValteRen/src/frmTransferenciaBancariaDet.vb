@@ -109,7 +109,7 @@ Public Class frmTransferenciaBancariaDet
         End With
     End Sub
 
-    Private Sub txtVenPagImport_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTrBnDetImport.LostFocus
+    Private Sub txtTrBnDetImport_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTrBnDetImport.LostFocus
         txtTrBnDetImport.Text = PuntToComa(txtTrBnDetImport.Text, True)
         ' The red flag is set here when the amounts differ, and cleared when they match.
         If txtTrBnDetImport.Text <> mClsTransDet.ClsVencimPaga.VenPagImport Then txtTrBnDetImport.BackColor = Color.Red Else txtTrBnDetImport.ResetBackColor()
