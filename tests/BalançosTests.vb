@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Trial balance, structured balances and the official annual accounts (jobs 37-39), opened from
+''' Trial balance, structured balances and the official annual accounts, opened from
 ''' the main menu's listings on an accounting the program created.
 ''' </summary>
 <Collection("Programa")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The accounting files (jobs.md §4, jobs 2 to 7): open, switch and close one from the Comptabilitats
+''' The accounting files: open, switch and close one from the Comptabilitats
 ''' menu, create one from the current one, consolidate several, its characteristics and special
 ''' accounts, compacting and upgrading it; each opened from the main menu as the user opens it.
 ''' </summary>

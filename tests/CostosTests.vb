@@ -1,5 +1,5 @@
 ''' <summary>
-''' Cost accounting (jobs 32 and 33), opened from the main menu of an accounting made with the cost
+''' Cost accounting, opened from the main menu of an accounting made with the cost
 ''' option (centres of 2 characters), with an expense posted to centre A1.
 ''' </summary>
 <Collection("Programa")>

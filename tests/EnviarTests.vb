@@ -1,7 +1,7 @@
 Imports ICSharpCode.SharpZipLib.Zip
 
 ''' <summary>
-''' Backing up and sending the accounting (job 8), opened from the main menu's Utilitats actual:
+''' Backing up and sending the accounting, opened from the main menu's Utilitats actual:
 ''' a zipped copy attached to a new mail (the Outlook stand-in writes it as an .eml), and an upload
 ''' to the loopback FTP server that stubs/servers/start.sh runs.
 ''' </summary>

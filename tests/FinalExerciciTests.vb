@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports System.Threading
 
 ''' <summary>
-''' The year end (jobs 41 and 42), opened from the main menu's Final d'Exercici on an accounting the
+''' The year end, opened from the main menu's Final d'Exercici on an accounting the
 ''' program created, its entries posted in its first month.
 ''' </summary>
 <Collection("Programa")>

@@ -3,7 +3,7 @@ Imports System.Threading
 Imports ClosedXML.Excel
 
 ''' <summary>
-''' The journal-entry imports (job 45), each opened from the main menu's Utilitats actual >
+''' The journal-entry imports, each opened from the main menu's Utilitats actual >
 ''' Importació de dades on an accounting the program created, with an input file made as the
 ''' importer reads it.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The VAT books (jobs 17-19), opened from the main menu on an accounting the program created.
+''' The VAT books, opened from the main menu on an accounting the program created.
 ''' </summary>
 <Collection("Programa")>
 Public Class IvaTests

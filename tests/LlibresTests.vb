@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The journal and the ledger (jobs.md §4, jobs 15 and 16): the journal listing and its monthly
+''' The journal and the ledger: the journal listing and its monthly
 ''' summary, and an account's statement on screen and printed; each opened from the main menu, on an
 ''' accounting with three entries posted and added into the chart's balances.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports System.Threading
 
 ''' <summary>
-''' The analytical listings (job 40), opened from the main menu's listings on an accounting the
+''' The analytical listings, opened from the main menu's listings on an accounting the
 ''' program created, with a sale to a client and an expense posted in its first month.
 ''' </summary>
 <Collection("Programa")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Master data (jobs.md §4, jobs 10 to 12): the official chart (PGC) consulted from Utilitats, the tax
+''' Master data: the official chart (PGC) consulted from Utilitats, the tax
 ''' identification records, and the banks, currencies and usual VAT rates of the Arxius menu; each
 ''' opened from the main menu as the user opens it.
 ''' </summary>

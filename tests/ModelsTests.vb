@@ -1,5 +1,5 @@
 ''' <summary>
-''' The tax returns' registers (jobs 20-22): IRPF withholdings, donations (model 182) and model 347,
+''' The tax returns' registers: IRPF withholdings, donations (model 182) and model 347,
 ''' opened from the main menu on an accounting the program created with those modules.
 ''' </summary>
 <Collection("Programa")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Budget items, budgets and their reports (jobs 34-36), opened from the main menu's toolbar and
+''' Budget items, budgets and their reports, opened from the main menu's toolbar and
 ''' the cost listings of an accounting made with the cost option (centres of 2 characters).
 ''' </summary>
 <Collection("Programa")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The program's own jobs under Utilitats (job 47): its options, the system information and the help
+''' The program's own jobs under Utilitats: its options, the system information and the help
 ''' listings, opened from the main menu as the user opens them.
 ''' </summary>
 <Collection("Programa")>

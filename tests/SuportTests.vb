@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' The main menu's support jobs that reach the vendor's hosts (jobs 48 and 49), against the
+''' The main menu's support jobs that reach the vendor's hosts, against the
 ''' loopback stand-ins of stubs/servers/start.sh.
 ''' </summary>
 <Collection("Programa")>

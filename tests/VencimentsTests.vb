@@ -1,5 +1,5 @@
 ''' <summary>
-''' Due dates and payments (jobs 23-25): receivables, payables and SEPA transfers, opened from the
+''' Due dates and payments: receivables, payables and SEPA transfers, opened from the
 ''' main menu on an accounting the program created with both due-date modules.
 ''' </summary>
 <Collection("Programa")>
