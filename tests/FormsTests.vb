@@ -1,8 +1,8 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The eleven forms the first commit's code opens but did not hold, each opened as its caller opens
-''' it, on an accounting the program created and loaded as the menu does.
+''' Forms that the main menu or another window opens, each opened as its caller opens it, on an
+''' accounting the program created and loaded as the menu does.
 ''' </summary>
 <Collection("Programa")>
 Public Class FormsTests

@@ -1,5 +1,5 @@
 ' Stand-in for System.Data.OleDb over SQLite (Mono.Data.Sqlite): the Jet SQL translator.
-' The given code sends Jet SQL unchanged; each statement is translated here on its way to SQLite
+' The program sends Jet SQL unchanged; each statement is translated here on its way to SQLite
 ' (cached by its text): #date# literals, & concatenation, True/False as -1/0, Left/Right/IsNull/
 ' Mid/Len, TOP n, / as real division, @@IDENTITY, DELETE [t.]* FROM, UPDATE ... JOIN ... SET and
 ' tables of another file (IN '<file>', [;DATABASE=...].T), which the command attaches.
