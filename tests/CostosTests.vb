@@ -104,7 +104,7 @@ Public Class CostosTests
         Assert.Equal(Format(250, "#,0.00"), xDeure)
     End Sub
 
-    ' The report the last viewer opened, and the value it was given for xParàmetre.
+    ' The last report viewer opened.
     Private Shared Function zVisor() As frmCrViewer
         Return Application.OpenForms.OfType(Of frmCrViewer).Last()
     End Function
