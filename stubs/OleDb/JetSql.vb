@@ -716,9 +716,9 @@ Namespace Global.System.Data.OleDb
             For i = 0 To Functions.Length - 1
                 Dim a = Attributes(i), name = FunctionNames(i)
                 Select Case a.FuncType
-                    Case FunctionType.Collation : sqlite3_create_collation(db, name, 1, New IntPtr(i), CompareCb)
-                    Case FunctionType.Aggregate : sqlite3_create_function(db, name, a.Arguments, 1, New IntPtr(i), Nothing, StepCb, FinalCb)
-                    Case Else : sqlite3_create_function(db, name, a.Arguments, 1, New IntPtr(i), InvokeCb, Nothing, Nothing)
+                    Case FunctionType.Collation : sqlite3_create_collation(db, name, CollationEncodingEnum.UTF8, New IntPtr(i), CompareCb)
+                    Case FunctionType.Aggregate : sqlite3_create_function(db, name, a.Arguments, CollationEncodingEnum.UTF8, New IntPtr(i), Nothing, StepCb, FinalCb)
+                    Case Else : sqlite3_create_function(db, name, a.Arguments, CollationEncodingEnum.UTF8, New IntPtr(i), InvokeCb, Nothing, Nothing)
                 End Select
             Next
         End Sub
@@ -734,10 +734,10 @@ Namespace Global.System.Data.OleDb
             For i = 0 To argc - 1
                 Dim v = Marshal.ReadIntPtr(argv, i * IntPtr.Size)
                 Select Case sqlite3_value_type(v)
-                    Case 1 : args(i) = sqlite3_value_int64(v)
-                    Case 2 : args(i) = sqlite3_value_double(v)
-                    Case 3 : args(i) = Encoding.UTF8.GetString(zBytes(sqlite3_value_blob(v), sqlite3_value_bytes(v)))
-                    Case 4 : args(i) = zBytes(sqlite3_value_blob(v), sqlite3_value_bytes(v))
+                    Case TypeAffinity.Int64 : args(i) = sqlite3_value_int64(v)
+                    Case TypeAffinity.Double : args(i) = sqlite3_value_double(v)
+                    Case TypeAffinity.Text : args(i) = Encoding.UTF8.GetString(zBytes(sqlite3_value_blob(v), sqlite3_value_bytes(v)))
+                    Case TypeAffinity.Blob : args(i) = zBytes(sqlite3_value_blob(v), sqlite3_value_bytes(v))
                     Case Else : args(i) = DBNull.Value
                 End Select
             Next
