@@ -44,8 +44,7 @@ Namespace Excel
 
         ' The file is read through a stream, so a workbook saved by SaveAs under an .xls name opens too.
         Public Function Open(Filename As String, Optional UpdateLinks As Object = Nothing, Optional [ReadOnly] As Object = Nothing) As Workbook
-            Dim ms As New MemoryStream(File.ReadAllBytes(Filename))
-            Return New Workbook(Me, New XLWorkbook(ms), Filename)
+            Return New Workbook(Me, New XLWorkbook(New MemoryStream(File.ReadAllBytes(Filename))), Filename)
         End Function
     End Class
 
