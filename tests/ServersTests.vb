@@ -178,9 +178,10 @@ Public Class ServersTests
         Assert.Equal("99.99.00|" & xZips(0), xFila)
     End Sub
 
-    ' The update behind Connectar: the zip is downloaded with the updater's credentials, its file
-    ' replaces the program's, the old one stays in Download\BackUp, the report of a module the
-    ' company lacks is dropped, and the result is logged on the server.
+    ' The update behind Connectar: the zip is downloaded over https (the server's certificate is
+    ' checked) with the updater's credentials, its file replaces the program's, the old one stays in
+    ' Download\BackUp, the report of a module the company lacks is dropped, and the result is logged
+    ' on the server.
     <Fact>
     Public Sub ActualitzacióSubstitueixElProgramaIDesaElResultat()
         IniciarPrograma()
@@ -202,8 +203,14 @@ Public Class ServersTests
         Dim xTipus = GetType(frmGWnetUpdMain)
         Dim xCamp = Function(n As String) xTipus.GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim xConn As New MySqlConnection(pbMySqlConnectionString)
+        Dim xCertificatDe As String = ""
         mono_runtime_set_main_args(1, {Path.Combine(xApp, "GWnetUpd.exe")})
         Try
+            Net.ServicePointManager.ServerCertificateValidationCallback =
+                Function(s, c, ch, errors)
+                    xCertificatDe = DirectCast(s, Net.HttpWebRequest).RequestUri.Host
+                    Return errors = Net.Security.SslPolicyErrors.None
+                End Function
             xConn.Open()
             modGWnetUpd.mEmpCostos = False
             modGWnetUpd.mEmpCartera = True
@@ -222,11 +229,13 @@ Public Class ServersTests
             Assert.True(xTipus.GetMethod("zDescarregar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, {"25.0.0"}))
             xTipus.GetMethod("zGestionarResultats", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(xForm, {"OK"})
         Finally
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
             xConn.Close()
             xForm.Dispose()
             IniciarPrograma()
         End Try
 
+        Assert.Equal("updates.example", xCertificatDe)
         Assert.Equal("nova", File.ReadAllText(Path.Combine(xApp, "ValteRen.exe")))
         Assert.Equal("antiga", File.ReadAllText(Path.Combine(xApp, "Download", "BackUp", "ValteRen.exe")))
         Assert.False(File.Exists(Path.Combine(xApp, "Centres.rpt")))

@@ -911,7 +911,7 @@ Public Class frmGWnetUpdMain
             '-Descarrega
             lblQuePassa.Text = "Download " & vbCrLf & mVerZip
             lblQuePassa.Refresh()
-            My.Computer.Network.DownloadFile("http://updates.example/GW_Update/" & mVerZip, mCamíArxiuDescarregar, "GWUser", "<password>")
+            My.Computer.Network.DownloadFile("https://updates.example/GW_Update/" & mVerZip, mCamíArxiuDescarregar, "GWUser", "<password>")
 
             If File.Exists(mCamíArxiuDescarregar) Then
                 '-Desenzipar el fitxer de l'actualització
