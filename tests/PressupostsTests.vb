@@ -346,6 +346,29 @@ Public Class PressupostsTests
         Assert.Empty(MsgBoxes.Vistos)
     End Sub
 
+    ' Adjudicacions > the item and budget pickers of the assign panel, with the codes typed: once
+    ' each picker is closed, no connection to the accounting is left open (SQLite then removes its
+    ' -wal file).
+    <Fact>
+    Public Sub TriaDePartidaIPressupostAAssignarTancaLaConnexió()
+        zPressupost()
+        QuanSObri(Of frmSeleccionaPartides)(Sub(t) t.Close())
+        QuanSObri(Of frmSeleccionaPressupost)(Sub(t) t.Close())
+        Dim xOberta As New List(Of Boolean)
+        QuanSObri(Of frmAdjudicacions)(Sub(f)
+                                           f.txtAssignaPressupost.Text = "OBRA1"
+                                           f.btnTriaPartida1.PerformClick()
+                                           xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+                                           f.txtAssignaPartida.Text = "P1"
+                                           f.btnTriaPressupost1.PerformClick()
+                                           xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+                                       End Sub)
+        Clicar(mMenú.ToolStripButton2)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal({False, False}, xOberta)
+    End Sub
+
     ' Lines 3 and 4 of the expense entry: xImport more on 629000001 for centre xCentre, with the
     ' budget and item given, and its counterpart on 572000001.
     Private Shared Sub zLíniaDespesa(xImport As Double, xCentre As String, Optional xPreId As Long = 0, Optional xParId As Long = 0)

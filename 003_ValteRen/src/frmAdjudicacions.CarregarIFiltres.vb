@@ -323,6 +323,7 @@ Partial Public Class frmAdjudicacions
         Else
             mPreId = ""
         End If
+        myConnexió.Close()
 
         Dim mCodi As String = TriaCodiPressupost(txtAssignaPartida.Text)
         If mCodi <> "" Then
@@ -368,6 +369,7 @@ Partial Public Class frmAdjudicacions
         Else
             mCenCodi = ""
         End If
+        myConnexió.Close()
 
         Dim mCodi As String = TriaPressupostFiltrat(txtAssignaPressupost.Text)
 
