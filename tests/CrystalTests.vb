@@ -1,4 +1,5 @@
 Imports System.Globalization
+Imports System.Reflection
 Imports System.Runtime.InteropServices
 Imports System.Threading
 
@@ -126,6 +127,27 @@ Public Class CrystalTests
         Finally
             xVisor.Close()
         End Try
+    End Sub
+
+    ' A report given a new query (CanviarConsultaSQL) gets that query's rows as its data, read from
+    ' the database its tables log on to.
+    <Fact>
+    Public Sub CanviarConsultaSQLDonaAlInformeLesFilesDeLaConsulta()
+        NovaComptabilitat()
+        CrearCompte("572000001")
+        MsgBoxes.Vigilar()
+        Using xRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+            xRpt.Load(Application.StartupPath & "\Comptes.rpt")
+            Dim xLogOn As New CrystalDecisions.Shared.TableLogOnInfo
+            xLogOn.ConnectionInfo.DatabaseName = LaActual.Camí
+            xLogOn.ConnectionInfo.Password = LaActual.PasswordMDB
+            xRpt.Database.Tables("Comptes").ApplyLogOnInfo(xLogOn)
+            modCrystalReports.CanviarConsultaSQL(xRpt, "Select ComCodi, ComDescripció From Comptes Where ComCodi = '572000001'")
+
+            Assert.Empty(MsgBoxes.Vistos)
+            Dim xDades = xRpt.GetType().GetField("mDataSource", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(xRpt)
+            Assert.Equal({"572000001", "Compte 572000001"}, Assert.IsType(Of DataTable)(xDades).Rows.Cast(Of DataRow).Single().ItemArray)
+        End Using
     End Sub
 
 End Class

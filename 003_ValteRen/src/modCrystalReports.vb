@@ -33,7 +33,14 @@ Friend Module modCrystalReports
     End Sub
     Public Sub CanviarConsultaSQL(ByVal xCryRpt As ReportDocument, ByVal novaConsulta As String)
         Try
-            xCryRpt.SetDataSource(novaConsulta)
+            ' The query runs on the database the report's tables log on to, and its rows become the
+            ' report's data.
+            Dim xCI As ConnectionInfo = xCryRpt.Database.Tables(0).LogOnInfo.ConnectionInfo
+            Dim xTaula As New DataTable
+            Using xDA As New OleDb.OleDbDataAdapter(novaConsulta, "Provider=Microsoft.Jet.OLEDB.4.0;Mode=Read;Data Source=" & xCI.DatabaseName & ";Jet OLEDB:Database Password=" & xCI.Password & ";")
+                xDA.Fill(xTaula)
+            End Using
+            xCryRpt.SetDataSource(xTaula)
         Catch ex As Exception
             ' Manejar errores si la consulta SQL es inválida o no se puede cambiar
             MsgBox("Error al cambiar la consulta SQL: " & ex.Message)
