@@ -3,6 +3,7 @@ Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ToolBar
 Imports System.Xml
 Imports System.Xml.Schema
 Imports System.Security.Cryptography.Xml
+Imports System.Security.Cryptography.X509Certificates
 
 ''' <summary>
 ''' Shows an invoice's elements and attributes as grid rows and holds the signature and schema
@@ -125,13 +126,21 @@ Public Class frmCarregaXML
             signedXml.LoadXml(CType(nodoFirma, XmlElement))
 
             ' Verificar la firma digital
-            Dim esValida As Boolean = signedXml.CheckSignature()
+            Dim esValida As Boolean = False
+            For Each clausula As KeyInfoClause In signedXml.KeyInfo
+                If TypeOf clausula Is KeyInfoX509Data Then
+                    For Each certificat As X509Certificate2 In CType(clausula, KeyInfoX509Data).Certificates
+                        esValida = esValida OrElse signedXml.CheckSignature(certificat, False)
+                    Next
+                End If
+            Next
 
             ' Mostrar el resultado de la verificación
             If esValida Then
                 ' Reached once per Signature element, since each LoadXml replaces the previous
-                ' signature. CheckSignature with no argument uses the key carried in that
-                ' signature's KeyInfo.
+                ' signature. The signature must check with a certificate carried in that
+                ' signature's KeyInfo, and that certificate must chain to a trusted root; a bare
+                ' key in KeyInfo proves nothing.
                 MsgBox("La firma digital es válida.")
             Else
                 MsgBox("La firma digital no es válida.", vbExclamation)
