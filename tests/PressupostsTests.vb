@@ -187,6 +187,17 @@ Public Class PressupostsTests
         Return xPreId
     End Function
 
+    ' A budget's centre made by clsGwPressupostCentre.Crear: the link to centre A1 is written.
+    <Fact>
+    Public Sub CentreDelPressupostCreat()
+        Dim xPreId = zPressupost()
+        Dim xPC As New clsGwPressupostCentre With {.PreCenPreId = xPreId, .PreCenCodi = "A1"}
+
+        Assert.True(xPC.Crear(LaActual))
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
+    End Sub
+
     ' The last report viewer opened.
     Private Shared Function zVisor() As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Return Application.OpenForms.OfType(Of frmCrViewer).Last().mCryRpt

@@ -376,7 +376,10 @@ Public Class clsGwPressupostCentre
                 myConnection = xConn
             End If
 
+            mySQL = "INSERT INTO PressupostCentres (PreCenCodi, PreCenPreId) VALUES (?, ?)"
             Dim myCommand As New System.Data.OleDb.OleDbCommand(mySQL, myConnection)
+            myCommand.Parameters.AddWithValue("@PreCenCodi", PreCenCodi & "")
+            myCommand.Parameters.AddWithValue("@PreCenPreId", PreCenPreId)
             myRowsAffected = myCommand.ExecuteNonQuery()
 
             If myRowsAffected = 1 Then
