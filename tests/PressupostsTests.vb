@@ -198,6 +198,19 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Eliminar of a budget's line and of its centre, each by its id, without a connection given:
+    ' both rows go.
+    <Fact>
+    Public Sub EliminarLíniaICentreDelPressupost()
+        Dim xPreId = zPressupostAmbDespesa()
+
+        Assert.True(New clsGwPressupostPartides().Eliminar(LaActual, CStr(ConsultaActual("Select PrePIdAI From PressupostPartides Where PrePPreId = ?", xPreId))))
+        Assert.True(New clsGwPressupostCentre().Eliminar(LaActual, CStr(ConsultaActual("Select PreCenId From PressupostCentres Where PreCenPreId = ?", xPreId))))
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From PressupostPartides")))
+        Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From PressupostCentres")))
+    End Sub
+
     ' The last report viewer opened.
     Private Shared Function zVisor() As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Return Application.OpenForms.OfType(Of frmCrViewer).Last().mCryRpt

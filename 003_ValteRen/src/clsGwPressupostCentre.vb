@@ -272,7 +272,7 @@ Public Class clsGwPressupostCentre
 
             Dim myConnection As OleDbConnection
             If IsNothing(xConn) Then
-                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 myConnection.Open()
             Else
                 myConnection = xConn

@@ -209,7 +209,7 @@ Public Class clsGwPressupostPartides
             Dim Conn As OleDb.OleDbConnection
 
             If IsNothing(xConn) Then
-                Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 Conn.Open()
             Else
                 Conn = xConn
