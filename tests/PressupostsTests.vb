@@ -211,6 +211,23 @@ Public Class PressupostsTests
         Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From PressupostCentres")))
     End Sub
 
+    ' The split by percentage, handed two lines of OBRA1 (A1, P1) and 1000 as frmAdjudicacions
+    ' does: the lines start with 1000 in all, as the pending 0,00 it shows says, not 1000 each.
+    <Fact>
+    Public Sub RepartimentPerPercentatgeNoDuplicaLImport()
+        Dim xInici As String = Nothing
+        Dim xF As New frmPercentPressupostsDistrib With {.mTotalDistribuir = 1000,
+            .mCenCodiInicial = {"A1", "A1"}, .mCenDescripcióInicial = {"Taller", "Taller"},
+            .mPreCodiInicial = {"OBRA1", "OBRA1"}, .mPreDescripcióInicial = {"Obra u", "Obra u"},
+            .mParCodiInicial = {"P1", "P1"}, .mParDescripcióInicial = {"Material", "Material"}}
+        QuanSObri(Of frmPercentPressupostsDistrib)(Sub(f) xInici = f.dgv1.Rows.Cast(Of DataGridViewRow).Sum(Function(r) Val(r.Cells("Import").Value)) & " " & f.txtFaltaImp.Text)
+        xF.ShowDialog()
+        xF.Dispose()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("1000 0,00", xInici)
+    End Sub
+
     ' The last report viewer opened.
     Private Shared Function zVisor() As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Return Application.OpenForms.OfType(Of frmCrViewer).Last().mCryRpt

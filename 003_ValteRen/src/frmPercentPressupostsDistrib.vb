@@ -153,10 +153,10 @@ Public Class frmPercentPressupostsDistrib
       ' fila walks the six parallel arrays together, so each must have at least as many items as
       ' mCenCodiInicial. A Nothing array or a shorter one throws, and the Catch shows the message.
       For Each x In mCenCodiInicial
-        ' Every initial row starts with the whole mTotalDistribuir and 100.00. The pending boxes
-        ' below are set to zero directly, and they are only recomputed once a cell is validated, a
-        ' row is removed or Quadrar is pressed.
-        dgv1.Rows.Add(mCenCodiInicial(fila), mCenDescripcióInicial(fila), mPreCodiInicial(fila), mPreDescripcióInicial(fila), mParCodiInicial(fila), mParDescripcióInicial(fila), mTotalDistribuir, Format(100, "#,0.00"))
+        ' The first initial row starts with the whole mTotalDistribuir and 100.00, the others with
+        ' 0, so nothing is pending and the pending boxes below are set to zero directly. They are
+        ' only recomputed once a cell is validated, a row is removed or Quadrar is pressed.
+        dgv1.Rows.Add(mCenCodiInicial(fila), mCenDescripcióInicial(fila), mPreCodiInicial(fila), mPreDescripcióInicial(fila), mParCodiInicial(fila), mParDescripcióInicial(fila), IIf(fila = 0, mTotalDistribuir, 0), Format(IIf(fila = 0, 100, 0), "#,0.00"))
 
         fila = fila + 1
 
