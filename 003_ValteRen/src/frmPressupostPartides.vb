@@ -322,7 +322,7 @@ Public Class frmPressupostPartides
 
                     ' If no line item was chosen in the detail window, the placeholder record
                     ' created above is deleted again.
-                    If dgv1.CurrentRow.Cells("PrePParId").Value = 0 Then
+                    If pbTable.Rows.Find(.PrePIdAI)("PrePParId") = 0 Then
                         mSql = "Delete * From PressupostPartides Where PrePIdAI = ?"
 
                         pbAdapt = New OleDb.OleDbDataAdapter
