@@ -228,6 +228,19 @@ Public Class PressupostsTests
         Assert.Equal("1000 0,00", xInici)
     End Sub
 
+    ' The item picker opened on item P1 lists it.
+    <Fact>
+    Public Sub SeleccióDePartidaLaLlista()
+        zPressupost()
+        Dim xF As New frmSeleccionaPartida With {.mParCodi = "P1"}
+        QuanSObri(Of frmSeleccionaPartida)(Sub(f) f.Close())
+        xF.ShowDialog()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("P1", String.Join(" ", xF.dgvPartides.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ParCodi").Value))))
+        xF.Dispose()
+    End Sub
+
     ' The last report viewer opened.
     Private Shared Function zVisor() As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Return Application.OpenForms.OfType(Of frmCrViewer).Last().mCryRpt

@@ -30,6 +30,8 @@ Partial Class frmSeleccionaPartida
         Me.txtParCodi = New System.Windows.Forms.TextBox()
         Me.lblTipPalId = New System.Windows.Forms.Label()
         Me.btnTriaCodi = New System.Windows.Forms.Button()
+        Me.dgvPartides = New System.Windows.Forms.DataGridView()
+        CType(Me.dgvPartides, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'lblAvís
@@ -114,6 +116,15 @@ Partial Class frmSeleccionaPartida
         Me.btnTriaCodi.TabStop = False
         Me.btnTriaCodi.UseVisualStyleBackColor = True
         '
+        'dgvPartides
+        '
+        Me.dgvPartides.AllowUserToAddRows = False
+        Me.dgvPartides.Location = New System.Drawing.Point(296, 62)
+        Me.dgvPartides.Name = "dgvPartides"
+        Me.dgvPartides.ReadOnly = True
+        Me.dgvPartides.Size = New System.Drawing.Size(136, 100)
+        Me.dgvPartides.TabIndex = 29
+        '
         'frmSeleccionaPartida
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -126,8 +137,10 @@ Partial Class frmSeleccionaPartida
         Me.Controls.Add(Me.txtParCodi)
         Me.Controls.Add(Me.lblTipPalId)
         Me.Controls.Add(Me.lblAvís)
+        Me.Controls.Add(Me.dgvPartides)
         Me.Name = "frmSeleccionaPartida"
         Me.Text = "frmSeleccionaPartida"
+        CType(Me.dgvPartides, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -68,7 +68,7 @@ Public Class frmSeleccionaPartida
             Dim auxSQLDa As OleDb.OleDbDataAdapter
             Dim auxTable As New DataTable
             '
-            auxSQLComanda = "SELECT ParCodi FROM Pressupost Where Valor = ? Order by ParCodi"
+            auxSQLComanda = "SELECT ParCodi, ParDesc FROM Partides Where ParCodi = ? Order by ParCodi"
             auxSQLDa = New OleDb.OleDbDataAdapter(auxSQLComanda, auxConexio)
             ' OLE DB binds "?" placeholders by position, so the parameter name is not used and the
             ' order of the Add calls must match the placeholders.
