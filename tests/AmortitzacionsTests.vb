@@ -113,6 +113,29 @@ Public Class AmortitzacionsTests
         Assert.Equal(600.5, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = -1", xId)))
     End Sub
 
+    ' Amortitzacions > Editar (detail) on the asset's unposted proposal: the annual percentage typed
+    ' over the proposed 10%, with the amount left as it was, is saved.
+    <Fact>
+    Public Sub PercentatgeDeLíniaEditadaDesat()
+        Dim xA As New clsGwAmortCap
+        xA.Carregar(LaActual, zImmobilitzat())
+        Assert.True(xA.CrearNovaAmortitzacio(LaActual, LaActual.DataFi))
+        mDialegs.EnObrir(Of frmAmortitzacioDet)(
+            Sub(f)
+                f.txtADPercentAnual.Text = "12"
+                f.btnDesar_i_Sortir.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmAmortitzacions)(
+            Sub(f)
+                f.dgvDet.CurrentCell = f.dgvDet.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ADAsdIdDet").Value) = 0).Cells("ADImport")
+                f.tsbtnEditarDet.PerformClick()
+            End Sub)
+        mMenú.mnuAmortitzacions.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(12.0, CDbl(ConsultaActual("Select ADPercentAnual From AmortDet Where ADACId = ? And ADAsdIdDet = 0", xA.ACId)))
+    End Sub
+
     ' Importar de l'exercici anterior from an older accounting that has no lines table: the copy
     ' fails, and the current assets stay as they were.
     <Fact>

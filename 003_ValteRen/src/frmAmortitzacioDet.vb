@@ -144,8 +144,11 @@ Public Class frmAmortitzacioDet
                         .mImportAnterior = .ADImport
                         If .ADImport <> CDbl(txtADImport.Text) Then
                             .ADImport = CDbl(txtADImport.Text)
-                            ' The percentage resets only when the amount actually changed.
+                            ' The percentage resets only when the amount actually changed;
+                            ' otherwise the one in its box is kept.
                             .ADPercentAnual = 0        ' El percentatge d'amortització anual queda a 0 
+                        Else
+                            .ADPercentAnual = CDbl(txtADPercentAnual.Text)
                         End If
                     End If
                     .ADData = CDate(txtADData.Text)
