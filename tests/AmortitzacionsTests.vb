@@ -136,6 +136,33 @@ Public Class AmortitzacionsTests
         Assert.Equal(12.0, CDbl(ConsultaActual("Select ADPercentAnual From AmortDet Where ADACId = ? And ADAsdIdDet = 0", xA.ACId)))
     End Sub
 
+    ' The same proposal given an amount above what is pending: the user first answers No to the
+    ' warning, then saves again and answers Yes; the asset's total stays the sum of its lines.
+    <Fact>
+    Public Sub ImportDeLíniaDesatAlSegonIntentSumaAlTotal()
+        Dim xA As New clsGwAmortCap
+        xA.Carregar(LaActual, zImmobilitzat())
+        Assert.True(xA.CrearNovaAmortitzacio(LaActual, LaActual.DataFi))
+        mDialegs.EnObrir(Of frmAmortitzacioDet)(
+            Sub(f)
+                f.txtADImport.Text = "20000"
+                MsgBoxes.Respostes.Enqueue(DialogResult.No)
+                f.btnDesar_i_Sortir.PerformClick()
+                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                f.btnDesar_i_Sortir.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmAmortitzacions)(
+            Sub(f)
+                f.dgvDet.CurrentCell = f.dgvDet.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ADAsdIdDet").Value) = 0).Cells("ADImport")
+                f.tsbtnEditarDet.PerformClick()
+            End Sub)
+        mMenú.mnuAmortitzacions.PerformClick()
+
+        Assert.Equal(20000.0, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = 0", xA.ACId)))
+        Assert.Equal(CDbl(ConsultaActual("Select Sum(ADImport) From AmortDet Where ADACId = ?", xA.ACId)),
+                     CDbl(ConsultaActual("Select ACTotalAmortitzat From AmortCap Where ACId = ?", xA.ACId)), 2)
+    End Sub
+
     ' Importar de l'exercici anterior from an older accounting that has no lines table: the copy
     ' fails, and the current assets stay as they were.
     <Fact>

@@ -153,8 +153,9 @@ Public Class frmAmortitzacioDet
                     End If
                     .ADData = CDate(txtADData.Text)
                     .ADObservacio = txtADObservacions.Text
-                    ' If Desar fails, the form stays open with the user's input.
-                    If .Desar(LaActual) Then Me.Close()
+                    ' If Desar fails, the form stays open with the user's input, and the entry is
+                    ' read again so that a new attempt starts from the stored amount.
+                    If .Desar(LaActual) Then Me.Close() Else .Carregar(LaActual, mAdId)
                 End If
             Else
                 MsgBox(Trad(8.013, "Data incorrecta", False))
