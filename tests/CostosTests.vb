@@ -209,6 +209,32 @@ Public Class CostosTests
         Assert.Equal(250.0, CDbl(zConsultaTemporal("Select EstrDetCImport From EstruBalDetC Where EstrDetCCentre = ? And EstrDetCTipus = ?", "A1", "TT0")))
     End Sub
 
+    ' Crear i modificar balanços estructurats de costos > Nova, importing the detail: the layouts
+    ' offered are the cost ones, and the chosen one's line is copied into the new layout.
+    <Fact>
+    Public Sub BalançEstructuratDeCostosNouAmbElDetallImportat()
+        Dim xCap As New clsGwEstruBalCap With {.EstrCapId = 1, .EstrCapDescripció = "Costos taller"}
+        Assert.True(xCap.Crear(LaActual, True))
+        Dim xDet As New clsGwEstruBalDet With {.EstrDetBalanç = 1}
+        xDet.EstrDetId = xDet.CrearNouRegistre(LaActual, True)
+        xDet.EstrDetLínia = 1 : xDet.EstrDetTipus = "COM" : xDet.EstrDetCompte = "629000001"
+        xDet.EstrDetDescripció = "Compres" : xDet.EstrDetFormat = ""
+        Assert.True(xDet.Desar(LaActual, True))
+        QuanSObri(Of frmBalEstru)(
+            Sub(f)
+                QuanSObri(Of frmBalEstruAlta)(Sub(a)
+                                                  a.txtEstrCapDescripció.Text = "Còpia"
+                                                  a.optImportar.Checked = True
+                                                  a.btnAcceptar.PerformClick()
+                                              End Sub)
+                f.btnNova.PerformClick()
+            End Sub)
+        Clicar(mMenú.mnuLlistatsBalançosEstructuratsCostosModificar)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("629000001", ConsultaActual("Select EstrDetCCompte From EstruBalDetC Where EstrDetCBalanç = 2"))
+    End Sub
+
     ' The same run with the line given as a group of accounts (629******): the centre's accounts of
     ' that group are found after the centre itself, whose code sorts above the group's prefix.
     <Fact>

@@ -142,7 +142,11 @@ Public Class frmBalEstruAlta
         Try
             mConn = New OleDbConnection(LaActual.CadenaConnexióReadOnly)                                                ' Obre la connexió per agafar les taules d'estructures
             mConn.Open()
-            mCapSel = "Select * From EstruBalCap Order by EstrCapId"
+            If mCostos Then
+                mCapSel = "Select EstrCapCId as EstrCapId, EstrCapCDescripció as EstrCapDescripció From EstruBalCapC Order by EstrCapCId"
+            Else
+                mCapSel = "Select * From EstruBalCap Order by EstrCapId"
+            End If
             mCapAdapt = New OleDbDataAdapter(mCapSel, mConn)
             mCapTable = New DataTable
             mCapAdapt.Fill(mCapTable)
