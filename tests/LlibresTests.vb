@@ -127,6 +127,38 @@ Public Class LlibresTests
         Assert.Contains("Reacumular els assentaments", MsgBoxes.Vistos.Single())
     End Sub
 
+    ' A double-click of the user on the note of the statement's line xFila. The current cell is put on
+    ' the line's date: Mono's grid fails to repaint the reloaded statement with it on a later column.
+    Private Shared Sub zDobleClicNota(ByVal f As frmExtracteFitxa, ByVal xFila As Integer)
+        f.dgv1.CurrentCell = f.dgv1.Rows(xFila).Cells("Extr_AscData")
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).
+            Invoke(f.dgv1, {New DataGridViewCellEventArgs(f.dgv1.Columns("Extr_Nota").Index, xFila)})
+    End Sub
+
+    ' Extracte individual with another company's file added (Addicional B): a note given to that
+    ' file's line is not written on a line of the current company.
+    <Fact>
+    Public Sub NotaDUnaLíniaAddicionalNoEsDesaALaComptabilitatActual()
+        Dim xA = LaActual.Camí
+        Dim xB = NovaComptabilitat("Empresa B SL")
+        CrearAssentament(#3/5/2024#, "Cobrament", {"430000001", "H", 50.0}, {"572000001", "D", 50.0})
+        Assert.True(LaActual.Carregar(xA))
+        MsgBoxes.Vigilar()
+        Clicar(mMenú.mnuLlistatsExtractesDeCompteExtracteIndividual)
+        Dim f = zObert(Of frmExtracteFitxa)()
+        zCompte(f, "572000001")
+        TriarFitxer(f.OpenFileDialog1, xB)
+        f.chkAddicionalB.Checked = True
+        QuanSObri(Of frmAssentamentEditNota)(Sub(n)
+                                                 n.txtNota.Text = "Cobrat"
+                                                 n.btnSortir.PerformClick()
+                                             End Sub)
+        zDobleClicNota(f, f.dgv1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("Extr_Comparada").Value) = 1).Index)
+
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From AssentDetNotes")))
+        Assert.StartsWith("Només es poden modificar assentaments de la comptabilitat", MsgBoxes.Vistos.Single())
+    End Sub
+
     ' Extractes de compte, Llistats: the range typed the wrong way round reaches Extractes.rpt in
     ' order, and a range starting after the year's first day asks for the earlier sums.
     <Fact>

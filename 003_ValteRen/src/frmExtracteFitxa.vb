@@ -1570,6 +1570,12 @@ Public Class frmExtracteFitxa
             ' changes.
             If e.ColumnIndex = 25 Then
                 Dim xFila As Integer = dgv1.CurrentCell.RowIndex
+                ' As with the verified column, only lines of the current company (source 0) can be
+                ' changed: a line's id from an additional file names another line here.
+                If dgv1.CurrentRow.Cells("Extr_Comparada").Value <> 0 Then
+                    MsgBox(Trad("Només es poden modificar assentaments de la comptabilitat {ES} Solo se pueden modificar asientos de la contabilidad ", "") & LaActual.Camí, MsgBoxStyle.Information)
+                    Exit Sub
+                End If
 
                 Dim xfrmAsdNota As New frmAssentamentEditNota
 
