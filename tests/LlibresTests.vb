@@ -135,6 +135,26 @@ Public Class LlibresTests
             Invoke(f.dgv1, {New DataGridViewCellEventArgs(f.dgv1.Columns("Extr_Nota").Index, xFila)})
     End Sub
 
+    ' Extracte individual: a line's note longer than the 200 characters the grid shows, opened in the
+    ' note editor and left as it was, stays whole.
+    <Fact>
+    Public Sub NotaLlargaObertaALExtracteEsConserva()
+        Dim xNota = "Pagada en efectiu: " & New String("x"c, 250)
+        Dim xL As New clsGwAssentDet
+        xL.clsAssentCap.ClsComptabilitat = LaActual
+        xL.Carregar(CLng(ConsultaActual("Select AsdIdDet From AssentDet Where AsdCompte = ? And AsdImport = 100", "572000001")))
+        xL.AsdnNota = xNota
+        xL.Desar()
+        Clicar(mMenú.mnuLlistatsExtractesDeCompteExtracteIndividual)
+        Dim f = zObert(Of frmExtracteFitxa)()
+        zCompte(f, "572000001")
+        QuanSObri(Of frmAssentamentEditNota)(Sub(n) n.btnSortir.PerformClick())
+        zDobleClicNota(f, 0)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(xNota, ConsultaActual("Select AsdnNota From AssentDetNotes"))
+    End Sub
+
     ' Extracte individual with another company's file added (Addicional B): a note given to that
     ' file's line is not written on a line of the current company.
     <Fact>

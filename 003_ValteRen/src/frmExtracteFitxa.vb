@@ -1579,9 +1579,16 @@ Public Class frmExtracteFitxa
 
                 Dim xfrmAsdNota As New frmAssentamentEditNota
 
+                ' The line is loaded first: the grid holds only the note's first 200 characters,
+                ' and the whole note is what the editor must get. This uses the writable
+                ' connection string, not the read-only one used for loading.
+                mConexió = New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
+                mConexió.Open()
+                mClsGwAssentDet.Carregar(dgv1.CurrentRow.Cells("Extr_AsdIdDet").Value, mConexió)
+
                 With xfrmAsdNota
                     ' The note travels to and from the editor through pbTriatNota.
-                    pbTriatNota = dgv1.CurrentRow.Cells("Extr_Nota").Value & ""
+                    pbTriatNota = mClsGwAssentDet.AsdnNota
                     .lblDiari.Text = dgv1.CurrentRow.Cells("Extr_AscDiari").Value & ""
                     .lblLínia.Text = dgv1.CurrentRow.Cells("Extr_AsdLínia").Value & ""
                     .lblNúmero.Text = dgv1.CurrentRow.Cells("Extr_AscNúmero").Value & ""
@@ -1591,13 +1598,8 @@ Public Class frmExtracteFitxa
                 End With
 
                 ' The note is written back after the dialog closes whatever its result, with
-                ' whatever pbTriatNota then holds. This uses the writable connection string, not
-                ' the read-only one used for loading.
-                mConexió = New System.Data.OleDb.OleDbConnection(LaActual.CadenaConnexió)
-                mConexió.Open()
-
+                ' whatever pbTriatNota then holds.
                 With mClsGwAssentDet
-                    .Carregar(dgv1.CurrentRow.Cells("Extr_AsdIdDet").Value, mConexió)
                     .AsdnNota = pbTriatNota
                     .Desar(mConexió)
                 End With
