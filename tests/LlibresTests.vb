@@ -179,6 +179,17 @@ Public Class LlibresTests
         Assert.StartsWith("Només es poden modificar assentaments de la comptabilitat", MsgBoxes.Vistos.Single())
     End Sub
 
+    ' Extracte individual opened with no account chosen yet: Consultar assentament has no line to
+    ' open and does nothing.
+    <Fact>
+    Public Sub ConsultarAssentamentSenseLíniesNoFaRes()
+        Clicar(mMenú.mnuLlistatsExtractesDeCompteExtracteIndividual)
+        zObert(Of frmExtracteFitxa)().btnAssentament.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Empty(Application.OpenForms.OfType(Of frmAssentamentFitxa)())
+    End Sub
+
     ' Extractes de compte, Llistats: the range typed the wrong way round reaches Extractes.rpt in
     ' order, and a range starting after the year's first day asks for the earlier sums.
     <Fact>

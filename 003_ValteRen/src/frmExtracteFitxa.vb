@@ -802,6 +802,8 @@ Public Class frmExtracteFitxa
         Dim xFrm As New frmAssentamentFitxa
         Dim xCompte As String = ""
         Dim Comparada As Integer
+        ' An empty statement has no line to open.
+        If IsNothing(dgv1.CurrentRow) Then Exit Sub
         Comparada = CInt(dgv1.CurrentRow.Cells("Extr_Comparada").Value)
 
         Try
