@@ -192,6 +192,43 @@ Public Class VencimentsTests
         Assert.Equal("PagaRelac.rpt", Path.GetFileName(xVisor.mCryRpt.FileName))
     End Sub
 
+    ' Cancel·lar answered No keeps the payment dialog open and working: Acceptar then still posts.
+    <Fact>
+    Public Sub EfecteAPagarEsPagaDesprésDeNoCancellar()
+        CrearCompte("400000001", "Proveïdor Prova")
+        CrearCompte("572000001", "Banc Prova")
+        pbUltimaDataPagament = "20/02/2024"
+        Dim xV As New clsGwVencimPaga
+        xV.Buidar()
+        xV.VenPagId = xV.CrearNouRegistre(LaActual)
+        xV.VenPagProveidor = "400000001" : xV.VenPagImport = 242 : xV.VenPagControl = "P-1"
+        xV.VenPagData = #2/1/2024# : xV.VenPagVenciment = #2/20/2024#
+        xV.Desar(LaActual)
+        Modal(Of frmVencimPaga)(Sub() pbfrmMenúGeneral.mnuArxiusVencimPagaManteniment.PerformClick(),
+            Sub(f)
+                f.txtCodi.Text = "400000001"
+                f.dgv1.Rows(0).Selected = True
+                Modal(Of frmVencimPagaPaga2)(
+                    Sub() Modal(Of frmComptesTria)(Sub() f.mnuPagament.PerformClick(),
+                        Sub(t)
+                            t.TreeView1.SelectedNode = t.TreeView1.Nodes.Find("572000001", True).Single()
+                            t.btnAcceptar.PerformClick()
+                        End Sub),
+                    Sub(p)
+                        MsgBoxes.Respostes.Enqueue(DialogResult.No)
+                        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                        p.btnCancelar.PerformClick()
+                        Assert.True(p.Visible)
+                        p.btnAcceptar.PerformClick()
+                    End Sub,
+                    Function(p) p.txtBanc.Text <> "")
+            End Sub)
+
+        Assert.Equal({"Voleu cancel·lar?", "Voleu generar l'assentament i deixar l'efecte a pagar en situació 'PG' ? "}, MsgBoxes.Vistos)
+        Assert.Equal("PG", ConsultaActual("Select VenPagSituació From VencimPaga Where VenPagControl = ?", "P-1"))
+        Assert.Equal(242.0, CDbl(ConsultaActual("Select Sum(AsdImport) From AssentDet Where AsdCompte = ? And AsdDH = 'H'", "572000001")))
+    End Sub
+
     ' Efectes a Pagar > Transferències (SEPA34-14): a new transfer from the company's bank takes a
     ' supplier's effect (picked in frmVencimPaga) with the IBAN of the supplier's fiscal data, and
     ' is exported in the chosen format to the file the program proposes; returns that file.

@@ -706,9 +706,9 @@ Sortir:
 
         Try
             ' The confirmation is asked only while Cancel still has its designer Tag "3", that is,
-            ' before posting.
+            ' before posting. No keeps the form open with its tables and connection.
             If btnCancelar.Tag = "3" Then
-                If MsgBox(Trad(3.001, "Voleu cancel·lar?", False), MsgBoxStyle.YesNo) = MsgBoxResult.No Then e.Cancel = True
+                If MsgBox(Trad(3.001, "Voleu cancel·lar?", False), MsgBoxStyle.YesNo) = MsgBoxResult.No Then e.Cancel = True : Exit Sub
             End If
             FormSettingsDesar(Me.Name, Me.Left, Me.Top, Me.Width, Me.Height)
 
