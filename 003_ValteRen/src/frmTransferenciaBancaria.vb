@@ -642,9 +642,9 @@ Public Class frmTransferenciaBancaria
                     .AsdImportDivisa = 0
                     .AsdTipus = "Q"
                     .clsAssentCap = xAssenyCap
-                    ' The bank line's amount is the sum of the already rounded line amounts, so
-                    ' the credit matches the debits exactly. On a reversal this sum is negative
-                    ' too.
+                    ' The bank line's amount is the sum of the already rounded amounts of the
+                    ' lines written, so the credit matches the debits exactly. On a reversal this
+                    ' sum is negative too.
                     xSumaImportsEfectes += .AsdImport
                 End With
 
@@ -654,6 +654,7 @@ Public Class frmTransferenciaBancaria
                         mCancelar = True
                         Exit For
                     End If
+                    xSumaImportsEfectes -= xAssenyDet.AsdImport
                 Else
                     ÉsOK = xAssenyDet.AcumularAssentament(1)
                     If Not ÉsOK Then
