@@ -14,6 +14,7 @@ Partial Public Class frmValteRenMenúGeneral
         Dim pEfeConsultor As clsGwCCEfecte
         Dim pEfecte As Long, pComptador As Long
         Dim pComandE As OleDb.OleDbDataAdapter, tbVenciment As DataTable
+        Dim pTraspassats As New List(Of Object)
         Try
             If LaActual.VencimCobrMinMaxId(1) = 0 Then Exit Sub
 
@@ -105,9 +106,11 @@ Partial Public Class frmValteRenMenúGeneral
                         .CarImpagat = False
                         .CarCCBanc = myRow.Item("VenCobBanc") & ""
                         If .CrearNouEfecte Then
-                            ' Only created effects are counted. An invoice whose effect fails is
-                            ' not included in the total reported later.
+                            ' Only created effects are counted, and only their old rows are
+                            ' deleted later. An invoice whose effect fails is not included in the
+                            ' total reported later.
                             pEfecte = pEfecte + 1
+                            pTraspassats.Add(myRow.Item("VenCobId"))
                         End If
                     End With
                 End If
@@ -128,26 +131,27 @@ Partial Public Class frmValteRenMenúGeneral
                 pMissatge = Replace(Trad(pMissatge), "#1", CStr(pEfecte))
                 MsgBox(pMissatge, vbOKOnly)
 
-                pMissatge = "Ara s'eliminaran la totalitat dels #1 registres presents encara a la taula obsoleta d'efectes a cobrar.{ES}" &
-                            "Ahora se eliminarán la totalidad de los #1 registros presentes aún en la tabla obsoleta de efectos a pagar."
-                ' The count shown is pTotal, every row read from VencimCobr, not pEfecte, because
-                ' the delete below removes every row of the table whether or not its effect was
-                ' created.
-                pMissatge = Replace(Trad(pMissatge), "#1", CStr(pTotal))
+                pMissatge = "Ara s'eliminaran els #1 registres traspassats de la taula obsoleta d'efectes a cobrar.{ES}" &
+                            "Ahora se eliminarán los #1 registros traspasados de la tabla obsoleta de efectos a pagar."
+                ' The count shown is pEfecte: the delete below removes only the rows whose effect
+                ' was created, and the others stay in VencimCobr.
+                pMissatge = Replace(Trad(pMissatge), "#1", CStr(pEfecte))
                 If MsgBox(pMissatge, MsgBoxStyle.OkCancel) = vbOK Then
                     pConn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                     pConn.Open()
                     Dim pCmd As New OleDb.OleDbCommand
-                    ' With no Where clause this removes all rows in VencimCobr, including any that
-                    ' were not read into tbVenciment above.
-                    pSQL = "Delete From VencimCobr"
-                    pCmd = New OleDb.OleDbCommand(pSQL, pConn)
-                    pEfecte = pCmd.ExecuteNonQuery()
+                    ' Only the rows transferred above are removed, one by one by id.
+                    pSQL = "Delete From VencimCobr Where VenCobId = ?"
+                    For Each pId As Object In pTraspassats
+                        pCmd = New OleDb.OleDbCommand(pSQL, pConn)
+                        pCmd.Parameters.AddWithValue("@VenCobId", pId)
+                        pEfecte = pCmd.ExecuteNonQuery()
+                    Next
                     pConn.Close()
                     pConn.Dispose()
                     ' Hiding the entry prevents the migration from being offered again during this
-                    ' session once the old table has been emptied.
-                    Me.mnuCCHeretarVencimCobr.Visible = False
+                    ' session once the old table has been emptied; rows not transferred keep it shown.
+                    Me.mnuCCHeretarVencimCobr.Visible = LaActual.VencimCobrMinMaxId()(1) <> 0
                 End If
 
             End If
