@@ -150,7 +150,7 @@ Public Class IvaTests
         Dim xVisors = Application.OpenForms.OfType(Of frmCrViewer).Count()
         xLlistat.Close()
         Assert.Equal(0, xVisors)
-        Assert.Equal(1, MsgBoxes.Vistos.Count)
+        Assert.Single(MsgBoxes.Vistos)
     End Sub
 
     ' Registre d'IVA > IVA Suportat: a purchase's record, made from its VAT line, gets a new
@@ -244,6 +244,14 @@ Public Class IvaTests
 
         Assert.Equal({"Hi ha algun registre bloquejat" & vbCrLf & "Procés cancelat."}, MsgBoxes.Vistos)
         Assert.Equal(#1/15/2024#, CDate(ConsultaActual("Select IvSDataRegistreComptable From IvaSup")))
+    End Sub
+
+    ' Utilitats > Tecles de funció saves the labels and says so.
+    <Fact>
+    Public Sub TeclesDeFuncióDesarTornaCert()
+        LaActual.TeclesDeFunció(1) = "Pagament per banc"
+        Assert.True(LaActual.TeclesDeFuncióDesar())
+        Assert.Equal("Pagament per banc", ConsultaActual("Select TeclDescripció From Tecles Where TeclCodi = 3"))
     End Sub
 
 End Class

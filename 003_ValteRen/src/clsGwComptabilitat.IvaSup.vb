@@ -421,6 +421,7 @@ Partial Public Class clsGwComptabilitat
             Loop Until x > 10
             objConn.Close()
             objConn.Dispose()
+            TeclesDeFuncióDesar = True
         Catch ex As Exception
             MessageBox.Show(Trad("ERROR desant les tecles de funció" & "{ES}" & "ERROR guardando las teclas de función", "", False) & fCR(1) & Camí & fCR(2) & ex.Message)
         End Try
