@@ -246,6 +246,66 @@ Public Class IvaTests
         Assert.Equal(#1/15/2024#, CDate(ConsultaActual("Select IvSDataRegistreComptable From IvaSup")))
     End Sub
 
+    ' Fields left null in the file, as older files hold them.
+    Private Shared Sub zExecutar(xSql As String)
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
+            xConn.Open()
+            xCmd.CommandText = xSql
+            xCmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' A grid whose cell check fails opens its box again at every repaint: the grids are hidden
+    ' once a box has shown, so that the test ends.
+    Private Shared Function zGuarda() As Timer
+        MsgBoxes.Vigilar()
+        Dim xGuarda As New Timer With {.Interval = 50}
+        AddHandler xGuarda.Tick, Sub()
+                                     If MsgBoxes.Vistos.Count = 0 Then Return
+                                     For Each xF In Application.OpenForms.OfType(Of frmIvaRep)() : xF.dgv1.Visible = False : Next
+                                     For Each xF In Application.OpenForms.OfType(Of frmIvaRepSiiExcel)() : xF.dgv1.Visible = False : Next
+                                 End Sub
+        xGuarda.Start()
+        Return xGuarda
+    End Function
+
+    ' A sale whose record has no identification type, country or special regime key, as files
+    ' from before these fields hold it, on an accounting with SII.
+    Private Shared Function zRegistreSensePaís() As Timer
+        zFacturaEmesa("F-1", 100)
+        zExecutar("Update IvaRep Set IvRPaís = Null, IvRTipusIdentificació = Null, IvRClauRègimEspecial = Null")
+        LaActual.OpcióSII = True
+        Return zGuarda()
+    End Function
+
+    ' Each cell of the grid's first row, formatted as a repaint formats it.
+    Private Shared Sub zFormatar(xDgv As DataGridView)
+        For Each xCell As DataGridViewCell In xDgv.Rows(0).Cells
+            Dim x = xCell.FormattedValue
+        Next
+    End Sub
+
+    ' Registre d'IVA > IVA Repercutit over that record: its cells show with no error.
+    <Fact>
+    Public Sub IvaRepercutitMostraUnRegistreSensePaís()
+        Using zRegistreSensePaís()
+            Modal(Of frmIvaRep)(Sub() pbfrmMenúGeneral.mnuArxiusIvaRep.PerformClick(), Sub(f) zFormatar(f.dgv1))
+        End Using
+
+        Assert.Equal(New String() {}, MsgBoxes.Vistos)
+    End Sub
+
+    ' Registre d'IVA > IVA Repercutit > traspàs SII over that record: its cells show with no error.
+    <Fact>
+    Public Sub TraspàsSiiMostraUnRegistreSensePaís()
+        Using zRegistreSensePaís()
+            Modal(Of frmIvaRep)(Sub() pbfrmMenúGeneral.mnuArxiusIvaRep.PerformClick(),
+                                Sub(f) Modal(Of frmIvaRepSiiExcel)(Sub() f.mnuUtilitatsTraspàsSII.PerformClick(), Sub(s) zFormatar(s.dgv1)))
+        End Using
+
+        Assert.Equal(New String() {}, MsgBoxes.Vistos)
+    End Sub
+
     ' Utilitats > Tecles de funció saves the labels and says so.
     <Fact>
     Public Sub TeclesDeFuncióDesarTornaCert()

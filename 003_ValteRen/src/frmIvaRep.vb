@@ -171,8 +171,8 @@ Public Class frmIvaRep
                 Case "IvRTipusIdentificació"
                     ' Flagged when the type is "02" for a Spanish 9-character NIF, or empty for a
                     ' non-Spanish party or a NIF of any other length.
-                    If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) = 9 Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
-                    If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) <> 9) Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
+                    If e.Value & "" = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value & "" = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value & "") = 9 Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
+                    If e.Value & "" = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value & "" <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value & "") <> 9) Then e.CellStyle.BackColor = System.Drawing.Color.PeachPuff
                 Case "IvRNoExemptaTipus"
                     ' This type is required only when the line is neither non-subject nor exempt.
                     If dgv1.Rows(e.RowIndex).Cells("IvRNoSubjecta").Value = False And dgv1.Rows(e.RowIndex).Cells("IvRExempta").Value = False Then
@@ -187,8 +187,8 @@ Public Class frmIvaRep
                     ' The operation type is required, and shown red when missing, if the
                     ' special-regime key is "02" or the party is Spanish with a NIF starting with
                     ' "N".
-                    If (dgv1.Rows(e.RowIndex).Cells("IvRClauRègimEspecial").Value = "02") Or (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Strings.Left(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value, 1) = "N") Then
-                        If e.Value = "" Then e.CellStyle.BackColor = System.Drawing.Color.Red
+                    If (dgv1.Rows(e.RowIndex).Cells("IvRClauRègimEspecial").Value & "" = "02") Or (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value & "" = "ES" And Strings.Left(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value & "", 1) = "N") Then
+                        If e.Value & "" = "" Then e.CellStyle.BackColor = System.Drawing.Color.Red
                     End If
                 Case "IvRSiiTramesa"
                     ' Deadline colouring applies only when the company uses SII and the status is

@@ -392,13 +392,13 @@ Partial Public Class frmIvaRepSiiExcel
         Case "IvRTipusIdentificació"
 
           ' A type of "02" is flagged for a Spanish 9-character NIF.
-          If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) = 9 Then
+          If e.Value & "" = "02" And dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value & "" = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value & "") = 9 Then
             e.CellStyle.BackColor = Color.Red
           End If
 
           ' An empty type is flagged when the country is not ES or the NIF is not 9 characters
           ' long, so only a Spanish 9-character NIF may leave it blank.
-          If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value <> "ES" Or Not (Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value) = 9)) Then
+          If e.Value & "" = "" And (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value & "" <> "ES" Or Not (Len(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value & "") = 9)) Then
             e.CellStyle.BackColor = Color.Red
           End If
 
@@ -406,8 +406,8 @@ Partial Public Class frmIvaRepSiiExcel
 
           ' The operation type is required only when the special regime key is "02" or the entry
           ' is Spanish with a NIF starting with "N"; otherwise an empty value is not highlighted.
-          If dgv1.Rows(e.RowIndex).Cells("IvRClauRègimEspecial").Value = "02" _
-            Or (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value = "ES" And Strings.Left(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value, 1) = "N") Then
+          If dgv1.Rows(e.RowIndex).Cells("IvRClauRègimEspecial").Value & "" = "02" _
+            Or (dgv1.Rows(e.RowIndex).Cells("IvRPaís").Value & "" = "ES" And Strings.Left(dgv1.Rows(e.RowIndex).Cells("IvRNif").Value & "", 1) = "N") Then
             If e.Value & "" = "" Then
               e.CellStyle.BackColor = Color.Red
             End If
