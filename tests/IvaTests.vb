@@ -255,6 +255,25 @@ Public Class IvaTests
         End Using
     End Sub
 
+    ' Registre d'IVA > IVA Repercutit > Omplir dades per defecte over two records with no NIF and
+    ' no issue date: both get their entry's date.
+    <Fact>
+    Public Sub IvaRepercutitOmpleLesDadesDeRegistresSenseNif()
+        zFacturaEmesa("F-1", 100)
+        zFacturaEmesa("F-2", 200)
+        zExecutar("Update IvaRep Set IvRNif = Null, IvRDataExpedicióFactura = Null")
+        MsgBoxes.Vigilar()
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Modal(Of frmIvaRep)(Sub() pbfrmMenúGeneral.mnuArxiusIvaRep.PerformClick(),
+                            Sub(f)
+                                For Each xRow As DataGridViewRow In f.dgv1.Rows : xRow.Selected = True : Next
+                                f.mnuUtilitatsOmplirDades.PerformClick()
+                            End Sub)
+
+        Assert.Single(MsgBoxes.Vistos)
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaRep Where IvRDataExpedicióFactura Is Null")))
+    End Sub
+
     ' A grid whose cell check fails opens its box again at every repaint: the grids are hidden
     ' once a box has shown, so that the test ends.
     Private Shared Function zGuarda() As Timer
@@ -304,6 +323,27 @@ Public Class IvaTests
         End Using
 
         Assert.Equal(New String() {}, MsgBoxes.Vistos)
+    End Sub
+
+    ' The SII sales book opened from the command line (process XlsSiiRep) fills in the defaults of
+    ' every record, those with no NIF too.
+    <Fact>
+    Public Sub TraspàsSiiDesDeLaLíniaDOrdresOmpleRegistresSenseNif()
+        zFacturaEmesa("F-1", 100)
+        zFacturaEmesa("F-2", 200)
+        zExecutar("Update IvaRep Set IvRNif = Null, IvRDataExpedicióFactura = Null")
+        pbComLinArgProcés = "XlsSiiRep"
+        Using zGuarda()
+            Modal(Of frmIvaRepSiiExcel)(Sub()
+                                            Dim lFrm As New frmIvaRepSiiExcel
+                                            lFrm.ShowDialog()
+                                            lFrm.Dispose()
+                                        End Sub, Sub(s) zFormatar(s.dgv1))
+        End Using
+        pbComLinArgProcés = ""
+
+        Assert.Equal(New String() {}, MsgBoxes.Vistos)
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaRep Where IvRDataExpedicióFactura Is Null")))
     End Sub
 
     ' Utilitats > Tecles de funció saves the labels and says so.

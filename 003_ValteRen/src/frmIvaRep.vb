@@ -1009,7 +1009,7 @@ Public Class frmIvaRep
                 xConn.Open()
 
                 For Each xRow As DataGridViewRow In dgv1.SelectedRows
-                    xId = xRow.Cells("IvRId").Value : xNif = xRow.Cells("IvRNif").Value
+                    xId = xRow.Cells("IvRId").Value : xNif = xRow.Cells("IvRNif").Value & ""
                     xCanviat = False
                     xIvR.Carregar(LaActual, xId, xConn)
                     ' Each selected row is handled by id on the shared connection. The grid

@@ -330,7 +330,7 @@ Partial Public Class frmIvaRepSiiExcel
         ' screen.
         For Each MyRow As DataGridViewRow In dgv1.Rows
           Dim IvRId As Long = CLng(MyRow.Cells("IvRId").Value)
-          Dim IvRNif As String = CStr(MyRow.Cells("IvRNif").Value)
+          Dim IvRNif As String = MyRow.Cells("IvRNif").Value & ""
 
           With oRepSii
             .Carregar(LaActual, IvRId, CAP)
