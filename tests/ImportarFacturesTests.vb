@@ -150,6 +150,7 @@ Public Class ImportarFacturesTests
         Assert.Equal({121.0, 60.5}, xFiles.Select(Function(r) CDbl(r("TotalFra"))))
         Assert.Equal({"600000001", "629000001"}, xFiles.Select(Function(r) CStr(r("VenComCompte0"))))
         Assert.Equal({"", "629000001"}, xFiles.Select(Function(r) CStr(r("VenComCompte0XLS"))))
+        Assert.True(xFiles(0).ContainsKey("CCost2XLS"))
         Assert.Equal("472000001 100 21 21", xFiles(0)("IvaCompte0") & " " & xFiles(0)("IvaBase0") & " " & xFiles(0)("IvaPerc0") & " " & xFiles(0)("IvaQuota0"))
     End Sub
 

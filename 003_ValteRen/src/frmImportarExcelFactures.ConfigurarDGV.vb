@@ -10,7 +10,7 @@ Partial Public Class frmImportarExcelFactures
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Builds the 64 columns of the import preview grid, with the headers and visibility that match
+    ''' Builds the 65 columns of the import preview grid, with the headers and visibility that match
     ''' the current issued/received option and company settings. Each column is addressed by a
     ''' running index, so the blocks below fix the column positions.
     ''' </summary>
