@@ -257,6 +257,18 @@ Public Class ImportacionsTests
         Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From AssentDet")))
     End Sub
 
+    ' KAIS: ticking the second digit's box changes the mask, which is saved on closing.
+    <Fact>
+    Public Sub KaisDesaLaMàscaraAmbElSegonDígit()
+        zComptabilitat()
+        SaveSetting("ValteRen", "TxtKaisImport", "SupresDig", "000000000000")
+
+        QuanSObri(Of frmImportarTxtKais)(Sub(f) f.chkDg2.Checked = True)
+        Clicar(mMenú.mnuUtilsActualImportarTxtKais)
+
+        Assert.Equal("0x0000000000", GetSetting("ValteRen", "TxtKaisImport", "SupresDig"))
+    End Sub
+
     ' Fixed-format txt on a cost accounting: the tax-data line adds the third party; a line on an
     ' account that asks for a cost centre posts with its centre, whose sub-cost rows are made.
     <Fact>
