@@ -150,7 +150,7 @@ Public Class IvaTests
         Dim xVisors = Application.OpenForms.OfType(Of frmCrViewer).Count()
         xLlistat.Close()
         Assert.Equal(0, xVisors)
-        Assert.Single(MsgBoxes.Vistos)
+        Assert.Equal(1, MsgBoxes.Vistos.Count)
     End Sub
 
     ' Registre d'IVA > IVA Suportat: a purchase's record, made from its VAT line, gets a new
