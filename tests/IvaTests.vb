@@ -283,6 +283,8 @@ Public Class IvaTests
                                      If MsgBoxes.Vistos.Count = 0 Then Return
                                      For Each xF In Application.OpenForms.OfType(Of frmIvaRep)() : xF.dgv1.Visible = False : Next
                                      For Each xF In Application.OpenForms.OfType(Of frmIvaRepSiiExcel)() : xF.dgv1.Visible = False : Next
+                                     For Each xF In Application.OpenForms.OfType(Of frmIvaSup)() : xF.dgv1.Visible = False : Next
+                                     For Each xF In Application.OpenForms.OfType(Of frmIvaSupSiiExcel)() : xF.dgv1.Visible = False : Next
                                  End Sub
         xGuarda.Start()
         Return xGuarda
@@ -344,6 +346,24 @@ Public Class IvaTests
 
         Assert.Equal(New String() {}, MsgBoxes.Vistos)
         Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaRep Where IvRDataExpedicióFactura Is Null")))
+    End Sub
+
+    ' Registre d'IVA > IVA Suportat, and its traspàs SII, over a purchase whose record has no
+    ' identification type or country, on an accounting with SII: its cells show with no error.
+    <Fact>
+    Public Sub IvaSuportatITraspàsSiiMostrenUnRegistreSensePaís()
+        zFacturaRebuda()
+        zExecutar("Update IvaSup Set IvSPaís = Null, IvSTipusIdentificació = Null")
+        LaActual.OpcióSII = True
+        Using zGuarda()
+            Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                                Sub(f)
+                                    zFormatar(f.dgv1)
+                                    Modal(Of frmIvaSupSiiExcel)(Sub() f.mnuUtilitatsTraspàsSII.PerformClick(), Sub(s) zFormatar(s.dgv1))
+                                End Sub)
+        End Using
+
+        Assert.Equal(New String() {}, MsgBoxes.Vistos)
     End Sub
 
     ' Utilitats > Tecles de funció saves the labels and says so.

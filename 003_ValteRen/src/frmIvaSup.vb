@@ -233,12 +233,12 @@ Public Class frmIvaSup
 
                 Case "IvSTipusIdentificació"
                     ' Type "02" together with country ES and a 9-character NIF is flagged orange.
-                    If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value) = 9 Then
+                    If e.Value & "" = "02" And dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value & "" = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value & "") = 9 Then
                         e.CellStyle.BackColor = Color.PeachPuff        'Naranja
                     End If
                     ' An empty type is flagged orange when the country is not ES or the NIF is not
                     ' 9 characters long.
-                    If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value) <> 9) Then
+                    If e.Value & "" = "" And (dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value & "" <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value & "") <> 9) Then
                         e.CellStyle.BackColor = Color.PeachPuff        'Naranja
                     End If
 

@@ -603,10 +603,10 @@ Public Class frmIvaSupSiiExcel
                     If e.Value & "" = "" Then e.CellStyle.BackColor = Color.Red
 
                 Case "IvSTipusIdentificació"
-                    If e.Value = "02" And dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value) = 9 Then e.CellStyle.BackColor = Color.Red
+                    If e.Value & "" = "02" And dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value & "" = "ES" And Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value & "") = 9 Then e.CellStyle.BackColor = Color.Red
                     ' Stricter than the export check: a Spanish row whose NIF is not 9 characters
                     ' is painted red here but does not block the export.
-                    If e.Value = "" And (dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value) <> 9) Then e.CellStyle.BackColor = Color.Red
+                    If e.Value & "" = "" And (dgv1.Rows(e.RowIndex).Cells("IvSPaís").Value & "" <> "ES" Or Len(dgv1.Rows(e.RowIndex).Cells("IvSNif").Value & "") <> 9) Then e.CellStyle.BackColor = Color.Red
 
                 ' With a rate list, any percentage not in it is red; without one, yellow marks a
                 ' percentage more than 1 point away from AsdImport / IvSBase * 100. Base 100 and
