@@ -348,6 +348,35 @@ Public Class IvaTests
         Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaRep Where IvRDataExpedicióFactura Is Null")))
     End Sub
 
+    ' Registre d'IVA > IVA Suportat > Omplir dades per defecte over a record with no NIF and no
+    ' issue date, then the SII purchase book opened from the command line (process XlsSiiSup)
+    ' over it again: each time the record gets its entry's date.
+    <Fact>
+    Public Sub IvaSuportatOmpleLesDadesDeRegistresSenseNif()
+        zFacturaRebuda()
+        zExecutar("Update IvaSup Set IvSNif = Null, IvSDataExpedicióFactura = Null")
+        Using zGuarda()
+            MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+            Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                                Sub(f)
+                                    f.dgv1.Rows(0).Selected = True
+                                    f.mnuUtilitatsOmplirDades.PerformClick()
+                                End Sub)
+            Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaSup Where IvSDataExpedicióFactura Is Null")))
+            zExecutar("Update IvaSup Set IvSNif = Null, IvSDataExpedicióFactura = Null")
+            pbComLinArgProcés = "XlsSiiSup"
+            Modal(Of frmIvaSupSiiExcel)(Sub()
+                                            Dim lFrm As New frmIvaSupSiiExcel
+                                            lFrm.ShowDialog()
+                                            lFrm.Dispose()
+                                        End Sub, Sub(s) zFormatar(s.dgv1))
+        End Using
+        pbComLinArgProcés = ""
+
+        Assert.Single(MsgBoxes.Vistos)
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From IvaSup Where IvSDataExpedicióFactura Is Null")))
+    End Sub
+
     ' Registre d'IVA > IVA Suportat, and its traspàs SII, over a purchase whose record has no
     ' identification type or country, on an accounting with SII: its cells show with no error.
     <Fact>

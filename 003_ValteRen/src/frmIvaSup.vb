@@ -967,7 +967,7 @@ Public Class frmIvaSup
 
             For Each myRow As DataGridViewRow In dgv1.SelectedRows
                 mId = myRow.Cells("IvSId").Value
-                mNif = myRow.Cells("IvSNif").Value
+                mNif = myRow.Cells("IvSNif").Value & ""
                 mOmplertAlgun = False
 
                 ' Each selected record is loaded and then its empty fields are filled from the

@@ -558,7 +558,7 @@ Public Class frmIvaSupSiiExcel
                 mCn.Open()
                 For Each mDgvr As DataGridViewRow In dgv1.Rows
                     mIvSId = mDgvr.Cells("IvSId").Value
-                    mIvSNif = mDgvr.Cells("IvSNif").Value
+                    mIvSNif = mDgvr.Cells("IvSNif").Value & ""
                     With mIvaSup
                         .Carregar(LaActual, mIvSId, mCn)
 
