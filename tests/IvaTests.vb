@@ -395,6 +395,38 @@ Public Class IvaTests
         Assert.Equal(New String() {}, MsgBoxes.Vistos)
     End Sub
 
+    ' generar Excel on a traspàs SII window for its first record, to xNom (.csv: the CSV file,
+    ' else the sheet) in a folder of its own; opening the file is declined.
+    Private Shared Sub zExportarSii(xNom As String, xCsv As RadioButton, xXls As RadioButton, xDgv As DataGridView, xDiàleg As SaveFileDialog, xGenerar As Button)
+        Dim xFitxer = Path.Combine(CarpetaTemporal(), xNom)
+        If xNom.EndsWith(".csv") Then xCsv.Checked = True Else xXls.Checked = True
+        xDgv.Rows(0).Selected = True
+        xDiàleg.InitialDirectory = Path.GetDirectoryName(xFitxer)
+        TriarFitxer(xDiàleg, xFitxer)
+        MsgBoxes.Respostes.Enqueue(DialogResult.No)
+        xGenerar.PerformClick()
+    End Sub
+
+    ' IVA Suportat and IVA Repercutit > traspàs SII > generar Excel over a record with no
+    ' identification type, country or special regime key, as older files hold it: both files are
+    ' written.
+    <Theory>
+    <InlineData("Sii.csv")>
+    <InlineData("Sii.xlsx")>
+    Public Sub TraspàsSiiExportaRegistresSensePaís(xNom As String)
+        zFacturaRebuda()
+        zFacturaEmesa("F-1", 100)
+        zExecutar("Update IvaSup Set IvSNif = 'B12345678', IvSDescripcióOperació = 'Compres', IvSTipusIdentificació = Null, IvSPaís = Null, IvSClauRègimEspecial = Null")
+        zExecutar("Update IvaRep Set IvRNif = 'B12345678', IvRDescripcióOperació = 'Vendes', IvRTipusIdentificació = Null, IvRPaís = Null, IvRClauRègimEspecial = Null")
+        MsgBoxes.Vigilar()
+        Modal(Of frmIvaSup)(Sub() pbfrmMenúGeneral.mnuArxiusIvaSup.PerformClick(),
+                            Sub(f) Modal(Of frmIvaSupSiiExcel)(Sub() f.mnuUtilitatsTraspàsSII.PerformClick(), Sub(s) zExportarSii(xNom, s.optCSV, s.optXLS, s.dgv1, s.SaveFileDialog1, s.btnGenerarExcel)))
+        Modal(Of frmIvaRep)(Sub() pbfrmMenúGeneral.mnuArxiusIvaRep.PerformClick(),
+                            Sub(f) Modal(Of frmIvaRepSiiExcel)(Sub() f.mnuUtilitatsTraspàsSII.PerformClick(), Sub(s) zExportarSii(xNom, s.optCSV, s.optXLS, s.dgv1, s.SaveFileDialog1, s.btnGenerarExcel)))
+
+        Assert.Equal({"Voleu visualitzar el document excel creat ?", "Voleu visualitzar el document excel creat ?"}, MsgBoxes.Vistos)
+    End Sub
+
     ' Utilitats > Tecles de funció saves the labels and says so.
     <Fact>
     Public Sub TeclesDeFuncióDesarTornaCert()

@@ -332,7 +332,7 @@ Partial Public Class frmIvaRepSiiExcel
                     Import_Total = Math.Round(fila.Cells("AsdImport").Value, 2)
                     Import_RecarEq = Math.Round(fila.Cells("IvRPercent").Value, 2)
 
-                    Tipo_IVA = fila.Cells("IvRTipusIdentificació").Value
+                    Tipo_IVA = fila.Cells("IvRTipusIdentificació").Value & ""
 
                     If AlbAct_DataFactura = Tc_DataFactura And
                        AlbAct_IdCap = Tc_IdCap And
@@ -467,7 +467,7 @@ Partial Public Class frmIvaRepSiiExcel
 
                         ' The operation type is written only for a country other than ES, a NIF
                         ' starting with "N", or special regime key "02".
-                        If fila.Cells("IvRPaís").Value <> "ES" Or Strings.Left(fila.Cells("IvRNif").Value, 1) = "N" Or fila.Cells("IvRClauRègimEspecial").Value = "02" Then
+                        If fila.Cells("IvRPaís").Value & "" <> "ES" Or Strings.Left(fila.Cells("IvRNif").Value, 1) = "N" Or fila.Cells("IvRClauRègimEspecial").Value & "" = "02" Then
                             LiniaFitxer(49) = fila.Cells("IvRTipusOperació").Value
                         End If
 

@@ -263,7 +263,7 @@ Partial Public Class frmIvaRepSiiExcel
                     fIvRQuota = Math.Round(fLín.Cells("AsdImport").Value, 2)
                     fIvRTipus = Math.Round(fLín.Cells("IvRPercent").Value, 2)
 
-                    Dim fIvRTipusIdentificació As String = fLín.Cells("IvRTipusIdentificació").Value
+                    Dim fIvRTipusIdentificació As String = fLín.Cells("IvRTipusIdentificació").Value & ""
 
                     '--- Comprovar si es una factura diferent, en aquest cas saltar a la linia nou
                     If fAscDataCap = fAscData And fAscIdCer = fAscIdCap And fAscNúmeroComplet = fAscNúmeroAnt And fAscClientNIF = fAscNúmero Then
@@ -397,7 +397,7 @@ Partial Public Class frmIvaRepSiiExcel
 
                         ' The operation type is filled only for a country other than ES, a NIF
                         ' starting with "N", or special regime key "02".
-                        If (fLín.Cells("IvRPaís").Value <> "ES" Or Strings.Left(fLín.Cells("IvRNif").Value, 1) = "N") Or fLín.Cells("IvRClauRègimEspecial").Value = "02" Then
+                        If (fLín.Cells("IvRPaís").Value & "" <> "ES" Or Strings.Left(fLín.Cells("IvRNif").Value, 1) = "N") Or fLín.Cells("IvRClauRègimEspecial").Value & "" = "02" Then
                             ObjSh.Cells(fLn, 49) = fLín.Cells("IvRTipusOperació").Value
                         End If
 

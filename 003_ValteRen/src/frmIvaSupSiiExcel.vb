@@ -1042,7 +1042,7 @@ Public Class frmIvaSupSiiExcel
                         singlePercent = Math.Round(mDr3.Cells("IvSPercentSuportat").Value, 2)
                     End If
 
-                    sTipoId = mDr3.Cells("IvSTipusIdentificació").Value
+                    sTipoId = mDr3.Cells("IvSTipusIdentificació").Value & ""
 
                     ' A following row of the same invoice adds its base, rate and supported quota
                     ' to the next rate block and updates the totals.
@@ -1468,7 +1468,7 @@ Public Class frmIvaSupSiiExcel
                         singlePercent = Math.Round(mDr3.Cells("IvSPercentSuportat").Value, 2)
                     End If
 
-                    sTipoId = mDr3.Cells("IvSTipusIdentificació").Value
+                    sTipoId = mDr3.Cells("IvSTipusIdentificació").Value & ""
 
                     ' Same adjacency grouping and rate-block rules as zGenerarCSV, with the sheet
                     ' row held in mNumColumna.
