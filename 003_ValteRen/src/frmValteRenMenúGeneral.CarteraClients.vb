@@ -139,13 +139,13 @@ Partial Public Class frmValteRenMenúGeneral
                 If MsgBox(pMissatge, MsgBoxStyle.OkCancel) = vbOK Then
                     pConn = New OleDb.OleDbConnection(LaActual.CadenaConnexió)
                     pConn.Open()
-                    Dim pCmd As New OleDb.OleDbCommand
                     ' Only the rows transferred above are removed, one by one by id.
                     pSQL = "Delete From VencimCobr Where VenCobId = ?"
+                    Dim pCmd As New OleDb.OleDbCommand(pSQL, pConn)
+                    Dim pParId = pCmd.Parameters.AddWithValue("@VenCobId", 0)
                     For Each pId As Object In pTraspassats
-                        pCmd = New OleDb.OleDbCommand(pSQL, pConn)
-                        pCmd.Parameters.AddWithValue("@VenCobId", pId)
-                        pEfecte = pCmd.ExecuteNonQuery()
+                        pParId.Value = pId
+                        pCmd.ExecuteNonQuery()
                     Next
                     pConn.Close()
                     pConn.Dispose()
