@@ -113,6 +113,16 @@ Public Class AmortitzacionsTests
         Assert.Equal(600.5, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = -1", xId)))
     End Sub
 
+    ' Amortitzacions > Editar (detail) on the asset's unposted proposal line.
+    Private Sub zEditarProposta()
+        mDialegs.EnObrir(Of frmAmortitzacions)(
+            Sub(f)
+                f.dgvDet.CurrentCell = f.dgvDet.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ADAsdIdDet").Value) = 0).Cells("ADImport")
+                f.tsbtnEditarDet.PerformClick()
+            End Sub)
+        mMenú.mnuAmortitzacions.PerformClick()
+    End Sub
+
     ' Amortitzacions > Editar (detail) on the asset's unposted proposal: the annual percentage typed
     ' over the proposed 10%, with the amount left as it was, is saved.
     <Fact>
@@ -125,12 +135,7 @@ Public Class AmortitzacionsTests
                 f.txtADPercentAnual.Text = "12"
                 f.btnDesar_i_Sortir.PerformClick()
             End Sub)
-        mDialegs.EnObrir(Of frmAmortitzacions)(
-            Sub(f)
-                f.dgvDet.CurrentCell = f.dgvDet.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ADAsdIdDet").Value) = 0).Cells("ADImport")
-                f.tsbtnEditarDet.PerformClick()
-            End Sub)
-        mMenú.mnuAmortitzacions.PerformClick()
+        zEditarProposta()
 
         Assert.Empty(MsgBoxes.Vistos)
         Assert.Equal(12.0, CDbl(ConsultaActual("Select ADPercentAnual From AmortDet Where ADACId = ? And ADAsdIdDet = 0", xA.ACId)))
@@ -151,12 +156,7 @@ Public Class AmortitzacionsTests
                 MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
                 f.btnDesar_i_Sortir.PerformClick()
             End Sub)
-        mDialegs.EnObrir(Of frmAmortitzacions)(
-            Sub(f)
-                f.dgvDet.CurrentCell = f.dgvDet.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ADAsdIdDet").Value) = 0).Cells("ADImport")
-                f.tsbtnEditarDet.PerformClick()
-            End Sub)
-        mMenú.mnuAmortitzacions.PerformClick()
+        zEditarProposta()
 
         Assert.Equal(20000.0, CDbl(ConsultaActual("Select ADImport From AmortDet Where ADACId = ? And ADAsdIdDet = 0", xA.ACId)))
         Assert.Equal(CDbl(ConsultaActual("Select Sum(ADImport) From AmortDet Where ADACId = ?", xA.ACId)),
