@@ -211,6 +211,26 @@ Public Class PressupostsTests
         Assert.Equal(0L, CLng(ConsultaActual("Select Count(*) From PressupostCentres")))
     End Sub
 
+    ' A budget line loaded and saved again with amount 500, by Desar and then by Desar1: it keeps
+    ' its budget and its item.
+    <Fact>
+    Public Sub LíniaCarregadaIDesadaConservaPressupostIPartida()
+        Dim xPreId = zPressupostAmbDespesa()
+        Dim xId = CLng(ConsultaActual("Select PrePIdAI From PressupostPartides Where PrePPreId = ?", xPreId))
+        Dim xPP As New clsGwPressupostPartides
+        xPP.Carregar(LaActual, CStr(xId))
+        xPP.PrePImport = 500
+        Assert.True(xPP.Desar(LaActual))
+        Dim xPP1 As New clsGwPressupostPartides
+        xPP1.Carregar(LaActual, CStr(xId))
+        Assert.True(xPP1.Desar1(LaActual))
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(xPreId, CLng(ConsultaActual("Select PrePPreId From PressupostPartides Where PrePIdAI = ?", xId)))
+        Assert.Equal(CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")), CLng(ConsultaActual("Select PrePParId From PressupostPartides Where PrePIdAI = ?", xId)))
+        Assert.Equal(500.0, CDbl(ConsultaActual("Select PrePImport From PressupostPartides Where PrePIdAI = ?", xId)))
+    End Sub
+
     ' The split by percentage, handed two lines of OBRA1 (A1, P1) and 1000 as frmAdjudicacions
     ' does: the lines start with 1000 in all, as the pending 0,00 it shows says, not 1000 each.
     <Fact>

@@ -66,6 +66,8 @@ Public Class clsGwPressupostPartides
                 DR = Dt.Rows(0)
                 With DR
                     PrePIdAI = NullToZero(.Item("PrePIdAI"))
+                    PrePPreId = NullToZero(.Item("PrePPreId"))
+                    PrePParId = NullToZero(.Item("PrePParId"))
                     ParCodi = .Item("ParCodi") & ""
                     ParDesc = .Item("ParDesc") & ""
                     ' Read without any Null conversion, so a Null amount raises and ends in the
