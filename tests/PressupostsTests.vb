@@ -231,6 +231,22 @@ Public Class PressupostsTests
         Assert.Equal(500.0, CDbl(ConsultaActual("Select PrePImport From PressupostPartides Where PrePIdAI = ?", xId)))
     End Sub
 
+    ' Crear of a line of item P1 on a connection the caller opened: the line is written and the
+    ' caller's connection is still open for its next command.
+    <Fact>
+    Public Sub CrearLíniaDelPressupostDeixaLaConnexióDonadaOberta()
+        zPressupost()
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection)
+            xConn.Open()
+            Dim xPP As New clsGwPressupostPartides With {.parId = CStr(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1"))}
+
+            Assert.True(xPP.Crear(xConn:=xConn))
+            Assert.Equal(ConnectionState.Open, xConn.State)
+        End Using
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostPartides")))
+    End Sub
+
     ' The split by percentage, handed two lines of OBRA1 (A1, P1) and 1000 as frmAdjudicacions
     ' does: the lines start with 1000 in all, as the pending 0,00 it shows says, not 1000 each.
     <Fact>

@@ -343,9 +343,11 @@ Public Class clsGwPressupostPartides
 
                 Crear = False
             End If
-            ' Closes and disposes the connection even when the caller passed it in.
-            Conn.Close()
-            Conn.Dispose()
+            ' Only a connection opened here is closed.
+            If IsNothing(xConn) Then
+                Conn.Close()
+                Conn.Dispose()
+            End If
 
         Catch ex As Exception
             MsgBox("ERROR clsGwPressupostPartides.Crear " & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
