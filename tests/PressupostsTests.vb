@@ -36,6 +36,16 @@ Public Class PressupostsTests
         Return xPre.PreId
     End Function
 
+    ' Budget OBRA1 with a line of item P1 (1000), made by the program's classes; returns the line's id.
+    Private Shared Function zLíniaP1() As Long
+        Dim xPP As New clsGwPressupostPartides With {.PrePPreId = zPressupost()}
+        xPP.PrePIdAI = xPP.CrearNouRegistre(LaActual)
+        xPP.PrePParId = CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1"))
+        xPP.PrePImport = 1000
+        Assert.True(xPP.Desar1(LaActual))
+        Return xPP.PrePIdAI
+    End Function
+
     ' Partides Pressupostaries > Nou: the code asked for makes the item, whose card opens to give it
     ' its description.
     <Fact>
@@ -229,6 +239,23 @@ Public Class PressupostsTests
         Assert.Equal(xPreId, CLng(ConsultaActual("Select PrePPreId From PressupostPartides Where PrePIdAI = ?", xId)))
         Assert.Equal(CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1")), CLng(ConsultaActual("Select PrePParId From PressupostPartides Where PrePIdAI = ?", xId)))
         Assert.Equal(500.0, CDbl(ConsultaActual("Select PrePImport From PressupostPartides Where PrePIdAI = ?", xId)))
+    End Sub
+
+    ' A budget line saved by Desar and by Desar1 without a connection given: once saved, no
+    ' connection to the accounting is left open.
+    <Fact>
+    Public Sub DesarLíniaDelPressupostTancaLaConnexió()
+        Dim xPP As New clsGwPressupostPartides
+        xPP.Carregar(LaActual, CStr(zLíniaP1()))
+        xPP.PrePImport = 500
+        Dim xOberta As New List(Of Boolean)
+        Assert.True(xPP.Desar(LaActual))
+        xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+        Assert.True(xPP.Desar1(LaActual))
+        xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal({False, False}, xOberta)
     End Sub
 
     ' Crear of a line of item P1 on a connection the caller opened: the line is written and the

@@ -105,7 +105,7 @@ Public Class clsGwPressupostPartides
             Dim nf As Long
 
             If IsNothing(xConn) Then
-                Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 Conn.Open()
             Else
                 Conn = xConn
@@ -116,8 +116,6 @@ Public Class clsGwPressupostPartides
                 "Set PrePImport = " & aSqlPunt(Left(PrePImport, 255)) & ", " & _
                 "PrePPreId = " & aSqlPunt(Left(PrePPreId, 255)) & " " & _
                 "WHERE PrePIdAI = " & aSqlPunt(Left(PrePIdAI, 20))
-            Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            Conn.Open()
             Cmd = New System.Data.OleDb.OleDbCommand(Comanda, Conn)
             nf = Cmd.ExecuteNonQuery()
             ' 0 means no row has this PrePIdAI, and the message shows the id and amount that were
@@ -162,7 +160,7 @@ Public Class clsGwPressupostPartides
             Dim nf As Long
 
             If IsNothing(xConn) Then
-                Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 Conn.Open()
             Else
                 Conn = xConn
@@ -173,8 +171,6 @@ Public Class clsGwPressupostPartides
                 "Set PrePParId = " & aSqlPunt(Left(PrePParId, 255)) & ", " & _
                 "PrePImport = " & aSqlPunt(Left(PrePImport, 255)) & " " & _
                 "WHERE PrePIdAI = " & aSqlPunt(Left(PrePIdAI, 20))
-            Conn = New System.Data.OleDb.OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            Conn.Open()
             Cmd = New System.Data.OleDb.OleDbCommand(Comanda, Conn)
             nf = Cmd.ExecuteNonQuery()
             If nf = 1 Then
