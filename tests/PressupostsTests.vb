@@ -67,6 +67,33 @@ Public Class PressupostsTests
         Assert.Equal("Material", ConsultaActual("Select ParDesc From Partides Where ParCodi = ?", "P1"))
     End Sub
 
+    ' Partides Pressupostaries, with items P1 (in budget OBRA1) and P2: once the list is loaded and
+    ' searched, P2 deleted, and P1's delete refused, no connection to the accounting is left open
+    ' (SQLite then removes its -wal file).
+    <Fact>
+    Public Sub LlistaDePartidesTancaLaConnexió()
+        zLíniaP1()
+        Assert.True(New clsGwPartides().Crear(LaActual, "P2") > 0)
+        Dim xOberta As New List(Of Boolean)
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        QuanSObri(Of frmPartides)(Sub(f)
+                                      f.txtBusca.Text = "P"
+                                      f.btnRefrescar.PerformClick()
+                                      xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+                                      For Each xCodi In {"P2", "P1"}
+                                          f.dgv1.CurrentCell = f.dgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ParCodi").Value) = xCodi).Cells("ParCodi")
+                                          f.tsbtnEliminar.PerformClick()
+                                          xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+                                      Next
+                                  End Sub)
+        Clicar(mMenú.ToolStripButton1)
+
+        Assert.Equal(3, MsgBoxes.Vistos.Count)
+        Assert.Equal("P1", ConsultaActual("Select ParCodi From Partides"))
+        Assert.Equal({False, False, False}, xOberta)
+    End Sub
+
     ' Pressupostos > Partides > Nou and Centres > Nou: the budget gets item P1 with its amount and
     ' centre A1. Each step ends its list through its DialogResult, which the list's loop honours even
     ' when Mono has dropped a WM_CLOSE.

@@ -135,6 +135,7 @@ Public Class frmPartides
             End If
             pbTable = New DataTable
             pbAdapt.Fill(pbTable)
+            pbConexió.Close()
             ' Asignació de la clau principal a la taula 
             Dim keys(0) As DataColumn
             ' The key on ParCodi is what lets Rows.Find look up a code in the new and delete
@@ -255,6 +256,7 @@ Public Class frmPartides
                     Dim usuari As New OleDbCommand(sSQL, pbConexió)
                     usuari.Parameters.AddWithValue("@PrePParId", dgv1.CurrentRow.Cells("ParId").Value)
                     Dim nombreRegistros As String = usuari.ExecuteScalar 'Devuelve la primera columna de la primera fila del resultado.
+                    pbConexió.Close()
 
                     If nombreRegistros <> 0 Then
                         MsgBox(Trad("La Partida no es pot eliminar perquè conté Pressupostos" & nombreRegistros & ".{ES}La Partida no se puede eliminar porque contiene un Presupuesto asignado.", "", False), MsgBoxStyle.Exclamation)
