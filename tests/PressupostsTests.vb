@@ -285,6 +285,25 @@ Public Class PressupostsTests
         Assert.Equal({False, False}, xOberta)
     End Sub
 
+    ' A budget's centre saved by Desar, Desar1 and Desar2 without a connection given: once saved,
+    ' no connection to the accounting is left open.
+    <Fact>
+    Public Sub DesarCentreDelPressupostTancaLaConnexió()
+        Dim xPC As New clsGwPressupostCentre With {.PreCenPreId = zPressupost()}
+        xPC.PreCenId = xPC.CrearNouRegistre(LaActual)
+        xPC.PreCenCodi = "A1"
+        Dim xOberta As New List(Of Boolean)
+        Assert.True(xPC.Desar(LaActual))
+        xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+        Assert.True(xPC.Desar1(LaActual))
+        xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+        Assert.True(xPC.Desar2(LaActual))
+        xOberta.Add(File.Exists(LaActual.Camí & "-wal"))
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal({False, False, False}, xOberta)
+    End Sub
+
     ' Crear of a line of item P1 on a connection the caller opened: the line is written and the
     ' caller's connection is still open for its next command.
     <Fact>

@@ -95,7 +95,7 @@ Public Class clsGwPressupostCentre
 
             Dim myConnection As OleDbConnection
             If IsNothing(xConn) Then
-                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 myConnection.Open()
             Else
                 myConnection = xConn
@@ -106,11 +106,6 @@ Public Class clsGwPressupostCentre
             Dim mySQL As String = "UPDATE PressupostCentres " &
                                        "Set PreCenPreId = " & aSqlPunt(Left$(PreCenPreId, 255)) &
                                        " WHERE PreCenId = " & aSqlPunt(Left$(PreCenId, 20))
-            ' The UPDATE uses this connection from CadenaConnexió, not xConn, so it is outside any
-            ' transaction open on xConn.
-            myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            myConnection.Open()
-
             myCommand = New OleDbCommand(mySQL, myConnection)
             myRowsAffected = myCommand.ExecuteNonQuery()
 
@@ -154,7 +149,7 @@ Public Class clsGwPressupostCentre
 
             Dim myConnection As OleDbConnection
             If IsNothing(xConn) Then
-                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 myConnection.Open()
             Else
                 myConnection = xConn
@@ -165,9 +160,6 @@ Public Class clsGwPressupostCentre
             Dim mySQL As String = "UPDATE PressupostCentres " &
                                        "Set PreCenCodi = " & aSqlString(Left$(PreCenCodi & "", 255)) &
                                        " WHERE PreCenId = " & aSqlPunt(Left$(PreCenId, 20))
-            myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            myConnection.Open()
-
             myCommand = New OleDbCommand(mySQL, myConnection)
             myRowsAffected = myCommand.ExecuteNonQuery()
 
@@ -211,7 +203,7 @@ Public Class clsGwPressupostCentre
 
             Dim myConnection As OleDbConnection
             If IsNothing(xConn) Then
-                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexióReadOnly)
+                myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
                 myConnection.Open()
             Else
                 myConnection = xConn
@@ -222,9 +214,6 @@ Public Class clsGwPressupostCentre
             Dim mySQL As String = "UPDATE PressupostCentres " &
                                        "Set PreCenCodi = ?" &
                                        " WHERE PreCenId = " & aSqlPunt(Left$(PreCenId, 20))
-            myConnection = New OleDbConnection(xClsComptabilitat.CadenaConnexió)
-            myConnection.Open()
-
             myCommand = New OleDbCommand(mySQL, myConnection)
             myCommand.Parameters.AddWithValue("@PreCenCodi", Left$(PreCenCodi & "", 255))
             myRowsAffected = myCommand.ExecuteNonQuery()
