@@ -79,6 +79,26 @@ Public Class CobramentTests
         Return xDets
     End Function
 
+    ' The same collection in an accounting with cost centres, whose cash account asks for one: the
+    ' default centre typed in its settings, 99, is not among its centres, so the cash line fails.
+    Private Function zCobramentAmbCentreInexistent(ByRef xCarId As Long) As Long
+        NovaComptabilitat(xOpcions:=AddressOf AmbCostos)
+        LaActual.DesarClau("DadOpCarCli", "True")
+        LaActual.DesarClau("DadCentreCost", "99")
+        Assert.True(LaActual.Carregar(LaActual.Camí))
+        mMenú.zActivarMenú(True)
+        Dim xId = zCobrament(xCarId)
+        Dim xC As New clsGwCompte
+        xC.Carregar(LaActual, "570000001")
+        xC.ComCostos = True
+        Assert.True(xC.Desar(xC.ComCodi))
+        ' The centre's notice, the error of the cash line, and Yes to cancelling.
+        For i = 1 To 3
+            MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+        Next
+        Return xId
+    End Function
+
     <Fact>
     Public Sub CobramentEnEfectiuComptabilitzat()
         Dim xCarId As Long
@@ -125,6 +145,21 @@ Public Class CobramentTests
         Dim xE As New clsGwCCEfecte
         xE.Carregar(LaActual, xCarId)
         Assert.Equal("", xE.CarSituació)
+    End Sub
+
+    ' The cash line fails and the user cancels: the entry begun (its client line, added into the
+    ' chart) is undone and the item stays pending, as the unposted collection says.
+    <Fact>
+    Public Sub CobramentCancelatNoDeixaAssentamentAMigFer()
+        Dim xCarId As Long
+        Dim xCob = zComptabilitzar(zCobramentAmbCentreInexistent(xCarId), Sub(f) f.optEfectiu.Checked = True)
+
+        Assert.Contains(Trad(3.002, "Procés cancelat.", False), MsgBoxes.Vistos)
+        Assert.Equal(0.0, xCob.CobrCapAscIdCap)
+        Assert.Equal("0 0", ConsultaActual("Select (Select Count(*) From AssentCap) & ' ' & (Select Count(*) From AssentDet)"))
+        Assert.Equal("0 0", ConsultaActual("Select ComHaver13 & ' ' & ComDeure13 From Comptes Where ComCodi = ?", "430000001"))
+        Assert.Equal("0 0", ConsultaActual("Select ComHaver13 & ' ' & ComDeure13 From Comptes Where ComCodi = ?", "570000001"))
+        Assert.Equal("", ConsultaActual("Select CarSituació From ccCartera Where CarId = ?", xCarId) & "")
     End Sub
 
 End Class

@@ -371,6 +371,14 @@ Partial Public Class frmCCCobrament
                 Me.Cursor = Cursors.Default
                 MsgBox(Trad(201, "Procés finalitzat", False))
             Else
+                '- cancel·lat: desfem l'assentament a mig fer i tornem a pendents els efectes que ja hi constaven
+                zDesferAssentament(lClsAssentCap, lLínia)
+                For Each lEfecte In mClsCobrament.ColEfectes
+                    If lEfecte.CarSituació = "C" Then lEfecte.CarSituació = "" : lEfecte.Desar(LaActual)
+                Next
+                For Each lPag As clsGwVencimPaga In mClsCobrament.ColEfectesPagar
+                    If lPag.VenPagSituació = "PG" Then lPag.VenPagSituació = "" : lPag.Desar(LaActual)
+                Next
                 Me.Cursor = Cursors.Default
                 MsgBox(Trad(3.002, "Procés cancelat.", False), MsgBoxStyle.Exclamation)
             End If
@@ -382,6 +390,29 @@ Partial Public Class frmCCCobrament
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Undoes an entry that a cancelled posting left half-written: each of its lines 1 to xLínies is
+    ''' taken back out of the chart and deleted, and then its header.
+    ''' </summary>
+    Friend Shared Sub zDesferAssentament(ByVal xCap As clsGwAssentCap, ByVal xLínies As Integer)
+        Dim lDet As New clsGwAssentDet
+        lDet.clsAssentCap.ClsComptabilitat = xCap.ClsComptabilitat
+        For l As Integer = 1 To xLínies
+            lDet.Carregar(lDet.CercarIdDetPerIdCapMésLínia(xCap.AscIdCap, l))
+            If lDet.AsdIdDet <> 0 Then
+                lDet.AcumularAssentament(-1)
+                xCap.EliminarAsdLinia(lDet.AsdIdDet, l, False)
+            End If
+        Next
+        Dim lConn As New OleDb.OleDbConnection(xCap.ClsComptabilitat.CadenaConnexió)
+        lConn.Open()
+        Dim lCmd As New OleDb.OleDbCommand("DELETE FROM AssentCap WHERE AscIdCap = ?", lConn)
+        lCmd.Parameters.AddWithValue("@AscIdCap", xCap.AscIdCap)
+        lCmd.ExecuteNonQuery()
+        lConn.Close()
+    End Sub
+
     Private Sub btnConsultarAssentament_Click(sender As Object, e As EventArgs) Handles btnConsultarAssentament.Click
         ' An id of 1 or more means the receipt has been posted, so there is an entry to view.
         If mClsCobrament.CobrCapAscIdCap >= 1 Then
