@@ -328,6 +328,55 @@ Public Class CarteraTests
         Assert.Equal(300.0, CDbl(ConsultaActual("Select RemCapImport From ccRemCap")))
     End Sub
 
+    ' An accounting with cost centres whose bank account asks for one: the default centre typed in
+    ' its settings, 99, is not among its centres, so the bank line of a posting fails. The remittance
+    ' at the bank holds two effects due a month apart; its card opens from the list and xFer acts on
+    ' it after the first posting, which the user cancels.
+    Private Sub zRemesaCancelada(xFer As Action(Of frmCCRemesa))
+        NovaComptabilitat(xOpcions:=AddressOf AmbCostos)
+        LaActual.DesarClau("DadOpCarCli", "True")
+        LaActual.DesarClau("DadCentreCost", "99")
+        Assert.True(LaActual.Carregar(LaActual.Camí))
+        mMenú.zActivarMenú(True)
+        CrearCompte("430000001")
+        zBanc()
+        Dim xC As New clsGwCompte
+        xC.Carregar(LaActual, "572000001")
+        xC.ComCostos = True
+        Assert.True(xC.Desar(xC.ComCodi))
+        Dim xE As New clsGwCCEfecte
+        xE.Carregar(LaActual, zEfecte(8, 50, ""))
+        xE.CarVenciment = LaActual.DataInici.AddMonths(3)
+        Assert.True(xE.Desar(LaActual))
+        Dim xRem As New clsGWCCRemesa
+        xRem.Carregar(LaActual, xRem.CrearNouRegistre(LaActual))
+        xRem.RemCapBanc = "B1" : xRem.RemCapCaixa = "572000001" : xRem.RemCapData = LaActual.DataInici.AddMonths(2)
+        Assert.True(xRem.Desar(LaActual))
+        Assert.Equal(2, xRem.AfegirEfectes(LaActual, New Collection From {zEfecte(7, 300, ""), xE.CarId}))
+        mDialegs.EnObrir(Of frmCCRemesa)(
+            Sub(f)
+                ' The centre's notice, Yes to the two entries, the error of the bank line, and Yes
+                ' to cancelling.
+                For i = 1 To 4
+                    MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                Next
+                f.btnComptabilitzar.PerformClick()
+                xFer(f)
+            End Sub)
+        mDialegs.EnObrir(Of frmCCRemeses)(Sub(f) f.tsbtnEditar.PerformClick())
+        mMenú.mnuCCRemesesRebutsCobrament.PerformClick()
+    End Sub
+
+    ' Cancelled at the first due date, the posting makes no entry for the later one.
+    <Fact>
+    Public Sub RemesaCanceladaNoFaAssentamentsDeLesDatesSeguents()
+        zRemesaCancelada(Sub(f)
+                         End Sub)
+
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From AssentDet Where AsdControl = ?", "A/8")))
+        Assert.Equal(0.0, CDbl(ConsultaActual("Select RemCapAscIdCap From ccRemCap")))
+    End Sub
+
     ' Llistat de remeses al cobrament: the list offers the remittances' number range and banks, and
     ' hands the chosen ones to ccRemeses.rpt.
     <Fact>

@@ -1694,6 +1694,7 @@ Public Class frmCCRemesa
                 Else
                     Me.Cursor = Cursors.Default
                     MsgBox(Trad(3.002, "Procés cancelat."), MsgBoxStyle.Exclamation)
+                    Exit For                                                                                'Un cop cancel·lat no fem els venciments següents
                 End If
             Next
             '************************************************************************************
