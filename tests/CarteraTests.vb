@@ -377,6 +377,19 @@ Public Class CarteraTests
         Assert.Equal(0.0, CDbl(ConsultaActual("Select RemCapAscIdCap From ccRemCap")))
     End Sub
 
+    ' Cancelled at the first due date, the entry begun for it (its client line, added into the chart)
+    ' is undone and its effect stays pending, as the unposted remittance says.
+    <Fact>
+    Public Sub RemesaCanceladaNoDeixaAssentamentAMigFer()
+        zRemesaCancelada(Sub(f)
+                         End Sub)
+
+        Assert.Equal("0 0", ConsultaActual("Select (Select Count(*) From AssentCap) & ' ' & (Select Count(*) From AssentDet)"))
+        Assert.Equal("0 0", ConsultaActual("Select ComHaver13 & ' ' & ComDeure13 From Comptes Where ComCodi = ?", "430000001"))
+        Assert.Equal("0 0", ConsultaActual("Select ComHaver13 & ' ' & ComDeure13 From Comptes Where ComCodi = ?", "572000001"))
+        Assert.Equal("|", String.Join("|", {7, 8}.Select(Function(n) ConsultaActual("Select CarSituació From ccCartera Inner Join ccFactures On CarFactura = FacId Where FacNúmero = ?", n) & "")))
+    End Sub
+
     ' Llistat de remeses al cobrament: the list offers the remittances' number range and banks, and
     ' hands the chosen ones to ccRemeses.rpt.
     <Fact>

@@ -1692,6 +1692,11 @@ Public Class frmCCRemesa
                     Me.Cursor = Cursors.Default
                     '*******************************************
                 Else
+                    'Desfem l'assentament a mig fer d'aquest venciment i la situació dels efectes que ja hi constaven
+                    frmCCCobrament.zDesferAssentament(xCapçalera, xLíniaDetall)
+                    For Each xGwCCEfecte In mClsRemesa.ColEfectes
+                        If xGwCCEfecte.CarVenciment = xData And xGwCCEfecte.CarSituació = IIf(xSigne = -1, "", "C") Then xGwCCEfecte.CarSituació = IIf(xSigne = -1, "C", "") : xGwCCEfecte.Desar(LaActual)
+                    Next
                     Me.Cursor = Cursors.Default
                     MsgBox(Trad(3.002, "Procés cancelat."), MsgBoxStyle.Exclamation)
                     Exit For                                                                                'Un cop cancel·lat no fem els venciments següents
