@@ -390,6 +390,24 @@ Public Class CarteraTests
         Assert.Equal("|", String.Join("|", {7, 8}.Select(Function(n) ConsultaActual("Select CarSituació From ccCartera Inner Join ccFactures On CarFactura = FacId Where FacNúmero = ?", n) & "")))
     End Sub
 
+    ' Cancelled once, the posting is run again on the same card once the centre exists: both due
+    ' dates are posted with their bank lines and the remittance is marked posted.
+    <Fact>
+    Public Sub RemesaComptabilitzadaDespresDUnCancelament()
+        zRemesaCancelada(Sub(f)
+                             Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "99", .CenDescripció = "General"}.Crear())
+                             For i = 1 To 2
+                                 MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                             Next
+                             f.btnComptabilitzar.PerformClick()
+                         End Sub)
+
+        Assert.Equal("Procés finalitzat", MsgBoxes.Vistos.Last())
+        Assert.NotEqual(0.0, CDbl(ConsultaActual("Select RemCapAscIdCap From ccRemCap")))
+        Assert.Equal("572000001 D 300|572000001 D 50", ConsultaActual("Select Group_Concat(AsdCompte & ' ' & AsdDH & ' ' & AsdImport, '|') From AssentDet Where AsdCompte = ?", "572000001"))
+        Assert.Equal("C|C", String.Join("|", {7, 8}.Select(Function(n) ConsultaActual("Select CarSituació From ccCartera Inner Join ccFactures On CarFactura = FacId Where FacNúmero = ?", n))))
+    End Sub
+
     ' Llistat de remeses al cobrament: the list offers the remittances' number range and banks, and
     ' hands the chosen ones to ccRemeses.rpt.
     <Fact>

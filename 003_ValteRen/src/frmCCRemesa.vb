@@ -1412,6 +1412,7 @@ Public Class frmCCRemesa
 
         Try
 
+            mCancelar = False                                                                               'Cada comptabilització comença sense cancel·lar
             ' The remittance is saved first. Its header values then come from the screen, and the
             ' amount check below compares the freshly saved total.
             lblProcésEnCurs.Text = ""                                                                       'Esborrem la línia de connexió a la BBDD
@@ -1812,6 +1813,7 @@ Public Class frmCCRemesa
         Dim xClsEfecteNou As New clsGwCCEfecte
         '************************************************************************************************************************************
         Try
+            mCancelar = False                                                                               'Cada procés comença sense cancel·lar
             '********************************************************************************************************
             xPunter = "(A)"
             '********************************************************************************************************
