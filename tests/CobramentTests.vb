@@ -162,4 +162,20 @@ Public Class CobramentTests
         Assert.Equal("", ConsultaActual("Select CarSituació From ccCartera Where CarId = ?", xCarId) & "")
     End Sub
 
+    ' Cancelled once, the posting is run again on the same card once the centre exists: it posts
+    ' in full.
+    <Fact>
+    Public Sub CobramentComptabilitzatDespresDUnCancelament()
+        Dim xCarId As Long
+        Dim xCob = zComptabilitzar(zCobramentAmbCentreInexistent(xCarId), Sub(f)
+                                                                              f.optEfectiu.Checked = True
+                                                                              f.btnComptabilitzar.PerformClick()
+                                                                              Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "99", .CenDescripció = "General"}.Crear())
+                                                                          End Sub)
+
+        Assert.Contains(Trad(201, "Procés finalitzat", False), MsgBoxes.Vistos)
+        Assert.NotEqual(0.0, xCob.CobrCapAscIdCap)
+        Assert.Equal({"430000001 H 121", "570000001 D 121"}, zLínies(xCob.CobrCapAscIdCap).Select(Function(d) d.AsdCompte & " " & d.AsdDH & " " & d.AsdImport))
+    End Sub
+
 End Class

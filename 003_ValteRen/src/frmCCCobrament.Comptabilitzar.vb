@@ -32,6 +32,7 @@ Partial Public Class frmCCCobrament
         Dim lOmèsImportDivisa As Decimal = 0
 
         Try
+            mCancelar = False
             '- actualitzem les dades en pantalla en el clsCobrament
             If zDesarCobrament() = False Then
                 Exit Sub
