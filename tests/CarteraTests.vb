@@ -328,6 +328,27 @@ Public Class CarteraTests
         Assert.Equal(300.0, CDbl(ConsultaActual("Select RemCapImport From ccRemCap")))
     End Sub
 
+    ' A remittance whose description is changed on its card, closed without saving: the close warns
+    ' of the pending change, and Yes saves it.
+    <Fact>
+    Public Sub RemesaAmbCanvisPendentsAvisaEnTancar()
+        Dim xRem As New clsGWCCRemesa
+        xRem.Carregar(LaActual, xRem.CrearNouRegistre(LaActual))
+        xRem.RemCapData = LaActual.DataInici.AddMonths(2)
+        Assert.True(xRem.Desar(LaActual))
+        mDialegs.EnObrir(Of frmCCRemesa)(
+            Sub(f)
+                f.txtRemCapDescripció.Text = "Rebuts de març"
+                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                f.Close()
+            End Sub)
+        mDialegs.EnObrir(Of frmCCRemeses)(Sub(f) f.tsbtnEditar.PerformClick())
+        mMenú.mnuCCRemesesRebutsCobrament.PerformClick()
+
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("Rebuts de març"))
+        Assert.Equal("Rebuts de març", ConsultaActual("Select RemCapDescripció From ccRemCap"))
+    End Sub
+
     ' An accounting with cost centres whose bank account asks for one: the default centre typed in
     ' its settings, 99, is not among its centres, so the bank line of a posting fails. The remittance
     ' at the bank holds two effects due a month apart; its card opens from the list and xFer acts on

@@ -551,14 +551,20 @@ Public Class clsGWCCRemesa
 
         HiHaCanvisPendents = False
         ' Cleared first, so a value left by an earlier check cannot make this one report changes.
-        ' The result depends on the load below filling it.
+        ' Each stored field that differs from the one in memory is added as "field: stored / current".
         pbCanvisPendents = ""
 
-        Dim mClsCt As New clsGwCCCobrament
+        Dim mClsCt As New clsGWCCRemesa
         With mClsCt
             .Carregar(xClsComptabilitat, Me.RemCapId)
 
             'Comparem objectes
+            If .RemCapData <> RemCapData Then pbCanvisPendents &= "RemCapData:  " & .RemCapData & " / " & RemCapData & fCR(1)
+            If .RemCapBanc <> RemCapBanc Then pbCanvisPendents &= "RemCapBanc:  " & .RemCapBanc & " / " & RemCapBanc & fCR(1)
+            If .RemCapAscIdCap <> RemCapAscIdCap Then pbCanvisPendents &= "RemCapAscIdCap:  " & .RemCapAscIdCap & " / " & RemCapAscIdCap & fCR(1)
+            If .RemCapCaixa <> RemCapCaixa Then pbCanvisPendents &= "RemCapCaixa:  " & .RemCapCaixa & " / " & RemCapCaixa & fCR(1)
+            If .RemCapImport <> RemCapImport Then pbCanvisPendents &= "RemCapImport:  " & .RemCapImport & " / " & RemCapImport & fCR(1)
+            If .RemCapDescripció <> RemCapDescripció Then pbCanvisPendents &= "RemCapDescripció:  " & .RemCapDescripció & " / " & RemCapDescripció & fCR(1)
             HiHaCanvisPendents = pbCanvisPendents <> ""
         End With
     End Function
