@@ -192,6 +192,34 @@ Public Class VencimentsTests
         Assert.Equal("PagaRelac.rpt", Path.GetFileName(xVisor.mCryRpt.FileName))
     End Sub
 
+    ' Modificar an effect and leave its card: the reference is saved, and no connection to the
+    ' accounting is left open (SQLite then removes its -wal file).
+    <Fact>
+    Public Sub EfecteAPagarDesatTancaLaConnexió()
+        CrearCompte("400000001", "Proveïdor Prova")
+        Dim xV As New clsGwVencimPaga
+        xV.Buidar()
+        xV.VenPagId = xV.CrearNouRegistre(LaActual)
+        xV.VenPagProveidor = "400000001" : xV.VenPagImport = 242 : xV.VenPagControl = "P-1"
+        xV.VenPagData = #2/1/2024# : xV.VenPagVenciment = #2/20/2024#
+        xV.Desar(LaActual)
+        Dim xOberta As Boolean = True
+        Modal(Of frmVencimPaga)(Sub() pbfrmMenúGeneral.mnuArxiusVencimPagaManteniment.PerformClick(),
+            Sub(f)
+                f.txtCodi.Text = "400000001"
+                Modal(Of frmVencimPagaFitxa)(Sub() f.mnuEditarModificar.PerformClick(),
+                    Sub(c)
+                        c.txtRefDocument.Text = "R-7"
+                        c.btnSortir.PerformClick()
+                    End Sub)
+                xOberta = File.Exists(LaActual.Camí & "-wal")
+            End Sub)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("R-7", ConsultaActual("Select VenPagRefDocument From VencimPaga"))
+        Assert.False(xOberta)
+    End Sub
+
     ' Cancel·lar answered No keeps the payment dialog open and working: Acceptar then still posts.
     <Fact>
     Public Sub EfecteAPagarEsPagaDesprésDeNoCancellar()

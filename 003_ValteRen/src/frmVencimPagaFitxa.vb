@@ -353,6 +353,9 @@ Public Class frmVencimPagaFitxa
             xComanda = New OleDb.OleDbCommand(xSql, xConnexio)
             xComanda.Parameters.AddWithValue("@RefDocument", txtRefDocument.Text)
             xComanda.ExecuteNonQuery()
+            xComanda.Dispose()
+            xConnexio.Close()
+            xConnexio.Dispose()
             Me.Close()
         End With
 
