@@ -331,6 +331,37 @@ Public Class VencimentsTests
         Assert.Equal(xId, CLng(IvaTests.Paràmetre(xVisor, "pTransferencia")))
     End Sub
 
+    ' Transferències > Modificar efecte, with the currency option on: the card of a transfer's
+    ' effect shows the effect's currency amount beside its amount.
+    <Fact>
+    Public Sub EfecteDeTransferènciaMostraLImportEnDivisa()
+        LaActual.OpcióDivisa = True
+        CrearCompte("400000001", "Proveïdor Prova")
+        Dim xV As New clsGwVencimPaga
+        xV.Buidar()
+        xV.VenPagId = xV.CrearNouRegistre(LaActual)
+        xV.VenPagProveidor = "400000001" : xV.VenPagImport = 100 : xV.VenPagDivisa = "USD" : xV.VenPagImportDivisa = 110
+        xV.VenPagData = #2/1/2024# : xV.VenPagVenciment = #2/28/2024#
+        xV.Desar(LaActual)
+        Dim xCap As New clsGWTransferBancCap
+        xCap.TrBnCapId = xCap.CrearNouRegistre(LaActual)
+        Assert.Equal(1, xCap.AfegirEfectes(LaActual, New Collection From {xV.VenPagId}))
+        Dim xDivisa As String = ""
+        Modal(Of frmTransferenciesBancaries)(Sub() pbfrmMenúGeneral.mnuArxiusVencimPagaTransferencies.PerformClick(),
+            Sub(f)
+                Activar(f)
+                Modal(Of frmTransferenciaBancaria)(Sub() f.mnuEditarModificar.PerformClick(),
+                    Sub(t)
+                        Activar(t)
+                        Modal(Of frmTransferenciaBancariaDet)(Sub() t.btnModificarEfecte.PerformClick(),
+                            Sub(d) xDivisa = d.txtVenPagImportDivisa.Text)
+                    End Sub)
+            End Sub)
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("110,00", xDivisa)
+    End Sub
+
     ' The SEPA 34-14 TXT file: header with the company's NIF and IBAN, the beneficiary's record,
     ' totals.
     <Fact>

@@ -64,7 +64,7 @@ Public Class frmTransferenciaBancariaDet
                     lblComNif.Text = .ComNif
                     txtVenPagBanc.Text = .VenPagBanc
                     txtVenPagImport.Text = Format(.VenPagImport, "#,0.00")
-                    txtVenPagImportDivisa.Text = Format(.VenPagImport, "#,0.00")
+                    txtVenPagImportDivisa.Text = Format(.VenPagImportDivisa, "#,0.00")
                     txtVenPagDivisa.Text = Format(.VenPagDivisa, "")
                     txtVenPagControl.Text = .VenPagControl
                     txtVenPagDataSituació.Text = .VenPagDataSituació
