@@ -192,6 +192,46 @@ Public Class VencimentsTests
         Assert.Equal("PagaRelac.rpt", Path.GetFileName(xVisor.mCryRpt.FileName))
     End Sub
 
+    ' A payment whose entry lines the accounting's file refuses to write (as a full disk would):
+    ' the effect is not left as paid.
+    <Fact>
+    Public Sub EfecteAPagarNoEsMarcaPagatSiLesLíniesNoEsDesen()
+        CrearCompte("400000001", "Proveïdor Prova")
+        CrearCompte("572000001", "Banc Prova")
+        pbUltimaDataPagament = "20/02/2024"
+        Dim xV As New clsGwVencimPaga
+        xV.Buidar()
+        xV.VenPagId = xV.CrearNouRegistre(LaActual)
+        xV.VenPagProveidor = "400000001" : xV.VenPagImport = 242 : xV.VenPagControl = "P-1"
+        xV.VenPagData = #2/1/2024# : xV.VenPagVenciment = #2/20/2024#
+        xV.Desar(LaActual)
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
+            xConn.Open()
+            xCmd.CommandText = "CREATE TRIGGER zDiscPle BEFORE INSERT ON AssentDet BEGIN SELECT RAISE(ABORT, 'disc ple'); END"
+            xCmd.ExecuteNonQuery()
+        End Using
+        Modal(Of frmVencimPaga)(Sub() pbfrmMenúGeneral.mnuArxiusVencimPagaManteniment.PerformClick(),
+            Sub(f)
+                f.txtCodi.Text = "400000001"
+                f.dgv1.Rows(0).Selected = True
+                Modal(Of frmVencimPagaPaga2)(
+                    Sub() Modal(Of frmComptesTria)(Sub() f.mnuPagament.PerformClick(),
+                        Sub(t)
+                            t.TreeView1.SelectedNode = t.TreeView1.Nodes.Find("572000001", True).Single()
+                            t.btnAcceptar.PerformClick()
+                        End Sub),
+                    Sub(p)
+                        MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                        p.btnAcceptar.PerformClick()
+                    End Sub,
+                    Function(p) p.txtBanc.Text <> "")
+            End Sub)
+
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("Error creant el detall de l'assentament"))
+        Assert.Equal(0, CInt(ConsultaActual("Select Count(*) From AssentDet")))
+        Assert.Equal("", ConsultaActual("Select VenPagSituació From VencimPaga Where VenPagControl = ?", "P-1") & "")
+    End Sub
+
     ' Modificar an effect and leave its card: the reference is saved, and no connection to the
     ' accounting is left open (SQLite then removes its -wal file).
     <Fact>

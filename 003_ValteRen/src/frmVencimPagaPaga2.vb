@@ -277,7 +277,7 @@ Public Class frmVencimPagaPaga2
 
     ''' <summary>
     ''' Writes the entries shown in DGV1. It returns True only when a mode branch completed. A
-    ''' failed header jumps to Sortir and returns False, which stops the bills from being changed.
+    ''' failed header or line jumps to Sortir and returns False, which stops the bills from being changed.
     ''' </summary>
     Private Function zGenerarAssentament() As Boolean
         Dim mResultat As Boolean = False
@@ -320,11 +320,11 @@ Public Class frmVencimPagaPaga2
                             ' When there is no currency, the ImportDivisa cell is Nothing, and
                             ' CDbl(Nothing) gives 0. Descriptions are cut to 35 characters and
                             ' control text to 60.
-                            zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "H", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("H").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "")
+                            If Not zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "H", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("H").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "") Then GoTo Sortir
                         ElseIf mRow.Cells("Compte").Value & "" = txtDespesesCompte.Text Then
-                            zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", Trim(txtCentreCost.Text), "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "")
+                            If Not zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", Trim(txtCentreCost.Text), "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "") Then GoTo Sortir
                         Else
-                            zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), Strings.Left(mRow.Cells("Control").Value & "", 60), mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "Q")
+                            If Not zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), Strings.Left(mRow.Cells("Control").Value & "", 60), mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "Q") Then GoTo Sortir
                         End If
                     Next
                 Else
@@ -338,20 +338,20 @@ Public Class frmVencimPagaPaga2
                 ' In the split-into-n mode a new entry header is created each time a bank row is
                 ' met, and the rows that follow are written to that header. This depends on
                 ' zOmplirDGV always placing the bank row before its supplier or expense row. If a
-                ' header cannot be created, posting stops there, and the entries already written
+                ' header or line cannot be created, posting stops there, and the entries already written
                 ' remain.
                 For Each mRow As DataGridViewRow In DGV1.Rows
                     If mRow.Cells("Compte").Value & "" = txtBanc.Text Then
                         mAscIdCap = zGenerarAssentCap()
                         If mAscIdCap <> 0 Then
-                            zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "H", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("H").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "")
+                            If Not zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "H", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("H").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "") Then GoTo Sortir
                         Else
                             GoTo Sortir
                         End If
                     ElseIf mRow.Cells("Compte").Value & "" = txtDespesesCompte.Text Then
-                        zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", Trim(txtCentreCost.Text), "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "")
+                        If Not zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", Trim(txtCentreCost.Text), "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), "", mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "") Then GoTo Sortir
                     Else
-                        zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), Strings.Left(mRow.Cells("Control").Value & "", 60), mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "Q")
+                        If Not zGenerarAssentDet(mAscIdCap, mRow.Cells("Linia").Value, mRow.Cells("Compte").Value & "", "", "D", Strings.Left(mRow.Cells("Descripcio").Value & "", 35), Strings.Left(mRow.Cells("Control").Value & "", 60), mRow.Cells("D").Value, mRow.Cells("Divisa").Value, Math.Round(CDbl(mRow.Cells("ImportDivisa").Value), 2), 0, "Q") Then GoTo Sortir
                     End If
                 Next
                 mResultat = True
@@ -427,12 +427,12 @@ Sortir:
     ''' <summary>
     ''' Writes one entry line through clsGwAssentDet. The cost sub-entry is made only when
     ''' OpcióCostos is on and the line has a centre. Accumulation follows only after the line is
-    ''' created. Failures show a message and return nothing to the caller.
+    ''' created. Failures show a message and return False.
     ''' </summary>
-    Private Sub zGenerarAssentDet(ByVal xAsdIdCap As Long, ByVal xAsdLínia As Long, ByVal xAsdCompte As String, ByVal xAsdCentreCost As String, _
+    Private Function zGenerarAssentDet(ByVal xAsdIdCap As Long, ByVal xAsdLínia As Long, ByVal xAsdCompte As String, ByVal xAsdCentreCost As String, _
         ByVal xAsdDH As String, ByVal xAsdDescripció As String, ByVal xAsdControl As String, ByVal xAsdImport As Double, _
         ByVal xAsdIdDivisa As String, ByVal xAsdImportDivisa As Double, ByVal xAsdAuxiliar As Double, _
-        ByVal xAsdTipus As String)
+        ByVal xAsdTipus As String) As Boolean
         Try
             Dim mClsAssentCap As New clsGwAssentCap
             Dim mClsAssentDet As New clsGwAssentDet
@@ -463,15 +463,16 @@ Sortir:
                         End If
                     End If
                     .AcumularAssentament(1)
+                    zGenerarAssentDet = True
                 Else
                     MsgBox(Trad(111, "ATENCIÓ !!", False) & fCR(1) & Trad("Error creant el detall de l'assentament {ES}Error creando el detalle del asiento ", "", False) & xAsdIdCap & Trad(" línia {ES} linea ", "", False) & xAsdLínia, MsgBoxStyle.Exclamation)
-                    Exit Sub
+                    Exit Function
                 End If
             End With
         Catch ex As Exception
             MsgBox(Me.Name & " " & System.Reflection.MethodInfo.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Choosing the bank account. An account already in txtBanc is used first. Otherwise the start
