@@ -201,4 +201,46 @@ Public Class FinalExerciciTests
         Next
     End Sub
 
+    ' Obertura with the cost option: a centre's expense in the millions reaches the entry "Obertura
+    ' Cent.Cost." to the cent.
+    <Fact>
+    Public Sub OberturaDeCentresAmbSaldoDeMilionsNoPerdCèntims()
+        NovaComptabilitat(xOpcions:=AddressOf AmbCostos)
+        mMenú.zActivarMenú(True)
+        CrearAssentament(LaActual.DataInici, "Capital", {"572000001", "D", 1000}, {"100000001", "H", 1000})
+        CostosTests.zDespesaAlCentre()
+        Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "B2", .CenDescripció = "Oficina"}.Crear())
+        Dim xCap As New clsGwAssentCap With {.ClsComptabilitat = LaActual}
+        xCap.BuscarNouAscNúmero("")
+        xCap.AscData = LaActual.DataInici.AddDays(20)
+        Assert.True(xCap.CrearNouAssentCap())
+        For Each xL In {({"629000001", "D", "A1", "1"}), ({"572000001", "H", "", "2"})}
+            Dim xDet As New clsGwAssentDet With {.clsAssentCap = xCap, .AsdIdCap = xCap.AscIdCap, .AsdLínia = CInt(xL(3)),
+                .AsdCompte = xL(0), .AsdDH = xL(1), .AsdImport = 1234317.89, .AsdCentreCost = xL(2), .AsdDescripció = "Maquinària"}
+            Assert.True(xDet.CrearNouAssentDet())
+            Assert.True(xDet.AcumularAssentament(1))
+        Next
+        CrearCompte("129000001")
+        QuanSObri(Of frmFinalExerciciRegularitzar6i7)(Sub(f)
+                                                          f.txtCompte.Text = "129000001"
+                                                          f.txtCentre.Text = "A1"
+                                                          f.btnAcceptar.PerformClick()
+                                                      End Sub)
+        Clicar(mMenú.mnuFinalRegularització)
+        QuanSObri(Of frmCentresTria)(Sub(t)
+                                         t.TreeView1.SelectedNode = t.TreeView1.Nodes.Find("B2", True).Single()
+                                         t.btnAcceptar.PerformClick()
+                                     End Sub)
+        QuanSObri(Of frmFinalExerciciOberturaCentresdeCost)(Sub(c)
+                                                               QuanSObri(Of frmFinalExerciciOberturaPressuposts)(Sub(p) p.btnAcceptar.PerformClick())
+                                                               c.dgv1.Rows(0).Cells("Tipus").Value = c.comboTots.Items(2)
+                                                               MsgBoxes.Respostes.Enqueue(DialogResult.OK)
+                                                               c.btnAcceptar.PerformClick()
+                                                           End Sub)
+        zObertura("A1")
+
+        Assert.Equal(2025, LaActual.AnyInici)
+        Assert.Equal(1234567.89, CDbl(ConsultaActual("Select AsdImport From AssentDet Where AsdCentreCost = ? And AsdDescripció = ?", "A1", "Obertura Cent.Cost.")))
+    End Sub
+
 End Class

@@ -197,7 +197,7 @@ Public Class frmFinalExerciciOberturaCentresdeCost
             Dim xPreId As Long
             Dim wCompte As String
             Dim wCentre As String
-            Dim wVo As Single
+            Dim wVo As Double
             Dim wTotal As Double
             Dim wCCContraPartida As String
             Dim wHiHaContraPartida As Boolean
