@@ -60,4 +60,40 @@ Public Class SuportTests
         End Try
     End Sub
 
+    ' Utilitats > Corregir XML gives the invoice file Fact20230E230393.xml on the desk the tag structure of
+    ' the file E230393.xml of the folder beside it, and saves it over the first. Its paths have a drive
+    ' letter, which Mono reads below the current folder. The file saved is returned.
+    Private Function zCorregirXml(xNou As String, xVell As String) As String
+        Dim xCarpeta = CarpetaTemporal()
+        Dim xEscriptori = Path.Combine(xCarpeta, "C:", "Users", "usuario", "Desktop")
+        Directory.CreateDirectory(Path.Combine(xEscriptori, "New folder"))
+        File.WriteAllText(Path.Combine(xEscriptori, "New folder", "E230393.xml"), xNou)
+        File.WriteAllText(Path.Combine(xEscriptori, "Fact20230E230393.xml"), xVell)
+        Dim xActual = Environment.CurrentDirectory
+        Environment.CurrentDirectory = xCarpeta
+        Try
+            QuanSObri(Of frmCorregirXML)(Sub(f)
+                                             f.btnCorregirXML.PerformClick()
+                                             f.Close()
+                                         End Sub)
+            Clicar(mMenú.CorregirXMLToolStripMenuItem)
+        Finally
+            Environment.CurrentDirectory = xActual
+        End Try
+        Assert.Equal({"Els arxius XML ara compten amb la mateixa estructura a nivell d'etiquetes."}, MsgBoxes.Vistos)
+        Return File.ReadAllText(Path.Combine(xEscriptori, "Fact20230E230393.xml"))
+    End Function
+
+    ' Corregir XML: the invoice lacking the tag Modality takes it, and keeps its own data.
+    <Fact>
+    Public Sub CorregirXmlConservaLesDadesDeLaFactura()
+        Dim xDesat = zCorregirXml("<Facturae><FileHeader><SchemaVersion>3.2.1</SchemaVersion><Modality>I</Modality></FileHeader><Items><InvoiceLine><ItemDescription>Model A</ItemDescription></InvoiceLine><InvoiceLine><ItemDescription>Model B</ItemDescription></InvoiceLine></Items></Facturae>",
+                                  "<Facturae><FileHeader><SchemaVersion>3.2</SchemaVersion></FileHeader><Items><InvoiceLine><ItemDescription>Cadira</ItemDescription></InvoiceLine><InvoiceLine><ItemDescription>Taula</ItemDescription></InvoiceLine></Items></Facturae>")
+
+        Assert.Contains("<Modality", xDesat)
+        Assert.Contains("<SchemaVersion>3.2</SchemaVersion>", xDesat)
+        Assert.Contains("<ItemDescription>Cadira</ItemDescription>", xDesat)
+        Assert.Contains("<ItemDescription>Taula</ItemDescription>", xDesat)
+    End Sub
+
 End Class

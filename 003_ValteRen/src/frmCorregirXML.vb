@@ -20,9 +20,9 @@ Public Class frmCorregirXML
             Dim newNodes As XmlDocument = New XmlDocument()
             newNodes.LoadXml("<root></root>")
 
-            ' Copies names and attributes but no text; the source root becomes the single child of
-            ' the temporary root.
-            UpdateNodeStructure(newXmlDoc.DocumentElement, newNodes.DocumentElement)
+            ' Copies names and attributes, and takes the text of the old file's element of the same
+            ' name at the same place; the source root becomes the single child of the temporary root.
+            UpdateNodeStructure(newXmlDoc.DocumentElement, newNodes.DocumentElement, oldXmlDoc.DocumentElement)
 
             ' Clears the old root's attributes and children; the old root is then replaced by the
             ' copied root.
@@ -50,7 +50,7 @@ Public Class frmCorregirXML
         Return [structure]
     End Function
 
-    Private Sub UpdateNodeStructure(sourceElement As XmlElement, targetElement As XmlElement)
+    Private Sub UpdateNodeStructure(sourceElement As XmlElement, targetElement As XmlElement, oldElement As XmlElement)
         Dim updatedElement As XmlElement = targetElement.OwnerDocument.CreateElement(sourceElement.Name)
 
         If sourceElement.HasAttributes Then
@@ -61,9 +61,17 @@ Public Class frmCorregirXML
 
         For Each childNode As XmlNode In sourceElement.ChildNodes
             If TypeOf childNode Is XmlElement Then
-                UpdateNodeStructure(childNode, updatedElement)
+                ' The old element's child of the same name, the nth of that name as in the source.
+                Dim wNom As String = "*[name()='" & childNode.Name & "']"
+                UpdateNodeStructure(childNode, updatedElement, If(oldElement Is Nothing, Nothing, oldElement.SelectSingleNode(wNom & "[" & (childNode.SelectNodes("preceding-sibling::" & wNom).Count + 1) & "]")))
             End If
         Next
+
+        If oldElement IsNot Nothing Then
+            For Each oldNode As XmlNode In oldElement.ChildNodes
+                If Not TypeOf oldNode Is XmlElement Then updatedElement.AppendChild(updatedElement.OwnerDocument.ImportNode(oldNode, True))
+            Next
+        End If
 
         targetElement.AppendChild(updatedElement)
     End Sub
