@@ -96,4 +96,13 @@ Public Class SuportTests
         Assert.Contains("<ItemDescription>Taula</ItemDescription>", xDesat)
     End Sub
 
+    ' Corregir XML: the invoice's root keeps its namespace prefix.
+    <Fact>
+    Public Sub CorregirXmlConservaElPrefixDeLArrel()
+        Dim xDesat = zCorregirXml("<fe:Facturae xmlns:fe=""http://www.facturae.es/Facturae/2014/v3.2.1/Facturae""><FileHeader><SchemaVersion>3.2.1</SchemaVersion><Modality>I</Modality></FileHeader></fe:Facturae>",
+                                  "<fe:Facturae xmlns:fe=""http://www.facturae.es/Facturae/2014/v3.2.1/Facturae""><FileHeader><SchemaVersion>3.2.1</SchemaVersion></FileHeader></fe:Facturae>")
+
+        Assert.Contains("<fe:Facturae xmlns:fe=", xDesat)
+    End Sub
+
 End Class

@@ -51,7 +51,7 @@ Public Class frmCorregirXML
     End Function
 
     Private Sub UpdateNodeStructure(sourceElement As XmlElement, targetElement As XmlElement, oldElement As XmlElement)
-        Dim updatedElement As XmlElement = targetElement.OwnerDocument.CreateElement(sourceElement.Name)
+        Dim updatedElement As XmlElement = targetElement.OwnerDocument.CreateElement(sourceElement.Name, sourceElement.NamespaceURI)
 
         If sourceElement.HasAttributes Then
             For Each attribute As XmlAttribute In sourceElement.Attributes
