@@ -262,6 +262,40 @@ Public Class AssentamentTests
         Assert.Equal(0.0, xC.ComDeure(13))
     End Sub
 
+    ' Arxius > Assentaments > Modificar > Exportar, onto a predefined entry of three lines, an entry
+    ' whose lines have no cost centre or document (null, as older files hold them): the predefined
+    ' entry then holds the entry's two lines.
+    <Fact>
+    Public Sub ExportarAssentamentAUnPredefinit()
+        zPredefinit("Venda", {"430000001", "D", "=[N1] x 1,21"}, {"700000001", "H", "[n1]"}, {"477000001", "H", "=[N1] x 0,21"})
+        CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"572000001", "H", 100.0})
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
+            xConn.Open()
+            xCmd.CommandText = "UPDATE AssentDet SET AsdCentreCost = Null, AsdControl = Null"
+            xCmd.ExecuteNonQuery()
+        End Using
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = Application.OpenForms.OfType(Of frmAssentaments).Single()
+        j.dgvAssentaments.CurrentCell = j.dgvAssentaments.Rows(0).Cells("AscNúmero")
+        Dim xCursor As Cursor = Nothing
+        QuanSObri(Of frmAssentamentFitxa)(
+            Sub(c)
+                QuanSObri(Of frmAssentamentsPredefTria)(Sub(t) GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t.dgv1, {EventArgs.Empty}))
+                Respostes.Enqueue(DialogResult.No)
+                Respostes.Enqueue(DialogResult.Yes)
+                c.btnExportar.PerformClick()
+                xCursor = c.Cursor
+            End Sub)
+        Clicar(j.mnuEditarModificar)
+        j.Close()
+
+        Assert.Equal(2, MsgBoxes.Vistos.Count)
+        Assert.Equal(Cursors.Default, xCursor)
+        Assert.Equal(2L, CLng(ConsultaActual("SELECT Count(*) FROM PreAssentDet")))
+        Assert.Equal("629000001 D 100", ConsultaActual("SELECT PreAsdCompte & ' ' & PreAsdDH & ' ' & PreAsdImport FROM PreAssentDet WHERE PreAsdLínia = 1"))
+        Assert.Equal("572000001 H 100", ConsultaActual("SELECT PreAsdCompte & ' ' & PreAsdDH & ' ' & PreAsdImport FROM PreAssentDet WHERE PreAsdLínia = 2"))
+    End Sub
+
     ' Arxius > Assentaments > Modificar > Eliminar línia on a sale's VAT line: its VAT record goes
     ' with it, and the question is the only message.
     <Fact>

@@ -385,11 +385,11 @@ Partial Public Class frmAssentamentFitxa
 
                     ' Grid line numbers are copied as they are, gaps included.
                     .PreAsdLínia = CLng(xFila.Cells("AsdLínia").Value)
-                    .PreAsdCompte = CStr(xFila.Cells("AsdCompte").Value)
-                    .PreAsdCentreCost = CStr(xFila.Cells("AsdCentreCost").Value)
-                    .PreAsdDH = CStr(xFila.Cells("AsdDH").Value)
-                    .PreAsdDescripció = CStr(xFila.Cells("AsdDescripció").Value)
-                    .PreAsdControl = CStr(xFila.Cells("AsdControl").Value)
+                    .PreAsdCompte = xFila.Cells("AsdCompte").Value & ""
+                    .PreAsdCentreCost = xFila.Cells("AsdCentreCost").Value & ""
+                    .PreAsdDH = xFila.Cells("AsdDH").Value & ""
+                    .PreAsdDescripció = xFila.Cells("AsdDescripció").Value & ""
+                    .PreAsdControl = xFila.Cells("AsdControl").Value & ""
                     ' The amount is stored as text, the same field that holds [n1]..[n4] formulas
                     ' when the template is imported.
                     .PreAsdImport = CStr(xFila.Cells("AsdImport").Value)
