@@ -555,7 +555,8 @@ Public Class frmAssentamentsEliminar
         End Try
     End Sub
     ''' <summary>
-    ''' Returns True at the first locked item found, after showing which one. -1 checks every line
+    ''' Returns True at the first locked item found, after showing which one, or after showing the
+    ''' error when the check itself fails. -1 checks every line
     ''' of the block, and any other value checks only that line. Nothing is checked unless the VAT,
     ''' IRPF or cost-centre option is on, and the budget check sits inside that same condition.
     ''' </summary>
@@ -652,6 +653,7 @@ Public Class frmAssentamentsEliminar
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
+            xResultat = True
         End Try
 
         Return xResultat
