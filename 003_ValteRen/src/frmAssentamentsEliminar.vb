@@ -353,6 +353,9 @@ Public Class frmAssentamentsEliminar
             ' AscIdCap is selected so the command builder has a key for the UPDATE it generates.
             xComanda = New OleDbCommandBuilder(xOleDadCap)
             xOleDadCap.UpdateCommand = xComanda.GetUpdateCommand
+            ' One transaction, so an error leaves every number as it was (closing rolls it back).
+            Dim xTransacció As OleDbTransaction = xOLEConn.BeginTransaction()
+            xOleDadCap.UpdateCommand.Transaction = xTransacció
 
             ' Rows go in ascending order and each gets mPrimer plus its position. Each new number
             ' is therefore lower than its old one and lower than every row not yet renumbered.
@@ -365,6 +368,7 @@ Public Class frmAssentamentsEliminar
                 xOleDadCap.Update(xTablaCap)
             Next
             xTablaCap.AcceptChanges()
+            xTransacció.Commit()
 
             xOLEConn.Close()
             xOLEConn.Dispose()
@@ -439,6 +443,11 @@ Public Class frmAssentamentsEliminar
 
         Catch ex As Exception
             If xOLEConn.State = ConnectionState.Open Then xOLEConn.Close()
+            Me.Cursor = Cursors.Default
+            btnAcceptar.Visible = True
+            btnCancelar.Visible = True
+            txtNúmeroA.Enabled = True
+            txtNúmeroZ.Enabled = True
             MsgBox(Me.Name & " - " & System.Reflection.MethodInfo.GetCurrentMethod().Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
