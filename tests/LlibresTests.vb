@@ -190,6 +190,21 @@ Public Class LlibresTests
         Assert.Empty(Application.OpenForms.OfType(Of frmAssentamentFitxa)())
     End Sub
 
+    ' Arxius > Assentaments > Extracte on the first entry's line: the statement opens on its account,
+    ' with the account's description.
+    <Fact>
+    Public Sub ExtracteObertDesDelsAssentamentsMostraElCompte()
+        Clicar(mMenú.mnuArxiusAssentaments)
+        Dim j = zObert(Of frmAssentaments)()
+        j.dgvAssentaments.CurrentCell = j.dgvAssentaments.Rows(0).Cells("AscNúmero")
+        Dim xCompte As String = ""
+        QuanSObri(Of frmExtracteFitxa)(Sub(f) xCompte = f.txtCompte.Text & " " & f.lblCompteDescripció.Text)
+        j.btnExtracte.PerformClick()
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal("629000001 Compte 629000001", xCompte)
+    End Sub
+
     ' Extractes de compte, Llistats: the range typed the wrong way round reaches Extractes.rpt in
     ' order, and a range starting after the year's first day asks for the earlier sums.
     <Fact>

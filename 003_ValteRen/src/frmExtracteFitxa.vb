@@ -38,8 +38,8 @@ Public Class frmExtracteFitxa
     Private mEstilClassic As Boolean = False
 
     ''' <summary>
-    ''' Runs only on the first show. It loads the grid when the caller set mCompte before showing
-    ''' the form.
+    ''' Runs only on the first show. It loads the account and the grid when the caller set mCompte
+    ''' before showing the form.
     ''' </summary>
     Private Sub Me_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
@@ -47,6 +47,7 @@ Public Class frmExtracteFitxa
 
             mPrimeraActivació = False
             txtCompte.Text = mCompte
+            If txtCompte.Text <> "" Then zActualitzarDadesCompte()
             If txtCompte.Text <> "" Then zDGV1Carregar()
 
         Catch ex As Exception
