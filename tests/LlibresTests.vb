@@ -108,6 +108,24 @@ Public Class LlibresTests
         Assert.Equal(Format(-64.5, LaActual.NumFormat), f.lblTotalSaldo.Text)
     End Sub
 
+    ' Extracte individual of an account whose lines have no currency amount (null, as older files
+    ' hold them): the lines are listed with their running balance.
+    <Fact>
+    Public Sub ExtracteDeLíniesSenseImportEnDivisa()
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
+            xConn.Open()
+            xCmd.CommandText = "UPDATE AssentDet SET AsdIdDivisa = Null, AsdImportDivisa = Null"
+            xCmd.ExecuteNonQuery()
+        End Using
+        Clicar(mMenú.mnuLlistatsExtractesDeCompteExtracteIndividual)
+        Dim f = zObert(Of frmExtracteFitxa)()
+        zCompte(f, "572000001")
+
+        Assert.Empty(MsgBoxes.Vistos)
+        Assert.Equal({-100.0, -70.0, -64.5}, f.dgv1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells("Extr_Saldo").Value)).ToArray())
+        Assert.Equal(Cursors.Default, f.Cursor)
+    End Sub
+
     ' The statement checks its lines against the balance the chart of accounts holds: a line never
     ' added into the chart is reported, with the advice to re-accumulate the entries.
     <Fact>

@@ -360,7 +360,7 @@ Public Class frmExtracteFitxa
                             If NullToZero(.Item("AsdImport")) = 0 Then
                                 xCanvi = 0
                             Else
-                                xCanvi = Divideix(.Item("AsdImportDivisa"), .Item("AsdImport"))
+                                xCanvi = Divideix(NullToZero(.Item("AsdImportDivisa")), .Item("AsdImport"))
                             End If
                         End If
 
@@ -388,9 +388,9 @@ Public Class frmExtracteFitxa
                             CType(IIf(CStr(.Item("AsdDH") & "") = "D", 0, .Item("AsdImport")), Double),
                             0,
                             CBool(.Item("AsdVerificat")),
-                            CType(.Item("AsdImportDivisa"), Double),
-                            CType(IIf(CStr(.Item("AsdDH") & "") = "D", .Item("AsdImportDivisa"), 0), Double),
-                            CType(IIf(CStr(.Item("AsdDH") & "") = "D", 0, .Item("AsdImportDivisa")), Double),
+                            CType(NullToZero(.Item("AsdImportDivisa")), Double),
+                            CType(IIf(CStr(.Item("AsdDH") & "") = "D", NullToZero(.Item("AsdImportDivisa")), 0), Double),
+                            CType(IIf(CStr(.Item("AsdDH") & "") = "D", 0, NullToZero(.Item("AsdImportDivisa"))), Double),
                             0,
                             CStr(.Item("AsdIdDivisa") & ""),
                             CStr(.Item("AsdTipus") & ""),
@@ -508,7 +508,7 @@ Public Class frmExtracteFitxa
                                             If NullToZero(.Item("AsdImport")) = 0 Then
                                                 xCanvi = 0
                                             Else
-                                                xCanvi = Divideix(.Item("AsdImportDivisa"), .Item("AsdImport"))
+                                                xCanvi = Divideix(NullToZero(.Item("AsdImportDivisa")), .Item("AsdImport"))
                                             End If
                                         End If
 
@@ -532,9 +532,9 @@ Public Class frmExtracteFitxa
                                                CType(IIf(CStr(.Item("AsdDH") & "") = "D", 0, .Item("AsdImport")), Double),
                                                0,
                                                CBool(.Item("AsdVerificat")),
-                                               CType(.Item("AsdImportDivisa"), Double),
-                                               CType(IIf(CStr(.Item("AsdDH") & "") = "D", .Item("AsdImportDivisa"), 0), Double),
-                                               CType(IIf(CStr(.Item("AsdDH") & "") = "D", 0, .Item("AsdImportDivisa")), Double),
+                                               CType(NullToZero(.Item("AsdImportDivisa")), Double),
+                                               CType(IIf(CStr(.Item("AsdDH") & "") = "D", NullToZero(.Item("AsdImportDivisa")), 0), Double),
+                                               CType(IIf(CStr(.Item("AsdDH") & "") = "D", 0, NullToZero(.Item("AsdImportDivisa"))), Double),
                                                0,
                                                CStr(.Item("AsdIdDivisa") & ""),
                                                CStr(.Item("AsdTipus") & ""),
