@@ -235,8 +235,8 @@ Public Class AssentamentTests
         Assert.Equal(Today, CDate(ConsultaActual("SELECT AscData FROM AssentCap")).Date)
     End Sub
 
-    ' Arxius > Assentaments > Eliminar, range 1-1, of two entries: the first goes, the second becomes
-    ' number 1, and the chart's balances lose the first one's amounts.
+    ' Arxius > Assentaments > Eliminar, range 1-1, of two entries: the first goes with its lines, the
+    ' second becomes number 1, and the chart's balances lose the first one's amounts.
     <Fact>
     Public Sub EliminarElPrimerDeDosAssentaments()
         CrearAssentament(LaActual.DataInici.AddDays(9), "Compra", {"629000001", "D", 100.0}, {"572000001", "H", 100.0})
@@ -255,6 +255,7 @@ Public Class AssentamentTests
         Assert.Equal(1, MsgBoxes.Vistos.Count)
         Assert.Equal("Venda", ConsultaActual("SELECT AscDescripció FROM AssentCap WHERE AscNúmero = 1"))
         Assert.Equal(1L, CLng(ConsultaActual("SELECT Count(*) FROM AssentCap")))
+        Assert.Equal(2L, CLng(ConsultaActual("SELECT Count(*) FROM AssentDet")))
         Dim xC As New clsGwCompte
         xC.Carregar(LaActual, "572000001")
         Assert.Equal("30 0", xC.ComDeure(13) & " " & xC.ComHaver(13))

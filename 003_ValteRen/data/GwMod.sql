@@ -39,6 +39,11 @@ CREATE TABLE [AssentDet] (
   [PrePParId] INTEGER
 );
 
+-- An entry's lines go with its header, as the code that deletes an entry by its header expects.
+CREATE TRIGGER [AssentCapEliminat] AFTER DELETE ON [AssentCap] BEGIN
+  DELETE FROM [AssentDet] WHERE [AsdIdCap] = old.[AscIdCap];
+END;
+
 CREATE TABLE [AssentDetNotes] (
   [AsdnIdDet] INTEGER PRIMARY KEY,
   [AsdnNota] TEXT COLLATE NOCASE
