@@ -394,17 +394,14 @@ Partial Public Class frmCCCobrament
 
     ''' <summary>
     ''' Undoes an entry that a cancelled posting left half-written: each of its lines 1 to xLínies is
-    ''' taken back out of the chart and deleted, and then its header.
+    ''' taken back out of the chart, and then its header is deleted, which takes its lines with it.
     ''' </summary>
     Friend Shared Sub zDesferAssentament(ByVal xCap As clsGwAssentCap, ByVal xLínies As Integer)
         Dim lDet As New clsGwAssentDet
         lDet.clsAssentCap.ClsComptabilitat = xCap.ClsComptabilitat
         For l As Integer = 1 To xLínies
             lDet.Carregar(lDet.CercarIdDetPerIdCapMésLínia(xCap.AscIdCap, l))
-            If lDet.AsdIdDet <> 0 Then
-                lDet.AcumularAssentament(-1)
-                xCap.EliminarAsdLinia(lDet.AsdIdDet, l, False)
-            End If
+            If lDet.AsdIdDet <> 0 Then lDet.AcumularAssentament(-1)
         Next
         Dim lConn As New OleDb.OleDbConnection(xCap.ClsComptabilitat.CadenaConnexió)
         lConn.Open()
