@@ -36,16 +36,6 @@ Public Class PressupostsTests
         Return xPre.PreId
     End Function
 
-    ' Budget OBRA1 with a line of item P1 (1000), made by the program's classes; returns the line's id.
-    Private Shared Function zLíniaP1() As Long
-        Dim xPP As New clsGwPressupostPartides With {.PrePPreId = zPressupost()}
-        xPP.PrePIdAI = xPP.CrearNouRegistre(LaActual)
-        xPP.PrePParId = CLng(ConsultaActual("Select ParId From Partides Where ParCodi = ?", "P1"))
-        xPP.PrePImport = 1000
-        Assert.True(xPP.Desar1(LaActual))
-        Return xPP.PrePIdAI
-    End Function
-
     ' Partides Pressupostaries > Nou: the code asked for makes the item, whose card opens to give it
     ' its description.
     <Fact>
@@ -72,7 +62,7 @@ Public Class PressupostsTests
     ' (SQLite then removes its -wal file).
     <Fact>
     Public Sub LlistaDePartidesTancaLaConnexió()
-        zLíniaP1()
+        zPressupostAmbDespesa()
         Assert.True(New clsGwPartides().Crear(LaActual, "P2") > 0)
         Dim xOberta As New List(Of Boolean)
         MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
@@ -273,7 +263,7 @@ Public Class PressupostsTests
     <Fact>
     Public Sub DesarLíniaDelPressupostTancaLaConnexió()
         Dim xPP As New clsGwPressupostPartides
-        xPP.Carregar(LaActual, CStr(zLíniaP1()))
+        xPP.Carregar(LaActual, CStr(ConsultaActual("Select PrePIdAI From PressupostPartides Where PrePPreId = ?", zPressupostAmbDespesa())))
         xPP.PrePImport = 500
         Dim xOberta As New List(Of Boolean)
         Assert.True(xPP.Desar(LaActual))
