@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports ClosedXML.Excel
 
 ''' <summary>
@@ -69,27 +70,51 @@ Public Class OfficeTests
         Return CDbl(ConsultaActual("Select Sum(AsdImport) From AssentDet Where AsdCompte = ? And AsdDH = ?", xCompte, xDH))
     End Function
 
-    ' Utilitats actual > Exportació de dades, as XLS: the workbook holds the company in B1, the titles
-    ' on row 2, then a row per account with its code and description.
-    <Fact>
-    Public Sub ExportacióXlsEscriuElsComptes()
-        Dim xBanc = zCompte("572", "1", "Banc de prova")
-        Dim xLloguer = zCompte("621", "1", "Lloguer del local")
+    ' Utilitats actual > Exportació de dades, as XLS, into a new file. With xEscape, Escape is held
+    ' from the start and the question it brings is answered Yes.
+    Private Shared Function zExportarXls(xEscape As Boolean) As XLWorkbook
         Dim xFitxer = Path.Combine(Path.GetTempPath(), "export-" & Guid.NewGuid.ToString("N") & ".xls")
-
         Dim f As New frmExportació
         zObrir(f, Sub()
                       f.optFormatXLS.PerformClick()
                       f.txtNouFitxer.Text = xFitxer
+                      If xEscape Then
+                          f.Timer1.Interval = 1
+                          Dim xTecla As Object() = {Message.Create(f.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero)}
+                          GetType(Form).GetMethod("ProcessKeyPreview", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, xTecla)
+                          MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                      End If
                       f.btnAcceptar.PerformClick()
                   End Sub)
+        Return New XLWorkbook(New MemoryStream(File.ReadAllBytes(xFitxer)))
+    End Function
 
-        Using xLlibre As New XLWorkbook(New MemoryStream(File.ReadAllBytes(xFitxer)))
+    ' The workbook holds the company in B1, the titles on row 2, then a row per account with its
+    ' code and description.
+    <Fact>
+    Public Sub ExportacióXlsEscriuElsComptes()
+        Dim xBanc = zCompte("572", "1", "Banc de prova")
+        Dim xLloguer = zCompte("621", "1", "Lloguer del local")
+
+        Using xLlibre = zExportarXls(False)
             Dim xFull = xLlibre.Worksheet(1)
             Assert.Equal(LaActual.Nom, xFull.Cell(1, 2).GetString())
             Dim xFiles = xFull.RowsUsed().Skip(2).Select(Function(r) r.Cell(1).GetString() & " " & r.Cell(2).GetString()).ToList()
             Assert.Contains(xBanc & " Banc de prova", xFiles)
             Assert.Contains(xLloguer & " Lloguer del local", xFiles)
+        End Using
+    End Sub
+
+    ' Escape held during the export asks whether to cancel, and Yes stops it between rows: the file
+    ' is closed with the rows already written.
+    <Fact>
+    Public Sub ExportacióAturadaAmbEscape()
+        zCompte("572", "1", "Banc de prova")
+        Dim xLloguer = zCompte("621", "1", "Lloguer del local")
+
+        Using xLlibre = zExportarXls(True)
+            Assert.Equal(pbVoleuCancelar, MsgBoxes.Vistos.First())
+            Assert.DoesNotContain(xLloguer, xLlibre.Worksheet(1).RowsUsed().Select(Function(r) r.Cell(1).GetString()))
         End Using
     End Sub
 

@@ -490,6 +490,7 @@ Partial Class frmExportació
         Me.MinimizeBox = False
         Me.MinimumSize = New System.Drawing.Size(700, 470)
         Me.Name = "frmExportació"
+        Me.KeyPreview = True
         Me.Tag = "1059"
         Me.Text = "Exportar informació"
         Me.grpOrigen.ResumeLayout(False)

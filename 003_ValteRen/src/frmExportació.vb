@@ -57,10 +57,23 @@ Public Class frmExportació
     Private mCancelar As Boolean = False
 
     ''' <summary>
-    ''' GetKeyState sets the high-order bit while the key is down, so the Short result is negative;
-    ''' Timer1_Tick tests for &lt; 0.
+    ''' GetKeyState answers negative for a key that is down, as the Windows call of that name does,
+    ''' which Mono lacks: an Escape that the form (KeyPreview) has seen go down, and not up, since the
+    ''' last call counts as down. Timer1_Tick tests for &lt; 0.
     ''' </summary>
-    Public Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Integer) As Short
+    Private mEscape As Short
+    Public Function GetKeyState(ByVal nVirtKey As Integer) As Short
+        GetKeyState = If(nVirtKey = Keys.Escape, mEscape, 0S)
+        mEscape = 0
+    End Function
+
+    Private Sub Me_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then mEscape = -1
+    End Sub
+
+    Private Sub Me_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
+        If e.KeyCode = Keys.Escape Then mEscape = 0
+    End Sub
 
 
 #Region " -> Botons "

@@ -285,6 +285,7 @@ Partial Class frmExportarDadesFiscals
         Me.MaximumSize = New System.Drawing.Size(700, 355)
         Me.MinimumSize = New System.Drawing.Size(700, 355)
         Me.Name = "frmExportarDadesFiscals"
+        Me.KeyPreview = True
         Me.Text = "Exportar Dades Fiscals"
         Me.grpDestinació.ResumeLayout(False)
         Me.grpDestinació.PerformLayout()

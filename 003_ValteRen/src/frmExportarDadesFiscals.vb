@@ -29,7 +29,22 @@ Public Class frmExportarDadesFiscals
     Private mXlsSheet As New Microsoft.Office.Interop.Excel.Worksheet
     Private mExcelObert As Boolean = False
 
-    Public Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Integer) As Short
+    ' Answers negative for a key that is down, as the Windows call of that name does, which Mono
+    ' lacks: an Escape that the form (KeyPreview) has seen go down, and not up, since the last call
+    ' counts as down.
+    Private mEscape As Short
+    Public Function GetKeyState(ByVal nVirtKey As Integer) As Short
+        GetKeyState = If(nVirtKey = Keys.Escape, mEscape, 0S)
+        mEscape = 0
+    End Function
+
+    Private Sub frmExportarDadesFiscals_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then mEscape = -1
+    End Sub
+
+    Private Sub frmExportarDadesFiscals_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        If e.KeyCode = Keys.Escape Then mEscape = 0
+    End Sub
 
 
     Private Sub btnAcceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAcceptar.Click
