@@ -542,7 +542,7 @@ Public Class clsGwWork
 
     End Function
 
-    Public Function BalOficialNoCompat_AddRecord(xBONCModCompte As String, xBONCModDescripció As String, xBONCActCompte As String, xBONCActDescripció As Double)
+    Public Function BalOficialNoCompat_AddRecord(xBONCModCompte As String, xBONCModDescripció As String, xBONCActCompte As String, xBONCActDescripció As String)
 
         Dim Reg As Integer = 0
 
