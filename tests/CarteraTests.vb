@@ -455,6 +455,26 @@ Public Class CarteraTests
         End Try
     End Sub
 
+    ' Llistats > the filtered listing, from the portfolio: the series and observations that filter the
+    ' grid narrow ccCartera.rpt too, through its selection formula.
+    <Fact>
+    Public Sub LlistatDeCarteraFiltratPerSèrieIObservacions()
+        zEfecte(7, 100, "")
+        mMenú.mnuCCFacturesIEfectesACobrar.PerformClick()
+        Dim xTria = ValteRen.My.MyProject.Forms.frmCCCarteraTria
+        xTria.comboSèrie.SelectedIndex = 1
+        xTria.txtObservacionsFiltre.Text = "urgent"
+        xTria.mnuLlistats1.PerformClick()
+        Dim xVisor = Application.OpenForms.OfType(Of frmCrViewer).Single()
+        Try
+            Assert.Empty(MsgBoxes.Vistos)
+            Assert.Equal("ccCartera.rpt", Path.GetFileName(xVisor.mCryRpt.FileName))
+            Assert.Equal("({ccFactures.FacSerie} = ""A"") And {ccCartera.CarObservacions} like ""*urgent*""", xVisor.mCryRpt.DataDefinition.RecordSelectionFormula)
+        Finally
+            xVisor.Close()
+        End Try
+    End Sub
+
     ' Quadre de la cartera, from the portfolio's Llistats menu: a discounted effect whose invoice names
     ' no discount account has no balance to match, and the check still reaches ccQuadreCartera.rpt.
     <Fact>

@@ -451,11 +451,17 @@ Public Class frmCCCarteraTria
             PasParamCR(frmLB.mCryRpt, "pGrup", IIf(comboGrup.Text = comboGrup.Items(0), "#TOTS#", Trim(Microsoft.VisualBasic.Left(comboGrup.Text, 9))))
             PasParamCR(frmLB.mCryRpt, "pGerent", IIf(comboGerent.Text = comboGerent.Items(0), "#TOTS#", Trim(Microsoft.VisualBasic.Left(comboGerent.Text, 9))))
             PasParamCR(frmLB.mCryRpt, "pAgent", IIf(comboAgent.Text = comboAgent.Items(0), "#TOTS#", Trim(Microsoft.VisualBasic.Left(comboAgent.Text, 9))))
+            ' The report has no parameter for the series or observations filters, so they are added to
+            ' its own selection formula, as the grid applies them (series equal, observations containing).
+            Dim sFormula As String = frmLB.mCryRpt.DataDefinition.RecordSelectionFormula
+            If comboSèrie.Text <> comboSèrie.Items(0) Then sFormula = IIf(sFormula = "", "", "(" & sFormula & ") And ") & "{ccFactures.FacSerie} = """ & Replace(Trim(comboSèrie.Text), """", """""") & """"
+            If Trim(txtObservacionsFiltre.Text) <> "" Then sFormula = IIf(sFormula = "", "", "(" & sFormula & ") And ") & "{ccCartera.CarObservacions} like ""*" & Replace(Trim(txtObservacionsFiltre.Text), """", """""") & "*"""
+            CanviarFormulaSeleccio(frmLB.mCryRpt, sFormula)
             '
             PasParamCR(frmLB.mCryRpt, "pDescrSituació", comboSituació.Text)
             PasParamCR(frmLB.mCryRpt, "pDescrFormaPaga", comboForPag.Text)
             ' The pDescr parameters only carry display text for the report header. The filtering
-            ' uses the parameters above.
+            ' uses the parameters and the selection formula above.
             PasParamCR(frmLB.mCryRpt, "pDescrClient", txtClient.Text & " " & lblCompteDescripció.Text)
             PasParamCR(frmLB.mCryRpt, "pDescrGrup", comboGrup.Text)
             PasParamCR(frmLB.mCryRpt, "pDescrAgent", comboAgent.Text)
