@@ -146,6 +146,31 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Pressupostos > Centres > Modificar of centre B1 of budget OBRA1 to A1, which OBRA1 already
+    ' holds: the code is refused as in use and B1 stays.
+    <Fact>
+    Public Sub CentreCanviatAUnCodiJaDelPressupostEsRefusa()
+        Dim xPreId = zPressupostAmbDespesa()
+        Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "B1", .CenDescripció = "Oficina"}.Crear())
+        Assert.True(New clsGwPressupostCentre With {.PreCenPreId = xPreId, .PreCenCodi = "B1"}.Crear(LaActual))
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        QuanSObri(Of frmPressupostCentre)(Sub(p)
+                                                                              QuanSObri(Of frmPressupostCentreFitxaM)(Sub(x)
+                                                                                                                          x.txtAsdCentreCost.Text = "A1"
+                                                                                                                          x.btnSortir.PerformClick()
+                                                                                                                      End Sub)
+                                                                              p.dgv1.CurrentCell = p.dgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("PreCenCodi").Value) = "B1").Cells("PreCenCodi")
+                                                                              p.tsbtnEditar.PerformClick()
+                                                                              p.DialogResult = DialogResult.Cancel
+                                                                          End Sub)
+                                        f.btnSeleccionaCentreCost.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+
+        Assert.Equal({"El codi ja està en ús"}, MsgBoxes.Vistos)
+        Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostCentres Where PreCenCodi = ?", "B1")))
+    End Sub
+
     ' Pressupostos > Partides > Nou on a budget that has item P1: the new line, refused for its
     ' unknown item ZZ and then for its amount "abc", is left by closing its window and leaves nothing.
     <Fact>

@@ -75,16 +75,16 @@ Public Class frmPressupostCentreFitxaM
                 ' xComprovacioFinal reports that as "code does not exist".
                 mPreCenCodi = cmdConsulta.ExecuteScalar
                 ' OLE DB binds the ? markers by position, not by name, so the AddWithValue calls
-                ' must stay in the same order as the markers. A non-null result means the code is
-                ' already used in this budget.
-                strConsultaSQL2 = "SELECT ParCodi " &
-                                 "FROM (Partides p left join PressupostPartides pp on p.ParId = pp.PrePParId )left join Pressupost pr on pr.PreId = pp.PrePPreId " &
-                                 "WHERE ParCodi = ? And PrePPreId = ?"
+                ' must stay in the same order as the markers. A non-null result means another
+                ' centre row of this row's budget already holds the code.
+                strConsultaSQL2 = "SELECT o.PreCenCodi " &
+                                 "FROM PressupostCentres o inner join PressupostCentres pc on o.PreCenPreId = pc.PreCenPreId " &
+                                 "WHERE o.PreCenCodi = ? And pc.PreCenId = ? And o.PreCenId <> pc.PreCenId"
                 cmdConsulta = New OleDbCommand(strConsultaSQL2, Connexió)
-                cmdConsulta.Parameters.AddWithValue("@ParCodi", Codi)
+                cmdConsulta.Parameters.AddWithValue("@PreCenCodi", Codi)
                 ' CLng throws if mPreCenId is not numeric. The Catch then shows the message and
                 ' the form stays open.
-                cmdConsulta.Parameters.AddWithValue("@PrePPreId", CLng(mPreCenId))
+                cmdConsulta.Parameters.AddWithValue("@PreCenId", CLng(mPreCenId))
                 Resultat2 = cmdConsulta.ExecuteScalar
                 ' Saves only when the final check passes. Me.Close below runs either way, so a
                 ' rejected or unchanged code closes the form without saving.
