@@ -304,6 +304,51 @@ Public Class CarteraTests
         Assert.NotEqual(0, CInt(ConsultaActual("Select RemCapAscIdCap From ccRemCap")))
     End Sub
 
+    ' Exportar SEPA of a remittance whose effect's invoice has a null series (as older files hold it),
+    ' described by series and number, stops with an error box; the file it was writing is released.
+    <Fact>
+    Public Sub RemesaSepaFallidaAlliberaElFitxer()
+        zBanc()
+        Dim xE As New clsGwCCEfecte
+        xE.Carregar(LaActual, zEfecte(7, 300, ""))
+        xE.CarCCBanc = "21000418450200051332" : xE.CarIbanPrefix = "ES91"
+        Assert.True(xE.Desar(LaActual))
+        Using xConn = CType(Activator.CreateInstance(GwMissatges.Conexió.GetType(), LaActual.CadenaConnexió), Common.DbConnection), xCmd = xConn.CreateCommand()
+            xConn.Open()
+            xCmd.CommandText = "Update ccFactures Set FacSerie = Null"
+            xCmd.ExecuteNonQuery()
+        End Using
+        Dim xFitxer = Path.Combine(CarpetaTemporal(), "Remesa.xml")
+        mDialegs.EnObrir(Of frmBancsTria)(Sub(f) f.btnAcceptar.PerformClick())
+        mDialegs.EnObrir(Of frmCCCarteraTria)(
+            Sub(f)
+                f.dgv1.Rows(0).Selected = True
+                f.btnAcceptar.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmCCRemesaDescripcioRebutXml)(
+            Sub(f)
+                f.opt0.Checked = True
+                f.btnAcceptar.PerformClick()
+            End Sub)
+        SaveSetting("ValteRen", "Settings", "N19Camí", xFitxer)
+        mDialegs.TriarFitxer(xFitxer)
+        mDialegs.EnObrir(Of frmCCRemesa)(
+            Sub(f)
+                f.btnTriaBanc.PerformClick()
+                f.dtpRemCapData.Value = LaActual.DataInici.AddMonths(2)
+                f.btnNouEfecte.PerformClick()
+                f.optSepa19_14XML.Checked = True
+                MsgBoxes.Respostes.Enqueue(DialogResult.OK)
+                f.btnExportarSepa.PerformClick()
+                f.btnDesar_i_Sortir.PerformClick()
+            End Sub)
+        mDialegs.EnObrir(Of frmCCRemeses)(Sub(f) f.tsbtnNou.PerformClick())
+        mMenú.mnuCCRemesesRebutsCobrament.PerformClick()
+
+        Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("btnExportarSepa_Click"))
+        File.Open(xFitxer, FileMode.Open).Dispose()
+    End Sub
+
     ' An effect picked again for the remittance that already holds it is not added a second time.
     <Fact>
     Public Sub EfecteJaRemesatNoEsTornaAAfegir()

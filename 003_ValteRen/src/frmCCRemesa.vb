@@ -469,6 +469,7 @@ Public Class frmCCRemesa
         Dim xDr As DataRow
         Dim xSQL As String
         Dim xFrm As frmCCRemesaDescripcioRebutXml
+        Dim xFileNouNumero As Integer = 0                                                                       'Handle del fitxer XML
         '************************************************************************************************************************************
         Try
             '****************************************************************************************************************
@@ -642,7 +643,7 @@ Public Class frmCCRemesa
             End With
 
             '************************************************************************************************************************************
-            Dim xFileNouNumero As Integer = FreeFile()                                                          'Nou handle
+            xFileNouNumero = FreeFile()                                                                         'Nou handle
             ' OpenMode.Output creates the file or empties an existing one. All validation has
             ' already passed by this point, so a rejected remittance never overwrites an earlier
             ' export.
@@ -815,6 +816,11 @@ Public Class frmCCRemesa
             MsgBox("Procés finalitzat.", MsgBoxStyle.OkOnly)
         Catch ex As Exception
             'Control d'errors amb l'objecte Err amb la descripció de l'error
+            If xFileNouNumero <> 0 Then FileClose(xFileNouNumero)
+            xConnexioAdo.Close()
+            xConnexioAdo.Dispose()
+            xData_Adapter.Dispose()
+            xDataTable.Dispose()
             Me.Cursor = Cursors.Default
             MsgBox(Me.Name & " " & System.Reflection.MethodBase.GetCurrentMethod.Name & fCR(2) & ex.Message, MsgBoxStyle.Exclamation)
         End Try
