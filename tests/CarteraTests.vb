@@ -253,16 +253,9 @@ Public Class CarteraTests
             "Select AsdImport & ' ' & AsdImportDivisa From AssentDet Where AsdLínia = ?", n))))
     End Sub
 
-    ' Remeses > Nou: a remittance at the bank takes a pending effect picked from the portfolio and
-    ' exports it as a SEPA 19.14 (CORE) XML direct debit; posting it collects the effect.
-    <Fact>
-    Public Sub RemesaExportadaASepa19()
-        zBanc()
-        Dim xCarId = zEfecte(7, 300, "")
-        Dim xE As New clsGwCCEfecte
-        xE.Carregar(LaActual, xCarId)
-        xE.CarCCBanc = "21000418450200051332" : xE.CarIbanPrefix = "ES91" : xE.CarBic = "CAIXESBBXXX"
-        Assert.True(xE.Desar(LaActual))
+    ' Remeses > Nou at the bank: the remittance takes the portfolio's first effect, exports it as SEPA
+    ' 19.14 (CORE) with receipts described by series and number, and is posted if asked; returns the file.
+    Private Function zRemesaSepa19(xComptabilitzar As Boolean) As String
         Dim xFitxer = Path.Combine(CarpetaTemporal(), "Remesa.xml")
         mDialegs.EnObrir(Of frmBancsTria)(Sub(f) f.btnAcceptar.PerformClick())
         mDialegs.EnObrir(Of frmCCCarteraTria)(
@@ -286,14 +279,29 @@ Public Class CarteraTests
                 f.optSepa19_14XML.Checked = True
                 MsgBoxes.Respostes.Enqueue(DialogResult.OK)
                 f.btnExportarSepa.PerformClick()
-                MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
-                f.btnComptabilitzar.PerformClick()
+                If xComptabilitzar Then
+                    MsgBoxes.Respostes.Enqueue(DialogResult.Yes)
+                    f.btnComptabilitzar.PerformClick()
+                End If
                 f.btnDesar_i_Sortir.PerformClick()
             End Sub)
         mDialegs.EnObrir(Of frmCCRemeses)(Sub(f) f.tsbtnNou.PerformClick())
         mMenú.mnuCCRemesesRebutsCobrament.PerformClick()
+        Return xFitxer
+    End Function
 
-        Dim xXml = File.ReadAllText(xFitxer)
+    ' Remeses > Nou: a remittance at the bank takes a pending effect picked from the portfolio and
+    ' exports it as a SEPA 19.14 (CORE) XML direct debit; posting it collects the effect.
+    <Fact>
+    Public Sub RemesaExportadaASepa19()
+        zBanc()
+        Dim xCarId = zEfecte(7, 300, "")
+        Dim xE As New clsGwCCEfecte
+        xE.Carregar(LaActual, xCarId)
+        xE.CarCCBanc = "21000418450200051332" : xE.CarIbanPrefix = "ES91" : xE.CarBic = "CAIXESBBXXX"
+        Assert.True(xE.Desar(LaActual))
+
+        Dim xXml = File.ReadAllText(zRemesaSepa19(True))
         Assert.Equal(2, Split(xXml, "<IBAN>ES9121000418450200051332</IBAN>").Length - 1)
         Assert.Contains("<InstdAmt Ccy=""EUR"">300.00</InstdAmt>", xXml)
         Assert.Contains("<LclInstrm>" & vbCrLf & "          <Cd>CORE</Cd>", xXml)
@@ -318,32 +326,7 @@ Public Class CarteraTests
             xCmd.CommandText = "Update ccFactures Set FacSerie = Null"
             xCmd.ExecuteNonQuery()
         End Using
-        Dim xFitxer = Path.Combine(CarpetaTemporal(), "Remesa.xml")
-        mDialegs.EnObrir(Of frmBancsTria)(Sub(f) f.btnAcceptar.PerformClick())
-        mDialegs.EnObrir(Of frmCCCarteraTria)(
-            Sub(f)
-                f.dgv1.Rows(0).Selected = True
-                f.btnAcceptar.PerformClick()
-            End Sub)
-        mDialegs.EnObrir(Of frmCCRemesaDescripcioRebutXml)(
-            Sub(f)
-                f.opt0.Checked = True
-                f.btnAcceptar.PerformClick()
-            End Sub)
-        SaveSetting("ValteRen", "Settings", "N19Camí", xFitxer)
-        mDialegs.TriarFitxer(xFitxer)
-        mDialegs.EnObrir(Of frmCCRemesa)(
-            Sub(f)
-                f.btnTriaBanc.PerformClick()
-                f.dtpRemCapData.Value = LaActual.DataInici.AddMonths(2)
-                f.btnNouEfecte.PerformClick()
-                f.optSepa19_14XML.Checked = True
-                MsgBoxes.Respostes.Enqueue(DialogResult.OK)
-                f.btnExportarSepa.PerformClick()
-                f.btnDesar_i_Sortir.PerformClick()
-            End Sub)
-        mDialegs.EnObrir(Of frmCCRemeses)(Sub(f) f.tsbtnNou.PerformClick())
-        mMenú.mnuCCRemesesRebutsCobrament.PerformClick()
+        Dim xFitxer = zRemesaSepa19(False)
 
         Assert.Contains(MsgBoxes.Vistos, Function(m) m.Contains("btnExportarSepa_Click"))
         File.Open(xFitxer, FileMode.Open).Dispose()

@@ -120,6 +120,19 @@ Public Class PressupostsTests
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
     End Sub
 
+    ' Pressupostos > Centres, from the toolbar: xAcció runs in the budget's centre list, which then
+    ' ends through its DialogResult.
+    Private Sub zAlsCentres(xAcció As Action(Of frmPressupostCentre))
+        QuanSObri(Of frmPressupost)(Sub(f)
+                                        QuanSObri(Of frmPressupostCentre)(Sub(p)
+                                                                              xAcció(p)
+                                                                              p.DialogResult = DialogResult.Cancel
+                                                                          End Sub)
+                                        f.btnSeleccionaCentreCost.PerformClick()
+                                    End Sub)
+        Clicar(mMenú.ToolStripButton3)
+    End Sub
+
     ' Pressupostos > Centres > Clonar from budget OBRA2, which has no centres: OBRA1 is told so and
     ' keeps its centre A1.
     <Fact>
@@ -129,18 +142,13 @@ Public Class PressupostsTests
         xPre.PreId = xPre.CrearNouRegistre(LaActual)
         xPre.PreCodi = "OBRA2"
         Assert.True(xPre.Desar(LaActual))
-        QuanSObri(Of frmPressupost)(Sub(f)
-                                        QuanSObri(Of frmPressupostCentre)(Sub(p)
-                                                                              QuanSObri(Of frmSeleccionaPressupost)(Sub(s)
-                                                                                                                        s.dgv1.CurrentCell = s.dgv1.Rows(1).Cells("PreCodi")
-                                                                                                                        s.btnAcceptar.PerformClick()
-                                                                                                                    End Sub)
-                                                                              p.btnClonaPressupost.PerformClick()
-                                                                              p.DialogResult = DialogResult.Cancel
-                                                                          End Sub)
-                                        f.btnSeleccionaCentreCost.PerformClick()
-                                    End Sub)
-        Clicar(mMenú.ToolStripButton3)
+        zAlsCentres(Sub(p)
+                        QuanSObri(Of frmSeleccionaPressupost)(Sub(s)
+                                                                  s.dgv1.CurrentCell = s.dgv1.Rows(1).Cells("PreCodi")
+                                                                  s.btnAcceptar.PerformClick()
+                                                              End Sub)
+                        p.btnClonaPressupost.PerformClick()
+                    End Sub)
 
         Assert.Equal({"El pressupust seleccionat no compta amb centres per a clonar "}, MsgBoxes.Vistos)
         Assert.Equal("A1", ConsultaActual("Select PreCenCodi From PressupostCentres Where PreCenPreId = ?", xPreId))
@@ -153,19 +161,14 @@ Public Class PressupostsTests
         Dim xPreId = zPressupostAmbDespesa()
         Assert.True(New clsGwCentreCost With {.ClsComptabilitat = LaActual, .CenCodi = "B1", .CenDescripció = "Oficina"}.Crear())
         Assert.True(New clsGwPressupostCentre With {.PreCenPreId = xPreId, .PreCenCodi = "B1"}.Crear(LaActual))
-        QuanSObri(Of frmPressupost)(Sub(f)
-                                        QuanSObri(Of frmPressupostCentre)(Sub(p)
-                                                                              QuanSObri(Of frmPressupostCentreFitxaM)(Sub(x)
-                                                                                                                          x.txtAsdCentreCost.Text = "A1"
-                                                                                                                          x.btnSortir.PerformClick()
-                                                                                                                      End Sub)
-                                                                              p.dgv1.CurrentCell = p.dgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("PreCenCodi").Value) = "B1").Cells("PreCenCodi")
-                                                                              p.tsbtnEditar.PerformClick()
-                                                                              p.DialogResult = DialogResult.Cancel
-                                                                          End Sub)
-                                        f.btnSeleccionaCentreCost.PerformClick()
-                                    End Sub)
-        Clicar(mMenú.ToolStripButton3)
+        zAlsCentres(Sub(p)
+                        QuanSObri(Of frmPressupostCentreFitxaM)(Sub(x)
+                                                                    x.txtAsdCentreCost.Text = "A1"
+                                                                    x.btnSortir.PerformClick()
+                                                                End Sub)
+                        p.dgv1.CurrentCell = p.dgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("PreCenCodi").Value) = "B1").Cells("PreCenCodi")
+                        p.tsbtnEditar.PerformClick()
+                    End Sub)
 
         Assert.Equal({"El codi ja està en ús"}, MsgBoxes.Vistos)
         Assert.Equal(1L, CLng(ConsultaActual("Select Count(*) From PressupostCentres Where PreCenCodi = ?", "B1")))
